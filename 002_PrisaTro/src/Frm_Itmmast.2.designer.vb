@@ -1,0 +1,74 @@
+Imports System.Windows.Forms
+
+Partial Class Frm_Itmmast
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TS_Menu As System.Windows.Forms.ToolStrip
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents Pnl_hidden_objects As System.Windows.Forms.Panel
+    Friend WithEvents GrpBox_Form_Detial As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TXT_ITEM_DESC As System.Windows.Forms.TextBox
+    Friend WithEvents TXT_ID As System.Windows.Forms.TextBox
+    Friend WithEvents CBO_GRP_MASTER As System.Windows.Forms.ComboBox
+    Friend WithEvents Db_Rate As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cbo_change_rate_allow As System.Windows.Forms.ComboBox
+    Friend WithEvents cbo_BAR_CODE_NON_BAR_CODE As System.Windows.Forms.ComboBox
+    Friend WithEvents Cbo_ACTIVE_INACTIVE As System.Windows.Forms.ComboBox
+    Friend WithEvents LBL_ACTION As System.Windows.Forms.Label
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lbl_tran_type As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Cmd_MB_Call_Item_Help As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents DB_ItemID As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents TXT_ITEM_DESC_SL As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Bar_Code As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_BarCode As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents db_Item_Cost As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Cbo_IMEI_Req As System.Windows.Forms.ComboBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Cmd_Update_Arabic_Name_By_Code As System.Windows.Forms.Button
+    Friend WithEvents Cmd_Update_Arabic_Name_By_Name As System.Windows.Forms.Button
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Db_Max_Allow_Discount_Per As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents db_MAX_STK_LEVEL As System.Windows.Forms.NumericUpDown
+    Friend WithEvents db_MIN_STK_LEVEL As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents ThinkSoftLib0011 As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cbo_Unit As System.Windows.Forms.ComboBox
+    Friend WithEvents Cbo_Type_Of_Item As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Alias_01 As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Cbo_Collection_master As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents FG_Location As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+End Class

@@ -1,0 +1,275 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Frm_Payment_Receipt_Report
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Dt_From = New System.Windows.Forms.DateTimePicker()
+        Me.Dt_To = New System.Windows.Forms.DateTimePicker()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Cbo_Payment_Receipt = New System.Windows.Forms.ComboBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Cmd_MD_Summary = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.Cmd_MB_Bill_Statement_with_item = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.Cmd_MB_Bill_Statement = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.Cmd_MD_Sale_Summary = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.Cmd_MB_Exit = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(115, 9)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(49, 16)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "From :"
+        '
+        'Dt_From
+        '
+        Me.Dt_From.CustomFormat = "dd/MM/yyyy"
+        Me.Dt_From.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Dt_From.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.Dt_From.Location = New System.Drawing.Point(70, 38)
+        Me.Dt_From.Name = "Dt_From"
+        Me.Dt_From.Size = New System.Drawing.Size(200, 39)
+        Me.Dt_From.TabIndex = 1
+        '
+        'Dt_To
+        '
+        Me.Dt_To.CustomFormat = "dd/MM/yyyy"
+        Me.Dt_To.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Dt_To.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.Dt_To.Location = New System.Drawing.Point(346, 38)
+        Me.Dt_To.Name = "Dt_To"
+        Me.Dt_To.Size = New System.Drawing.Size(182, 39)
+        Me.Dt_To.TabIndex = 2
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(420, 9)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(32, 16)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "To :"
+        '
+        'Cbo_Payment_Receipt
+        '
+        Me.Cbo_Payment_Receipt.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.Cbo_Payment_Receipt.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cbo_Payment_Receipt.FormattingEnabled = True
+        Me.Cbo_Payment_Receipt.Location = New System.Drawing.Point(208, 91)
+        Me.Cbo_Payment_Receipt.Name = "Cbo_Payment_Receipt"
+        Me.Cbo_Payment_Receipt.Size = New System.Drawing.Size(233, 32)
+        Me.Cbo_Payment_Receipt.TabIndex = 12
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.Location = New System.Drawing.Point(127, 98)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(69, 16)
+        Me.Label3.TabIndex = 13
+        Me.Label3.Text = "Filter By :"
+        '
+        'Cmd_MD_Summary
+        '
+        Me.Cmd_MD_Summary.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.Bottom
+        Me.Cmd_MD_Summary.BackColor = System.Drawing.Color.Transparent
+        Me.Cmd_MD_Summary.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
+        Me.Cmd_MD_Summary.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Cmd_MD_Summary.FlatAppearance.BorderSize = 0
+        Me.Cmd_MD_Summary.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Cmd_MD_Summary.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_MD_Summary.GlowingingSpeed = 5000
+        Me.Cmd_MD_Summary.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
+        Me.Cmd_MD_Summary.ImageSize = New System.Drawing.Size(24, 24)
+        Me.Cmd_MD_Summary.Location = New System.Drawing.Point(206, 194)
+        Me.Cmd_MD_Summary.MenuListPosition = New System.Drawing.Point(0, 0)
+        Me.Cmd_MD_Summary.Name = "Cmd_MD_Summary"
+        Me.Cmd_MD_Summary.OnColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(214, Byte), Integer), CType(CType(78, Byte), Integer))
+        Me.Cmd_MD_Summary.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
+        Me.Cmd_MD_Summary.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MD_Summary.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MD_Summary.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Elliptical
+        Me.Cmd_MD_Summary.Size = New System.Drawing.Size(188, 57)
+        Me.Cmd_MD_Summary.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.Disabled
+        Me.Cmd_MD_Summary.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.Right
+        Me.Cmd_MD_Summary.TabIndex = 14
+        Me.Cmd_MD_Summary.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.Enabled
+        Me.Cmd_MD_Summary.Text = "Report (Summary)"
+        Me.Cmd_MD_Summary.UseVisualStyleBackColor = True
+        '
+        'Cmd_MB_Bill_Statement_with_item
+        '
+        Me.Cmd_MB_Bill_Statement_with_item.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.Bottom
+        Me.Cmd_MB_Bill_Statement_with_item.BackColor = System.Drawing.Color.Transparent
+        Me.Cmd_MB_Bill_Statement_with_item.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement_with_item.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement_with_item.FlatAppearance.BorderSize = 0
+        Me.Cmd_MB_Bill_Statement_with_item.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Cmd_MB_Bill_Statement_with_item.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_MB_Bill_Statement_with_item.GlowingingSpeed = 5000
+        Me.Cmd_MB_Bill_Statement_with_item.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
+        Me.Cmd_MB_Bill_Statement_with_item.ImageSize = New System.Drawing.Size(24, 24)
+        Me.Cmd_MB_Bill_Statement_with_item.Location = New System.Drawing.Point(82, 273)
+        Me.Cmd_MB_Bill_Statement_with_item.MenuListPosition = New System.Drawing.Point(0, 0)
+        Me.Cmd_MB_Bill_Statement_with_item.Name = "Cmd_MB_Bill_Statement_with_item"
+        Me.Cmd_MB_Bill_Statement_with_item.OnColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(214, Byte), Integer), CType(CType(78, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement_with_item.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement_with_item.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement_with_item.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement_with_item.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Elliptical
+        Me.Cmd_MB_Bill_Statement_with_item.Size = New System.Drawing.Size(68, 57)
+        Me.Cmd_MB_Bill_Statement_with_item.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.Disabled
+        Me.Cmd_MB_Bill_Statement_with_item.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.Right
+        Me.Cmd_MB_Bill_Statement_with_item.TabIndex = 7
+        Me.Cmd_MB_Bill_Statement_with_item.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.Enabled
+        Me.Cmd_MB_Bill_Statement_with_item.Text = "Bill Statement With Item"
+        Me.Cmd_MB_Bill_Statement_with_item.UseVisualStyleBackColor = True
+        Me.Cmd_MB_Bill_Statement_with_item.Visible = False
+        '
+        'Cmd_MB_Bill_Statement
+        '
+        Me.Cmd_MB_Bill_Statement.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.Bottom
+        Me.Cmd_MB_Bill_Statement.BackColor = System.Drawing.Color.Transparent
+        Me.Cmd_MB_Bill_Statement.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement.FlatAppearance.BorderSize = 0
+        Me.Cmd_MB_Bill_Statement.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Cmd_MB_Bill_Statement.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_MB_Bill_Statement.GlowingingSpeed = 5000
+        Me.Cmd_MB_Bill_Statement.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
+        Me.Cmd_MB_Bill_Statement.ImageSize = New System.Drawing.Size(24, 24)
+        Me.Cmd_MB_Bill_Statement.Location = New System.Drawing.Point(98, 194)
+        Me.Cmd_MB_Bill_Statement.MenuListPosition = New System.Drawing.Point(0, 0)
+        Me.Cmd_MB_Bill_Statement.Name = "Cmd_MB_Bill_Statement"
+        Me.Cmd_MB_Bill_Statement.OnColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(214, Byte), Integer), CType(CType(78, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MB_Bill_Statement.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Elliptical
+        Me.Cmd_MB_Bill_Statement.Size = New System.Drawing.Size(35, 57)
+        Me.Cmd_MB_Bill_Statement.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.Disabled
+        Me.Cmd_MB_Bill_Statement.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.Right
+        Me.Cmd_MB_Bill_Statement.TabIndex = 6
+        Me.Cmd_MB_Bill_Statement.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.Enabled
+        Me.Cmd_MB_Bill_Statement.Text = "Bill Statement"
+        Me.Cmd_MB_Bill_Statement.UseVisualStyleBackColor = True
+        Me.Cmd_MB_Bill_Statement.Visible = False
+        '
+        'Cmd_MD_Sale_Summary
+        '
+        Me.Cmd_MD_Sale_Summary.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.Bottom
+        Me.Cmd_MD_Sale_Summary.BackColor = System.Drawing.Color.Transparent
+        Me.Cmd_MD_Sale_Summary.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
+        Me.Cmd_MD_Sale_Summary.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Cmd_MD_Sale_Summary.FlatAppearance.BorderSize = 0
+        Me.Cmd_MD_Sale_Summary.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Cmd_MD_Sale_Summary.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_MD_Sale_Summary.GlowingingSpeed = 5000
+        Me.Cmd_MD_Sale_Summary.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
+        Me.Cmd_MD_Sale_Summary.ImageSize = New System.Drawing.Size(24, 24)
+        Me.Cmd_MD_Sale_Summary.Location = New System.Drawing.Point(207, 133)
+        Me.Cmd_MD_Sale_Summary.MenuListPosition = New System.Drawing.Point(0, 0)
+        Me.Cmd_MD_Sale_Summary.Name = "Cmd_MD_Sale_Summary"
+        Me.Cmd_MD_Sale_Summary.OnColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(214, Byte), Integer), CType(CType(78, Byte), Integer))
+        Me.Cmd_MD_Sale_Summary.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
+        Me.Cmd_MD_Sale_Summary.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MD_Sale_Summary.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MD_Sale_Summary.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Elliptical
+        Me.Cmd_MD_Sale_Summary.Size = New System.Drawing.Size(188, 57)
+        Me.Cmd_MD_Sale_Summary.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.Disabled
+        Me.Cmd_MD_Sale_Summary.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.Right
+        Me.Cmd_MD_Sale_Summary.TabIndex = 5
+        Me.Cmd_MD_Sale_Summary.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.Enabled
+        Me.Cmd_MD_Sale_Summary.Text = "Report (Detail)"
+        Me.Cmd_MD_Sale_Summary.UseVisualStyleBackColor = True
+        '
+        'Cmd_MB_Exit
+        '
+        Me.Cmd_MB_Exit.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.Bottom
+        Me.Cmd_MB_Exit.BackColor = System.Drawing.Color.Transparent
+        Me.Cmd_MB_Exit.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
+        Me.Cmd_MB_Exit.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Cmd_MB_Exit.FlatAppearance.BorderSize = 0
+        Me.Cmd_MB_Exit.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Cmd_MB_Exit.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_MB_Exit.GlowingingSpeed = 5000
+        Me.Cmd_MB_Exit.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
+        Me.Cmd_MB_Exit.ImageSize = New System.Drawing.Size(24, 24)
+        Me.Cmd_MB_Exit.Location = New System.Drawing.Point(206, 257)
+        Me.Cmd_MB_Exit.MenuListPosition = New System.Drawing.Point(0, 0)
+        Me.Cmd_MB_Exit.Name = "Cmd_MB_Exit"
+        Me.Cmd_MB_Exit.OnColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(214, Byte), Integer), CType(CType(78, Byte), Integer))
+        Me.Cmd_MB_Exit.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
+        Me.Cmd_MB_Exit.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MB_Exit.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MB_Exit.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Elliptical
+        Me.Cmd_MB_Exit.Size = New System.Drawing.Size(188, 57)
+        Me.Cmd_MB_Exit.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.Disabled
+        Me.Cmd_MB_Exit.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.Right
+        Me.Cmd_MB_Exit.TabIndex = 4
+        Me.Cmd_MB_Exit.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.Enabled
+        Me.Cmd_MB_Exit.Text = "Exit"
+        Me.Cmd_MB_Exit.UseVisualStyleBackColor = True
+        '
+        'Frm_Payment_Receipt_Report
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(600, 325)
+        Me.Controls.Add(Me.Cmd_MD_Summary)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.Cbo_Payment_Receipt)
+        Me.Controls.Add(Me.Cmd_MB_Bill_Statement_with_item)
+        Me.Controls.Add(Me.Cmd_MB_Bill_Statement)
+        Me.Controls.Add(Me.Cmd_MD_Sale_Summary)
+        Me.Controls.Add(Me.Cmd_MB_Exit)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Dt_To)
+        Me.Controls.Add(Me.Dt_From)
+        Me.Controls.Add(Me.Label1)
+        Me.Name = "Frm_Payment_Receipt_Report"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sale Summary"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Dt_From As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dt_To As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Cmd_MB_Exit As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MD_Sale_Summary As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MB_Bill_Statement As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MB_Bill_Statement_with_item As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cbo_Payment_Receipt As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Cmd_MD_Summary As ThinkSoftLib001.ThinkSoftLib001
+End Class

@@ -1,0 +1,56 @@
+Partial Class Frm_Purchase_Return
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TS_Menu As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Grp_Header As System.Windows.Forms.GroupBox
+    Friend WithEvents LBL_ACTION As System.Windows.Forms.Label
+    Friend WithEvents txtGiRefno As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Cbo_Party As System.Windows.Forms.ComboBox
+    Friend WithEvents Cmd_Create_Modify_Supplier As System.Windows.Forms.Button
+    Friend WithEvents txtGiRefDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TxtPartyRefNo As System.Windows.Forms.TextBox
+    Friend WithEvents Cbo_Price_Inclusive_TAX As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Fg1 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Pnl_Detail As System.Windows.Forms.Panel
+    Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
+    Friend WithEvents tbl_Detail01 As System.Windows.Forms.TabPage
+    Friend WithEvents FpDbDiscount As System.Windows.Forms.NumericUpDown
+    Friend WithEvents fpTxtRemark As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TxtLPONo As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents FpDiscountAmt As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Cbo_VAT_Option As System.Windows.Forms.ComboBox
+    Friend WithEvents DB_SP_TOTAL_AMOUNT_WITH_VAT As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents DB_Total_VAT_Amount2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents DB_Total_VAT_Amount As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents DB_Total_Amount_Without_VAT As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents DB_Total_VAT_Amount_TEMP As System.Windows.Forms.NumericUpDown
+    Friend WithEvents DbCurrConvFac As System.Windows.Forms.NumericUpDown
+    Friend WithEvents DbBasic_Currency_Amount As System.Windows.Forms.NumericUpDown
+    Friend WithEvents TotalValDisplay As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Pnl_Detail_Buttons As System.Windows.Forms.Panel
+    Friend WithEvents Cmd_Delete_Row As System.Windows.Forms.Button
+    Friend WithEvents LBL_Template_Type As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Cbo_Help_ON As System.Windows.Forms.ComboBox
+    Friend WithEvents Cmd_Minus As System.Windows.Forms.Button
+    Friend WithEvents Cmd_Plus As System.Windows.Forms.Button
+    Friend WithEvents Cmd_Item_Help_Touch As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,154 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Frm_Report_SMS_HISTORY
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Dt_From = New System.Windows.Forms.DateTimePicker()
+        Me.Dt_To = New System.Windows.Forms.DateTimePicker()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Cmd_MB_Exit = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.Cmd_SMS_HISTORY = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(10, 22)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(49, 16)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "From :"
+        '
+        'Dt_From
+        '
+        Me.Dt_From.CustomFormat = "dd/MM/yyyy"
+        Me.Dt_From.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Dt_From.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.Dt_From.Location = New System.Drawing.Point(65, 8)
+        Me.Dt_From.Name = "Dt_From"
+        Me.Dt_From.Size = New System.Drawing.Size(193, 39)
+        Me.Dt_From.TabIndex = 1
+        '
+        'Dt_To
+        '
+        Me.Dt_To.CustomFormat = "dd/MM/yyyy"
+        Me.Dt_To.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Dt_To.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.Dt_To.Location = New System.Drawing.Point(316, 8)
+        Me.Dt_To.Name = "Dt_To"
+        Me.Dt_To.Size = New System.Drawing.Size(184, 39)
+        Me.Dt_To.TabIndex = 2
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(272, 22)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(32, 16)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "To :"
+        '
+        'Cmd_MB_Exit
+        '
+        Me.Cmd_MB_Exit.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.None
+        Me.Cmd_MB_Exit.BackColor = System.Drawing.Color.Transparent
+        Me.Cmd_MB_Exit.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
+        Me.Cmd_MB_Exit.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Cmd_MB_Exit.FlatAppearance.BorderSize = 0
+        Me.Cmd_MB_Exit.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Cmd_MB_Exit.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_MB_Exit.GlowingingSpeed = 5000
+        Me.Cmd_MB_Exit.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
+        Me.Cmd_MB_Exit.ImageSize = New System.Drawing.Size(24, 24)
+        Me.Cmd_MB_Exit.Location = New System.Drawing.Point(166, 185)
+        Me.Cmd_MB_Exit.MenuListPosition = New System.Drawing.Point(0, 0)
+        Me.Cmd_MB_Exit.Name = "Cmd_MB_Exit"
+        Me.Cmd_MB_Exit.OnColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(214, Byte), Integer), CType(CType(78, Byte), Integer))
+        Me.Cmd_MB_Exit.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
+        Me.Cmd_MB_Exit.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MB_Exit.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_MB_Exit.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Image
+        Me.Cmd_MB_Exit.Size = New System.Drawing.Size(188, 57)
+        Me.Cmd_MB_Exit.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton._Custom
+        Me.Cmd_MB_Exit.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.None
+        Me.Cmd_MB_Exit.TabIndex = 4
+        Me.Cmd_MB_Exit.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.True
+        Me.Cmd_MB_Exit.Text = "Exit"
+        Me.Cmd_MB_Exit.UseVisualStyleBackColor = True
+        '
+        'Cmd_SMS_HISTORY
+        '
+        Me.Cmd_SMS_HISTORY.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.None
+        Me.Cmd_SMS_HISTORY.BackColor = System.Drawing.Color.Transparent
+        Me.Cmd_SMS_HISTORY.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
+        Me.Cmd_SMS_HISTORY.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Cmd_SMS_HISTORY.FlatAppearance.BorderSize = 0
+        Me.Cmd_SMS_HISTORY.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Cmd_SMS_HISTORY.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_SMS_HISTORY.GlowingingSpeed = 5000
+        Me.Cmd_SMS_HISTORY.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
+        Me.Cmd_SMS_HISTORY.ImageSize = New System.Drawing.Size(24, 24)
+        Me.Cmd_SMS_HISTORY.Location = New System.Drawing.Point(166, 92)
+        Me.Cmd_SMS_HISTORY.MenuListPosition = New System.Drawing.Point(0, 0)
+        Me.Cmd_SMS_HISTORY.Name = "Cmd_SMS_HISTORY"
+        Me.Cmd_SMS_HISTORY.OnColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(214, Byte), Integer), CType(CType(78, Byte), Integer))
+        Me.Cmd_SMS_HISTORY.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
+        Me.Cmd_SMS_HISTORY.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_SMS_HISTORY.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Cmd_SMS_HISTORY.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Image
+        Me.Cmd_SMS_HISTORY.Size = New System.Drawing.Size(188, 57)
+        Me.Cmd_SMS_HISTORY.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton._Custom
+        Me.Cmd_SMS_HISTORY.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.None
+        Me.Cmd_SMS_HISTORY.TabIndex = 13
+        Me.Cmd_SMS_HISTORY.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.True
+        Me.Cmd_SMS_HISTORY.Text = "SMS HISTORY"
+        Me.Cmd_SMS_HISTORY.UseVisualStyleBackColor = True
+        '
+        'Frm_Report_SMS_HISTORY
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(509, 426)
+        Me.Controls.Add(Me.Cmd_SMS_HISTORY)
+        Me.Controls.Add(Me.Cmd_MB_Exit)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Dt_To)
+        Me.Controls.Add(Me.Dt_From)
+        Me.Controls.Add(Me.Label1)
+        Me.Name = "Frm_Report_SMS_HISTORY"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Report SMS History"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Dt_From As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dt_To As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Cmd_MB_Exit As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_SMS_HISTORY As ThinkSoftLib001.ThinkSoftLib001
+End Class

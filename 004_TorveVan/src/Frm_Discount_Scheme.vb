@@ -1,0 +1,186 @@
+Imports C1.Win.C1FlexGrid
+
+''' <summary>
+''' Screen for one discount or happy-hour scheme: pick the filters, load the items with Fill Data,
+''' then Save or Reset.
+''' </summary>
+Public Class Frm_Discount_Scheme
+
+    Sub New()
+        ' This call is required by the designer.
+        InitializeComponent()
+    End Sub
+    Private Sub Frm_Discount_Scheme_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Cbo_Discounted_By.Items.Add("Item")
+        Cbo_Discounted_By.Items.Add("Bill")
+        Cbo_Discounted_By.Text = "Bill"
+        Dim tmp_rs As New DataSet
+        Dim M_Qry As String = ""
+        Dim M_ErrMsg As String = ""
+
+        ' A machine not running as SERVER offers only its own location; the server lists every
+        ' non-group location.
+        If Not M_Company_Data.MCB = "SERVER" Then
+            Chk_Loc_Code.Items.Add(M_Company_Data.LOC_CODE)
+        Else
+            M_Qry = "select LOC_SNAME AS [LOC_CODE] from fi_loc_master WHERE GROUP_YN='N' ORDER BY LOC_SNAME"
+            tmp_rs = GetDataSet(M_Qry, M_ErrMsg, "", True)
+            For i As Int16 = 0 To tmp_rs.Tables(0).Rows.Count - 1
+                Chk_Loc_Code.Items.Add(tmp_rs.Tables(0).Rows(i)("LOC_CODE").ToString.Trim)
+            Next i
+        End If
+        ' Disposed on both paths, since tmp_rs is always a new DataSet.
+        tmp_rs.Dispose()
+        Ckh_For_Mode.Items.Add("Dine In")
+        Ckh_For_Mode.Items.Add("Take away")
+        Ckh_For_Mode.Items.Add("Delivery")
+        Ckh_For_Mode.Items.Add("Corporate")
+        Ckh_For_Mode.Items.Add("Drive Through")
+        Ckh_For_Mode.Items.Add("Staff")
+
+        Cbo_Status.Items.Add("Active")
+        Cbo_Status.Items.Add("In-Active")
+        Cbo_Status.Text = "Active"
+
+        Dt_From_Dt.Format = DateTimePickerFormat.Custom
+        Dt_To_Dt.Format = DateTimePickerFormat.Custom
+        Dt_From_Dt.CustomFormat = M_Company_Data.Date_Format
+        Dt_To_Dt.CustomFormat = M_Company_Data.Date_Format
+
+        ' The list includes an NA entry, which stands for all groups.
+        M_Proc_Fill_Combo_Box("FI_GRP_MASTER_WITH_NA", Cbo_Group, gobjFiIxbevo.[Class].GroupType.GroupName, Nothing)
+
+        Cbo_Group.Text = "NA"
+        Resize_Form(Me)
+        ' Fonts are set after Resize_Form(Me), so any font it applied to these controls is
+        ' replaced.
+        Cbo_Discounted_By.Font = New Font("Arial", 14, FontStyle.Bold)
+        Chk_Loc_Code.Font = New Font("Arial", 12, FontStyle.Bold)
+        Cbo_Status.Font = New Font("Arial", 14, FontStyle.Bold)
+        Cbo_Group.Font = New Font("Arial", 14, FontStyle.Bold)
+
+        fg1.DataSource = Nothing
+        ' Keeps only the header row until items are loaded.
+        fg1.Rows.Count = 1
+
+        ChageButton("Start")
+    End Sub
+    Private Sub FillData(ByVal X_GrpCd As String)
+        Dim M_Qry As String = ""
+        Dim M_ErrMsg As String = ""
+        Dim tmp_rs As New DataSet
+
+        fg1.DataSource = Nothing
+        fg1.Rows.Count = 1
+
+        ' Weekday prices start at 0.00 for staff to fill in, next to the current sale_price as
+        ' OrgPrice.
+        M_Qry = "select ITEM_DESC"
+        M_Qry = M_Qry & ",0  as [offer_rate]"
+        M_Qry = M_Qry & ",sale_price as [OrgPrice]"
+        M_Qry = M_Qry & ",0.00 as [Mon_Price]"
+        M_Qry = M_Qry & ",0.00 as [Tue_Price]"
+        M_Qry = M_Qry & ",0.00 as [Wed_Price]"
+        M_Qry = M_Qry & ",0.00 as [Thu_Price]"
+        M_Qry = M_Qry & ",0.00 as [Fri_Price]"
+        M_Qry = M_Qry & ",0.00 as [Sat_Price]"
+        M_Qry = M_Qry & ",0.00 as [Sun_Price]"
+        M_Qry = M_Qry & ",item_cd "
+        M_Qry = M_Qry & ",(select grp_sname from fi_grp_master where grp_cd = a.grp_cd) as [GroupName]"
+        M_Qry = M_Qry & " from fi_itmmast a"
+        ' The always-true condition lets each filter be appended with " And".
+        M_Qry = M_Qry & " where 1=1"
+
+        If Not Cbo_Group.Text = "NA" Then
+            ' The filter uses the group code in SelectedValue, not the shown text, with quotes
+            ' doubled.
+            M_Qry = M_Qry & " And grp_cd ='" & Cbo_Group.SelectedValue.ToString.Trim.Replace("'", "''") & "'"
+        End If
+
+        tmp_rs = GetDataSet(M_Qry, M_ErrMsg, "", True)
+        If M_ErrMsg.Trim = "" Then
+            fg1.DataSource = tmp_rs.Tables(0)
+            M_Proc_Fg_Beautification(fg1, True)
+
+            ' Columns are found by alias, so these names must match the query's aliases.
+            fg1.Cols(fg1.Cols.IndexOf("Mon_Price")).Style.Format = "0.00"
+            fg1.Cols(fg1.Cols.IndexOf("Tue_Price")).Style.Format = "0.00"
+            fg1.Cols(fg1.Cols.IndexOf("Wed_Price")).Style.Format = "0.00"
+            fg1.Cols(fg1.Cols.IndexOf("Thu_Price")).Style.Format = "0.00"
+            fg1.Cols(fg1.Cols.IndexOf("Fri_Price")).Style.Format = "0.00"
+            fg1.Cols(fg1.Cols.IndexOf("Sat_Price")).Style.Format = "0.00"
+            fg1.Cols(fg1.Cols.IndexOf("Sun_Price")).Style.Format = "0.00"
+        End If
+
+        ChageButton("NonStart")
+
+    End Sub
+
+    Private Sub SaveData()
+
+    End Sub
+
+    Private Sub Cbo_Discounted_By_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Cbo_Discounted_By.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub Cmd_Save_Click(sender As Object, e As EventArgs) Handles Cmd_Save.Click
+        Dim tmp_str As String = ""
+        Dim LocalIP As String = M_Proc_Get_Local_IP()
+        Dim M_Qry As String = ""
+        Dim M_MAC_ID As String = GetMacAddress()
+
+        Dim M_ErrMsg As String = ""
+        Dim tObjHpTL As PrisaTro.PrisaTroTrans
+        tObjHpTL = New PrisaTro.PrisaTroTrans(True, M_User_First_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, "")
+
+        Dim tmp_blnRes As Boolean = False
+        ' On failure M_ErrMsg holds the message shown below; on success the screen returns to
+        ' Start.
+        tmp_blnRes = tObjHpTL.M_Proc_Save_Discount_Scheme(0, M_Company_Data.LOC_CODE, tmp_str, M_ComputerName, LocalIP, M_MAC_ID, M_Qry, M_ErrMsg)
+
+        If tmp_blnRes = True Then
+            ChageButton("Start")
+
+        Else
+            MsgBox(M_ErrMsg, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+        End If
+    End Sub
+
+    Private Sub Cmd_Reset_Click(sender As Object, e As EventArgs) Handles Cmd_Reset.Click
+        fg1.DataSource = Nothing
+        fg1.Rows.Count = 1
+        ChageButton("Start")
+    End Sub
+
+    Private Sub Cmd_Fill_Data_Click(sender As Object, e As EventArgs) Handles Cmd_Fill_Data.Click
+        Dim tmp_grpCd As String = ""
+
+        If Cbo_Group.Text = "NA" Then
+            tmp_grpCd = "NA"
+        Else
+            tmp_grpCd = Cbo_Group.SelectedValue.ToString.Trim
+        End If
+
+        FillData(tmp_grpCd)
+    End Sub
+
+    ''' <summary>
+    ''' "Start" shows only Fill Data; any other value shows Save and Reset instead.
+    ''' </summary>
+    Private Sub ChageButton(ByVal X_Para As String)
+        If X_Para = "Start" Then
+            Cmd_Fill_Data.Visible = True
+            Cmd_Save.Visible = False
+            Cmd_Reset.Visible = False
+        Else
+            Cmd_Fill_Data.Visible = False
+            Cmd_Save.Visible = True
+            Cmd_Reset.Visible = True
+        End If
+    End Sub
+
+    Private Sub Cmd_Exit_Click(sender As Object, e As EventArgs) Handles Cmd_Exit.Click
+        MyBase.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,5 @@
+Partial Class Frm_FI_POS_Configuration
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents fg1 As C1.Win.C1FlexGrid.C1FlexGrid
+End Class

@@ -1,0 +1,4 @@
+Partial Class Frm_Sale_Transactions
+    Inherits System.Windows.Forms.Form
+
+End Class

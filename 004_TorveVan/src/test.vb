@@ -1,0 +1,4 @@
+Public Class test
+    Private xx As String
+
+End Class
