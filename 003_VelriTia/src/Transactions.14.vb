@@ -324,12 +324,5 @@ Partial Public Class Transactions
         Multi_CalculateStock = V_Total_Stock
     End Function
 
-    ''' <summary>
-    ''' Doubles every single quote so the value can sit inside a quoted SQL literal, e.g. ab'c
-    ''' becomes ab''c.
-    ''' </summary>
-    Private Function SqlText(ByVal X_Value As String) As String
-        Return Replace(X_Value, "'", "''")
-    End Function
 
 End Class

@@ -335,14 +335,5 @@ Partial Public Class Transactions
         Return True
     End Function
 
-    ''' <summary>
-    ''' Parses with the invariant culture so the SQL literal always uses '.' as the decimal mark,
-    ''' whatever the thread culture. NumberStyles.Float also accepts a sign and an exponent, e.g.
-    ''' "1.5E2" becomes "150". Empty or non-numeric text throws FormatException, which the callers'
-    ''' Try blocks turn into their error result.
-    ''' </summary>
-    Private Shared Function M_Proc_Sql_Number(ByVal X_Value As Object) As String
-        Return Decimal.Parse(X_Value.ToString().Trim(), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
 
 End Class

@@ -500,11 +500,6 @@ EventExitSub:
         M_Proc_PtMast_Master_Entry = False
     End Function
 
-    Private Function SqlText(ByVal pValue As String) As String
-        ' Every single quote is doubled so the value stays inside the quoted SQL literal built
-        ' around it; for example O'Brien becomes O''Brien. The value must not be Nothing.
-        Return pValue.Replace("'", "''")
-    End Function
 
     ''' <summary>
     ''' The text must parse as a decimal under the invariant culture with Float style, so "1234.50"

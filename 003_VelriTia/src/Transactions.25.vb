@@ -4,7 +4,6 @@ Imports System.Math
 Imports System.Data.OleDb
 Imports System.Convert
 Imports System.Object
-Imports System.String
 Imports System.Globalization
 Imports VelriTia.GalriNexVariables
 Imports Newtonsoft.Json
@@ -248,9 +247,7 @@ Partial Public Class Transactions
     Function DataSetToJSON(ByVal ds As DataSet) As Object
         Dim dict As New Dictionary(Of String, Object)()
         For Each dt As DataTable In ds.Tables
-            ' VB array bounds are upper indexes, so each array holds Rows.Count + 1 slots. The
-            ' last slot stays Nothing and is serialized as null after the final row.
-            Dim arr(dt.Rows.Count) As Object
+            Dim arr(dt.Rows.Count - 1) As Object
             For i As Integer = 0 To dt.Rows.Count - 1
                 arr(i) = dt.Rows(i).ItemArray
             Next

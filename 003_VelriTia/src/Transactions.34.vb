@@ -200,7 +200,7 @@ Public Class tbl_pr_menu_master_other_lng_model
                    ByVal description As String,
                    ByVal tool_tip As String)
         _lng_id = lng_id
-        _englishDescription = englishDescription
+        _english_description = englishDescription
         _description = description
         _menu_Name = menu_Name
         _tool_Tip = tool_tip

@@ -58,6 +58,7 @@ Partial Public Class Transactions
     End If
 
     M_User_Name = X_IXBEVO_User_Name
+    M_IXBEVO_User_Name = X_IXBEVO_User_Name
     M_User_PassWord = X_IXBEVO_User_Password
     M_SQL_User = X_SQL_USER_NM
     ' A blank password leaves the previously held M_SQL_Password unchanged. Passing Nothing throws
