@@ -29,8 +29,8 @@ Partial Class Frm_Combo2_Item_Define
         Me.Fg_Combo_Selection = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Cmd_Copy_To = New System.Windows.Forms.Button()
-        Me.Cmd_MB_Down = New DormeFenLib001.DormeFenLib001()
-        Me.Cmd_MB_Up = New DormeFenLib001.DormeFenLib001()
+        Me.Cmd_MB_Down = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.Cmd_MB_Up = New ThinkSoftLib001.ThinkSoftLib001()
         Me.Cmd_MB_Display_Combo = New System.Windows.Forms.Button()
         Me.Cmd_Delete_Combo = New System.Windows.Forms.Button()
         Me.Cmd_Save = New System.Windows.Forms.Button()
@@ -116,14 +116,14 @@ Partial Class Frm_Combo2_Item_Define
         '
         'Cmd_MB_Down
         '
-        Me.Cmd_MB_Down.Arrow = DormeFenLib001.DormeFenLib001.MB_Arrow.None
+        Me.Cmd_MB_Down.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.None
         Me.Cmd_MB_Down.BackColor = System.Drawing.Color.Transparent
         Me.Cmd_MB_Down.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
         Me.Cmd_MB_Down.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Cmd_MB_Down.FlatAppearance.BorderSize = 0
         Me.Cmd_MB_Down.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Down.GlowingingSpeed = 5000
-        Me.Cmd_MB_Down.GroupPosition = DormeFenLib001.DormeFenLib001.MB_GroupPos.None
+        Me.Cmd_MB_Down.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
         Me.Cmd_MB_Down.Image = Global.PrisaTro.My.Resources.Resources.download
         Me.Cmd_MB_Down.ImageSize = New System.Drawing.Size(60, 60)
         Me.Cmd_MB_Down.Location = New System.Drawing.Point(376, 5)
@@ -133,24 +133,24 @@ Partial Class Frm_Combo2_Item_Define
         Me.Cmd_MB_Down.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
         Me.Cmd_MB_Down.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.Cmd_MB_Down.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
-        Me.Cmd_MB_Down.ShowBase = DormeFenLib001.DormeFenLib001.MB_ShowBase.Transparent
+        Me.Cmd_MB_Down.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Transparent
         Me.Cmd_MB_Down.Size = New System.Drawing.Size(46, 57)
-        Me.Cmd_MB_Down.SplitButton = DormeFenLib001.DormeFenLib001.MB_SplitButton.None
-        Me.Cmd_MB_Down.SplitLocation = DormeFenLib001.DormeFenLib001.MB_SplitLocation.Top
+        Me.Cmd_MB_Down.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.None
+        Me.Cmd_MB_Down.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.Top
         Me.Cmd_MB_Down.TabIndex = 26
-        Me.Cmd_MB_Down.testdcs = DormeFenLib001.DormeFenLib001.MB_Testdcs.Glow
+        Me.Cmd_MB_Down.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.Glow
         Me.Cmd_MB_Down.UseVisualStyleBackColor = True
         '
         'Cmd_MB_Up
         '
-        Me.Cmd_MB_Up.Arrow = DormeFenLib001.DormeFenLib001.MB_Arrow.None
+        Me.Cmd_MB_Up.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.None
         Me.Cmd_MB_Up.BackColor = System.Drawing.Color.Transparent
         Me.Cmd_MB_Up.BaseColor = System.Drawing.Color.FromArgb(CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer), CType(CType(211, Byte), Integer))
         Me.Cmd_MB_Up.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Cmd_MB_Up.FlatAppearance.BorderSize = 0
         Me.Cmd_MB_Up.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Up.GlowingingSpeed = 5000
-        Me.Cmd_MB_Up.GroupPosition = DormeFenLib001.DormeFenLib001.MB_GroupPos.None
+        Me.Cmd_MB_Up.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
         Me.Cmd_MB_Up.Image = Global.PrisaTro.My.Resources.Resources.up
         Me.Cmd_MB_Up.ImageSize = New System.Drawing.Size(60, 60)
         Me.Cmd_MB_Up.Location = New System.Drawing.Point(429, 3)
@@ -160,12 +160,12 @@ Partial Class Frm_Combo2_Item_Define
         Me.Cmd_MB_Up.OnStrokeColor = System.Drawing.Color.FromArgb(CType(CType(196, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(118, Byte), Integer))
         Me.Cmd_MB_Up.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.Cmd_MB_Up.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
-        Me.Cmd_MB_Up.ShowBase = DormeFenLib001.DormeFenLib001.MB_ShowBase.Transparent
+        Me.Cmd_MB_Up.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.Transparent
         Me.Cmd_MB_Up.Size = New System.Drawing.Size(48, 57)
-        Me.Cmd_MB_Up.SplitButton = DormeFenLib001.DormeFenLib001.MB_SplitButton.None
-        Me.Cmd_MB_Up.SplitLocation = DormeFenLib001.DormeFenLib001.MB_SplitLocation.Top
+        Me.Cmd_MB_Up.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.None
+        Me.Cmd_MB_Up.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.Top
         Me.Cmd_MB_Up.TabIndex = 25
-        Me.Cmd_MB_Up.testdcs = DormeFenLib001.DormeFenLib001.MB_Testdcs.Glow
+        Me.Cmd_MB_Up.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.Glow
         Me.Cmd_MB_Up.UseVisualStyleBackColor = True
         '
         'Cmd_MB_Display_Combo
@@ -245,7 +245,7 @@ Partial Class Frm_Combo2_Item_Define
     Friend WithEvents Cmd_Delete_Combo As Button
     Friend WithEvents Cmd_MB_Display_Combo As Button
     Public WithEvents Fg_Combo_Selection As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents Cmd_MB_Up As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_MB_Down As DormeFenLib001.DormeFenLib001
+    Friend WithEvents Cmd_MB_Up As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MB_Down As ThinkSoftLib001.ThinkSoftLib001
     Friend WithEvents Cmd_Copy_To As Button
 End Class

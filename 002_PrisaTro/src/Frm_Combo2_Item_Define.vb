@@ -167,11 +167,11 @@ Public Class Frm_Combo2_Item_Define
         If pAction = "ADD" Then
             If mySaveObj.M_Proc_Save_FI_Combo2_Items_Relation("ADD", XcomboID, pXML, M_ComputerName, X_Sys_IP, X_Sys_Mac, X_Loc_Code, X_Msg) = True Then
                 Dim X_Msg_body As String = "Successfully save data"
-                Dim X_Msg_box As New MsgBoxDormeFen(M_MsgBox_Title, X_Msg_body, "", True)
+                Dim X_Msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, X_Msg_body, "", True)
                 X_Msg_box.ShowDialog()
                 X_Msg_box.Dispose()
             Else
-                Dim X_Msg_box As New MsgBoxDormeFen(M_MsgBox_Title, X_Msg, "", True)
+                Dim X_Msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, X_Msg, "", True)
                 X_Msg_box.ShowDialog()
                 X_Msg_box.Dispose()
             End If
@@ -182,11 +182,11 @@ Public Class Frm_Combo2_Item_Define
         If pAction = "DELETE" Then
             If mySaveObj.M_Proc_Save_FI_Combo2_Items_Relation("DELETE", XcomboID, pXML, M_ComputerName, X_Sys_IP, X_Sys_Mac, X_Loc_Code, X_Msg) = True Then
                 Dim X_Msg_body As String = "Successfully save data"
-                Dim X_Msg_box As New MsgBoxDormeFen(M_MsgBox_Title, X_Msg_body, "", True)
+                Dim X_Msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, X_Msg_body, "", True)
                 X_Msg_box.ShowDialog()
                 X_Msg_box.Dispose()
             Else
-                Dim X_Msg_box As New MsgBoxDormeFen(M_MsgBox_Title, X_Msg, "", True)
+                Dim X_Msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, X_Msg, "", True)
                 X_Msg_box.ShowDialog()
                 X_Msg_box.Dispose()
             End If
@@ -242,7 +242,7 @@ Public Class Frm_Combo2_Item_Define
         Dim X_Combo_Name As String = ""
         X_Combo_Name = Fg1_Combo_Items.Item(Fg1_Combo_Items.Row, Fg1_Combo_Items.Cols.IndexOf("Name").ToString.Trim)
 
-        Dim X_Msg_box As New MsgBoxDormeFen(M_MsgBox_Title, "Are you sure to delete combo : " & X_Combo_Name & " ......?", "YesNo", True)
+        Dim X_Msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to delete combo : " & X_Combo_Name & " ......?", "YesNo", True)
         X_Msg_box.ShowDialog()
         ' Only a return value of 1 goes on to delete.
         If X_Msg_box.X_Return_Value = 1 Then

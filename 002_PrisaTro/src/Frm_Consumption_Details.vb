@@ -40,7 +40,7 @@ Public Class Frm_Consumption_Details
         '-- Add any initialization after the InitializeComponent() call.
         XX_POS_Local = x_pos_local
         XX_Loc_Code = X_Loc_Code
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
         X_IXBEVO_User_Password = X_IXBEVO_User_Password
         XX_Db_Type = X_Db_Type

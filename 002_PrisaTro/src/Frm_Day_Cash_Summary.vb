@@ -23,7 +23,7 @@ Public Class Frm_Day_Cash_Summary
                  ByVal X_Db_Type As String, ByVal X_DB_Name As String, ByVal X_SQL_SERVER_NM As String, ByVal X_Loc_Code As String, ByVal X_DateFormat As String, ByVal X_StationID As Integer)
         ' This call is required by the designer.
         InitializeComponent()
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
         XX_DateFormat = X_DateFormat
         XX_POS_Local = x_pos_local
         XX_Loc_Code = X_Loc_Code

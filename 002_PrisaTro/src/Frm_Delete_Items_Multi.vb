@@ -93,14 +93,14 @@ Public Class Frm_Delete_Items_Multi
         Dim X_Msg As String = ""
 
         If fg1.Rows.Count = 1 Then
-            Dim KK_Msg As New MsgBoxDormeFen(M_MsgBox_Title, "Please fill data....!", "", True)
+            Dim KK_Msg As New MsgBoxThinkSoft(M_MsgBox_Title, "Please fill data....!", "", True)
             KK_Msg.ShowDialog()
             KK_Msg.Dispose()
             X_DS.Dispose()
             Exit Sub
         End If
 
-        Dim KKK_Msg As New MsgBoxDormeFen(M_MsgBox_Title, "Are you sure to process for delete selected item.....?", "YesNo", True)
+        Dim KKK_Msg As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to process for delete selected item.....?", "YesNo", True)
         KKK_Msg.ShowDialog()
 
         ' A nonzero return means the user chose Yes.
@@ -123,7 +123,7 @@ Public Class Frm_Delete_Items_Multi
                     ' deleted, not even the other ticked items.
                     If Val(fg1(i, fg1.Cols.IndexOf("Running Trans")).ToString) > 0 Then
                         X_Str = "Sorry item : " & fg1(i, fg1.Cols.IndexOf("Name")).ToString & " has transacton , cannot be deleted...."
-                        Dim KK As New MsgBoxDormeFen(M_MsgBox_Title, X_Str, "", True)
+                        Dim KK As New MsgBoxThinkSoft(M_MsgBox_Title, X_Str, "", True)
                         KK.ShowDialog()
                         KK.Dispose()
                         KK1.Dispose()
@@ -143,7 +143,7 @@ Public Class Frm_Delete_Items_Multi
             Next
 
             If X_Retu_Value = False Then
-                Dim KK As New MsgBoxDormeFen(M_MsgBox_Title, "Please select item to delete........", "", True)
+                Dim KK As New MsgBoxThinkSoft(M_MsgBox_Title, "Please select item to delete........", "", True)
                 KK.ShowDialog()
                 KK.Dispose()
             Else
@@ -166,7 +166,7 @@ Public Class Frm_Delete_Items_Multi
                 ''2017-02-07
                 X_Delete_OK = KK_Trans.M_Proc_Delete_Multi_Items(X_XML_STR, My.Computer.Name.ToString.Trim, X_Node_IP, X_MAC_ID, XX_IXBEVO_User_Name, X_Msg)
 
-                Dim KK_Msg1 As New MsgBoxDormeFen(M_MsgBox_Title, X_Msg, "", True)
+                Dim KK_Msg1 As New MsgBoxThinkSoft(M_MsgBox_Title, X_Msg, "", True)
                 KK_Msg1.ShowDialog()
                 KK_Msg1.Dispose()
 

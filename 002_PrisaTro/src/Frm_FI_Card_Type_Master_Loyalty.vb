@@ -1,4 +1,4 @@
-Imports PrisaTroTrans
+Imports PrisaTro.PrisaTroTrans
 Public Class Frm_FI_Card_Type_Master_Loyalty
     Dim XX_POS_Local As Boolean
     Dim XX_Loc_Code As String
@@ -38,7 +38,7 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
 
 
     Private Sub Fill_Data_In_Grid()
-        Dim db As PrisaTroTrans.PrisaTroTrans = New PrisaTroTrans.PrisaTroTrans(True, XX_IXBEVO_User_Name, XX_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, PrisaTro_General_Variables.M_SQL_User, "")
+        Dim db As PrisaTro.PrisaTroTrans = New PrisaTro.PrisaTroTrans(True, XX_IXBEVO_User_Name, XX_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, PrisaTro_General_Variables.M_SQL_User, "")
         Dim Str_Sql As String = ""
         Dim Tester_Fnt As New Font("Arial", 10, FontStyle.Bold)
         Dim Err_Msg As String = ""
@@ -176,14 +176,14 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
         Dim XML_String As String = ""
 
         If Txt_Card_Name.Text.Trim = "" Then
-            Dim g As New PrisaTro.MsgBoxDormeFen(PrisaTro_General_Variables.M_MsgBox_Title, "Please Enter Card Name......!", "", True)
+            Dim g As New PrisaTro.MsgBoxThinkSoft(PrisaTro_General_Variables.M_MsgBox_Title, "Please Enter Card Name......!", "", True)
             g.ShowDialog()
             Return False
         End If
 
         ' A zero earn rate is rejected before the row is built or anything is sent.
         If Val(db_Earn_Point_Per_Amount.Value) = 0 Then
-            Dim g As New PrisaTro.MsgBoxDormeFen(PrisaTro_General_Variables.M_MsgBox_Title, "Please Give Discount Percentage......!", "", True)
+            Dim g As New PrisaTro.MsgBoxThinkSoft(PrisaTro_General_Variables.M_MsgBox_Title, "Please Give Discount Percentage......!", "", True)
             g.ShowDialog()
             Return False
         End If
@@ -240,7 +240,7 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
         ' column names as child elements, so renaming any of these changes the XML sent.
         XML_String = ds_Cust.GetXml
 
-        Dim thinkdbx As PrisaTroTrans.PrisaTroTrans = New PrisaTroTrans.PrisaTroTrans(True, XX_IXBEVO_User_Name, XX_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, PrisaTro_General_Variables.M_SQL_User, "")
+        Dim thinkdbx As PrisaTro.PrisaTroTrans = New PrisaTro.PrisaTroTrans(True, XX_IXBEVO_User_Name, XX_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, PrisaTro_General_Variables.M_SQL_User, "")
 
         Try
             Dim vv As Boolean = thinkdbx.M_Proc_Save_FI_Card_Type_Master(XX_Action_Tag, X_User_ID, XML_String, PrisaTro_General_Variables.M_ComputerName, XX_Client_IP, XX_MAC_Address, XX_Comp_Name, X_Result_Str)
@@ -265,7 +265,7 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
     End Sub
 
     Private Sub Cmd_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Delete.Click
-        Dim g As New MsgBoxDormeFen(PrisaTro_General_Variables.M_MsgBox_Title, "Sorry as of now not woking.....!", "", True)
+        Dim g As New MsgBoxThinkSoft(PrisaTro_General_Variables.M_MsgBox_Title, "Sorry as of now not woking.....!", "", True)
         g.ShowDialog()
         g.Dispose()
     End Sub
@@ -276,11 +276,11 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
         Dim X_Str As String = "Selecting OWN (Stations Cashier Settlement) will restrict to see pending bill from another stations......"
 
         If Save_Data(PrisaTro_General_Variables.M_User_ID, X_Result_Str) = False Then
-            Dim g As New MsgBoxDormeFen(PrisaTro_General_Variables.M_MsgBox_Title, X_Result_Str, "", True)
+            Dim g As New MsgBoxThinkSoft(PrisaTro_General_Variables.M_MsgBox_Title, X_Result_Str, "", True)
             g.ShowDialog()
             g.Dispose()
         Else
-            Dim g As New PrisaTro.MsgBoxDormeFen(PrisaTro_General_Variables.M_MsgBox_Title, "SuccessFully Save Data..........!", "", True)
+            Dim g As New PrisaTro.MsgBoxThinkSoft(PrisaTro_General_Variables.M_MsgBox_Title, "SuccessFully Save Data..........!", "", True)
             g.ShowDialog()
             g.Dispose()
             Fill_Data_In_Grid()

@@ -309,4 +309,86 @@ Partial Public Class Frm_FI_Itmmast
         Return False
     End Function
 
+    ''' <summary>
+    ''' The action must be ADD, MODIFY or DELETE; to add or modify, the item needs a name, a unit
+    ''' and a group.
+    ''' </summary>
+    Private Function Check_Data(ByRef X_Result As String, ByVal X_Action As String) As Boolean
+        X_Result = ""
+        If X_Action <> "ADD" And X_Action <> "MODIFY" And X_Action <> "DELETE" Then
+            X_Result = "Please select Add / Modify / Delete.......!"
+        ElseIf X_Action <> "DELETE" Then
+            If TXT_ITEM_DESC.Text.Trim = "" Then X_Result = X_Result & "Please enter Description.......!" & vbCrLf
+            If TXT_UNIT.Text.Trim = "" Then X_Result = X_Result & "Please enter Unit.......!" & vbCrLf
+            If (CBO_GRP_MASTER.SelectedValue & "").Trim = "" Then X_Result = X_Result & "Please select Group.......!" & vbCrLf
+        End If
+        Return X_Result = ""
+    End Function
+
+    ''' <summary>
+    ''' The form's values as M_Proc_Transaction_FI_Itmmast reads them: table FI_ITMMAST (one row),
+    ''' FI_ITMMAST_LOCATION (a row per location of FG_Location, column 1 the tick, column 2 the
+    ''' location) and FI_ITMMAST_LINK_IXBEVO_ITMMAST (the stock items linked in the recipe grid).
+    ''' </summary>
+    Private Function Create_DataSet_For_Saving_Data() As DataSet
+        Dim X_DataSet As New DataSet("FIITMMAST")
+        Dim X_Item As DataTable = X_DataSet.Tables.Add("FI_ITMMAST")
+        Dim X_Values As New Dictionary(Of String, Object) From {
+            {"ITEM_CD", TXT_ID.Text.Trim}, {"ITEMID", DB_ItemID.Value}, {"ITEM_DESC", TXT_ITEM_DESC.Text.Trim}, {"UNIT", TXT_UNIT.Text.Trim},
+            {"SALE_PRICE", Db_Rate.Value}, {"USER_NAME", XX_IXBEVO_User_Name}, {"ACTIVE_INACTIVE", Cbo_ACTIVE_INACTIVE.SelectedValue & ""},
+            {"TYPE_OF_ITEM", Cbo_Item_Category.Text.Trim}, {"BAR_CODE_NON_BAR_CODE", cbo_BAR_CODE_NON_BAR_CODE.SelectedValue & ""},
+            {"ALLOW_CHANGE_RATE", cbo_change_rate_allow.SelectedValue & ""}, {"GRP_CD", CBO_GRP_MASTER.SelectedValue & ""}, {"GRP_SNAME", CBO_GRP_MASTER.Text.Trim},
+            {"MAKE_TIME", Db_Make_Time.Value}, {"SERVICE_PROVIDER_REQUIRE", Cbo_Service_Provider_Require.Text.Trim},
+            {"Dine_IN_Price", db_Dine_IN_Price.Value}, {"Drive_Through_Price", DB_Drive_Through_Price.Value}, {"Counter_Price", DB_Counter_Price.Value},
+            {"Delivery_Price", DB_Delivery_Price.Value}, {"Corporate_Price", DB_Corporate_Sale_Price.Value}, {"Staff_Price", DB_Staff_Price.Value},
+            {"Product_Mode", Cbo_Product_Mode.Text.Trim}, {"ITEM_DESC_SL", TXT_ITEM_DESC_SL.Text.Trim}, {"ITEM_DESC_KOT", TXT_ITEM_DESC_KOT.Text.Trim},
+            {"Order_By", Db_Order_By.Value}, {"BarCode", Txt_BarCode.Text.Trim}, {"Single_Inventory_Item", Cbo_Single_Inventory_Item.Text.Trim},
+            {"item_cost", db_Item_Cost.Value}, {"IMEI_Req", Cbo_IMEI_Req.Text.Trim}, {"Change_Name_Allow", Cbo_Change_Name_Allow.Text.Trim},
+            {"KOT_Display_At_Station_ID", Val(Cbo_KOT_Display_At_Station_ID.Text)}, {"Ingredients", Txt_Ingredients.Text.Trim},
+            {"Food_Dept_Name", Cbo_Food_Dept.Text.Trim}, {"Allow_KOT_Void_Time", db_Allow_KOT_Void_Time.Value},
+            {"TAX1", db_TAX1.Value}, {"TAX2", db_TAX2.Value}, {"TAX_Price_Mode", Cbo_TAX_Price_Mode.Text.Trim}, {"MC_PER", db_MC_PER.Value}, {"SC_PER", db_SC_PER.Value},
+            {"Max_Allow_Discount_Per", Db_Max_Allow_Discount_Per.Value}, {"Veg_Non_Veg", Cbo_Veg_Non_Veg.Text.Trim},
+            {"Handle_Inventory", IIf(Chk_Handle_Inventory.Checked, "1", "0")}, {"MIN_STK_LEVEL", db_MIN_STK_LEVEL.Value}, {"MAX_STK_LEVEL", db_MAX_STK_LEVEL.Value}}
+        For Each X_Pair In X_Values
+            X_Item.Columns.Add(X_Pair.Key)
+        Next
+        X_Item.Rows.Add(X_Values.Values.ToArray)
+
+        Dim X_Location As DataTable = X_DataSet.Tables.Add("FI_ITMMAST_LOCATION")
+        For Each X_Column As String In {"SELECTED", "LOC_CODE", "ITEM_CD", "SALE_PRICE", "Dine_IN_Price", "Counter_Price", "Delivery_Price", "Corporate_Price", "Drive_Through_Price", "Staff_Price", "ACTIVE_INACTIVE"}
+            X_Location.Columns.Add(X_Column)
+        Next
+        For I As Integer = 1 To FG_Location.Rows.Count - 1
+            X_Location.Rows.Add(IIf(FG_Location(I, 1) & "" = "1" Or FG_Location(I, 1) & "" = "True", "1", "0"), FG_Location(I, 2) & "", TXT_ID.Text.Trim, Db_Rate.Value,
+                                db_Dine_IN_Price.Value, DB_Counter_Price.Value, DB_Delivery_Price.Value, DB_Corporate_Sale_Price.Value, DB_Drive_Through_Price.Value, DB_Staff_Price.Value, "1")
+        Next
+
+        Dim X_Link As DataTable = X_DataSet.Tables.Add("FI_ITMMAST_LINK_IXBEVO_ITMMAST")
+        For Each X_Column As String In {"ITEM_CD", "IXBEVO_ITEM_CD", "CONVERSION_FACTOR", "Deduct_BOM_Y_N"}
+            X_Link.Columns.Add(X_Column)
+        Next
+        With fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST
+            For I As Integer = 1 To .Rows.Count - 1
+                If .Cols.IndexOf("IXBEVO_ITEM_CD") > 0 AndAlso (.Item(I, .Cols.IndexOf("IXBEVO_ITEM_CD")) & "").Trim <> "" Then
+                    X_Link.Rows.Add(TXT_ID.Text.Trim, .Item(I, .Cols.IndexOf("IXBEVO_ITEM_CD")) & "", Val(.Item(I, .Cols.IndexOf("CONVERSION_FACTOR")) & ""), .Item(I, .Cols.IndexOf("Deduct_BOM_Y_N")) & "")
+                End If
+            Next
+        End With
+        Return X_DataSet
+    End Function
+
+    ''' <summary>
+    ''' Empties the entry fields for the next item.
+    ''' </summary>
+    Private Sub Clear_Objects()
+        For Each X_Text As Control In New Control() {TXT_ID, TXT_ITEM_DESC, TXT_UNIT, TXT_ITEM_DESC_SL, TXT_ITEM_DESC_KOT, Txt_BarCode, Txt_Ingredients}
+            X_Text.Text = ""
+        Next
+        For Each X_Number As NumericUpDown In New NumericUpDown() {DB_ItemID, Db_Rate, db_Dine_IN_Price, DB_Counter_Price, DB_Delivery_Price, DB_Corporate_Sale_Price, DB_Drive_Through_Price, DB_Staff_Price,
+                                                                   Db_Make_Time, Db_Order_By, db_Item_Cost, db_Allow_KOT_Void_Time, db_MIN_STK_LEVEL, db_MAX_STK_LEVEL}
+            X_Number.Value = X_Number.Minimum
+        Next
+        Chk_Handle_Inventory.Checked = False
+    End Sub
+
 End Class

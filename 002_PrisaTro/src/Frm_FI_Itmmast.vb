@@ -81,4 +81,32 @@ Partial Public Class Frm_FI_Itmmast
     ''' Short holds -32768 to 32767. Assigning a larger station number raises OverflowException.
     ''' </summary>
     Dim XX_Station_ID As Short
+
+    ''' <summary>
+    ''' X_Menu_Name is the menu ID the form was opened from.
+    ''' </summary>
+    Public Sub New(ByVal X_POS_Local As Boolean, ByVal X_IXBEVO_User_Name As String, ByVal X_IXBEVO_User_Password As String, ByVal X_Db_Type As String, ByVal X_DB_Name As String, ByVal X_SQL_SERVER_NM As String, ByVal X_Loc_Code As String, ByVal X_Menu_Name As String, ByVal X_Station_ID As Short)
+        InitializeComponent()
+        XX_POS_Local = X_POS_Local
+        XX_IXBEVO_User_Name = X_IXBEVO_User_Name
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_Db_Type = X_Db_Type
+        XX_DB_Name = X_DB_Name
+        XX_SQL_SERVER_NM = X_SQL_SERVER_NM
+        XX_Loc_Code = X_Loc_Code
+        X_Frm_FI_Itmmast_Menu_Name = X_Menu_Name
+        XX_Station_ID = X_Station_ID
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
 End Class

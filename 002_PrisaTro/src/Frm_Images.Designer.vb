@@ -66,5 +66,5 @@ Partial Class Frm_Images
     End Sub
 
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
-    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Public WithEvents ImageList2 As System.Windows.Forms.ImageList
 End Class

@@ -31,7 +31,7 @@ Public Class Frm_Item_Category_Summary
 
 
     ''' <summary>
-    ''' The shared server, database and SQL user values are assigned before SysConfig is called, so
+    ''' The shared server, database and SQL user values are assigned before SystemCfg_FromPOSINI is called, so
     ''' keep that order.
     ''' </summary>
     Sub New(ByVal x_pos_local As Boolean, ByVal X_IXBEVO_User_Name As String, ByVal X_IXBEVO_User_Password As String,
@@ -54,7 +54,7 @@ Public Class Frm_Item_Category_Summary
         M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM
         M_IXBEVO_SQL_DB_NAME = X_DB_Name
         M_SQL_User = X_SQL_User_Name
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
     End Sub
 
     Private Sub Frm_Item_Category_Summary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -133,7 +133,7 @@ Partial Public Class Frm_Itmmast
                 Throw New System.Exception("Record not found")
             End If
         Catch ex As Exception
-            Dim MsgFrom As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim MsgFrom As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
             MsgFrom.ShowDialog()
             MsgFrom.Dispose()
             Return ""

@@ -23,12 +23,12 @@ Partial Class Frm_Key_Board_INPUT
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Panel_KeyBoard = New System.Windows.Forms.Panel
-        Me.Cmd_MB_Alpha_keys = New DormeFenLib001.DormeFenLib001
+        Me.Cmd_MB_Alpha_keys = New ThinkSoftLib001.ThinkSoftLib001
         Me.Txt_input = New System.Windows.Forms.TextBox
         Me.lbl_input_Caption = New System.Windows.Forms.Label
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.Cmd_MB_Exit = New DormeFenLib001.DormeFenLib001
-        Me.Cmd_MB_Select = New DormeFenLib001.DormeFenLib001
+        Me.Cmd_MB_Exit = New ThinkSoftLib001.ThinkSoftLib001
+        Me.Cmd_MB_Select = New ThinkSoftLib001.ThinkSoftLib001
         Me.Panel_KeyBoard.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.SuspendLayout()
@@ -44,7 +44,7 @@ Partial Class Frm_Key_Board_INPUT
         '
         'Cmd_MB_Alpha_keys
         '
-        Me.Cmd_MB_Alpha_keys.Arrow = DormeFenLib001.DormeFenLib001.MB_Arrow.None
+        Me.Cmd_MB_Alpha_keys.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.None
         Me.Cmd_MB_Alpha_keys.BackColor = System.Drawing.Color.Transparent
         Me.Cmd_MB_Alpha_keys.BaseColor = System.Drawing.Color.SaddleBrown
         Me.Cmd_MB_Alpha_keys.BaseStrokeColor = System.Drawing.Color.SaddleBrown
@@ -53,7 +53,7 @@ Partial Class Frm_Key_Board_INPUT
         Me.Cmd_MB_Alpha_keys.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Cmd_MB_Alpha_keys.ForeColor = System.Drawing.Color.White
         Me.Cmd_MB_Alpha_keys.GlowingingSpeed = 50
-        Me.Cmd_MB_Alpha_keys.GroupPosition = DormeFenLib001.DormeFenLib001.MB_GroupPos.None
+        Me.Cmd_MB_Alpha_keys.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
         Me.Cmd_MB_Alpha_keys.ImageSize = New System.Drawing.Size(24, 24)
         Me.Cmd_MB_Alpha_keys.Location = New System.Drawing.Point(154, 83)
         Me.Cmd_MB_Alpha_keys.MenuListPosition = New System.Drawing.Point(0, 0)
@@ -63,13 +63,13 @@ Partial Class Frm_Key_Board_INPUT
         Me.Cmd_MB_Alpha_keys.PressColor = System.Drawing.Color.SaddleBrown
         Me.Cmd_MB_Alpha_keys.PressStrokeColor = System.Drawing.Color.SaddleBrown
         Me.Cmd_MB_Alpha_keys.Radius = 30
-        Me.Cmd_MB_Alpha_keys.ShowBase = DormeFenLib001.DormeFenLib001.MB_ShowBase.None
+        Me.Cmd_MB_Alpha_keys.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.None
         Me.Cmd_MB_Alpha_keys.Size = New System.Drawing.Size(70, 55)
-        Me.Cmd_MB_Alpha_keys.SplitButton = DormeFenLib001.DormeFenLib001.MB_SplitButton.None
-        Me.Cmd_MB_Alpha_keys.SplitLocation = DormeFenLib001.DormeFenLib001.MB_SplitLocation.None
+        Me.Cmd_MB_Alpha_keys.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.None
+        Me.Cmd_MB_Alpha_keys.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.None
         Me.Cmd_MB_Alpha_keys.TabIndex = 2
         Me.Cmd_MB_Alpha_keys.Tag = "0"
-        Me.Cmd_MB_Alpha_keys.testdcs = DormeFenLib001.DormeFenLib001.MB_Testdcs.None
+        Me.Cmd_MB_Alpha_keys.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.None
         Me.Cmd_MB_Alpha_keys.Text = "0"
         Me.Cmd_MB_Alpha_keys.UseVisualStyleBackColor = True
         '
@@ -103,7 +103,7 @@ Partial Class Frm_Key_Board_INPUT
         '
         'Cmd_MB_Exit
         '
-        Me.Cmd_MB_Exit.Arrow = DormeFenLib001.DormeFenLib001.MB_Arrow.None
+        Me.Cmd_MB_Exit.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.None
         Me.Cmd_MB_Exit.BackColor = System.Drawing.Color.Transparent
         Me.Cmd_MB_Exit.BaseColor = System.Drawing.Color.Firebrick
         Me.Cmd_MB_Exit.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(100, Byte), Integer), CType(CType(153, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
@@ -112,7 +112,7 @@ Partial Class Frm_Key_Board_INPUT
         Me.Cmd_MB_Exit.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Cmd_MB_Exit.ForeColor = System.Drawing.Color.White
         Me.Cmd_MB_Exit.GlowingingSpeed = 50
-        Me.Cmd_MB_Exit.GroupPosition = DormeFenLib001.DormeFenLib001.MB_GroupPos.None
+        Me.Cmd_MB_Exit.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
         Me.Cmd_MB_Exit.ImageSize = New System.Drawing.Size(24, 24)
         Me.Cmd_MB_Exit.Location = New System.Drawing.Point(15, 8)
         Me.Cmd_MB_Exit.MenuListPosition = New System.Drawing.Point(0, 0)
@@ -122,18 +122,18 @@ Partial Class Frm_Key_Board_INPUT
         Me.Cmd_MB_Exit.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.Cmd_MB_Exit.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.Cmd_MB_Exit.Radius = 30
-        Me.Cmd_MB_Exit.ShowBase = DormeFenLib001.DormeFenLib001.MB_ShowBase.None
+        Me.Cmd_MB_Exit.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.None
         Me.Cmd_MB_Exit.Size = New System.Drawing.Size(123, 33)
-        Me.Cmd_MB_Exit.SplitButton = DormeFenLib001.DormeFenLib001.MB_SplitButton.None
-        Me.Cmd_MB_Exit.SplitLocation = DormeFenLib001.DormeFenLib001.MB_SplitLocation.None
+        Me.Cmd_MB_Exit.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.None
+        Me.Cmd_MB_Exit.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.None
         Me.Cmd_MB_Exit.TabIndex = 74
-        Me.Cmd_MB_Exit.testdcs = DormeFenLib001.DormeFenLib001.MB_Testdcs.None
+        Me.Cmd_MB_Exit.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.None
         Me.Cmd_MB_Exit.Text = "Exit"
         Me.Cmd_MB_Exit.UseVisualStyleBackColor = True
         '
         'Cmd_MB_Select
         '
-        Me.Cmd_MB_Select.Arrow = DormeFenLib001.DormeFenLib001.MB_Arrow.None
+        Me.Cmd_MB_Select.Arrow = ThinkSoftLib001.ThinkSoftLib001.MB_Arrow.None
         Me.Cmd_MB_Select.BackColor = System.Drawing.Color.Transparent
         Me.Cmd_MB_Select.BaseColor = System.Drawing.Color.OliveDrab
         Me.Cmd_MB_Select.BaseStrokeColor = System.Drawing.Color.FromArgb(CType(CType(100, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(153, Byte), Integer), CType(CType(153, Byte), Integer))
@@ -142,7 +142,7 @@ Partial Class Frm_Key_Board_INPUT
         Me.Cmd_MB_Select.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Cmd_MB_Select.ForeColor = System.Drawing.Color.White
         Me.Cmd_MB_Select.GlowingingSpeed = 50
-        Me.Cmd_MB_Select.GroupPosition = DormeFenLib001.DormeFenLib001.MB_GroupPos.None
+        Me.Cmd_MB_Select.GroupPosition = ThinkSoftLib001.ThinkSoftLib001.MB_GroupPos.None
         Me.Cmd_MB_Select.ImageSize = New System.Drawing.Size(24, 24)
         Me.Cmd_MB_Select.Location = New System.Drawing.Point(618, 8)
         Me.Cmd_MB_Select.MenuListPosition = New System.Drawing.Point(0, 0)
@@ -152,12 +152,12 @@ Partial Class Frm_Key_Board_INPUT
         Me.Cmd_MB_Select.PressColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.Cmd_MB_Select.PressStrokeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.Cmd_MB_Select.Radius = 30
-        Me.Cmd_MB_Select.ShowBase = DormeFenLib001.DormeFenLib001.MB_ShowBase.None
+        Me.Cmd_MB_Select.ShowBase = ThinkSoftLib001.ThinkSoftLib001.MB_ShowBase.None
         Me.Cmd_MB_Select.Size = New System.Drawing.Size(123, 33)
-        Me.Cmd_MB_Select.SplitButton = DormeFenLib001.DormeFenLib001.MB_SplitButton.None
-        Me.Cmd_MB_Select.SplitLocation = DormeFenLib001.DormeFenLib001.MB_SplitLocation.None
+        Me.Cmd_MB_Select.SplitButton = ThinkSoftLib001.ThinkSoftLib001.MB_SplitButton.None
+        Me.Cmd_MB_Select.SplitLocation = ThinkSoftLib001.ThinkSoftLib001.MB_SplitLocation.None
         Me.Cmd_MB_Select.TabIndex = 73
-        Me.Cmd_MB_Select.testdcs = DormeFenLib001.DormeFenLib001.MB_Testdcs.None
+        Me.Cmd_MB_Select.testdcs = ThinkSoftLib001.ThinkSoftLib001.MB_Testdcs.None
         Me.Cmd_MB_Select.Text = "Select"
         Me.Cmd_MB_Select.UseVisualStyleBackColor = True
         '
@@ -179,10 +179,10 @@ Partial Class Frm_Key_Board_INPUT
 
     End Sub
     Friend WithEvents Panel_KeyBoard As System.Windows.Forms.Panel
-    Friend WithEvents Cmd_MB_Alpha_keys As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Txt_input As System.Windows.Forms.TextBox
+    Friend WithEvents Cmd_MB_Alpha_keys As ThinkSoftLib001.ThinkSoftLib001
+    Public WithEvents Txt_input As System.Windows.Forms.TextBox
     Friend WithEvents lbl_input_Caption As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents Cmd_MB_Exit As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_MB_Select As DormeFenLib001.DormeFenLib001
+    Friend WithEvents Cmd_MB_Exit As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MB_Select As ThinkSoftLib001.ThinkSoftLib001
 End Class

@@ -12,7 +12,7 @@ Public Class Frm_Key_Board_INPUT
     Dim mColName As String = ""
     Dim mIsString As Boolean
     Public X_Selected As Boolean
-    Private Cmd_MB_Keys() As DormeFenLib001.DormeFenLib001
+    Private Cmd_MB_Keys() As ThinkSoftLib001.ThinkSoftLib001
     Private X_Org_Color As System.Drawing.Color
     Public X_Select_Row As C1.Win.C1FlexGrid.Row
     Public Sub New(ByVal X_Form_Caption As String, ByVal X_input_Caption As String, ByVal Sender_Form As Object, ByVal X_Multi_Line_For_Text As Boolean, ByVal X_Default_String As String)
@@ -125,14 +125,14 @@ Public Class Frm_Key_Board_INPUT
                 leftaltrelease()
             End If
         Catch ex As Exception
-            Dim x_Msg As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.Trim, "", True)
+            Dim x_Msg As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             x_Msg.ShowDialog()
             x_Msg.Dispose()
         End Try
     End Sub
     Private Sub M_Proc_Create_Key_Board(ByRef X_Panel As Panel, _
-                                ByRef X_Cmd() As DormeFenLib001.DormeFenLib001, _
-                                ByRef X_Cmd_Source_Property As DormeFenLib001.DormeFenLib001)
+                                ByRef X_Cmd() As ThinkSoftLib001.ThinkSoftLib001, _
+                                ByRef X_Cmd_Source_Property As ThinkSoftLib001.ThinkSoftLib001)
         Dim X_Query As String = ""
         Dim X_Err As String = ""
         Dim X_DS As New DataSet
@@ -158,7 +158,7 @@ Public Class Frm_Key_Board_INPUT
         ReDim X_Cmd(X_DS.Tables(0).Rows.Count)
 
         For I As Short = 0 To X_DS.Tables(0).Rows.Count - 1
-            X_Cmd(I) = New DormeFenLib001.DormeFenLib001
+            X_Cmd(I) = New ThinkSoftLib001.ThinkSoftLib001
             M_Proc_Transfer_Property_MB_BUTTON(X_Cmd_Source_Property, X_Cmd(I), False)
             ' This colour is what Keys_GotFocus and the MouseMove handler put back on a key.
             X_Org_Color = X_Cmd_Source_Property.BaseColor
@@ -199,7 +199,7 @@ Public Class Frm_Key_Board_INPUT
     Private Sub X_Cmd_Mb_Button_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
         sender.BaseColor = X_Org_Color
     End Sub
-    Private Sub M_Proc_ReCreate_Key_Board(ByRef X_Cmd() As DormeFenLib001.DormeFenLib001, _
+    Private Sub M_Proc_ReCreate_Key_Board(ByRef X_Cmd() As ThinkSoftLib001.ThinkSoftLib001, _
                                           ByVal X_Caption_OFFON As Boolean)
         Dim X_Query As String = ""
         Dim X_Err As String = ""

@@ -15,17 +15,17 @@ Partial Class Frm_Location_Information
     Friend WithEvents Label32 As System.Windows.Forms.Label
     Friend WithEvents Cbo_CashierName_In_ReceiptP As System.Windows.Forms.ComboBox
     Friend WithEvents Label33 As System.Windows.Forms.Label
-    Friend WithEvents Cmd_MB_DineIN As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_MB_Corporate As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_MB_Delivery As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_MB_Counter As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_Save_Company_Tag As DormeFenLib001.DormeFenLib001
+    Friend WithEvents Cmd_MB_DineIN As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MB_Corporate As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MB_Delivery As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MB_Counter As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_Save_Company_Tag As ThinkSoftLib001.ThinkSoftLib001
     Friend WithEvents Cbo_KOT_With_Code As System.Windows.Forms.ComboBox
     Friend WithEvents Label34 As System.Windows.Forms.Label
     Friend WithEvents Tab_Setting02 As System.Windows.Forms.TabPage
     Friend WithEvents Cbo_Bill_Receipt_Print_Style As System.Windows.Forms.ComboBox
     Friend WithEvents Label35 As System.Windows.Forms.Label
-    Friend WithEvents Cmd_MB_Save_Time As DormeFenLib001.DormeFenLib001
+    Friend WithEvents Cmd_MB_Save_Time As ThinkSoftLib001.ThinkSoftLib001
     Friend WithEvents Label36 As System.Windows.Forms.Label
     Friend WithEvents Cbo_ZeroValueRequired As System.Windows.Forms.ComboBox
     Friend WithEvents Cbo_Second_Language As System.Windows.Forms.ComboBox
@@ -59,8 +59,8 @@ Partial Class Frm_Location_Information
     Friend WithEvents Cbo_KOT_Combo_Name_Required As System.Windows.Forms.ComboBox
     Friend WithEvents Label48 As System.Windows.Forms.Label
     Friend WithEvents Chk_Return_Remark_Y_N As System.Windows.Forms.CheckBox
-    Friend WithEvents Cmd_Save_Company_MCB As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_MCB_Message As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_Check_Server As DormeFenLib001.DormeFenLib001
+    Friend WithEvents Cmd_Save_Company_MCB As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MCB_Message As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_Check_Server As ThinkSoftLib001.ThinkSoftLib001
     Friend WithEvents Label49 As System.Windows.Forms.Label
 End Class

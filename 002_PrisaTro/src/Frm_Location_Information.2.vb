@@ -32,9 +32,9 @@ Partial Public Class Frm_Location_Information
         InitializeComponent()
 
         ' This runs after InitializeComponent, which creates the combo boxes filled below.
-        ' SysConfig runs before the assignments, so the arguments replace anything it leaves in
+        ' SystemCfg_FromPOSINI runs before the assignments, so the arguments replace anything it leaves in
         ' these X_ values.
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
         X_IXBEVO_User_Name = Y_IXBEVO_User_Name
         X_IXBEVO_User_Password = Y_IXBEVO_User_Password
         X_Db_Type = Y_Db_Type

@@ -133,4 +133,29 @@ Partial Public Class Frm_Location_Information
         End If
     End Sub
 
+    Private Sub X_Proc_Last_Activated_Object(ByVal sender As Object, ByVal e As System.EventArgs)
+        X_Last_Activated_Object = sender
+    End Sub
+
+    ''' <summary>
+    ''' The button keeps the colour picked for it while the pointer moves over it.
+    ''' </summary>
+    Private Sub X_Cmd_Mb_Button_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        sender.BaseColor = X_Button_Color
+    End Sub
+
+    Private Sub DT_Shop_Open_Time_ValueChanged(sender As Object, e As EventArgs) Handles DT_Shop_Open_Time.ValueChanged, DT_Shop_Close_Time.ValueChanged
+        Calc_Hour_Time()
+    End Sub
+
+    ''' <summary>
+    ''' Shows how long the shop is open; a close time at or before the open time runs into the
+    ''' next day.
+    ''' </summary>
+    Private Sub Calc_Hour_Time()
+        Dim X_Open_Span As TimeSpan = DT_Shop_Close_Time.Value.TimeOfDay - DT_Shop_Open_Time.Value.TimeOfDay
+        If X_Open_Span.Ticks <= 0 Then X_Open_Span = X_Open_Span.Add(TimeSpan.FromDays(1))
+        TextBox1.Text = Format(Int(X_Open_Span.TotalHours), "00") & ":" & Format(X_Open_Span.Minutes, "00") & " Hours"
+    End Sub
+
 End Class

@@ -32,18 +32,18 @@ Partial Class Frm_Location_Information
     Friend WithEvents lbl_DateFormat As System.Windows.Forms.Label
     Friend WithEvents Grp_Other_Settings As System.Windows.Forms.GroupBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents Cmd_MD_Exit As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_MD_Save As DormeFenLib001.DormeFenLib001
+    Friend WithEvents Cmd_MD_Exit As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MD_Save As ThinkSoftLib001.ThinkSoftLib001
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents Tab_Setting01 As System.Windows.Forms.TabPage
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents Db_Rate_Decimal As System.Windows.Forms.NumericUpDown
     Friend WithEvents Db_Qty_Decimal As System.Windows.Forms.NumericUpDown
-    Friend WithEvents Cmd_MB_Call_Key_Board As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_MB_Color_Pickup As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_Mb_Button As DormeFenLib001.DormeFenLib001
-    Friend WithEvents Cmd_Default_Color As DormeFenLib001.DormeFenLib001
+    Friend WithEvents Cmd_MB_Call_Key_Board As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_MB_Color_Pickup As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_Mb_Button As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_Default_Color As ThinkSoftLib001.ThinkSoftLib001
     Friend WithEvents Cbo_Code_Req_IN_Receipt As System.Windows.Forms.ComboBox
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents Cbo_Stock_Deduction_RealTime As System.Windows.Forms.ComboBox

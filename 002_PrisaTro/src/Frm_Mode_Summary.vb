@@ -34,7 +34,7 @@ Public Class Frm_Mode_Summary
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
         XX_StationID = X_StationID
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
 
     End Sub
     Private Sub Frm_Mode_Summary_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -12,7 +12,7 @@ Public Class Frm_Payment_Method_Master
     Dim XX_Action_Tag As String
     Sub New(ByVal x_pos_local As Boolean, ByVal X_IXBEVO_User_Name As String, ByVal X_IXBEVO_User_Password As String, ByVal X_Db_Type As String, ByVal X_DB_Name As String, ByVal X_SQL_SERVER_NM As String, ByVal X_Loc_Code As String)
         InitializeComponent()
-        Call SysConfig()
+        Call PrisaTroTrans.SystemCfg_FromPOSINI()
         XX_POS_Local = x_pos_local
         XX_Loc_Code = X_Loc_Code
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
@@ -20,9 +20,9 @@ Public Class Frm_Payment_Method_Master
         XX_Db_Type = X_Db_Type
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
-        ' SysConfig runs both before and after the connection fields are assigned. Only the second
+        ' SystemCfg_FromPOSINI runs both before and after the connection fields are assigned. Only the second
         ' call can see their values.
-        Call SysConfig()
+        Call PrisaTroTrans.SystemCfg_FromPOSINI()
     End Sub
 
     Private Sub Frm_Payment_Method_Master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

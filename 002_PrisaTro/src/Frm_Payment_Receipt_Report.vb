@@ -27,7 +27,7 @@ Public Class Frm_Payment_Receipt_Report
     Dim XX_Selected_Locations As String
 
     ''' <summary>
-    ''' SysConfig runs before the XX_ fields below are assigned, so it cannot read any of these
+    ''' SystemCfg_FromPOSINI runs before the XX_ fields below are assigned, so it cannot read any of these
     ''' arguments.
     ''' </summary>
     Sub New(ByVal x_pos_local As Boolean, ByVal X_IXBEVO_User_Name As String, ByVal X_IXBEVO_User_Password As String,
@@ -37,7 +37,7 @@ Public Class Frm_Payment_Receipt_Report
         ' This call is required by the designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
 
         XX_DateFormat = X_DateFormat
         XX_POS_Local = x_pos_local

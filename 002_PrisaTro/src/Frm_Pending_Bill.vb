@@ -37,7 +37,7 @@ Public Class Frm_Pending_Bill
         XX_StationID = X_StationID
 
         Write_Gloable_Variables(X_IXBEVO_User_Name, X_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name)
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
 
     End Sub
     Private Sub Frm_Pending_Bill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

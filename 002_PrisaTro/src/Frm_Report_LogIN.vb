@@ -40,7 +40,7 @@ Public Class Frm_Report_LogIN
         ' credentials seen by any other code that reads them after this form is created.
         M_SQL_User = X_Sql_User_Name
         M_SQL_Password = XX_SQL_User_Password
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
     End Sub
 
     ''' <summary>

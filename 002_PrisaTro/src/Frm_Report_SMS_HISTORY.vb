@@ -43,7 +43,7 @@ Public Class Frm_Report_SMS_HISTORY
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
         XX_StationID = X_StationID
         ' Runs after every field above is set, so nothing it reads from this form is still empty.
-        PrisaTro_General_Variables.SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
         ' Add any initialization after the InitializeComponent() call.
 
     End Sub

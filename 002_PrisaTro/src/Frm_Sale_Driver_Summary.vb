@@ -45,12 +45,12 @@ Public Class Frm_Sale_Driver_Summary
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
         XX_StationID = X_StationID
-        ' These M_ values live outside this class and are set before SysConfig runs, so the call
+        ' These M_ values live outside this class and are set before SystemCfg_FromPOSINI runs, so the call
         ' sees this form's server, database and SQL user.
         M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM
         M_IXBEVO_SQL_DB_NAME = X_DB_Name
         M_SQL_User = X_SQL_User_Name
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
     End Sub
 
     Private Sub Frm_Sale_User_Summary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

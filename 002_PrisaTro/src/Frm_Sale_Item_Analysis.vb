@@ -35,9 +35,9 @@ Public Class Frm_Sale_Item_Analysis
         XX_LanguageID = X_LanguageID
 
 
-        ' The server, database and SQL user below are set after SysConfig and before the
+        ' The server, database and SQL user below are set after SystemCfg_FromPOSINI and before the
         ' company-tag and tax-country lookups run.
-        Call PrisaTro_General_Variables.SysConfig()
+        Call PrisaTroTrans.SystemCfg_FromPOSINI()
 
         PrisaTro_General_Variables.M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM
         PrisaTro_General_Variables.M_IXBEVO_SQL_DB_NAME = X_DB_Name

@@ -38,7 +38,7 @@ Public Class Frm_Sale_Item_Qty_Summary
         XX_StationID = X_StationID
 
         '*******************************setting up the configuration parameters
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
         '*******************************setting up the configuration parameters
 
     End Sub

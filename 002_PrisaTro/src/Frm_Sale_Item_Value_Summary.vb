@@ -29,7 +29,7 @@ Public Class Frm_Sale_Item_Value_Summary
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
         XX_StationID = X_StationID
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
 
         ' Default range is all of today, from 00:00 to 23:59.
         Dt_From.Value = Format(Now, "dd-MMM-yyyy") & " 00:00"

@@ -247,8 +247,8 @@ Partial Public Class Frm_Sale_Summary
         ' Sale Date is refused with XX_Report_Message only after the location picker has run and
         ' stored its choice.
         If XX_CSD = "Sale Date" Then
-            Dim a As MsgBoxDormeFen
-            a = New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim a As MsgBoxThinkSoft
+            a = New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             a.ShowDialog()
             a.Dispose()
             Exit Sub
@@ -281,8 +281,8 @@ Partial Public Class Frm_Sale_Summary
         Dim XX_CSD As String = ""
         XX_CSD = Cbo_By_Cashier_Date_OR_Settled_Date.Text.Trim
         If XX_CSD = "Sale Date" Then
-            Dim a As MsgBoxDormeFen
-            a = New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim a As MsgBoxThinkSoft
+            a = New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             a.ShowDialog()
             a.Dispose()
             Exit Sub
@@ -457,8 +457,8 @@ Partial Public Class Frm_Sale_Summary
         ' Sale Date is refused before the location picker opens, so no selection is made or
         ' remembered in that case.
         If XX_CSD = "Sale Date" Then
-            Dim a As MsgBoxDormeFen
-            a = New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim a As MsgBoxThinkSoft
+            a = New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             a.ShowDialog()
             a.Dispose()
             Exit Sub

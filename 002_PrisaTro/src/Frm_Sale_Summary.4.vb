@@ -18,7 +18,7 @@ Partial Public Class Frm_Sale_Summary
         ' "Sale Date" is not reported from this screen. Every handler shows XX_Report_Message
         ' instead and returns without running a report.
         If XX_Date_Type = "Sale Date" Then
-            Dim MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             MsgBox.ShowDialog()
             MsgBox.Dispose()
         Else
@@ -125,7 +125,7 @@ Partial Public Class Frm_Sale_Summary
         End If
         Dim XX_Date_Type As String = Cbo_By_Cashier_Date_OR_Settled_Date.Text.Trim
         If XX_Date_Type = "Sale Date" Then
-            Dim MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             MsgBox.ShowDialog()
             MsgBox.Dispose()
         Else
@@ -172,7 +172,7 @@ Partial Public Class Frm_Sale_Summary
         End If
         XX_Date_Type = Cbo_By_Cashier_Date_OR_Settled_Date.Text.Trim
         If XX_Date_Type = "Sale Date" Then
-            Dim MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             MsgBox.ShowDialog()
             MsgBox.Dispose()
         Else
@@ -211,7 +211,7 @@ Partial Public Class Frm_Sale_Summary
             End If
             ' Only Nothing is tested here. A dataset with no rows still opens the viewer.
             If X_Ds Is Nothing Then
-                Dim MsgBox1 As New MsgBoxDormeFen(M_MsgBox_Heading, "Sorry record not found...!", "", True)
+                Dim MsgBox1 As New MsgBoxThinkSoft(M_MsgBox_Heading, "Sorry record not found...!", "", True)
                 MsgBox1.ShowDialog()
                 MsgBox1.Dispose()
                 Exit Sub
@@ -247,7 +247,7 @@ Partial Public Class Frm_Sale_Summary
             End If
         End If
         If XX_Date_Type = "Sale Date" Then
-            Dim MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             MsgBox.ShowDialog()
             MsgBox.Dispose()
         Else
@@ -315,7 +315,7 @@ Partial Public Class Frm_Sale_Summary
         End If
         XX_Date_Type = Cbo_By_Cashier_Date_OR_Settled_Date.Text.Trim
         If XX_Date_Type = "Sale Date" Then
-            Dim MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             MsgBox.ShowDialog()
             MsgBox.Dispose()
         Else

@@ -35,7 +35,7 @@ Partial Public Class Frm_Sale_Summary
 
         X_Repo_Header = Cbo_By_Cashier_Date_OR_Settled_Date.Text.Trim
         If X_Repo_Header = "Sale Date" Then
-            Dim f_msg As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim f_msg As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             f_msg.ShowDialog()
             f_msg.Dispose()
             Exit Sub
@@ -47,7 +47,7 @@ Partial Public Class Frm_Sale_Summary
                 X_From_Dt = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
                 X_To_Dt = Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim
             Else
-                Dim f_msg As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+                Dim f_msg As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
                 f_msg.ShowDialog()
                 f_msg.Dispose()
                 Exit Sub
@@ -96,7 +96,7 @@ Partial Public Class Frm_Sale_Summary
             X_Ds = GetDataSet(X_Sql_String, X_Error_String, "", True)
             If X_Ds.Tables(0).Rows.Count = 0 Then Throw New System.Exception("Record not found")
         Catch ex As Exception
-            Dim f_msg_box As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim f_msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
             f_msg_box.ShowDialog() : f_msg_box.Dispose()
             Return ""
         End Try
@@ -241,7 +241,7 @@ Partial Public Class Frm_Sale_Summary
         ' "Sale Date" is rejected before the location prompt, so the user is not asked for
         ' locations for a report that will not run.
         If X_State_Select = "Sale Date" Then
-            Dim f_msg As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim f_msg As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             f_msg.ShowDialog()
             f_msg.Dispose()
             Exit Sub
@@ -475,7 +475,7 @@ Partial Public Class Frm_Sale_Summary
 
         End If
         If X_State_Select = "Sale Date" Then
-            Dim f_msg As New MsgBoxDormeFen(M_MsgBox_Title, XX_Report_Message, "", True)
+            Dim f_msg As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Report_Message, "", True)
             f_msg.ShowDialog()
             f_msg.Dispose()
             Exit Sub

@@ -36,7 +36,7 @@ Public Class Frm_Sale_User_Summary
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
         XX_StationID = X_StationID
 
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
         Cbo_By_Cashier_Date_OR_Settled_Date.Items.Add("Cashier Date")
         Cbo_By_Cashier_Date_OR_Settled_Date.Items.Add("Sale Date")
         ' Setting Text on a DropDownList picks the matching item, so "Cashier Date" is the default

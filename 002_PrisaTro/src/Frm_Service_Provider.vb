@@ -478,7 +478,7 @@ Public Class Frm_Service_Provider
     Private Sub Cmd_Service_Allocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Service_Allocation.Click
         ' ID 0 means no saved provider is selected, as after New or with an empty grid.
         If Db_Service_Provider_ID.Value = 0 Then
-            Dim X_Frm_MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, "Please Create First Service Provider......!", "", True)
+            Dim X_Frm_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Please Create First Service Provider......!", "", True)
             X_Frm_MsgBox.ShowDialog()
             X_Frm_MsgBox.Dispose()
             Exit Sub

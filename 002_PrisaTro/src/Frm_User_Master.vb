@@ -16,7 +16,7 @@ Public Class Frm_User_Master
     Dim XFPData As String = ""
     Dim XX_LanguageID As Short = 1
     ''' <summary>
-    ''' Yes/No lists are filled here, before Load, so their defaults are in place when SysConfig
+    ''' Yes/No lists are filled here, before Load, so their defaults are in place when SystemCfg_FromPOSINI
     ''' runs. Cash Report Required has a third value, "Sht", which is saved as shown.
     ''' </summary>
     Public Sub New(ByVal x_pos_local As Boolean, ByVal X_IXBEVO_User_Name As String, _
@@ -50,7 +50,7 @@ Public Class Frm_User_Master
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
 
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
     End Sub
 
     ''' <summary>
@@ -508,7 +508,7 @@ Public Class Frm_User_Master
                 ExecuteSQL(xSql, XMsg)
 
                 If XMsg.Trim <> "" Then
-                    Dim x_m As New MsgBoxDormeFen(M_MsgBox_Title, XMsg, "", True)
+                    Dim x_m As New MsgBoxThinkSoft(M_MsgBox_Title, XMsg, "", True)
                     x_m.ShowDialog()
                     x_m.Dispose()
                 End If
@@ -520,7 +520,7 @@ Public Class Frm_User_Master
                 ExecuteSQL(xSql, XMsg)
 
                 If XMsg.Trim <> "" Then
-                    Dim x_m As New MsgBoxDormeFen(M_MsgBox_Title, XMsg, "", True)
+                    Dim x_m As New MsgBoxThinkSoft(M_MsgBox_Title, XMsg, "", True)
                     x_m.ShowDialog()
                     x_m.Dispose()
                 Else
@@ -572,7 +572,7 @@ Public Class Frm_User_Master
                 ExecuteSQL(xSql, XMsg)
 
                 If XMsg.Trim <> "" Then
-                    Dim x_m As New MsgBoxDormeFen(M_MsgBox_Title, XMsg, "", True)
+                    Dim x_m As New MsgBoxThinkSoft(M_MsgBox_Title, XMsg, "", True)
                     x_m.ShowDialog()
                     x_m.Dispose()
                 End If
@@ -584,7 +584,7 @@ Public Class Frm_User_Master
                 ExecuteSQL(xSql, XMsg)
 
                 If XMsg.Trim <> "" Then
-                    Dim x_m As New MsgBoxDormeFen(M_MsgBox_Title, XMsg, "", True)
+                    Dim x_m As New MsgBoxThinkSoft(M_MsgBox_Title, XMsg, "", True)
                     x_m.ShowDialog()
                     x_m.Dispose()
                 Else
@@ -832,21 +832,21 @@ Public Class Frm_User_Master
                 x.Dispose()
                 FPSettings("Available")
             Catch ex As Exception
-                Dim x_msg As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+                Dim x_msg As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
                 x_msg.ShowDialog()
                 x_msg.Dispose()
             End Try
         Else
             ' Removal runs at once against the database, without waiting for Apply. Cancel does
             ' not restore it.
-            Dim x_m As New MsgBoxDormeFen(M_MsgBox_Title, "Are you sure to remove Finger Print........?", "YesNo", True)
+            Dim x_m As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to remove Finger Print........?", "YesNo", True)
             x_m.ShowDialog()
             ' A return value of 1 means Yes was chosen.
             If x_m.X_Return_Value = 1 Then
                 xSql = "delete from FI_Finger_Print where user_id=" & Db_User_ID.Value
                 ExecuteSQL(xSql, xMsg)
                 If xMsg.Trim = "" Then
-                    Dim x_m1 As New MsgBoxDormeFen(M_MsgBox_Title, "SuccessFully Deleted Finger Print.....!", "", True)
+                    Dim x_m1 As New MsgBoxThinkSoft(M_MsgBox_Title, "SuccessFully Deleted Finger Print.....!", "", True)
                     x_m1.ShowDialog()
                     x_m1.Dispose()
                     FPSettings("New")
@@ -911,7 +911,7 @@ Public Class Frm_User_Master
 
             y.Dispose()
         Catch ex As Exception
-            Dim x_msg As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim x_msg As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
             x_msg.ShowDialog()
             x_msg.Dispose()
         End Try

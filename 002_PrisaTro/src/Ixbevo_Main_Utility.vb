@@ -1,10 +1,10 @@
-Imports DormeFenLib001.SqlConnectionUtilities
+Imports PrisaTro.SqlConnectionUtilities
 
 ''' <summary>
 ''' Thin subclass that passes its five constructor arguments unchanged, in the same order, to
 ''' SqlConnectionUtilities.
 ''' </summary>
-Public Class Ixbevo_Main_Utility : Inherits DormeFenLib001.SqlConnectionUtilities
+Public Class Ixbevo_Main_Utility : Inherits PrisaTro.SqlConnectionUtilities
     Sub New(ByVal X_IXBEVO_User_Name As String, ByVal X_SQL_User_Name As String, ByVal X_SQL_User_PWD_POLICY As String, ByVal X_SQL_DB_NAME As String, ByVal X_SQL_SERVER_NM As String)
         MyBase.New(X_IXBEVO_User_Name, X_SQL_User_Name, X_SQL_User_PWD_POLICY, X_SQL_DB_NAME, X_SQL_SERVER_NM)
         Dim X_ds As New DataSet

@@ -15,7 +15,7 @@ Partial Public Class PrisaTroTrans
         Return Data_Set
     End Function
 
-    Public Function GenerateNewRefNo(ByVal OldNo As String) As String
+    Public Shared Function GenerateNewRefNo(ByVal OldNo As String) As String
         Dim Pos As Long
         Dim I As Short
         Dim RtrnStrg As String = ""

@@ -136,6 +136,16 @@ Partial Public Class PrisaTroTrans
         End If
 
     End Function
+    ''' <summary>
+    ''' The first column of the first row that pFilterExpression selects from pTableNAme, or ""
+    ''' when no row does (VelriTia.Transactions.M_Proc_GetFiled on this class's connection).
+    ''' </summary>
+    Public Function M_Proc_GetFiled(ByVal pColName As String, ByVal pTableNAme As String, ByVal pFilterExpression As String) As String
+        Dim mError As String = ""
+        Dim mDs As DataSet = GetDataSet_Without_Show_ErrorMessage("Select " & pColName & " from " & pTableNAme & " Where " & pFilterExpression, mError)
+        If mError.Trim <> "" OrElse mDs.Tables(0).Rows.Count = 0 Then Return ""
+        Return mDs.Tables(0).Rows(0).Item(0).ToString.Trim
+    End Function
     Private Function M_Proc_Check_Field_Data(ByVal X_DataSet As DataSet, ByVal X_Table_No As Integer, ByVal X_Field_Names_MUST_BE_IN_XML As String, ByVal X_Field_Names_MUST_HAVE_VALUE As String) As String
         '
         M_Proc_Check_Field_Data = ""

@@ -151,7 +151,7 @@ Partial Public Class PrisaTroTrans
                                 If X_Server_Date_String <> Format(mds.Tables(0).Rows(0)("ref_date"), "dd-MMM-yyyy").ToString Then
                                     Dim current_date As Date = mds.Tables(0).Rows(0)("ref_date")
 
-                                    If DateDiff(DateInterval.Hour, current_date, X_Server_Date_String) > 12 Then
+                                    If DateDiff(DateInterval.Hour, current_date, CDate(X_Server_Date_String)) > 12 Then
                                         Throw New Exception("Sorry can not modify of Old Invoice , Dated : " & Format(mds.Tables(0).Rows(0)("ref_date"), "dd-MMM-yyyy").ToString & "   ...........!")
                                     End If
                                 End If

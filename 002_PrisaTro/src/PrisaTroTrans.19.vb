@@ -140,7 +140,11 @@ Partial Public Class PrisaTroTrans
     End Function
 
 
-    Public Function Update_Database_TELEPHONE_MODULE() As Boolean
+    ''' <summary>
+    ''' The database update of the telephone (caller ID) module: its settings, customer and call log
+    ''' tables.
+    ''' </summary>
+    Public Function M_Proc_Update_Database_001() As Boolean
         Dim pSQLQuery As String = ""
         Dim ErrorMsg As String = ""
         Dim MyTbl As New DataSet

@@ -411,19 +411,6 @@ Partial Public Class PrisaTroTrans
     End Function
 
     ''' <summary>
-    ''' Turns a value into a culture-independent number literal for SQL text. For example, " 12.50 "
-    ''' gives "12.50" and "1e3" gives "1000". Empty text, DBNull or "12,5" throw, which makes the
-    ''' calling save roll back.
-    ''' </summary>
-    Private Function M_Proc_SQL_Number(ByVal pValue As Object) As String
-        Dim tText As String = pValue.ToString.Trim
-        Dim tNumber As Decimal
-        If Not Decimal.TryParse(tText, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, tNumber) Then
-            Throw New Exception("Invalid numeric value : " & tText)
-        End If
-        Return tNumber.ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-    ''' <summary>
     ''' Deletes each listed item and its location rows. Any item with rows in fi_giisftr stops the
     ''' batch, and the whole batch rolls back, so either all listed items go or none do.
     ''' </summary>

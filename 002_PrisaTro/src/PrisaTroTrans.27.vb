@@ -456,16 +456,6 @@ Partial Public Class PrisaTroTrans
 
     End Function
 
-    ''' <summary>
-    ''' Parses with invariant culture and Float style, which accepts a sign, a decimal point, an
-    ''' exponent and surrounding spaces but no thousands separator. So "12.50" stays "12.50",
-    ''' because Decimal keeps its scale, while "1,000" throws FormatException. DBNull turns into ""
-    ''' and throws too, and the caller's Try catches it.
-    ''' </summary>
-    Private Function M_Proc_SQL_Number(ByVal pValue As Object) As String
-        Dim xNumber As Decimal = Decimal.Parse(pValue.ToString.Trim, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture)
-        Return xNumber.ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
 
     ''' <summary>
     ''' Checks a user in at a station. It requires a non-zero station id, a non-blank station name,

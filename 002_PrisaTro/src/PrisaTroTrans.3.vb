@@ -661,13 +661,13 @@ Partial Public Class PrisaTroTrans
         If tmpSQLstring.Trim <> "" Then
             If M_MS_Sql_Database = True Then
                 If InStr(tmpSQLstring, "There is already an index on") = 0 Then
-                    Dim MsgBoxDormeFen As New MsgBoxDormeFen(M_MsgBox_Title, tmpSQLstring, "", True)
+                    Dim MsgBoxDormeFen As New MsgBoxThinkSoft(M_MsgBox_Title, tmpSQLstring, "", True)
                     MsgBoxDormeFen.ShowDialog()
                     MsgBoxDormeFen.Dispose()
                 End If
             Else
                 If InStr(tmpSQLstring, "already has an index named") = 0 Then
-                    Dim MsgBoxDormeFen As New MsgBoxDormeFen(M_MsgBox_Title, tmpSQLstring, "", True)
+                    Dim MsgBoxDormeFen As New MsgBoxThinkSoft(M_MsgBox_Title, tmpSQLstring, "", True)
                     MsgBoxDormeFen.ShowDialog()
                     MsgBoxDormeFen.Dispose()
                 End If

@@ -188,7 +188,7 @@ Partial Public Class PrisaTroTrans
             FI_HEAD_DataSet = GetDataSet("select top 1 grp_cd from fi_grp_master where GROUP_YN='N' order by grp_cd ", X_Error, "")
             If X_Error.Trim <> "" Then Return Nothing
             If FI_HEAD_DataSet.Tables(0).Rows.Count = 0 Then
-                Dim KK As New MsgBoxDormeFen(M_MsgBox_Title, "Please Run Updates........!", "", True)
+                Dim KK As New MsgBoxThinkSoft(M_MsgBox_Title, "Please Run Updates........!", "", True)
                 KK.ShowDialog()
                 KK.Dispose()
                 Return Nothing

@@ -187,7 +187,7 @@ Partial Public Class PrisaTroTrans
             ' the final query, which then joins whatever X_GIISFTR_TMP holds.
             ExecuteSQL_Current_Session_NEW(M_Item_Selection, M_ErrorMessage)
             If M_ErrorMessage.Trim <> "" Then
-                Dim MyMsgbox As MsgBoxDormeFen = New MsgBoxDormeFen(M_MsgBox_Title, M_ErrorMessage & " At : " & M_Item_Selection, "", True)
+                Dim MyMsgbox As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, M_ErrorMessage & " At : " & M_Item_Selection, "", True)
                 MyMsgbox.ShowDialog()
                 MyMsgbox.Dispose()
                 MyMsgbox = Nothing
@@ -196,7 +196,7 @@ Partial Public Class PrisaTroTrans
             '================
             ExecuteSQL_Current_Session_NEW(ZeroEntryRequired, M_ErrorMessage)
             If M_ErrorMessage.Trim <> "" Then
-                Dim MyMsgbox As MsgBoxDormeFen = New MsgBoxDormeFen(M_MsgBox_Title, M_ErrorMessage & " At : " & ZeroEntryRequired, "", True)
+                Dim MyMsgbox As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, M_ErrorMessage & " At : " & ZeroEntryRequired, "", True)
                 MyMsgbox.ShowDialog()
                 MyMsgbox.Dispose()
                 MyMsgbox = Nothing
@@ -452,7 +452,7 @@ Partial Public Class PrisaTroTrans
         If M_Company_Setting_Bill_Receipt_Print_Style.Trim = "ItemSummary" Then
             ExecuteSQL(M_Item_Selection, M_ErrorMessage)
             If M_ErrorMessage.Trim <> "" Then
-                Dim MyMsgbox As MsgBoxDormeFen = New MsgBoxDormeFen(M_MsgBox_Title, M_ErrorMessage & " At : " & M_Item_Selection, "", True)
+                Dim MyMsgbox As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, M_ErrorMessage & " At : " & M_Item_Selection, "", True)
                 MyMsgbox.ShowDialog()
                 MyMsgbox.Dispose()
                 MyMsgbox = Nothing
@@ -461,7 +461,7 @@ Partial Public Class PrisaTroTrans
             '================
             ExecuteSQL(ZeroEntryRequired, M_ErrorMessage)
             If M_ErrorMessage.Trim <> "" Then
-                Dim MyMsgbox As MsgBoxDormeFen = New MsgBoxDormeFen(M_MsgBox_Title, M_ErrorMessage & " At : " & ZeroEntryRequired, "", True)
+                Dim MyMsgbox As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, M_ErrorMessage & " At : " & ZeroEntryRequired, "", True)
                 MyMsgbox.ShowDialog()
                 MyMsgbox.Dispose()
                 MyMsgbox = Nothing
@@ -673,7 +673,7 @@ Partial Public Class PrisaTroTrans
         Dim X_DataSet_FOR_TAX_BreakUp As DataSet = New DataSet
         X_DataSet_FOR_TAX_BreakUp = GetDataSet(SQLQuery, M_ErrorMessage, "")
         If M_ErrorMessage.Trim <> "" Then
-            Dim MyMsgbox As MsgBoxDormeFen = New MsgBoxDormeFen(M_MsgBox_Title, M_ErrorMessage & " at : Create_Data_FOR_TAX_BreakUp", "", True)
+            Dim MyMsgbox As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, M_ErrorMessage & " at : Create_Data_FOR_TAX_BreakUp", "", True)
             MyMsgbox.ShowDialog()
             MyMsgbox.Dispose()
             MyMsgbox = Nothing
@@ -712,7 +712,7 @@ Partial Public Class PrisaTroTrans
     ''' Returns the bill's distinct KOT numbers joined by commas, e.g. rows 12 and 15 give "12,15".
     ''' No rows gives "".
     ''' </summary>
-    Private Function Get_KOT_No_Against_Bill(ByVal X_Ref_no As Long, ByVal Is_Before_Settled As Boolean) As String
+    Public Function Get_KOT_No_Against_Bill(ByVal X_Ref_no As Long, ByVal Is_Before_Settled As Boolean) As String
         Dim SQLQuery As String = ""
         Dim M_ErrorMessage As String = ""
         Dim M_KOT_Numbers As String = ""

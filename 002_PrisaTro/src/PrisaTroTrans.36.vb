@@ -380,6 +380,93 @@ Partial Public Class PrisaTroTrans
 
 
     ''' <summary>
+    ''' PrintPage handler for a kitchen ticket (KOT): the rows of the work table XXX_KOT_Table_Name
+    ''' that go to printer XXX_KOT_Printer_Name, laid out by FI_KOT_FOMAT_DESIGN: header fields,
+    ''' then item and quantity lines, then the bill note, time and steward.
+    ''' </summary>
+    Private Sub M_Proc_Print_KOT_01(ByVal sender As Object, ByVal args As PrintPageEventArgs)
+        Dim X_SQL_CMD As String = ""
+        Dim x_Err_String As String = ""
+        Dim x_ds_All As DataSet
+        Dim x_ds As New DataSet
+        Dim x_ds_FORMAT As DataSet
+        Dim Font As New Font("Arial", 11)
+        Dim Y_axis As Double = 0
+        Dim X_Axis As Double = 0
+        Dim X_Print_String As String = ""
+        Dim StrFormat As New StringFormat
+        Dim BoundaryPaths As System.Drawing.Brush = Brushes.Black
+        Dim x_Left1, x_Left2, x_top1, x_top2, x_Y_Axis_While_Printing_Detail_Starts As Single
+        Dim X_Line_Height As Single
+        Dim X_Item_Desc1, X_Item_Desc2 As String
+
+        x_ds_All = GetDataSet_FROM_CURRENT_SESSION_NEW("select * from " & XXX_KOT_Table_Name & " order by Record_no", x_Err_String, False)
+        x_ds.Tables.Add(x_ds_All.Tables(0).Clone)
+        For Each x_Row As DataRow In x_ds_All.Tables(0).Rows
+            If x_Row("Printer_Name").ToString.Trim = XXX_KOT_Printer_Name.Trim Then x_ds.Tables(0).ImportRow(x_Row)
+        Next
+        If x_ds.Tables(0).Rows.Count = 0 Then Exit Sub
+
+        x_ds_FORMAT = GetDataSet_FROM_CURRENT_SESSION_NEW("select * from FI_KOT_FOMAT_DESIGN WHERE F_REPORT_PART='Grp_Header' AND F_VISIBLE='True'", x_Err_String, False)
+        For x_i As Int16 = 0 To x_ds_FORMAT.Tables(0).Rows.Count - 1
+            M_Proc_Print_Invoice_02(x_ds_FORMAT, x_ds_FORMAT.Tables(0).Rows(x_i).Item("F_NAME").ToString.Trim, Font, Y_axis, X_Axis, BoundaryPaths, StrFormat, "")
+            X_Print_String = M_Proc_Print_Invoice_03(x_ds_FORMAT, x_ds, x_i)
+            If X_Print_String.Trim = "LINE" Then
+                args.Graphics.DrawLine(Pens.Black, 0, CSng(Y_axis), CSng(X_Axis + 350), CSng(Y_axis))
+                x_Y_Axis_While_Printing_Detail_Starts = Y_axis + args.Graphics.MeasureString(X_Print_String, Font).Height
+            ElseIf X_Print_String.Trim <> "" Then
+                args.Graphics.DrawString(X_Print_String, Font, BoundaryPaths, CSng(X_Axis), CSng(Y_axis), StrFormat)
+            End If
+        Next
+
+        x_ds_FORMAT = GetDataSet_FROM_CURRENT_SESSION_NEW("select * from FI_KOT_FOMAT_DESIGN WHERE F_REPORT_PART='Grp_Detail' AND F_VISIBLE='True'", x_Err_String, False)
+        For x_i As Int16 = 0 To x_ds_FORMAT.Tables(0).Rows.Count - 1
+            If x_ds_FORMAT.Tables(0).Rows(x_i).Item("F_NAME").ToString.Trim = "TXT_ITEM_TEXT" Then
+                x_Left1 = Val(x_ds_FORMAT.Tables(0).Rows(x_i).Item("F_LEFT").ToString)
+                x_top1 = Val(x_ds_FORMAT.Tables(0).Rows(x_i).Item("F_TOP").ToString)
+            End If
+            If x_ds_FORMAT.Tables(0).Rows(x_i).Item("F_NAME").ToString.Trim = "TXT_QTY_TEXT" Then
+                x_Left2 = Val(x_ds_FORMAT.Tables(0).Rows(x_i).Item("F_LEFT").ToString)
+                x_top2 = Val(x_ds_FORMAT.Tables(0).Rows(x_i).Item("F_TOP").ToString)
+            End If
+        Next
+        M_Proc_Print_Invoice_02(x_ds_FORMAT, "TXT_ITEM_TEXT", Font, Y_axis, X_Axis, BoundaryPaths, StrFormat, "")
+        args.Graphics.DrawString("ITEM", Font, BoundaryPaths, x_Left1, x_Y_Axis_While_Printing_Detail_Starts, StrFormat)
+        args.Graphics.DrawString("QTY", Font, BoundaryPaths, x_Left2, x_Y_Axis_While_Printing_Detail_Starts, StrFormat)
+        X_Line_Height = args.Graphics.MeasureString("QTY", Font).Height
+        x_Y_Axis_While_Printing_Detail_Starts += X_Line_Height
+        args.Graphics.DrawLine(Pens.Black, 0, x_Y_Axis_While_Printing_Detail_Starts, 350, x_Y_Axis_While_Printing_Detail_Starts)
+
+        ' Each item takes one line, a second when its name is longer than
+        ' M_Max_Item_Desc_Charactors_In_Line, and one more for its name in the second language.
+        For x_i As Int16 = 0 To x_ds.Tables(0).Rows.Count - 1
+            X_Print_String = x_ds.Tables(0).Rows(x_i).Item("ITEM_desc").ToString.Trim
+            X_Item_Desc1 = Strings.Left(X_Print_String, M_Max_Item_Desc_Charactors_In_Line)
+            X_Item_Desc2 = Mid(X_Print_String, M_Max_Item_Desc_Charactors_In_Line + 1)
+            args.Graphics.DrawString(X_Item_Desc1, Font, BoundaryPaths, x_Left1, x_top1, StrFormat)
+            args.Graphics.DrawString(x_ds.Tables(0).Rows(x_i).Item("QTY").ToString.Trim, Font, BoundaryPaths, x_Left2, x_top2, StrFormat)
+            For Each X_Next_Line As String In {X_Item_Desc2, x_ds.Tables(0).Rows(x_i).Item("Desc_other_Language").ToString.Trim}
+                If X_Next_Line.Trim <> "" Then
+                    x_top1 += X_Line_Height : x_top2 += X_Line_Height
+                    args.Graphics.DrawString(X_Next_Line, Font, BoundaryPaths, x_Left1, x_top1, StrFormat)
+                End If
+            Next
+            x_top1 += X_Line_Height : x_top2 += X_Line_Height
+        Next
+        args.Graphics.DrawLine(Pens.Black, 0, x_top1, x_Left1 + 350, x_top1)
+        x_top1 += X_Line_Height
+
+        For Each X_Footer As String In {IIf(x_ds.Tables(0).Rows(0).Item("Bill_Note").ToString.Trim <> "", "Ref.:" & x_ds.Tables(0).Rows(0).Item("Bill_Note").ToString.Trim, ""), _
+                                        "DT: " & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss tt"), ".", ".", ".", _
+                                        "Steward : " & x_ds.Tables(0).Rows(0).Item("UserName2").ToString.Trim, ".."}
+            If X_Footer <> "" Then
+                args.Graphics.DrawString(X_Footer, Font, BoundaryPaths, x_Left1, x_top1)
+                x_top1 += X_Line_Height
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Loads text, font, colour, alignment and position from the first layout row whose F_NAME
     ''' matches. With no match, the ByRef outputs keep the values they came in with. F_FONT_SIZE,
     ''' F_LEFT and F_TOP must parse as numbers, or the conversion throws.

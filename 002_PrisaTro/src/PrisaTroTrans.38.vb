@@ -7,7 +7,7 @@ Partial Public Class PrisaTroTrans
     ''' X_Ref_No. It returns False with X_Return_Error set when the price modes are mixed or a read
     ''' reports an error.
     ''' </summary>
-    Public Function Update_Tax_Module(ByVal X_Ref_No As Long, ByRef X_Return_Error As String, ByVal X_Sale_Or_Receipt As String, ByVal X_Connection_Required As Boolean) As Boolean
+    Public Function Update_Tax_Module(ByVal X_Ref_No As Long, ByRef X_Return_Error As String, Optional ByVal X_Sale_Or_Receipt As String = "", Optional ByVal X_Connection_Required As Boolean = False) As Boolean
         Dim mDataSet As New DataSet()
         Dim mSQLStr As String = ""
         Dim mErrorStr As String = ""

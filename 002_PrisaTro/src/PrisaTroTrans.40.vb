@@ -159,7 +159,7 @@ Partial Public Class PrisaTroTrans
             ' the caller gets an empty string.
             If l_Ds.Tables(0).Rows.Count = 0 Then Throw New Exception("Record not found")
         Catch ex As Exception
-            Dim l_Msgbox As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim l_Msgbox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
             l_Msgbox.ShowDialog() : l_Msgbox.Dispose()
             Return ""
         End Try
@@ -187,7 +187,7 @@ Partial Public Class PrisaTroTrans
             ' the caller gets an empty string.
             If l_Ds.Tables(0).Rows.Count = 0 Then Throw New Exception("Record not found")
         Catch ex As Exception
-            Dim l_Msgbox As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim l_Msgbox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
             l_Msgbox.ShowDialog() : l_Msgbox.Dispose()
             Return ""
         End Try
@@ -349,7 +349,7 @@ Partial Public Class PrisaTroTrans
 #Region "Set System Cfg from POS ini file"
 
     'Set System Cfg from POS ini file 
-    Public Sub SystemCfg_FromPOSINI()
+    Public Shared Sub SystemCfg_FromPOSINI()
 
         'Purpose : Set System Cfg from POS ini file
         Dim mQry As String = ""

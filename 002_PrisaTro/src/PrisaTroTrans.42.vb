@@ -406,7 +406,7 @@ Partial Public Class PrisaTroTrans
     ''' Example: "Veg-Pizza (L)" becomes "VegPizzaL". An empty string gives an empty string, and
     ''' Nothing throws because Where needs a source.
     ''' </summary>
-    Private Function Remove_SpecialChar(ByVal X_PassString As String) As String
+    Friend Shared Function Remove_SpecialChar(ByVal X_PassString As String) As String
         Dim allowedChars() As Char
         Dim s As String
         Dim r As String

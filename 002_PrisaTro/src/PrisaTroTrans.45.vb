@@ -11,7 +11,7 @@ Partial Public Class PrisaTroTrans
     ''' <summary>
     ''' The policy name must match exactly, and any other value gives an empty string.
     ''' </summary>
-    Public Function PassWord_Against_Policy(ByVal X_Policy As String) As String
+    Public Shared Function PassWord_Against_Policy(ByVal X_Policy As String) As String
         PassWord_Against_Policy = ""
         If X_Policy = "POLICY000" Then
             PassWord_Against_Policy = "<POLICY000_PASSWORD>"

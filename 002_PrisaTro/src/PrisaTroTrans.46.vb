@@ -4,7 +4,8 @@ Imports System.Globalization
 Imports Newtonsoft.Json.Linq
 
 Partial Public Class PrisaTroTrans
-
+    Private Const ZERO As Integer = 0
+    Private Const TWO As Integer = 2
 
     ''' <summary>
     ''' Replaces every FI_payment_SETTLED row for one invoice and location with one row per record
@@ -618,7 +619,7 @@ Partial Public Class PrisaTroTrans
 
     End Function
 
-    Private Function get_dataset_from_Evvotia(X_Str As String) As DataSet
+    Private Shared Function get_dataset_from_Evvotia(X_Str As String) As DataSet
         Dim xDataset As New DataSet("DS")
         Dim strSqlCnn As New SqlConnectionStringBuilder
         strSqlCnn.ConnectionString = "Data Source=203.0.113.10;Initial Catalog=evvotia_Report_DB_Entry;User ID=<db-user>;Password=<db-password>"
@@ -640,8 +641,8 @@ Partial Public Class PrisaTroTrans
             Catch ex As Exception
                 ' A fill error is shown in a dialog, and Nothing is returned, so callers must
                 ' check for Nothing before using the result.
-                Dim X As MsgBoxDormeFen
-                X = New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.Trim, "", True)
+                Dim X As MsgBoxThinkSoft
+                X = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
                 X.ShowDialog()
                 X.Dispose()
 

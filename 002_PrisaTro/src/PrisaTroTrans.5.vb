@@ -84,7 +84,7 @@ Partial Public Class PrisaTroTrans
                 X_Error_Message = ex.Message.Trim
                 ' The error is shown in a modal dialog before returning. The caller still gets
                 ' Nothing plus the message in X_Error_Message.
-                Dim L_MsgBox1 As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, "", True)
+                Dim L_MsgBox1 As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
                 L_MsgBox1.ShowDialog()
                 L_MsgBox1.Dispose()
                 MyDataAdapter.Dispose()
@@ -176,7 +176,7 @@ Partial Public Class PrisaTroTrans
                     X_Error_Message = ex.Message.Trim
                     ' Pass False for silent checks where the caller handles the message itself.
                     If XMessage_Required = True Then
-                        Dim L_MsgBox1 As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, "", True)
+                        Dim L_MsgBox1 As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
                         L_MsgBox1.ShowDialog()
                         L_MsgBox1.Dispose()
                     Else
@@ -202,7 +202,7 @@ Partial Public Class PrisaTroTrans
                 Catch ex As Exception
                     X_Error_Message = ex.Message.Trim
                     If XMessage_Required = True Then
-                        Dim L_MsgBox1 As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, "", True)
+                        Dim L_MsgBox1 As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
                         L_MsgBox1.ShowDialog()
                         L_MsgBox1.Dispose()
                     Else

@@ -526,4 +526,197 @@ Partial Public Class PrisaTroTrans
         Return True
     End Function
 
+    ''' <summary>
+    ''' Runs one statement of the open transaction with its values as ? parameters, in order.
+    ''' </summary>
+    Private Function M_Proc_Execute_Current_Session_With_Parameters(ByVal pSQl As String, ByVal ParamArray pValues() As Object) As Integer
+        mOleDBCommand.CommandText = pSQl
+        mOleDBCommand.Parameters.Clear()
+        For I As Integer = 0 To pValues.Length - 1
+            mOleDBCommand.Parameters.AddWithValue("@P" & (I + 1), pValues(I))
+        Next
+        Try
+            Return mOleDBCommand.ExecuteNonQuery()
+        Finally
+            mOleDBCommand.Parameters.Clear()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Reads inside the open transaction with the values as ? parameters; a read error throws.
+    ''' </summary>
+    Private Function M_Proc_GetDataSet_Current_Session_With_Parameters(ByVal pSQLCommand As String, ByVal ParamArray pValues() As Object) As DataSet
+        Dim mError As String = ""
+        mOleDBCommand.Parameters.Clear()
+        For I As Integer = 0 To pValues.Length - 1
+            mOleDBCommand.Parameters.AddWithValue("@P" & (I + 1), pValues(I))
+        Next
+        Try
+            M_Proc_GetDataSet_Current_Session_With_Parameters = GetDataSet_FROM_CURRENT_SESSION(pSQLCommand, mError)
+        Finally
+            mOleDBCommand.Parameters.Clear()
+        End Try
+        If mError.Trim <> "" Then Throw New Exception(mError)
+    End Function
+
+    ''' <summary>
+    ''' Saves the table at one position of a table group: "ADD" puts the table there, replacing the
+    ''' one that stood there; "DELETE" removes it, refused while an un-settled bill is on it.
+    ''' </summary>
+    Public Function M_Proc_Save_FI_Table_Master(ByVal pAction As String, _
+                                    ByVal X_Loc_code As String, _
+                                    ByVal pXML As String, _
+                                    ByVal X_ComputerName As String, _
+                                    ByVal X_Computer_IP As String, _
+                                    ByVal X_MAC_ADDRESS As String, _
+                                    ByVal X_Computer_User_Name As String, _
+                                    ByRef X_Return_String As String) As Boolean
+
+        Dim mDataSet As New DataSet
+        Dim mDataSet_TABLE_MASTER As New DataSet
+
+        If pAction <> "ADD" And pAction <> "DELETE" Then
+            X_Return_String = "Action tag is wrong........!"
+            Return False
+        End If
+        If pXML.Trim = "" Then
+            X_Return_String = "Please pass XML Data ...........!"
+            Return False
+        End If
+
+        mDataSet = M_Proc_XML_TO_DataSet(pXML)
+        Dim mRow As DataRow = mDataSet.Tables(0).Rows(0)
+
+        mOleDBCnn.ConnectionString = BuildSQLConnectionString()
+        mOleDBCnn.Open()
+        mOleDBTransaction = mOleDBCnn.BeginTransaction
+        mOleDBCommand.Transaction = mOleDBTransaction
+        mOleDBCommand.Connection = mOleDBCnn
+
+        Try
+            If pAction = "DELETE" Then
+                mDataSet_TABLE_MASTER = M_Proc_GetDataSet_Current_Session_With_Parameters("select count(*) from fi_giishead where D_C_P_REF_NO=? and loc_code=?", mRow("Table_no").ToString.Trim, X_Loc_code.Trim)
+                If Val(mDataSet_TABLE_MASTER.Tables(0).Rows(0).Item(0).ToString) > 0 Then
+                    Throw New Exception("Sorry can not delete table as table already occupied in un-settled bill.....!")
+                End If
+            End If
+
+            M_Proc_Execute_Current_Session_With_Parameters("delete from FI_Table_Master where loc_code=? and Table_Grp_cd=? and FI_Table_Template_Master_sr_no=?", _
+                                                            X_Loc_code.Trim, Val(mRow("Table_Grp_cd").ToString), Val(mRow("FI_Table_Template_Master_sr_no").ToString))
+
+            If pAction = "ADD" Then
+                M_Proc_Execute_Current_Session_With_Parameters("insert into FI_Table_Master(loc_code,Table_Grp_cd,FI_Table_Template_Master_sr_no,Table_no,Nos_Of_Persons,Image_File_Name,IOT) values(?,?,?,?,?,?,?)", _
+                                                                X_Loc_code.Trim, Val(mRow("Table_Grp_cd").ToString), Val(mRow("FI_Table_Template_Master_sr_no").ToString), _
+                                                                mRow("Table_no").ToString.Trim, Val(mRow("Nos_Of_Persons").ToString), mRow("Image_File_Name").ToString.Trim, Val(mRow("IOT").ToString))
+            End If
+
+        Catch ex As Exception
+            mOleDBTransaction.Rollback()
+            mOleDBCommand.Dispose()
+            mOleDBCnn.Close()
+            mOleDBCnn.Dispose()
+            X_Return_String = ex.Message
+            Return False
+        End Try
+
+        mOleDBTransaction.Commit()
+        mDataSet.Dispose()
+        mOleDBCommand.Dispose()
+        mOleDBCnn.Close()
+        mOleDBCnn.Dispose()
+        If pAction = "ADD" Then X_Return_String = "SuccessFully added data"
+        If pAction = "DELETE" Then X_Return_String = "SuccessFully deleted data"
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Adds, modifies or deletes one user (FI_USERMAST). "ADD" gives the next User_ID, handed back
+    ''' in X_User_ID; the others work on the User_ID in the XML. An Authorize_Code may belong to
+    ''' one user only.
+    ''' </summary>
+    Public Function M_Proc_Save_FI_USERMAST(ByVal pAction As String, _
+                                    ByVal X_Loc_code As String, _
+                                    ByVal pXML As String, _
+                                    ByVal X_ComputerName As String, _
+                                    ByVal X_Computer_IP As String, _
+                                    ByVal X_MAC_ADDRESS As String, _
+                                    ByVal X_Computer_User_Name As String, _
+                                    ByRef X_Return_String As String, _
+                                    ByRef X_User_ID As Long) As Boolean
+
+        Dim mDataSet As New DataSet
+        Dim mDataSet_USERMAST As New DataSet
+
+        If pAction <> "ADD" And pAction <> "MODIFY" And pAction <> "DELETE" Then
+            X_Return_String = "Action tag is wrong........!"
+            Return False
+        End If
+        If pXML.Trim = "" Then
+            X_Return_String = "Please pass XML Data ...........!"
+            Return False
+        End If
+
+        mDataSet = M_Proc_XML_TO_DataSet(pXML)
+        Dim mRow As DataRow = mDataSet.Tables(0).Rows(0)
+        X_User_ID = Val(mRow("User_ID").ToString)
+
+        mOleDBCnn.ConnectionString = BuildSQLConnectionString()
+        mOleDBCnn.Open()
+        mOleDBTransaction = mOleDBCnn.BeginTransaction
+        mOleDBCommand.Transaction = mOleDBTransaction
+        mOleDBCommand.Connection = mOleDBCnn
+
+        Try
+            If pAction = "ADD" Then
+                mDataSet_USERMAST = M_Proc_GetDataSet_Current_Session_With_Parameters("select max(User_ID) from FI_USERMAST")
+                X_User_ID = Val(mDataSet_USERMAST.Tables(0).Rows(0).Item(0).ToString) + 1
+            End If
+
+            If pAction = "ADD" Or pAction = "MODIFY" Then
+                mDataSet_USERMAST = M_Proc_GetDataSet_Current_Session_With_Parameters("select count(*) from FI_USERMAST where Authorize_Code=? and User_ID<>?", mRow("Authorize_Code").ToString.Trim, X_User_ID)
+                If Val(mDataSet_USERMAST.Tables(0).Rows(0).Item(0).ToString) > 0 Then
+                    Throw New Exception("Sorry Authorize Code already given to other user.........!")
+                End If
+            End If
+
+            If pAction = "DELETE" Then
+                M_Proc_Execute_Current_Session_With_Parameters("delete from FI_USERMAST where User_ID=?", X_User_ID)
+            End If
+
+            ' ADD first makes the row with its key, so one update sets its values for ADD and MODIFY alike.
+            If pAction = "ADD" Then
+                M_Proc_Execute_Current_Session_With_Parameters("insert into FI_USERMAST(User_ID,First_name,Job_Tile_ID,loc_code,Authorize_Code) values(?,?,?,?,?)", _
+                                                                X_User_ID, mRow("First_name").ToString.Trim, Val(mRow("Job_Tile_ID").ToString), mRow("loc_code").ToString.Trim, mRow("Authorize_Code").ToString.Trim)
+            End If
+
+            If pAction = "ADD" Or pAction = "MODIFY" Then
+                M_Proc_Execute_Current_Session_With_Parameters("update FI_USERMAST set First_name=?,Middle_name=?,Last_name=?,Job_Tile_ID=?,Mobile_No=?,loc_code=?,Authorize_Code=?,Preferred_Language_ID=?,Active_InActive=?" & _
+                                                                ",Cashier_Settlement=?,Cash_Report_Required=?,Rate_Display=?,Return_Amount_Screen=?,Item_Detail_Screen_Yes_No=?,Web_Report_Require=?,Max_Disc_Per_Allowed=? where User_ID=?", _
+                                                                mRow("First_name").ToString.Trim, mRow("Middle_name").ToString, mRow("Last_Name").ToString, Val(mRow("Job_Tile_ID").ToString), _
+                                                                mRow("Mobile_No").ToString.Trim, mRow("loc_code").ToString.Trim, mRow("Authorize_Code").ToString.Trim, Val(mRow("Preferred_Language_ID").ToString), _
+                                                                mRow("Active_InActive").ToString.Trim, mRow("Cashier_Settlement").ToString.Trim, mRow("Cash_Report_Required").ToString.Trim, _
+                                                                mRow("Rate_Display").ToString.Trim, mRow("Return_Amount_Screen").ToString.Trim, mRow("Item_Detail_Screen_Yes_No").ToString.Trim, _
+                                                                mRow("web_report_require").ToString.Trim, Val(mRow("Max_Disc_Per_Allowed").ToString), X_User_ID)
+            End If
+
+        Catch ex As Exception
+            mOleDBTransaction.Rollback()
+            mOleDBCommand.Dispose()
+            mOleDBCnn.Close()
+            mOleDBCnn.Dispose()
+            X_Return_String = ex.Message
+            Return False
+        End Try
+
+        mOleDBTransaction.Commit()
+        mDataSet.Dispose()
+        mOleDBCommand.Dispose()
+        mOleDBCnn.Close()
+        mOleDBCnn.Dispose()
+        If pAction = "ADD" Then X_Return_String = "SuccessFully added data"
+        If pAction = "MODIFY" Then X_Return_String = "SuccessFully modified data"
+        If pAction = "DELETE" Then X_Return_String = "SuccessFully deleted data"
+        Return True
+    End Function
+
 End Class

@@ -4,7 +4,6 @@ Imports System.Printing
 Imports VelriTia
 
 Partial Public Class PrisaTroTrans
-    Inherits ClsCOM
 
     ''' <summary>
     ''' Returns True with X_Return_Ds holding table FI_ITMMAST. When X_POS_Local is False, it also

@@ -181,7 +181,7 @@ Partial Module PrisaTro_General_Variables
     ''' Builds a SqlClient string from login credentials, or a Jet string with the database password
     ''' for Access.
     ''' </summary>
-    Private Function BuildSQLConnectionString()
+    Public Function BuildSQLConnectionString()
         If M_MS_Access_Database = False Then
             Dim m_strCon_Builder As New Data.SqlClient.SqlConnectionStringBuilder()
             If M_SQL_Password = "POLICY002" Then

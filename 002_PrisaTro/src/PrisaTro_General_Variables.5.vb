@@ -196,7 +196,7 @@ NEXT_END_OF_LOOPING:
         Z_File_Name = Replace(Z_File_Name, ".", "")
         Z_File_Name = Replace(Z_File_Name, "-", "")
         Z_File_Name = Replace(Z_File_Name, " ", "")
-        Z_File_Name = Remove_SpecialChar(Z_File_Name)
+        Z_File_Name = PrisaTroTrans.Remove_SpecialChar(Z_File_Name)
         ' The time suffix is added after the character cleanup, so it does not pass through
         ' Remove_SpecialChar.
         Z_File_Name = Z_File_Name + "_" + Format(Now, "ddMMyyhhss") + "_" + Date.Now.Millisecond.ToString.Trim
@@ -513,4 +513,15 @@ NEXT_END_OF_LOOPING:
         Return Z_DataSet
     End Function
 
+    ''' <summary>
+    ''' On the server (MCB "SERVER") asks for the locations, starting from the last choice; a blank
+    ''' answer keeps X_Selected_Locations. Off the server it is left as it is.
+    ''' </summary>
+    Public Sub M_Proc_Selection_Location_For_Server_Mode(ByRef X_Selected_Locations As String)
+        If M_Company_Data.MCB <> "SERVER" Then Exit Sub
+        Dim F_Loc As New Frm_Selection_FI_LOC_MASTER(X_Selected_Locations)
+        F_Loc.ShowDialog()
+        If F_Loc.xx_ReturnString IsNot Nothing AndAlso F_Loc.xx_ReturnString.Trim <> "" Then X_Selected_Locations = F_Loc.xx_ReturnString
+        F_Loc.Dispose()
+    End Sub
 End Module

@@ -300,7 +300,7 @@ Err_Part:
         Ds = GetDataSet(MainStr, sErrorMsg, "", True)
         If Ds.Tables(0).Rows.Count > 0 Then
             If Not IsDBNull(Ds.Tables(0).Rows(0)(0)) Then
-                Return GenerateNewRefNo(Ds.Tables(0).Rows(0)(0).ToString.Trim)
+                Return PrisaTroTrans.GenerateNewRefNo(Ds.Tables(0).Rows(0)(0).ToString.Trim)
             End If
         End If
         ' An empty string means there is no record for this type or Last_No is NULL.

@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 Imports System.Drawing.Printing
 Imports DormeFenLib001
 
-Partial Module PrisaTro_General_Variables
+Public Partial Module PrisaTro_General_Variables
     Public M_ComputerName As String
 
     Public M_Computer_User_Name As String
@@ -439,7 +439,7 @@ Partial Module PrisaTro_General_Variables
                     X_Error_Message = ex.Message.Trim
                     ' On the Access path the message box is always shown. X_Message_Box_Required
                     ' only takes effect on the SQL Server path.
-                    Dim MsgBoxDormeFen As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, "", True)
+                    Dim MsgBoxDormeFen As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
                     MsgBoxDormeFen.ShowDialog()
                     MsgBoxDormeFen.Dispose()
                     Return Nothing
@@ -457,7 +457,7 @@ Partial Module PrisaTro_General_Variables
                 Catch ex As Exception
                     X_Error_Message = ex.Message.Trim
                     If X_Message_Box_Required = True Then
-                        Dim MsgBoxDormeFen As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, "", True)
+                        Dim MsgBoxDormeFen As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
                         MsgBoxDormeFen.ShowDialog()
                         MsgBoxDormeFen.Dispose()
                     End If
@@ -469,6 +469,39 @@ Partial Module PrisaTro_General_Variables
             header.Dispose()
         End If
         Return DS
+    End Function
+    ''' <summary>
+    ''' GetDataSet for a query whose values come as parameters: X_Values fill @P1, @P2, ... in
+    ''' order. On failure X_Error_Message holds the message and Nothing is returned.
+    ''' </summary>
+    Public Function GetDataSet_With_Parameters(ByVal pSQLCommand As String, ByRef X_Error_Message As String, ByVal X_Values As List(Of Object)) As DataSet
+        X_Error_Message = ""
+        Dim DS As DataSet = New DataSet("DS")
+        Using header As New SqlDataAdapter(pSQLCommand, CStr(BuildSQLConnectionString()))
+            header.SelectCommand.CommandTimeout = M_Connection_Time_Out
+            For I As Integer = 0 To X_Values.Count - 1
+                header.SelectCommand.Parameters.AddWithValue("@P" & (I + 1), X_Values(I))
+            Next
+            Try
+                header.Fill(DS, "RS")
+            Catch ex As Exception
+                X_Error_Message = ex.Message.Trim
+                Return Nothing
+            End Try
+        End Using
+        Return DS
+    End Function
+    ''' <summary>
+    ''' Turns a quoted location list such as 'A','B' (from Frm_Selection_FI_LOC_MASTER) into
+    ''' parameter names for an IN (...) list, adding each name's value to X_Values.
+    ''' </summary>
+    Public Function M_Proc_SQL_IN_Parameters(ByVal X_Quoted_List As String, ByVal X_Values As List(Of Object)) As String
+        Dim X_Names As String = ""
+        For Each X_Item As String In X_Quoted_List.Split(","c)
+            X_Values.Add(X_Item.Trim.Trim("'"c))
+            X_Names = X_Names & IIf(X_Names = "", "", ",") & "@P" & X_Values.Count
+        Next
+        Return X_Names
     End Function
 #Region "CHK002-Variables"
 #End Region

@@ -219,7 +219,7 @@ Partial Public Class Reports
             Catch ex As Exception
                 X_Error_Message = ex.Message.Trim
                 If XMessage_Required = True Then
-                    Dim x As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, Nothing, True)
+                    Dim x As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, Nothing, True)
                     x.ShowDialog()
                     x.Dispose()
                 End If
@@ -239,7 +239,7 @@ Partial Public Class Reports
             Catch ex As Exception
                 X_Error_Message = ex.Message.Trim
                 If XMessage_Required = True Then
-                    Dim x As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, Nothing, True)
+                    Dim x As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, Nothing, True)
                     x.ShowDialog()
                     x.Dispose()
                 End If
@@ -266,7 +266,7 @@ Partial Public Class Reports
             dt.Fill(ds)
         Catch ex As Exception
             X_Error_Message = ex.Message.Trim
-            Dim x As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, "", True)
+            Dim x As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
             x.ShowDialog()
             x.Dispose()
             dt.Dispose()
@@ -295,6 +295,70 @@ Partial Public Class Reports
         End If
         X_DS_Report = GetDataSet(X_Str, X_Error, "", True)
         Return X_DS_Report
+    End Function
+    ''' <summary>
+    ''' One row per cashier session opened in the range: its Process ID (the cashier log's
+    ''' Record_ID, which the detail report is then run for), where, who and when, and the money
+    ''' settled under it, cash (payment code 1) and in total.
+    ''' </summary>
+    Public Function Day_Wise_Cash_Summary(ByVal X_From As String, ByVal X_To As String, ByVal X_Loc_Code_String As String, ByRef X_Result_Str As String) As DataSet
+        Dim X_Values As New List(Of Object) From {CDate(X_From), CDate(X_To)}
+        X_Str = "select Record_ID as [Process ID]"
+        X_Str &= ",loc_code as [Location]"
+        X_Str &= ",StationID as [StationID]"
+        X_Str &= ",(select top 1 First_name from FI_USERMAST where User_ID=a.User_ID) as [Cashier]"
+        X_Str &= ",Cashier_IN_Datetime as [Cashier IN DateTime]"
+        X_Str &= ",Cashier_OUT_Datetime as [Cashier OUT DateTime]"
+        X_Str &= ",Cashier_IN_Amount as [Opening Amount]"
+        X_Str &= ",(select sum(BC_AmountPaid) from FI_Payment_SETTLED where Record_ID_FI_Cashier_IN_OUT_Log=a.Record_ID and Payment_Code=1) as [Cash Amount]"
+        X_Str &= ",(select sum(BC_AmountPaid) from FI_Payment_SETTLED where Record_ID_FI_Cashier_IN_OUT_Log=a.Record_ID) as [Total Amount]"
+        X_Str &= ",Cashier_OUT_Amount as [Closing Amount]"
+        X_Str &= " from FI_Cashier_IN_OUT_Log a"
+        X_Str &= " where Cashier_IN_Datetime >=@P1 and Cashier_IN_Datetime <=@P2"
+        If X_Loc_Code_String.Trim <> "" Then X_Str &= " and loc_code in (" & M_Proc_SQL_IN_Parameters(X_Loc_Code_String, X_Values) & ")"
+        X_Str &= " order by Cashier_IN_Datetime"
+        Return GetDataSet_With_Parameters(X_Str, X_Result_Str, X_Values)
+    End Function
+
+    ''' <summary>
+    ''' The card discounts given on bills in the range, one row each. "Cashier Date" filters on the
+    ''' cashier date, any other choice on the invoice date.
+    ''' </summary>
+    Public Function Fi_Payment_Card_Discount_Trans_Report(ByVal X_From As String, ByVal X_To As String, ByVal X_Filt_Cashier_Date_OR_Settled_Date As String, ByVal X_Report_Type As String, ByVal X_Loc_Code_String As String) As DataSet
+        Dim X_Values As New List(Of Object) From {CDate(X_From), CDate(X_To)}
+        Dim X_Date_Column As String = IIf(X_Filt_Cashier_Date_OR_Settled_Date = "Cashier Date", "CashierIn_date", "Invoice_Date")
+        X_Str = "select loc_code as [Location]"
+        X_Str &= ",Invoice_No as [InvoiceNo]"
+        X_Str &= ",Invoice_Date as [InvoiceDateTime]"
+        X_Str &= ",CashierIn_date as [CashierDateTime]"
+        X_Str &= ",CashierIN_Process_ID as [Cashier_PID]"
+        X_Str &= ",Cashier_Name as [CashierName]"
+        X_Str &= ",Card_Name as [CardName]"
+        X_Str &= ",Disc_Per as [Disc %]"
+        X_Str &= ",Disc_Amt as [DiscAmount]"
+        X_Str &= ",Disc_Remark as [Remark]"
+        X_Str &= ",Station_Name as [StationName]"
+        X_Str &= " from Fi_Payment_Card_Discount_Trans"
+        X_Str &= " where " & X_Date_Column & " >=@P1 and " & X_Date_Column & " <=@P2"
+        If X_Loc_Code_String.Trim <> "" Then X_Str &= " and loc_code in (" & M_Proc_SQL_IN_Parameters(X_Loc_Code_String, X_Values) & ")"
+        X_Str &= " order by " & X_Date_Column & ",Invoice_No"
+        Return GetDataSet_With_Parameters(X_Str, X_Error, X_Values)
+    End Function
+
+    ''' <summary>
+    ''' The back-office invoices made from POS invoices in the range, with the POS invoice each came
+    ''' from.
+    ''' </summary>
+    Public Function Report_GeneratedBackOfficeInvoice(ByVal X_From As String, ByVal X_To As String, ByRef X_Result_Str As String) As DataSet
+        Dim X_Values As New List(Of Object) From {CDate(X_From), CDate(X_To)}
+        X_Str = "select LOC_CODE as [Location]"
+        X_Str &= ",POS_REF_NO as [POS InvoiceNo]"
+        X_Str &= ",IXBEVO_REF_NO as [BackOffice InvoiceNo]"
+        X_Str &= ",C_DATE as [Generated DateTime]"
+        X_Str &= " from FI_REST_POS_SALE_LINK_IXBEVO_SALE"
+        X_Str &= " where C_DATE >=@P1 and C_DATE <=@P2"
+        X_Str &= " order by C_DATE,POS_REF_NO"
+        Return GetDataSet_With_Parameters(X_Str, X_Result_Str, X_Values)
     End Function
 
 End Class

@@ -410,7 +410,7 @@ Partial Public Class Reports
             End If
             X_Ds = GetDataSet(X_Str, X_Error, "", True)
             If X_Error.Trim <> "" Then
-                Dim objMsgBox1 As New MsgBoxDormeFen(M_MsgBox_Title, X_Error, "", True)
+                Dim objMsgBox1 As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error, "", True)
                 objMsgBox1.ShowDialog()
                 objMsgBox1.Dispose()
                 Return Nothing
@@ -443,7 +443,7 @@ Partial Public Class Reports
             End If
             X_Ds = GetDataSet(X_Str, X_Error, "", True)
             If X_Error.Trim <> "" Then
-                Dim objMsgBox1 As New MsgBoxDormeFen(M_MsgBox_Title, X_Error, "", True)
+                Dim objMsgBox1 As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error, "", True)
                 objMsgBox1.ShowDialog()
                 objMsgBox1.Dispose()
                 Return Nothing

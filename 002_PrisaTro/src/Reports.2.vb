@@ -1,5 +1,4 @@
 Partial Public Class Reports
-    Inherits VelriTia.Transaction_Class
 
     ''--Sale Summary2
     Function Sale_Summary2(ByVal X_From As String, ByVal X_To As String, _

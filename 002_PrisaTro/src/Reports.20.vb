@@ -241,7 +241,7 @@ Partial Public Class Reports
             End If
             If M_DataSet.Tables(0).Rows.Count = 0 Then
 
-                Dim MsgBoxDormeFen As New MsgBoxDormeFen(M_MsgBox_Title, "Please Run Updates........!", "", True)
+                Dim MsgBoxDormeFen As New MsgBoxThinkSoft(M_MsgBox_Title, "Please Run Updates........!", "", True)
                 MsgBoxDormeFen.ShowDialog()
                 MsgBoxDormeFen.Dispose()
                 Return Nothing

@@ -95,7 +95,7 @@ Partial Public Class Reports
             Return Nothing
         End If
         If X_Ds_01 Is Nothing Then
-            Dim DormeFen_MsgBox As New MsgBoxDormeFen(M_MsgBox_Heading, "Sorry record not found.....!", "", True)
+            Dim DormeFen_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Heading, "Sorry record not found.....!", "", True)
             DormeFen_MsgBox.ShowDialog()
             DormeFen_MsgBox.Dispose()
             Return Nothing

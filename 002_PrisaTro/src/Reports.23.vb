@@ -274,7 +274,7 @@ Partial Public Class Reports
             M_DataSet = GetDataSet(X_Str, X_Error, "", True)
             If M_DataSet.Tables(0).Rows.Count = 0 Then Throw New Exception("Record not found")
         Catch ex As Exception
-            Dim X As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
             X.ShowDialog()
             X.Dispose()
             Return ""

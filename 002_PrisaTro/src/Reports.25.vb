@@ -559,7 +559,7 @@ Partial Public Class Reports
         Try
             pkprint.Print()
         Catch ex As Exception
-            Dim MsgBox1 As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message.Trim, "", True)
+            Dim MsgBox1 As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
 
             MsgBox1.ShowDialog()
             MsgBox1.Dispose()

@@ -114,7 +114,7 @@ Partial Public Class Reports
                 End If
             Else
                 ' After the message is shown, the logo is still drawn at the default geometry.
-                Dim msg As New MsgBoxDormeFen(M_MsgBox_Title, Err.Description.Trim, "", True)
+                Dim msg As New MsgBoxThinkSoft(M_MsgBox_Title, Err.Description.Trim, "", True)
                 msg.ShowDialog()
                 msg.Dispose()
             End If

@@ -13,7 +13,7 @@ Partial Public Class Reports
         Dim DS_Rec_Temp As New DataSet
         Dim X_Filt_Date_Column_Name As String
         X_Filt_Date_Column_Name = ""
-        Dim Sq As String = PrisaTro_General_Variables.M_Proc_Generate_Temp_File_Name(PrisaTro_General_Variables.M_User_Name, True)
+        Dim Sq As String = PrisaTro_General_Variables.M_Proc_Generate_Temp_File_Name(PrisaTro_General_Variables.M_User_Name, True, "")
         Dim Sq1 As String = PrisaTro_General_Variables.M_Proc_Generate_Temp_File_Name(PrisaTro_General_Variables.M_User_Name, True, "Te")
         Dim Happy As String = "============="
         X_Str = "Create table tempX(type varchar(50),Amount float) "

@@ -556,7 +556,7 @@ Partial Public Class Reports
                 Catch mException As Exception
                     X_Error_Message = mException.Message.Trim
                     If XMessage_Required = True Then
-                        Dim MessageBoxForm As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, "", True)
+                        Dim MessageBoxForm As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
                         MessageBoxForm.ShowDialog()
                         MessageBoxForm.Dispose()
                     End If
@@ -586,7 +586,7 @@ Partial Public Class Reports
                     X_Error_Message = mException.Message.Trim
 
                     If XMessage_Required = True Then
-                        Dim MessageBoxForm As New MsgBoxDormeFen(M_MsgBox_Title, X_Error_Message, "", True)
+                        Dim MessageBoxForm As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
                         MessageBoxForm.ShowDialog()
                         MessageBoxForm.Dispose()
                     End If

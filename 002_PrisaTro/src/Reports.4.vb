@@ -4,7 +4,7 @@ Imports System.Convert
 Imports System.Drawing.Font
 Imports System.Drawing.Printing
 Imports System.Drawing.Text
-Partial Public Class Reports : Inherits PrisaTro.Database
+Partial Public Class Reports
 #Region "Daily Reports"
     Public Function Sale_Summary2_Bill_Statement_old_Backup(ByVal X_From As String, ByVal X_To As String, ByVal X_Filt_Cashier_Date_OR_Settled_Date As String, ByRef XWithPaymentNameDetail As Boolean, ByVal X_Loc_Code_String As String, ByRef X_Result_Str As String) As DataSet
         Dim DSGroup As New DataSet

@@ -26,11 +26,11 @@ Public Class Rpt_Monthly_Coupon_Wise_Report
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
         XX_StationID = X_StationID
-        ' These shared values are set before SysConfig() runs.
+        ' These shared values are set before SystemCfg_FromPOSINI runs.
         M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM
         M_IXBEVO_SQL_DB_NAME = X_DB_Name
         M_SQL_User = X_SQL_User_Name
-        SysConfig()
+        PrisaTroTrans.SystemCfg_FromPOSINI()
 
     End Sub
 

@@ -176,7 +176,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
             End If
         End If
         If e.KeyCode = Keys.Return Then
-            Dim msgbox_new As New MsgBoxDormeFen(M_MsgBox_Title, sender.tag.ToString.Trim, "", True, 0)
+            Dim msgbox_new As New MsgBoxThinkSoft(M_MsgBox_Title, sender.tag.ToString.Trim, "", True, 0)
             msgbox_new.ShowDialog()
             msgbox_new.Dispose()
         End If
@@ -247,14 +247,14 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
         ' Header and Detail group rows are already rewritten, but the footer group, the fields,
         ' and the tax and barcode options are not saved.
         If CDbl(DB_Item_Desc_Char_Length.Value.ToString.Trim) < 5 Then
-            Dim msgbox_new As New MsgBoxDormeFen(M_MsgBox_Title, "Sorry Length of Item Name Character Not Valid.....!", "", True, 0)
+            Dim msgbox_new As New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry Length of Item Name Character Not Valid.....!", "", True, 0)
             msgbox_new.ShowDialog()
             msgbox_new.Dispose()
             Exit Sub
         End If
 
         If CDbl(DB_Item_Desc_Char_Length.Value.ToString.Trim) > 50 Then
-            Dim msgbox_new As New MsgBoxDormeFen(M_MsgBox_Title, "Sorry Length of Item Name Character Not Valid.....!", "", True, 0)
+            Dim msgbox_new As New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry Length of Item Name Character Not Valid.....!", "", True, 0)
             msgbox_new.ShowDialog()
             msgbox_new.Dispose()
             Exit Sub
@@ -264,7 +264,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
         ExecuteSQL(XX_String, XX_Msg_Error)
 
         If Not XX_Msg_Error.Trim = "" Then
-            Dim msgbox_new As New MsgBoxDormeFen(M_MsgBox_Title, XX_Msg_Error, "", True, 0)
+            Dim msgbox_new As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Msg_Error, "", True, 0)
             msgbox_new.ShowDialog()
             msgbox_new.Dispose()
             Exit Sub
@@ -330,7 +330,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
                 ExecuteSQL(XX_Sql, XX_Msg_Error)
 
                 If Not XX_Msg_Error.Trim = "" Then
-                    Dim msgbox_new2 As New MsgBoxDormeFen(M_MsgBox_Title, XX_Msg_Error, "", True, 0)
+                    Dim msgbox_new2 As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Msg_Error, "", True, 0)
                     msgbox_new2.ShowDialog()
                     msgbox_new2.Dispose()
                 End If
@@ -378,7 +378,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
                 ExecuteSQL(XX_Sql, XX_Msg_Error)
 
                 If Not XX_Msg_Error.Trim = "" Then
-                    Dim msgbox_new4 As New MsgBoxDormeFen(M_MsgBox_Title, XX_Msg_Error, "", True, 0)
+                    Dim msgbox_new4 As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Msg_Error, "", True, 0)
                     msgbox_new4.ShowDialog()
                     msgbox_new4.Dispose()
                 End If
@@ -427,7 +427,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
                 ExecuteSQL(XX_Sql, XX_Msg_Error)
 
                 If Not XX_Msg_Error.Trim = "" Then
-                    Dim msgbox_new5 As New MsgBoxDormeFen(M_MsgBox_Title, XX_Msg_Error, "", True, 0)
+                    Dim msgbox_new5 As New MsgBoxThinkSoft(M_MsgBox_Title, XX_Msg_Error, "", True, 0)
                     msgbox_new5.ShowDialog()
                     msgbox_new5.Dispose()
                 End If

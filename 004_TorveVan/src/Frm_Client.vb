@@ -63,4 +63,24 @@ Public Class Frm_Client
     Private Sub CMD_PING_Click(sender As Object, e As EventArgs) Handles CMD_PING.Click
         X_Get_Data_From_Server("#PING#")
     End Sub
+
+    ''' <summary>
+    ''' Sends X_Request with this station's details to the Server station and shows the package that
+    ''' went and the reply (or the error) that came back.
+    ''' </summary>
+    Private Sub X_Get_Data_From_Server(ByVal X_Request As String)
+        Dim X_Package As DataSet = GetTabInformation()
+        Txt_Client_Message_Display.Text = X_Request & vbCrLf & X_Package.GetXml
+        Txt_Server_Message_Display.Text = ""
+        lblDownload.Text = "Waiting for server..."
+        Application.DoEvents()
+        Try
+            Dim X_Reply As String = GetDataFromSocket_NEW(X_Request, X_Package, Nothing, gSocketTimeOutInSeconds, 4, "", X_Request, Me)
+            Txt_Server_Message_Display.Text = X_Reply.Replace(gSocketStart, "").Replace(gSocketEnd, "")
+            lblDownload.Text = If(X_Reply = "", "No reply", "Reply") & " after " & gSocketWaitSeconds & " seconds"
+        Catch ex As Exception
+            Txt_Server_Message_Display.Text = ex.Message
+            lblDownload.Text = "Not connected"
+        End Try
+    End Sub
 End Class

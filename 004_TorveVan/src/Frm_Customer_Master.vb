@@ -106,4 +106,27 @@ Partial Public Class Frm_Customer_Master
     ''' </summary>
     Dim X_Form As PrisaTro.Frm_Import_Standard_Form
 
+    ''' <summary>
+    ''' The Caller_Type name ("Local" or "Corporate", as M_Proc_FI_Caller_Master_Caller_Type lists
+    ''' them) a new customer starts with; "" leaves the first one.
+    ''' </summary>
+    Dim XX_Mode_Type As String
+
+    ''' <summary>
+    ''' X_CallerId is the customer's caller ID (the phone number of an incoming call, or 0 for a new
+    ''' customer); X_Action is ADD, MODIFY or DELETE in any letter case, kept upper case.
+    ''' X_Customer_OR_Supplier is "Customer" or "Supplier".
+    ''' </summary>
+    Public Sub New(ByVal X_CallerId As String, ByVal X_History_Required As Boolean, ByVal X_Called_By_Telecommunication As Boolean, ByVal X_Mode_Type As String, ByVal X_Action As String, ByVal X_Direct_Open_Withot_CallingMaster_Form As Boolean, ByVal X_Customer_OR_Supplier As String)
+        InitializeComponent()
+        XX_CallerId = X_CallerId
+        XX_History_Required = X_History_Required
+        XX_Called_By_Telecommunication = X_Called_By_Telecommunication
+        XX_Mode_Type = X_Mode_Type
+        XX_Action = X_Action.Trim.ToUpper
+        XX_Direct_Open_Withot_CallingMaster_Form = X_Direct_Open_Withot_CallingMaster_Form
+        XX_Customer_OR_Supplier = X_Customer_OR_Supplier
+        X_First_Time_Load = True
+    End Sub
+
 End Class

@@ -54,7 +54,7 @@ Public Class Frm_Customer_Master_Additional_Add
         ' TypeOf is False and the message is shown.
         If TypeOf (X_Last_Activated_Object) Is TextBox Or TypeOf (X_Last_Activated_Object) Is NumericUpDown Then
         Else
-            Dim X As New MsgBoxDormeFen(M_MsgBox_Title, "This object does not require key borad", "", True, 0, True)
+            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, "This object does not require key borad", "", True, 0, True)
             X.ShowDialog()
             X.Dispose()
             ' The remembered object may be Nothing, so a failed refocus is ignored.
@@ -88,7 +88,7 @@ Public Class Frm_Customer_Master_Additional_Add
             M_Frm_Key_Board_INPUT.Txt_input.Multiline = False
             M_Frm_Key_Board_INPUT.Txt_input.Text = ""
         Catch ex As Exception
-            Dim X As New MsgBoxDormeFen(M_MsgBox_Title, ex.Message, "", True, 0, True)
+            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message, "", True, 0, True)
             X.ShowDialog()
             X.Dispose()
             ' After an error, jumps past Exit Sub so focus returns to the field being edited.

@@ -48,7 +48,7 @@ Public Class Frm_Discount_Scheme
         Dt_To_Dt.CustomFormat = M_Company_Data.Date_Format
 
         ' The list includes an NA entry, which stands for all groups.
-        M_Proc_Fill_Combo_Box("FI_GRP_MASTER_WITH_NA", Cbo_Group, gobjFiIxbevo.[Class].GroupType.GroupName, Nothing)
+        M_Proc_Fill_Combo_Box("FI_GRP_MASTER_WITH_NA", Cbo_Group, ComboBoxStyle.DropDownList, Nothing)
 
         Cbo_Group.Text = "NA"
         Resize_Form(Me)

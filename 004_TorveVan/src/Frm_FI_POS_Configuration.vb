@@ -77,7 +77,7 @@ Partial Public Class Frm_FI_POS_Configuration
         Call Resize_Form(Me)
         Call Fill_Data_IN_Grid()
 
-        Call M_Proc_Format_NumericText(Db_Conv_Fac, 9999999999, 0, 5)
+        Call M_Proc_Format_NumericText(Db_Conv_Fac, 9999999999, 0, 5, "")
 
         Dim X_SqlStr_Check_Data, X_Result_Check_Data As String
         Dim X_DataSet_Check_Data As DataSet
@@ -213,6 +213,22 @@ Partial Public Class Frm_FI_POS_Configuration
 
     Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
+    End Sub
+
+    ''' <summary>
+    ''' Lists the saved POS location links in fg1, one row per POS location. The grid only shows
+    ''' them; the entry fields edit a link.
+    ''' </summary>
+    Private Sub Fill_Data_IN_Grid()
+        Dim X_SqlStr As String = "select * from FI_POS_LOC_TO_IXBEVO_LOC_LINK order by Pos_Loc_Code"
+        Dim X_Result As String = ""
+        Dim X_DataSet As DataSet = GetDataSet(X_SqlStr, X_Result, "", True)
+        If X_Result.Trim <> "" Then Exit Sub
+        fg1.DataSource = X_DataSet.Tables(0)
+        M_Proc_Fg_Beautification(fg1, True)
+        For J As Int16 = 0 To fg1.Cols.Count - 1
+            fg1.Cols(J).AllowEditing = False
+        Next
     End Sub
 
   

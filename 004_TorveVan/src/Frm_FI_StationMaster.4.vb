@@ -619,7 +619,7 @@ Partial Public Class Frm_FI_StationMaster
         MM_Mobile_No = ""
         MM_Mobile_Message = ""
 
-        Dim fmk1 As New Frm_Key_Board_INPUT("Please enter mobile no", "Please enter mobile no", Me, False, "", False)
+        Dim fmk1 As New Frm_Key_Board_INPUT("Please enter mobile no", "Please enter mobile no", Me, False, "")
         fmk1.ShowDialog()
         ' A blank entry cancels the test.
         If fmk1.Txt_input.Text.Trim = "" Then
@@ -630,7 +630,7 @@ Partial Public Class Frm_FI_StationMaster
         ' All spaces are removed from the number, so "98 765 4321" becomes "987654321".
         MM_Mobile_No = fmk1.Txt_input.Text.Trim.Replace(" ", "")
         fmk1.Dispose()
-        Dim fmk2 As New Frm_Key_Board_INPUT("Please enter testing message", "Please enter testing message", Me, False, "", False)
+        Dim fmk2 As New Frm_Key_Board_INPUT("Please enter testing message", "Please enter testing message", Me, False, "")
         fmk2.ShowDialog()
         If fmk2.Txt_input.Text.Trim = "" Then
             fmk2.Dispose()

@@ -94,6 +94,12 @@ Public Class Frm_Help
 
     End Sub
     ''' <summary>
+    ''' The constructor above with the default sort order (ascending on the first data column).
+    ''' </summary>
+    Sub New(ByVal X_Form_Caption As String, X_Str As String, ByVal X_From_dt As Date, ByVal X_To_Dt As Date, ByVal Sender_Form As Object, ByVal X_PASS_Ds As DataSet)
+        Me.New(X_Form_Caption, X_Str, X_From_dt, X_To_Dt, Sender_Form, X_PASS_Ds, "")
+    End Sub
+    ''' <summary>
     ''' No query is kept here, so pass a DataSet; Reload_data and Cmd_Select depend on the query
     ''' string of the other constructor.
     ''' </summary>

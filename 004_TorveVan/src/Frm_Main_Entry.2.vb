@@ -116,7 +116,7 @@ Partial Public Class Frm_Main_Entry
         ' appended, so M_Process_Name never contains them.
         M_Process_Name = Me.Text.Trim
 
-        PictureBox2_GALVEREN.Visible = False
+        PictureBox2_DECON.Visible = False
         M_Dealer_Picture = My.Application.Info.DirectoryPath & "\" & "00001.jpg"
         If File.Exists(M_Dealer_Picture) = True Then
             PictureBox2.Image = Image.FromFile(M_Dealer_Picture)
@@ -124,7 +124,7 @@ Partial Public Class Frm_Main_Entry
 
         If File.Exists(My.Application.Info.DirectoryPath & "\" & "Smart.ast") = True Then
             PictureBox2.Visible = False
-            PictureBox2_GALVEREN.Visible = True
+            PictureBox2_DECON.Visible = True
 
         End If
 
@@ -486,7 +486,7 @@ Partial Public Class Frm_Main_Entry
             End If
             If LOOP_A_Int16 + 1 = 1 Then
                 If M_Company_Data.Type_Of_Business <> "Spa" Then
-                    Cmd_MB_Button_Array(LOOP_A_Int16 + 1).Image = Frm_Images.ImageList2.Images(0)
+                    Cmd_MB_Button_Array(LOOP_A_Int16 + 1).Image = (New Frm_Images).ImageList2.Images(0)
                     Cmd_MB_Button_Array(LOOP_A_Int16 + 1).ImageAlign = ContentAlignment.TopCenter
                     Dim LOC_XX As New Size
                     LOC_XX.Height = 35
@@ -786,7 +786,7 @@ Partial Public Class Frm_Main_Entry
         End If
 
         If M_Company_Data.LOC_CODE = "ALBETIX ALBEZA" Then
-            Cmd_ALBEZA_Report.Visible = True
+            Cmd_VOX_Report.Visible = True
         End If
 
         ' The cloud updater is restarted only on a Server whose company is LOCAL or CLIENT. Any

@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Frm_Main_Entry
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -16,6 +32,7 @@ Partial Class Frm_Main_Entry
         Me.lbl_Cloud_Email_ID = New System.Windows.Forms.Label()
         Me.Cmd_VOX_Report = New System.Windows.Forms.Button()
         Me.Cmd_EmaarUpload = New System.Windows.Forms.Button()
+        Me.Cmd_BrimerixUpload = New System.Windows.Forms.Button()
         Me.lbl_Company_Name = New System.Windows.Forms.Label()
         Me.Cmd_FI_KOT_AND_Delivery_Management = New System.Windows.Forms.Button()
         Me.Cmd_MB_Package_Details = New System.Windows.Forms.Button()
@@ -72,6 +89,7 @@ Partial Class Frm_Main_Entry
         Me.Pnl_Image.Controls.Add(Me.Pnl_Rest_Cloud_Details)
         Me.Pnl_Image.Controls.Add(Me.Cmd_VOX_Report)
         Me.Pnl_Image.Controls.Add(Me.Cmd_EmaarUpload)
+        Me.Pnl_Image.Controls.Add(Me.Cmd_BrimerixUpload)
         Me.Pnl_Image.Controls.Add(Me.lbl_Company_Name)
         Me.Pnl_Image.Controls.Add(Me.Cmd_FI_KOT_AND_Delivery_Management)
         Me.Pnl_Image.Controls.Add(Me.Cmd_MB_Package_Details)
@@ -153,6 +171,16 @@ Partial Class Frm_Main_Entry
         Me.Cmd_EmaarUpload.Text = "Emmar Upload"
         Me.Cmd_EmaarUpload.UseVisualStyleBackColor = True
         Me.Cmd_EmaarUpload.Visible = False
+        '
+        'Cmd_BrimerixUpload
+        '
+        Me.Cmd_BrimerixUpload.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_BrimerixUpload.Location = New System.Drawing.Point(115, 361)
+        Me.Cmd_BrimerixUpload.Name = "Cmd_BrimerixUpload"
+        Me.Cmd_BrimerixUpload.Size = New System.Drawing.Size(105, 45)
+        Me.Cmd_BrimerixUpload.Text = "Brimerix Upload"
+        Me.Cmd_BrimerixUpload.UseVisualStyleBackColor = True
+        Me.Cmd_BrimerixUpload.Visible = False
         '
         'lbl_Company_Name
         '

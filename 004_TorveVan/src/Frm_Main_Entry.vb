@@ -41,13 +41,14 @@ Partial Public Class Frm_Main_Entry
     Friend WithEvents Cmd_CDSR As System.Windows.Forms.Button
     Friend WithEvents Cmd_Pending_Spa_Service_List As System.Windows.Forms.Button
     Friend WithEvents Cmd_Over_Spa_Service_List As System.Windows.Forms.Button
-    Friend WithEvents PictureBox2_GALVEREN As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2_DECON As System.Windows.Forms.PictureBox
     Friend WithEvents Cmd_MB_Package_Details As System.Windows.Forms.Button
     Friend WithEvents Cmd_FI_KOT_AND_Delivery_Management As System.Windows.Forms.Button
     Friend WithEvents lbl_Company_Name As System.Windows.Forms.Label
     Friend WithEvents Cmd_EmaarUpload As System.Windows.Forms.Button
+    Friend WithEvents Cmd_BrimerixUpload As System.Windows.Forms.Button
     Friend WithEvents Timer_For_DNS_Update As System.Windows.Forms.Timer
-    Friend WithEvents Cmd_ALBEZA_Report As System.Windows.Forms.Button
+    Friend WithEvents Cmd_VOX_Report As System.Windows.Forms.Button
     Friend WithEvents Pnl_Rest_Cloud_Details As System.Windows.Forms.Panel
     Friend WithEvents lbl_Cloud_Exp_Date As System.Windows.Forms.Label
     Friend WithEvents lbl_Cloud_Email_ID As System.Windows.Forms.Label

@@ -286,7 +286,7 @@ Public Class Frm_RePrint_Settled_Invoice
                     XXX_Invoice_No = fg1(I, fg1.Cols.IndexOf("Invoice No")).ToString
                     ' The invoice number is left-padded to 8 characters. For example, 42 gives
                     ' "000000" & "42" = "00000042", so the file is "REC_00000042.jpg".
-                    XXX_Invoice_Receipt_Image_File += "\REC_" & Right("000000" & Str(XXX_Invoice_No).ToString.Trim, 8).ToString & ".jpg"
+                    XXX_Invoice_Receipt_Image_File += "\REC_" & Strings.Right("000000" & Str(XXX_Invoice_No).ToString.Trim, 8).ToString & ".jpg"
                     Main.M_Proc_Print_Receipt_IMAGE(fg1(I, fg1.Cols.IndexOf("Invoice No")).ToString, M_FI_StationMaster.StationID)
 
                 End If

@@ -561,7 +561,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
         ' characters. For example, 42 gives REC_00000042.jpg and 123 gives REC_00000123.jpg, while
         ' 5 gives only seven characters, REC_0000005.jpg. Str puts a leading space before positive
         ' numbers, which Trim removes.
-        XXX_Invoice_Receipt_Image_File = XXX_Invoice_Receipt_Image_File & "\REC_" & Right("000000" + Str(XXX_Invoice_No).ToString.Trim, 8).ToString & ".jpg"
+        XXX_Invoice_Receipt_Image_File = XXX_Invoice_Receipt_Image_File & "\REC_" & Strings.Right("000000" + Str(XXX_Invoice_No).ToString.Trim, 8).ToString & ".jpg"
         M_Proc_Print_Receipt_IMAGE(XX_Ref_no.Trim, M_FI_StationMaster.StationID)
 
         ' The check uses the path reported in XXX_Invoice_Receipt_Created_Image_File, not the one

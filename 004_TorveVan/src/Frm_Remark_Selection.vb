@@ -125,7 +125,7 @@ Public Class Frm_Remark_Selection
             Exit Sub
         End If
         X_Ds.Dispose()
-        Dim X_Input As New Frm_Key_Board_INPUT("Please enter Item Remark", "Please enter Item Remark", Me, False, "", False)
+        Dim X_Input As New Frm_Key_Board_INPUT("Please enter Item Remark", "Please enter Item Remark", Me, False, "")
         X_Input.ShowDialog()
         ' A blank or whitespace-only note adds nothing.
         If X_Input.Txt_input.Text.Trim <> "" Then

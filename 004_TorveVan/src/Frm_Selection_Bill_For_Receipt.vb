@@ -619,7 +619,7 @@ Public Class Frm_Selection_Bill_For_Receipt
         ' Repeats until a reason is typed. An empty reason with Yes prompts again, and No leaves,
         ' so a re-open never runs without a reason.
         While True
-            Dim Frm As New Frm_Key_Board_INPUT("Please Enter The Reason For Re-Open", "The Reason For Re-Open", Me, False, "", False)
+            Dim Frm As New Frm_Key_Board_INPUT("Please Enter The Reason For Re-Open", "The Reason For Re-Open", Me, False, "")
             Frm.ShowDialog()
             XX_Reason = Frm.Txt_input.Text.Trim
             Frm.Dispose()

@@ -822,7 +822,7 @@ ExitValidEmail:
     Public XXX_Cloud_ExpiryDate As String = ""
     Public XXX_Cloud_Is_Report_Required As Boolean = False
     Public XXX_Cloud_Is_Inventory_Required As Boolean = False
-    Public M_Frm_Key_Board_INPUT As Frm_Key_Board_INPUT = New Frm_Key_Board_INPUT("", "", Nothing, False, "", False)
+    Public M_Frm_Key_Board_INPUT As Frm_Key_Board_INPUT = New Frm_Key_Board_INPUT("", "", Nothing, False, "")
     Public M_POS_Updated_Version_DateTime As DateTime = CDate("07-February-2024 01:00 PM")
     Public MM_Cash_Settle_Request As Boolean = False
     Public M_IXBEVO_SQL_SERVER_NAME_CLOUD As String = ""

@@ -10,7 +10,7 @@ Imports VelriTia.BL_Validation
 Imports Microsoft.Win32
 Partial Module Main
 
-    Private Sub M_Proc_Print_Receipt_02(ByVal x_Ds As DataSet, ByVal X_Filed_Name As String, ByRef X_Font As Font, ByRef X_top As Double, ByRef x_left As Double, ByRef X_Font_Color As Brush, ByRef X_Font_Direction As StringFormat, ByRef X_Text_Caption As String)
+    Private Sub M_Proc_Print_Receipt_02(ByVal x_Ds As DataSet, ByVal X_Filed_Name As String, ByRef X_Font As Font, ByRef X_top As Double, ByRef x_left As Double, ByRef X_Font_Color As Brush, ByRef X_Font_Direction As StringFormat, Optional ByRef X_Text_Caption As String = "")
         Dim X_Temp_Font_Name As String = "Arial"
         Dim X_Temp_Font_Size As Single = 11
         Dim X_Temp_Font_Style As FontStyle = FontStyle.Regular

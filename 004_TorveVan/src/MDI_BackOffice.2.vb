@@ -491,11 +491,14 @@ Partial Public Class MDI_BackOffice
         Next
     End Sub
     ''' <summary>
-    ''' When another language is active, top-level items without a Tag are hidden. An empty
-    ''' translated name keeps the current text.
+    ''' When another language is active, items without a Tag are hidden. An empty translated name
+    ''' keeps the current text.
     ''' </summary>
     Public Sub SetAllMenuItems_CHANGE_LANGUAGE(ByRef menuStrip As MenuStrip)
-        For Each item As ToolStripItem In menuStrip.Items
+        SetAllMenuItems_CHANGE_LANGUAGE(menuStrip.Items)
+    End Sub
+    Public Sub SetAllMenuItems_CHANGE_LANGUAGE(ByRef menus As ToolStripItemCollection)
+        For Each item As ToolStripItem In menus
             If (item.GetType Is GetType(ToolStripMenuItem)) Then
                 Dim menu As ToolStripMenuItem = DirectCast(item, ToolStripMenuItem)
                 If menu.Tag IsNot Nothing Then
@@ -514,5 +517,18 @@ Partial Public Class MDI_BackOffice
         Next
     End Sub
 
+    ''' <summary>
+    ''' Scales the font of every menu item, at every level, by the POS.ini FONT SIZE ratio, as
+    ''' Resize_Form does for the controls (menu items are not controls, so it does not reach them).
+    ''' </summary>
+    Public Sub SetAllMenuItems_CHANGE_FONT(ByRef menuStrip As MenuStrip)
+        SetAllMenuItems_CHANGE_FONT(menuStrip.Items)
+    End Sub
+    Public Sub SetAllMenuItems_CHANGE_FONT(ByRef menus As ToolStripItemCollection)
+        For Each item As ToolStripItem In menus
+            item.Font = New Font(item.Font.Name, CSng(item.Font.Size * M_Form_Ratio_Font_Size), item.Font.Style)
+            If TypeOf item Is ToolStripMenuItem Then SetAllMenuItems_CHANGE_FONT(DirectCast(item, ToolStripMenuItem).DropDownItems)
+        Next
+    End Sub
 
 End Class

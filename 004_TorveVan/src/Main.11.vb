@@ -129,7 +129,7 @@ Partial Module Main
         s_fetch_query = "select TAX_TEXT,TAX_NAME from FI_TAX_NAME order by TAX_TEXT"
         dts_Temp_1 = GetDataSet(s_fetch_query, s_Received)
         If s_Received.Trim <> "" Then
-            Dim rff As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, s_Received)
+            Dim rff As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, s_Received, "")
             rff.ShowDialog()
             rff.Dispose()
 
@@ -144,7 +144,7 @@ Partial Module Main
             str_Tax2_Name = dts_Temp_1.Tables(0).Rows(1)("TAX_NAME").ToString.Trim
         End If
         '___________________Bill Less__________________
-        s_fetch_query = M_Proc_Make_Invoice_String(str_tbl_Rnd_BILL_PRINT)
+        s_fetch_query = M_Proc_Make_Invoice_String(str_tbl_Rnd_BILL_PRINT, "")
 
 
         dts_Bill_Info = GetDataSet(s_fetch_query, s_Received)
@@ -202,7 +202,7 @@ Partial Module Main
                     H_Pos_0 = CInt(dts.Tables(0).Rows(0)("P_HEIGHT").ToString)
                 End If
             Else
-                Dim rff As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, Err.Description.Trim())
+                Dim rff As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, Err.Description.Trim(), "")
                 rff.ShowDialog()
                 rff.Dispose()
             End If
@@ -236,14 +236,14 @@ Partial Module Main
         dts_audio_Text = GetDataSet(s_fetch_query, s_Received)
 
         If s_Received.Trim <> "" Then
-            Dim rff As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, s_Received)
+            Dim rff As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, s_Received, "")
             rff.ShowDialog()
             rff.Dispose()
             Exit Sub
         End If
 
         If dts_audio_Text.Tables(0).Rows.Count = 0 Then
-            Dim rff As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, "Please Save First Invoice Design Format..........!")
+            Dim rff As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, "Please Save First Invoice Design Format..........!", "")
             rff.ShowDialog()
             rff.Dispose()
             Exit Sub

@@ -117,7 +117,7 @@ Partial Module Main
                     logo_height = M_dataset_Temp_Logo.Tables(0).Rows(0).Item("P_HEIGHT").ToString()
                 End If
             Else
-                Dim M_MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, Err.Description.Trim, "", True, 0, True)
+                Dim M_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, Err.Description.Trim, "", True, 0, True)
                 M_MsgBox.ShowDialog()
                 M_MsgBox.Dispose()
             End If
@@ -151,7 +151,7 @@ Partial Module Main
         M_Dataset_Invoice_Design = GetDataSet(M_String, M_ErrorMessage, "", True)
 
         If M_ErrorMessage.Trim <> "" Then
-            Dim M_MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, M_ErrorMessage, "", True, 0, True)
+            Dim M_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, M_ErrorMessage, "", True, 0, True)
             M_MsgBox.ShowDialog()
             M_MsgBox.Dispose()
             Exit Sub
@@ -160,7 +160,7 @@ Partial Module Main
         ' Printing stops unless a header design has been saved. Header fields are drawn in F_TOP
         ' order.
         If M_Dataset_Invoice_Design.Tables(0).Rows.Count = 0 Then
-            Dim M_MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, "Please Save First Invoice Design Format..........!", "", True, 0, True)
+            Dim M_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Please Save First Invoice Design Format..........!", "", True, 0, True)
             M_MsgBox.ShowDialog()
             M_MsgBox.Dispose()
             Exit Sub

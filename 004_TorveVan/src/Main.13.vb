@@ -22,7 +22,7 @@ Partial Module Main
     ''' F_NAME equals X_Filed_Name. If no row matches, none of the ByRef outputs are changed, so the
     ''' caller's previous font, position, brush and caption stay in force.
     ''' </summary>
-    Private Sub M_Proc_Print_Invoice_02(ByVal x_Ds As DataSet, ByVal X_Filed_Name As String, ByRef X_Font As Drawing.Font, ByRef X_top As Double, ByRef x_left As Double, ByRef X_Font_Color As Drawing.Brush, ByRef X_Font_Direction As StringFormat, ByRef X_Text_Caption As String)
+    Private Sub M_Proc_Print_Invoice_02(ByVal x_Ds As DataSet, ByVal X_Filed_Name As String, ByRef X_Font As Drawing.Font, ByRef X_top As Double, ByRef x_left As Double, ByRef X_Font_Color As Drawing.Brush, ByRef X_Font_Direction As StringFormat, Optional ByRef X_Text_Caption As String = "")
         Dim X_Font_name As String = "Arial"
         Dim X_Font_Size As Single = 11
         Dim X_Font_Style As FontStyle = FontStyle.Regular

@@ -183,9 +183,9 @@ Proceed_For_10:
         ElseIf Xsender = "Percentage" Then
 
 
-            Dim OBJ As Frm_Discount_Percentage
+            Dim OBJ As Frm_Multi_Qty
 
-            OBJ = New Frm_Discount_Percentage("Please Give Discount Percentage Bill Amt : " & lbl_Gross_Value.Text, 0)
+            OBJ = New Frm_Multi_Qty("Please Give Discount Percentage Bill Amt : " & lbl_Gross_Value.Text, 0)
             OBJ.ShowDialog()
             XDISCount = Val(OBJ.TextBox1.Text.Replace(",", ""))
             OBJ.Dispose()

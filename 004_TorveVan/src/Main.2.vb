@@ -297,9 +297,16 @@ Partial Module Main
                     c = Replace(c, ";", "")
                     c = Trim(c)
                     If c.Trim <> "" Then
-                        M_SQL_Password = PassWord_Against_Policy(c.Trim)
+                        M_SQL_Password = PrisaTroTrans.PassWord_Against_Policy(c.Trim)
                     End If
 
+                End If
+                ' The report-entry (cloud) database server; without this key it is this machine.
+                If Left(UCase(c), Len("EVVOTIA SERVER")) = "EVVOTIA SERVER" Then
+                    c = Replace(UCase(c), "EVVOTIA SERVER", "", 1)
+                    c = Replace(c, "=", "")
+                    c = Replace(c, ";", "")
+                    If c.Trim <> "" Then M_Evvotia_Server_Name = c.Trim
                 End If
             End If
 NxtPrt:
@@ -394,7 +401,7 @@ Skip:
             If M_IXBEVO_SQL_SERVER_NAME = M_Evvotia_Server_Name Then
                 ' Cloud mode needs an internet connection; without one the program ends.
                 If M_Proc_CheckForInternetConnection() = False Then
-                    Dim myMsg1 As New MsgBoxDormeFen(M_MsgBox_Title, "Please Check Internet Connection........!", "", True, 0, True)
+                    Dim myMsg1 As New MsgBoxThinkSoft(M_MsgBox_Title, "Please Check Internet Connection........!", "", True, 0, True)
                     myMsg1.ShowDialog()
                     myMsg1.Dispose()
                     End
@@ -509,7 +516,7 @@ Skip:
                 ErrMsg = ErrMsg & "Check Server Name : " & M_IXBEVO_SQL_SERVER_NAME & vbCrLf
                 ErrMsg = ErrMsg & "Check DB Name : " & M_IXBEVO_SQL_DB_NAME
 
-                Dim mymsg As New MsgBoxDormeFen(M_MsgBox_Title, ErrMsg, "", True, 0, True)
+                Dim mymsg As New MsgBoxThinkSoft(M_MsgBox_Title, ErrMsg, "", True, 0, True)
                 mymsg.ShowDialog()
                 mymsg.Dispose()
                 ' ErrMsg was just rebuilt to start with this text, so any query error ends the
@@ -521,7 +528,7 @@ Skip:
                 ' client/server mode from POS.ini.
                 If AvlDB.Tables(0).Rows.Count = 0 Then
                     ErrMsg = "Record not found at SystemCfg while taking server name...."
-                    Dim mymsg As New MsgBoxDormeFen(M_MsgBox_Title, ErrMsg, "", True, 0, True)
+                    Dim mymsg As New MsgBoxThinkSoft(M_MsgBox_Title, ErrMsg, "", True, 0, True)
                     mymsg.ShowDialog()
                     mymsg.Dispose()
                 Else
@@ -553,7 +560,7 @@ Skip:
             ' For Access the database file must exist. With a DATA line this is the folder plus
             ' "\ixbevo.mdb".
             If System.IO.File.Exists(M_IXBEVO_DB_Path_For_access) = False Then
-                Dim mymsg As New MsgBoxDormeFen(M_MsgBox_Title, "Sorry The Database : " + M_IXBEVO_DB_Path_For_access + " not found in system.....!", "", True, 0, True)
+                Dim mymsg As New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry The Database : " + M_IXBEVO_DB_Path_For_access + " not found in system.....!", "", True, 0, True)
                 mymsg.ShowDialog()
                 mymsg.Dispose()
                 End

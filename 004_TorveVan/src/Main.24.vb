@@ -8,7 +8,7 @@ Imports Microsoft.VisualBasic
 ''' Shared logging, usage-tracking, schema-maintenance and printer helpers used across the
 ''' point-of-sale screens.
 ''' </summary>
-Module Main
+Partial Module Main
     ''' <summary>
     ''' Appends one line per call to &lt;AssemblyName&gt;_KOT.log in the application folder. Unlike
     ''' the TCP/IP log, it ignores gShouldLogEvent and M_Log2File, so it always tries to write.

@@ -198,13 +198,6 @@ Partial Module Main
     End Sub
 
 
-    ''' <summary>
-    ''' Win32 calls used by FocusWindow.
-    ''' </summary>
-    Public Declare Function SetForegroundWindow Lib "user32.dll" Alias "SetForegroundWindow" (ByVal hwnd As Integer) As Integer
-    Public Declare Auto Function FindWindow Lib "user32.dll" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
-    Public Declare Function IsIconic Lib "user32.dll" Alias "IsIconic" (ByVal hwnd As Integer) As Boolean
-    Public Declare Function ShowWindow Lib "user32.dll" (ByVal hwnd As Integer, ByVal nCmdShow As Integer) As Integer
     Public Function getApplications() As String
 
         Dim output As New Text.StringBuilder

@@ -50,7 +50,7 @@ Partial Module Main
             ' M_SQL_Password is overwritten only when a policy password exists. Otherwise the
             ' value already held is sent. The change is global, so later builders see it too.
             If M_IXBEVO_SQL_PASSWORD <> "" Then
-                M_SQL_Password = PassWord_Against_Policy(M_IXBEVO_SQL_PASSWORD)
+                M_SQL_Password = PrisaTroTrans.PassWord_Against_Policy(M_IXBEVO_SQL_PASSWORD)
             End If
             lOleDBConn.ConnectionString = "Provider=SQLOLEDB" & _
                                       ";Server=" & M_IXBEVO_SQL_SERVER_NAME & _
@@ -79,7 +79,7 @@ Partial Module Main
         '---------------------------------------------------------------------------------------------------------------
         Dim lOleDBConn As New Data.SqlClient.SqlConnectionStringBuilder
         If M_IXBEVO_SQL_PASSWORD <> "" Then
-            M_SQL_Password = PassWord_Against_Policy(M_IXBEVO_SQL_PASSWORD)
+            M_SQL_Password = PrisaTroTrans.PassWord_Against_Policy(M_IXBEVO_SQL_PASSWORD)
         End If
         lOleDBConn.ConnectionString = "Data Source=" & M_IXBEVO_SQL_SERVER_NAME & _
                                       ";Initial Catalog=" & M_IXBEVO_SQL_DB_NAME & _
@@ -97,7 +97,7 @@ Partial Module Main
 
         If M_Company_Data.RSDB_Type = "SQL" Then
             If M_Company_Data.RServer_PWD_POLICY.Trim <> "" Then
-                M_Company_Data.RServer_PWD = PassWord_Against_Policy(M_Company_Data.RServer_PWD_POLICY.Trim)
+                M_Company_Data.RServer_PWD = PrisaTroTrans.PassWord_Against_Policy(M_Company_Data.RServer_PWD_POLICY.Trim)
             End If
             ' The login is always sa; only the password comes from company data. The server name
             ' is trimmed but the database name is not.

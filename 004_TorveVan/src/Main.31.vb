@@ -14,12 +14,7 @@ Imports PrisaTro.Reports
 Imports VelriTia.VelriTiaTrans
 
 
-Module Main
-
-	''' <summary>
-	''' Number of days ahead of today used to decide which monthly coupons count as matured.
-	''' </summary>
-	Public M_FI_MONTHLY_OFFER_TRANS_ADVANCE_DAY As Int16
+Partial Module Main
 
 	Public Sub M_Proc_Open_Connection_Gloablly()
 		' Closing first lets this be called while the connections are already open. The string is

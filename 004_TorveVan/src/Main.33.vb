@@ -40,7 +40,7 @@ Partial Module Main
                     ' Passing the full ActualSize reads the whole blob in one GetChunk call.
                     MyData = Rs_Customer.Fields(2).GetChunk(Actual_Length)
                     Dim Img As Image = Nothing
-                    Pic_Customer_01.Image = Main.byteArrayToImage(MyData)
+                    Pic_Customer_01.Image = byteArrayToImage(MyData)
                     Pic_Customer_01.SizeMode = PictureBoxSizeMode.StretchImage
                 End If
                 Rs_Customer.Close()

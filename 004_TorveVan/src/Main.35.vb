@@ -146,7 +146,7 @@ Partial Module Main
         Dim cm As New SqlCommand
         Dim da As New SqlDataAdapter
 
-        Dim X_ConnectionString As String = "Data Source=203.0.113.10;Initial Catalog=AggregatorDb;User ID=YOUR_USER_ID;Password=YOUR_PASSWORD;MultipleActiveResultSets = True"
+        Dim X_ConnectionString As String = "Data Source=" & M_Evvotia_Server_Name & ";Initial Catalog=AggregatorDb;User ID=YOUR_USER_ID;Password=YOUR_PASSWORD;MultipleActiveResultSets = True"
 
         cn.ConnectionString = X_ConnectionString
         cm.Connection = cn
@@ -195,7 +195,7 @@ Partial Module Main
         Dim cm As New SqlCommand
         Dim da As New SqlDataAdapter
 
-        Dim X_ConnectionString As String = "Data Source=203.0.113.10;Initial Catalog=AggregatorDb;User ID=YOUR_USER_ID;Password=YOUR_PASSWORD;MultipleActiveResultSets = True"
+        Dim X_ConnectionString As String = "Data Source=" & M_Evvotia_Server_Name & ";Initial Catalog=AggregatorDb;User ID=YOUR_USER_ID;Password=YOUR_PASSWORD;MultipleActiveResultSets = True"
         ' The template's tokens are swapped for the caller's user, password and database. Replace
         ' changes every occurrence of each token.
         X_ConnectionString = X_ConnectionString.Replace("YOUR_USER_ID", X_Sql_UserNmme)
@@ -247,7 +247,7 @@ Partial Module Main
         Dim cn As New SqlConnection
         Dim cm As New SqlCommand
         Dim da As New SqlDataAdapter
-        Dim X_ConnectionString As String = "Data Source=203.0.113.10;Initial Catalog=AggregatorDb;User ID=YOUR_USER_ID;Password=YOUR_PASSWORD;MultipleActiveResultSets = True"
+        Dim X_ConnectionString As String = "Data Source=" & M_Evvotia_Server_Name & ";Initial Catalog=AggregatorDb;User ID=YOUR_USER_ID;Password=YOUR_PASSWORD;MultipleActiveResultSets = True"
 
         X_ConnectionString = X_ConnectionString.Replace("YOUR_USER_ID", X_Sql_UserNmme)
         X_ConnectionString = X_ConnectionString.Replace("YOUR_PASSWORD", X_Sql_Password)
@@ -480,7 +480,7 @@ Partial Module Main
                     ' EmailID is dropped before the table becomes HTML, so the address never
                     ' appears in the message body. The other columns become the detail rows.
                     Ds.Tables(0).Columns.Remove("EmailID")
-                    Dim femail As String = Main.ConvertToHtmlFile(Ds.Tables(0), "Appointment Detail", True)
+                    Dim femail As String = ConvertToHtmlFile(Ds.Tables(0), "Appointment Detail", True)
 
                     Dim Attended As Integer = 0
                     femail = femail.Replace("'", Chr(34))

@@ -392,7 +392,7 @@ Partial Module Main
     ''' dialog and returns False.
     ''' </summary>
     Private Function M_Proc_Open_Connection_Gloablly_EVVOTIA(ByRef xSqlConnection As SqlClient.SqlConnection) As Boolean
-        Dim Backoffice_SQL_Expresss_connection_Name As String = "Data Source=203.0.113.10;Initial Catalog=evvotia_Report_DB_Entry;User ID=<db-user>;Password=<db-password>"
+        Dim Backoffice_SQL_Expresss_connection_Name As String = "Data Source=" & M_Evvotia_Server_Name & ";Initial Catalog=" & M_Evvotia_Server_DBName & ";User ID=" & M_Evvotia_Server_UserName & ";Password=" & M_Evvotia_Server_PWD
         If xSqlConnection.State = ConnectionState.Open Then xSqlConnection.Close()
         xSqlConnection = New SqlClient.SqlConnection
         Try

@@ -31,7 +31,7 @@ Partial Module Main
         If MyDataSet.Tables(0).Rows.Count > 1 Then
             Lc_Error_Message = "StationName : " & M_FI_StationMaster.StationName.Trim & " already define at Computer : " & M_ComputerName.Trim & vbCrLf & _
                 "Please Configure file POS.INI at Application Folder and give new Station Name"
-            Dim Msg As New MsgBoxDormeFen(M_MsgBox_Title, "Duplicate Station Name found., Do you want to remove all for refresh DB....?", "YesNo", True, 0, True)
+            Dim Msg As New MsgBoxThinkSoft(M_MsgBox_Title, "Duplicate Station Name found., Do you want to remove all for refresh DB....?", "YesNo", True, 0, True)
             Msg.ShowDialog()
             ' A return value of 1 deletes every row with this name, on any computer. The program
             ' ends either way, and the next start inserts a fresh row.

@@ -1342,7 +1342,7 @@ Partial Module Main
             ' The one failure in this routine shown to the user: the error text from creating this
             ' table is displayed.
             If M_Value.Trim <> "" Then
-                Dim Frm_MsgBox As New MsgBoxDormeFen(M_MsgBox_Title, M_Value, "YesNo", True, 0, True)
+                Dim Frm_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, M_Value, "YesNo", True, 0, True)
                 Frm_MsgBox.ShowDialog()
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
                 ' here.

@@ -519,7 +519,7 @@ Partial Module Main
             If X_Ds.Tables(0).Rows(0).Item("Change_Name_Allow").ToString.Trim = "Yes" Then
                 IsItemDescAllowChange = True
 
-                Dim XP_Key_Board As New Frm_Key_Board_INPUT("Item Name", "Item Name", Nothing, False, X_Item_Desc, False)
+                Dim XP_Key_Board As New Frm_Key_Board_INPUT("Item Name", "Item Name", Nothing, False, X_Item_Desc)
                 XP_Key_Board.ShowDialog()
                 ' A blank entry keeps the description that was passed in.
                 If XP_Key_Board.Txt_input.Text.Trim = "" Then

@@ -636,7 +636,7 @@ NEXT_INVOICE_TABLE:
                 ' These types get their font scaled twice, first by the font ratio and then by the
                 ' height ratio. A 10 pt font with ratios 1.2 and 1.25 ends at 15 pt.
                 If CTL.GetType Is GetType(RichTextBox) Or CTL.GetType Is GetType(TextBox) Or CTL.GetType Is GetType(DateTimePicker) Then
-                    Dim X_Ctl_Font As New Font(CTL.Font.Name.ToString.Trim, (CTL.Font.Size * M_Form_Ratio_Height), CTL.Font.Style)
+                    Dim X_Ctl_Font As New Font(CTL.Font.Name.ToString.Trim, CSng(CTL.Font.Size * M_Form_Ratio_Height), CTL.Font.Style)
                     CTL.Font = X_Ctl_Font
                 End If
 

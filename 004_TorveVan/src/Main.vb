@@ -122,7 +122,7 @@ Partial Module Main
     Public M_Hindi As String = "हिंदी"
     Public M_Second_Language_ID As Integer
     Public M_Turkish As String = "Turkish"
-    Public X_MsgBoxThinkSoft_Processing As New MsgBoxThinkSoft_Processing
+    Public X_MsgBoxThinkSoft_Processing As New MsgBoxDormeFen_Processing
 
     ''' <summary>
     ''' Windows Forms needs a single-threaded apartment for COM-based controls, dialogs and the
@@ -215,9 +215,10 @@ Partial Module Main
 
 
     ''' <summary>
-    ''' Report database connection values are constants, so changing them takes a rebuild.
+    ''' Report database connection values. The server is the POS.ini key EVVOTIA SERVER (read by
+    ''' SystemCfg), this machine when the key is absent; the others are constants.
     ''' </summary>
-    Public Const M_Evvotia_Server_Name As String = "203.0.113.10"
+    Public M_Evvotia_Server_Name As String = "localhost"
     Public Const M_Evvotia_Server_PWD As String = "YOUR_PASSWORD"
     Public Const M_Evvotia_Server_UserName As String = "reportuser"
     Public Const M_Evvotia_Server_DBName As String = "evvotia_Report_DB_Entry"

@@ -12,6 +12,7 @@ Namespace SqlServer
     Friend Class QueryResult
         Public Names As New List(Of String)
         Public Decls As New List(Of String)
+        Public NotNull As New List(Of Boolean)  ' filled when asked: the column comes straight from a NOT NULL column
         Public Types As New List(Of ColType)
         Public Raw As New List(Of Object())
         Public Rows As New List(Of Object())
@@ -57,7 +58,18 @@ Namespace SqlServer
             Next
             Exec("PRAGMA synchronous=NORMAL")
             Exec("PRAGMA foreign_keys=ON")
+            ' SQLite 3.40 hashes text by its length in the Bloom filter of an automatic index, so a join on
+            ' tsql_ci columns lost the rows that differ only in trailing spaces ('x' = 'x '). The filter is
+            ' turned off on this connection (SQLITE_TESTCTRL_OPTIMIZATIONS, SQLITE_BloomFilter).
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim base = GetType(SqliteConnection).GetField("_sql", flags).GetValue(conn)
+            Dim handle = base.GetType().GetField("_sql", flags).GetValue(base)
+            sqlite3_test_control(15, CType(handle.GetType().GetField("handle", flags).GetValue(handle), IntPtr), &H80000)
         End Sub
+
+        <Runtime.InteropServices.DllImport("sqlite3")>
+        Private Shared Function sqlite3_test_control(op As Integer, db As IntPtr, mask As Integer) As Integer
+        End Function
 
         ''' <summary>The client's attention (cancel): stops the statement that runs now.</summary>
         Public Sub Interrupt()
@@ -453,7 +465,7 @@ Namespace SqlServer
         End Function
 
         ''' <summary>Runs a query and types its columns: declared type, else the form of the expression, else its values.</summary>
-        Private Function Query(sql As String, tr As Translator) As QueryResult
+        Private Function Query(sql As String, tr As Translator, Optional origins As Boolean = False) As QueryResult
             Dim q As New QueryResult()
             Using c = Cmd(sql)
                 Using r = c.ExecuteReader()
@@ -467,6 +479,11 @@ Namespace SqlServer
                         End Try
                         q.Decls.Add(If(decl, ""))
                     Next
+                    If origins Then
+                        For Each s As DataRow In r.GetSchemaTable().Rows
+                            q.NotNull.Add(s("AllowDBNull") IsNot DBNull.Value AndAlso Not CBool(s("AllowDBNull")))
+                        Next
+                    End If
                     While r.Read()
                         Dim row(n - 1) As Object
                         For i = 0 To n - 1
@@ -646,17 +663,19 @@ Namespace SqlServer
         Private Sub SelectInto(target As String, st As List(Of Tok), items As List(Of ResultItem))
             If TableExists(target) Then Throw New SqlError(2714, "There is already an object named '" & target & "' in the database.")
             Dim tr As New Translator(st, Me)
-            Dim q = Query(tr.Emit(0, st.Count, True), tr)
+            Dim q = Query(tr.Emit(0, st.Count, True), tr, True)
             Dim fromIdx = tr.FindTop(1, st.Count, "FROM")
             Dim singleSource = fromIdx < st.Count AndAlso tr.FindTop(fromIdx, st.Count, "JOIN") = st.Count AndAlso
                                tr.SplitCommas(fromIdx + 1, tr.FindTop(fromIdx + 1, st.Count, "WHERE", "GROUP", "ORDER", "HAVING", "UNION")).Count = 1
+            ' A column taken straight from a NOT NULL column stays NOT NULL, unless an outer join or a UNION may bring NULLs.
+            Dim keepNotNull = fromIdx < st.Count AndAlso tr.FindTop(fromIdx, st.Count, "LEFT", "RIGHT", "FULL", "OUTER", "UNION") = st.Count
             Dim td As New TableDef With {.Name = target}
             Dim aligned = tr.Items IsNot Nothing AndAlso tr.Items.Count = q.Names.Count AndAlso Not tr.Items.Any(Function(x) x.IsStar)
             For i = 0 To q.Names.Count - 1
                 Dim nm = q.Names(i)
                 If nm = "" Then Throw New SqlError(1038, "An object or column name is missing or empty. For SELECT INTO statements, verify each column has a name.")
                 If td.Column(nm) IsNot Nothing Then Throw New SqlError(2705, "Column names in each table must be unique. Column name '" & nm & "' in table '" & target & "' is specified more than once.")
-                Dim col As New ColumnDef With {.Name = nm}
+                Dim col As New ColumnDef With {.Name = nm, .NotNull = keepNotNull AndAlso q.NotNull(i)}
                 Dim decl = q.Decls(i).ToLowerInvariant()
                 If decl = "integer" AndAlso singleSource AndAlso Not td.Columns.Any(Function(c) c.Identity) Then
                     col.Identity = True : col.TypeText = "int"

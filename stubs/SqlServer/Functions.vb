@@ -371,6 +371,15 @@ Namespace SqlServer
         End Sub
     End Module
 
+    ''' <summary>Text comparison of SQL Server's default collation: case-insensitive, and trailing spaces do not count (ANSI padding), so 'x ' = 'X'.</summary>
+    <SqliteFunction(Name:="tsql_ci", FuncType:=FunctionType.Collation)>
+    Public Class CollTsqlCi
+        Inherits SqliteFunction
+        Public Overrides Function Compare(a As String, b As String) As Integer
+            Return String.Compare(a.TrimEnd(" "c), b.TrimEnd(" "c), StringComparison.OrdinalIgnoreCase)
+        End Function
+    End Class
+
     <SqliteFunction(Name:="tsql_getdate", Arguments:=0, FuncType:=FunctionType.Scalar)>
     Public Class FnGetDate
         Inherits TsqlFunction

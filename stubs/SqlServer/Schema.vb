@@ -1,7 +1,7 @@
 ' Stand-in for Microsoft SQL Server: the table model. Every table is kept in SQLite in one canonical
 ' CREATE TABLE form that carries the T-SQL declared types (varchar(50), decimal(18,2), datetime, ...),
 ' IDENTITY (as INTEGER PRIMARY KEY AUTOINCREMENT), the named PRIMARY KEY / UNIQUE / FOREIGN KEY /
-' CHECK / DEFAULT constraints, NOT NULL, case-insensitive text (COLLATE NOCASE) and the length limit of
+' CHECK / DEFAULT constraints, NOT NULL, SQL Server's text comparison (COLLATE tsql_ci) and the length limit of
 ' char/varchar columns. ALTER TABLE rebuilds the table from this model.
 Imports System.Text
 
@@ -47,7 +47,7 @@ Namespace SqlServer
                 Return sb.ToString()
             End If
             sb.Append(" "c).Append(TypeText)
-            If IsText() Then sb.Append(" COLLATE NOCASE")
+            If IsText() Then sb.Append(" COLLATE tsql_ci")
             If NotNull Then sb.Append(" NOT NULL")
             If DefaultSql IsNot Nothing Then
                 If DefaultName IsNot Nothing Then sb.Append(" CONSTRAINT ").Append(Translator.Q(DefaultName))

@@ -1,7 +1,7 @@
 ' Stand-in for Microsoft SQL Server: T-SQL to SQLite translation. Splits a batch into statements and
 ' rewrites expressions: [names], N'..', TOP n (to LIMIT), + (tsql_add: numbers add, strings join),
 ' / (divide-by-zero error), T-SQL functions (to the tsql_* functions in Functions.vb), date literals
-' that meet date columns (to the stored form), and case-insensitive text comparison.
+' that meet date columns (to the stored form), and text comparison as SQL Server's (tsql_ci in Functions.vb).
 Imports System.Text
 
 Namespace SqlServer
@@ -627,7 +627,7 @@ Namespace SqlServer
             ElseIf ctx = "bit" AndAlso (s.Trim().Equals("true", StringComparison.OrdinalIgnoreCase) OrElse s.Trim().Equals("false", StringComparison.OrdinalIgnoreCase)) Then
                 outp = If(s.Trim().Equals("true", StringComparison.OrdinalIgnoreCase), "1", "0")
             End If
-            If compared AndAlso ctx <> "num" AndAlso ctx <> "bit" Then outp &= " COLLATE NOCASE"
+            If compared AndAlso ctx <> "num" AndAlso ctx <> "bit" Then outp &= " COLLATE tsql_ci"
             Return outp
         End Function
 
@@ -644,7 +644,7 @@ Namespace SqlServer
             ElseIf ctx = "bit" Then
                 outp = "tsql_convert('bit', " & v & ")"
             End If
-            If compared AndAlso ctx <> "num" AndAlso ctx <> "bit" Then outp &= " COLLATE NOCASE"
+            If compared AndAlso ctx <> "num" AndAlso ctx <> "bit" Then outp &= " COLLATE tsql_ci"
             Return outp
         End Function
 

@@ -144,12 +144,12 @@ Partial Class MsgBoxDormeFen_Processing
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Public WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents lbl_Message As System.Windows.Forms.Label
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents lbl_Count As System.Windows.Forms.Label
+    Public WithEvents lbl_Count As System.Windows.Forms.Label
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents lbl_Count2 As System.Windows.Forms.Label
-    Friend WithEvents lbl_Caption As System.Windows.Forms.Label
+    Public WithEvents lbl_Caption As System.Windows.Forms.Label
 End Class

@@ -1,6 +1,16 @@
 Public Class MsgBoxThinkSoft
     Dim X_Time_Count As Short = 15
     Public X_Return_Value As Short = 0
+    Public Enum Buttons_MsgBox
+        BUTTON_NO = 0
+        BUTTON_YES = 1
+    End Enum
+    Public Enum Icons_MsgBox
+        Information = 0
+    End Enum
+    Public Enum Enum_MsgBox_BackColor
+        Green = 0
+    End Enum
     ''' <summary>
     ''' A positive XX_Time_Count replaces the 15-second default. CShort throws OverflowException
     ''' above 32767.
