@@ -33,7 +33,7 @@ Public Class Frm_FI_GRP_MASTER
 
     Private Sub Fill_Data()
         Dim X_Error As String = ""
-        Dim X_Ds As DataSet = GetDataSet("select GRP_CD,GRP_SNAME,GRP_NAME,GRP_SNAME_SL,FOR_GRP_CD,GROUP_YN,Order_By,LEVEL_TEXT from FI_GRP_MASTER order by LEVEL_TEXT", X_Error, "", True)
+        Dim X_Ds As DataSet = GetDataSet("select GRP_CD as [Code],GRP_SNAME as [Short Name],GRP_NAME as [Name],GRP_SNAME_SL as [Second Name],FOR_GRP_CD as [Under Group],GROUP_YN as [Group],Order_By as [Order By],LEVEL_TEXT as [Level] from FI_GRP_MASTER order by LEVEL_TEXT", X_Error, "", True)
         If X_Error.Trim <> "" Then Exit Sub
         fg1.DataSource = X_Ds.Tables(0)
         M_Proc_Fg_Beautification(fg1, True)
@@ -62,13 +62,13 @@ Public Class Frm_FI_GRP_MASTER
     ''' </summary>
     Private Sub fg1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles fg1.Click
         If fg1.Row < 1 Then Exit Sub
-        Txt_Grp_Cd.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("GRP_CD")) & "").Trim
-        Txt_Grp_SName.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("GRP_SNAME")) & "").Trim
-        Txt_Grp_Name.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("GRP_NAME")) & "").Trim
-        Txt_Grp_SName_SL.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("GRP_SNAME_SL")) & "").Trim
-        Cbo_For_Grp.SelectedValue = (fg1(fg1.Row, fg1.Cols.IndexOf("FOR_GRP_CD")) & "").Trim
-        Cbo_Group_YN.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("GROUP_YN")) & "").Trim
-        Db_Order_By.Value = Val(fg1(fg1.Row, fg1.Cols.IndexOf("Order_By")) & "")
+        Txt_Grp_Cd.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("Code")) & "").Trim
+        Txt_Grp_SName.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("Short Name")) & "").Trim
+        Txt_Grp_Name.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("Name")) & "").Trim
+        Txt_Grp_SName_SL.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("Second Name")) & "").Trim
+        Cbo_For_Grp.SelectedValue = (fg1(fg1.Row, fg1.Cols.IndexOf("Under Group")) & "").Trim
+        Cbo_Group_YN.Text = (fg1(fg1.Row, fg1.Cols.IndexOf("Group")) & "").Trim
+        Db_Order_By.Value = Val(fg1(fg1.Row, fg1.Cols.IndexOf("Order By")) & "")
         LBL_ACTION.Text = "MODIFY"
     End Sub
 

@@ -352,7 +352,7 @@ Partial Class Frm_FI_StationMaster
         Me.Tab02.Name = "Tab02"
         Me.Tab02.Size = New System.Drawing.Size(912, 614)
         Me.Tab02.TabIndex = 2
-        Me.Tab02.Text = "Pole Display & Caller ID"
+        Me.Tab02.Text = "Pole Display and Caller ID"
         '
         'Tab02_EmailSettings
         '
@@ -375,7 +375,7 @@ Partial Class Frm_FI_StationMaster
         Me.PLU_SETTINGS.Name = "PLU_SETTINGS"
         Me.PLU_SETTINGS.Size = New System.Drawing.Size(912, 614)
         Me.PLU_SETTINGS.TabIndex = 4
-        Me.PLU_SETTINGS.Text = "PLU & Weighing Scale"
+        Me.PLU_SETTINGS.Text = "PLU and Weighing Scale"
         '
         'tbl_Station_Other_Settings
         '
@@ -2435,7 +2435,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_SMS_COMMAND.Location = New System.Drawing.Point(160, 14)
         Me.Txt_SMS_COMMAND.Name = "Txt_SMS_COMMAND"
-        Me.Txt_SMS_COMMAND.Size = New System.Drawing.Size(500, 20)
+        Me.Txt_SMS_COMMAND.Size = New System.Drawing.Size(500, 56)
         Me.Txt_SMS_COMMAND.TabIndex = 133
         '
         'Label51

@@ -513,32 +513,6 @@ Partial Module Main
         Return Nothing
     End Function
 
-    Public Sub shiftrelease()
-        '=============================================Shift Button Press Or Not
-        Dim iKeyCodeShiftLeft As Integer
-        iKeyCodeShiftLeft = 16
-        On Error Resume Next
-        ' Sends only a key-up (flag 2) for virtual key 16, Shift, so a Shift left held down is
-        ' released.
-        keybd_event(iKeyCodeShiftLeft, 0, 2, 0)
-    End Sub
-
-
-    Public Sub altrelease()
-        Dim keycode As Integer
-        keycode = 18
-        ' Flag 3 adds the extended-key bit to the key-up, which for virtual key 18 addresses the
-        ' right Alt. leftaltrelease sends it without that bit.
-        keybd_event(keycode, 0, 3, 0)
-    End Sub
-
-
-    Public Sub leftaltrelease()
-        Dim keycode As Integer
-        keycode = 18
-        keybd_event(keycode, 0, 2, 0)
-    End Sub
-
     Function ISEmailAddress(ByVal emailAddress As String) As Boolean
         Dim pattern As String = "^[a-zA-Z][\w\.-]*[a-zA-Z0-9]@[a-zA-Z0-9][\w\.-]*[a-zA-Z0-9]\.[a-zA-Z][a-zA-Z\.]*[a-zA-Z]$"
         Dim emailAddressMatch As Match = Regex.Match(emailAddress, pattern)

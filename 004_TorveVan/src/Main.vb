@@ -122,7 +122,6 @@ Partial Module Main
     Public M_Hindi As String = "हिंदी"
     Public M_Second_Language_ID As Integer
     Public M_Turkish As String = "Turkish"
-    Public X_MsgBoxThinkSoft_Processing As New MsgBoxDormeFen_Processing
 
     ''' <summary>
     ''' Windows Forms needs a single-threaded apartment for COM-based controls, dialogs and the
@@ -197,6 +196,7 @@ Partial Module Main
                 ' Pumps pending messages so the start-up form can paint before Application.Run
                 ' takes over the message loop.
                 System.Windows.Forms.Application.DoEvents()
+                AddHandler Application.Idle, AddressOf M_Proc_Enable_Forms_After_Dialog
                 Frm_StartUp_Form.Show()
                 System.Windows.Forms.Application.DoEvents()
                 ' Blocks until the main entry form closes; the form is disposed only after the
@@ -205,6 +205,19 @@ Partial Module Main
                 M_Frm_Main_Entry.Dispose()
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The program's dialogs close by hiding themselves; Mono then leaves the other forms disabled,
+    ''' so once no dialog is shown they are enabled again.
+    ''' </summary>
+    Public Sub M_Proc_Enable_Forms_After_Dialog(ByVal sender As Object, ByVal e As EventArgs)
+        For Each X_Form As Form In Application.OpenForms
+            If X_Form.Modal AndAlso X_Form.Visible Then Exit Sub
+        Next
+        For Each X_Form As Form In Application.OpenForms
+            If Not X_Form.Enabled Then X_Form.Enabled = True
+        Next
     End Sub
 
     Private XX_AutoEmailForCustomerBill As Boolean = False
