@@ -266,8 +266,9 @@ Partial Public Class Transactions
             dr_Header("COUNTRY_FINAL_DESTINATION") = ""
             dr_Header("BILL_OF_LAD_NO") = ""
             dr_Header("PRINT_DISCOUNT_Y_N") = "Y"
-            ' VAT_OPTION, Loyalty_Points_H and Party_Ref_no are not set, so they stay DBNull and
-            ' WriteXml omits their elements for this row.
+            dr_Header("VAT_OPTION") = "ZERO VAT"
+            dr_Header("Loyalty_Points_H") = 0
+            dr_Header("Party_Ref_no") = ""
             dt_Header.Rows.Add(dr_Header)
         End If
         ds.Tables.Add(dt_Header)
@@ -351,8 +352,13 @@ Partial Public Class Transactions
                 ' pairs with Z000000001.
                 dr_Detail("ITEM_DESC") = "ITEM DESC " & I.ToString.Trim()
                 dr_Detail("REMARK_MEMO_GIISFTR") = "DETAIL ITEM DESC " & I.ToString.Trim()
+                dr_Detail("SALE_PRICE_WITHOUT_VAT") = 0
+                dr_Detail("VAT_PERCENTAGE") = 0
+                dr_Detail("VAT_RATE") = 0
+                dr_Detail("TAX02_PER") = 0
+                dr_Detail("TAX02_AMT") = 0
+                dr_Detail("SP_INCLUSIVE_VAT") = "No"
                 dr_Detail("Disc_Per") = 0
-                ' VAT, tax, price and loyalty columns are not set and stay DBNull.
                 dr_Detail("Disc_Amt") = 0
 
                 dt_Detail.Rows.Add(dr_Detail)

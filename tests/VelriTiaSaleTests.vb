@@ -1,0 +1,173 @@
+Imports System.Data
+Imports System.IO
+Imports System.Reflection
+Imports VelriTia
+Imports Xunit
+
+''' <summary>
+''' 003's session and sale jobs against a fresh database as the program's first start leaves it:
+''' logging in and loading the company, posting the template's invoice, and the saves that are
+''' refused or fail part way, which must leave nothing written.
+''' </summary>
+Public Class VelriTiaSaleTests
+
+    Private Const Cashier As String = "CASHIER"
+    Private Const CashierPassword As String = "secret"
+
+    ''' <summary>A fresh database with the masters the template's invoice names: the cashier, cost
+    ''' centre MAIN, branch COMMON, sale executive Default, the parties and their accounts, the
+    ''' automatic sale numbering, location SHOP and its six items with ten of each in stock.</summary>
+    Private Shared Function SaleDatabase() As TestDatabase
+        Dim db = TestDatabase.CreateFirstStarted()
+        db.Execute("insert into usermast (user_name, PASS_WORD, user_desc, Discount_PassWord_Required, Sale_Price_Right) values (@p0, @p1, @p2, @p3, @p4)", Cashier, CashierPassword, "Cashier", "Yes", "No")
+        db.Execute("insert into COSTCENTER_MASTER (COST_CODE, COST_SNAME, COST_NAME, GROUP_YN) values (@p0, @p1, @p2, @p3)", "00001", "MAIN", "MAIN", "N")
+        db.Execute("insert into TBL_BRANCH_MASTER (BRANCH_CODE, BRANCH_SNAME, GROUP_YN) values (@p0, @p1, @p2)", "00001", "COMMON", "N")
+        db.Execute("insert into SalesExecutavieMast (SalePer_Id, SalePer_Name) values (@p0, @p1)", 1, "Default")
+        For Each party In {({"00101", "Sample Trading Co.", "C"}), ({"00043", "Cash Sales", "S"}), ({"00001", "Cash in hand", "B"})}
+            db.Execute("insert into ptmast (party_cd, party_nm, acc_type, Active_InActive) values (@p0, @p1, @p2, @p3)", party(0), party(1), party(2), "A")
+            db.Execute("insert into acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, DEBIT_MM_VAL, CREDIT_MM_VAL, CL_BAL_VAL) values (@p0, @p1, @p2, @p2, @p2, @p2)", party(0), party(1), 0D)
+        Next
+        db.Execute("insert into RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) values (@p0, @p1, @p2, @p3, @p4, @p5)", "S", "Sale", "Sale", "Auto", "SI000000", "No")
+        db.Execute("insert into loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD) values (@p0, @p1, @p2, @p3, @p4)", "00001", "SHOP", "SHOP", "N", "00001")
+        For i = 1 To 6
+            Dim item = "Z00000000" & i
+            db.Execute("insert into itmmast (item_cd, item_desc, unit, grp_cd, AVG_COST, cl_stk, Active_InActive, Inv_NonInv) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)", item, "ITEM " & i, "Pkt", "00001", 1D, 10D, "A", "I")
+            db.Execute("insert into TBL_STKITEMS (ITEM_CD, LOC_CODE, CL_STK, AVG_COST) values (@p0, @p1, @p2, @p3)", item, "00001", 10D, 1D)
+        Next
+        Return db
+    End Function
+
+    Private Shared Function Session(ByVal db As TestDatabase, Optional ByVal password As String = CashierPassword) As Transactions
+        Return New Transactions(Cashier, password, "SQL", db.Name, db.Server, TestDatabase.User, TestDatabase.Password)
+    End Function
+
+    ''' <summary>The template's invoice (six lines of Z000000001…6 at SHOP) as its XML, after
+    ''' <paramref name="change"/> has edited its data set.</summary>
+    Private Shared Function TemplateSale(ByVal session As Transactions, Optional ByVal change As Action(Of DataSet) = Nothing) As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "sale-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Dim ds As DataSet = Nothing
+            Dim xml = session.M_Proc_Sale_Transaction_XML_Template("", "", True, Path.Combine(folder, "sale.xml"), Path.Combine(folder, "sale.xsd"), ds, "")
+            If change Is Nothing Then Return xml
+            change(ds)
+            Return ds.GetXml()
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Function
+
+    Private Shared Function Post(ByVal session As Transactions, ByVal xml As String, ByRef invoice As String, ByRef message As String) As Boolean
+        invoice = ""
+        message = ""
+        Return session.M_Proc_Transactions_Sale("ADD", xml, "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", invoice, message)
+    End Function
+
+    Private Shared Function ModuleField(ByVal name As String) As Object
+        Return GetType(Transactions).Assembly.GetType("VelriTia.GalriNexVariables").GetField(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+    End Function
+
+    ''' <summary>What a save may touch, to compare before and after a save that must not happen.</summary>
+    Private Shared Function Snapshot(ByVal db As TestDatabase) As String
+        Return String.Join("|",
+            db.Scalar("select count(*) from d_giishead"), db.Scalar("select count(*) from D_GIISFTR"),
+            db.Scalar("select count(*) from GIISHEAD"), db.Scalar("select count(*) from GIISFTR"),
+            db.Scalar("select count(*) from Account_Transactions"), db.Scalar("select count(*) from ReceiptAllocation"),
+            db.Scalar("select Last_No from RefNoRecord where Type = @p0", "S"),
+            db.Scalar("select sum(CL_STK) from TBL_STKITEMS"), db.Scalar("select sum(CL_BAL_VAL) from acccodemast"))
+    End Function
+
+    <Fact>
+    Public Sub Login_LoadsTheCompanyAndTheUsersRights()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+
+        Assert.True(s.CompanyMast_Into_Memory())
+        Assert.True(CBool(ModuleField("M_User_Login_Status_Succeed")))
+        ' usermast gives the cashier no right to change sale prices and asks a password for discounts.
+        Assert.False(CBool(ModuleField("M_User_Sale_Price_Right")))
+        Assert.True(CBool(ModuleField("M_User_Discount_Password_Required")))
+        ' The company row sets the accounting period that dates are checked against.
+        Dim message = ""
+        Assert.True(s.Check_Account_Period_Date(#6/15/2027#, "", message))
+        Assert.False(s.Check_Account_Period_Date(#6/15/2015#, "", message))
+        Assert.Contains("is out Of current account year", message)
+    End Sub
+
+    <Fact>
+    Public Sub WrongPassword_IsRefused_AndTheSessionPostsNothing()
+        Dim db = SaleDatabase()
+        Dim s = Session(db, "wrong")
+        Dim invoice = "", message = ""
+
+        Assert.False(Post(s, TemplateSale(s), invoice, message))
+        Assert.Contains("Invalid Password", message)
+        Assert.Equal(0, CInt(db.Scalar("select count(*) from GIISHEAD")))
+    End Sub
+
+    <Fact>
+    Public Sub TemplateSale_PostsAnInvoice_ThatReadsBackWithItsLines()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+        Dim invoice = "", message = ""
+
+        Assert.True(Post(s, TemplateSale(s), invoice, message), message)
+        Assert.Equal("SI000001", invoice)
+
+        Dim head = db.Query("select REF_NO, TTYPE_CD, PARTY_CD, DEBIT_CREDIT_TO, TOTAL_VALUE from GIISHEAD where REF_NO = @p0", invoice)
+        Assert.Equal(1, head.Rows.Count)
+        Assert.Equal("S", CStr(head.Rows(0)("TTYPE_CD")).Trim())
+        Assert.Equal("00101", CStr(head.Rows(0)("PARTY_CD")).Trim())
+        Assert.Equal("00043", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
+        Assert.Equal(500D, Convert.ToDecimal(head.Rows(0)("TOTAL_VALUE")))
+        Dim lines = db.Query("select ITEM_CD, QTY, RATE from GIISFTR where REF_NO = @p0 order by RECORD_NO", invoice)
+        Assert.Equal(6, lines.Rows.Count)
+        Assert.Equal("Z000000001", CStr(lines.Rows(0)("ITEM_CD")).Trim())
+        Assert.Equal(1D, Convert.ToDecimal(lines.Rows(0)("QTY")))
+        Assert.Equal(5.1D, Convert.ToDecimal(lines.Rows(5)("RATE")))
+        ' One of each item left the shop, and the numbering moved on.
+        Assert.Equal(9D, Convert.ToDecimal(db.Scalar("select CL_STK from TBL_STKITEMS where ITEM_CD = @p0", "Z000000001")))
+        Assert.Equal("SI000001", CStr(db.Scalar("select Last_No from RefNoRecord where Type = @p0", "S")).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub Sale_ForAnUnknownParty_IsRefused_AndWritesNothing()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+        Dim before = Snapshot(db)
+        Dim invoice = "", message = ""
+
+        Dim xml = TemplateSale(s, Sub(ds) ds.Tables("SALE_HEADER").Rows(0)("PARTY_NM") = "Nobody Ltd.")
+        Assert.False(Post(s, xml, invoice, message))
+        Assert.Contains("Party Name  : Nobody Ltd. not found", message)
+        Assert.Equal(before, Snapshot(db))
+    End Sub
+
+    <Fact>
+    Public Sub Sale_WhoseLastLineHasNoStockRecord_RollsBackTheLinesBeforeIt()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+        db.Execute("delete from TBL_STKITEMS where ITEM_CD = @p0", "Z000000006")
+        Dim before = Snapshot(db)
+        Dim invoice = "", message = ""
+
+        Assert.False(Post(s, TemplateSale(s), invoice, message))
+        Assert.Contains("Item Code : Z000000006 and location name : SHOP not available", message)
+        Assert.Equal(before, Snapshot(db))
+    End Sub
+
+    <Fact>
+    Public Sub Sale_WhoseHistoryInsertFails_RollsBackEverythingBeforeIt()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+        ' The lines' history is written last of all, after the header, lines, stock and accounts.
+        db.Execute("drop table GIISFTR_HS")
+        Dim before = Snapshot(db)
+        Dim invoice = "", message = ""
+
+        Assert.False(Post(s, TemplateSale(s), invoice, message))
+        Assert.Contains("Error at Insert_InTo_History_Detail", message)
+        Assert.Equal(before, Snapshot(db))
+    End Sub
+
+End Class
