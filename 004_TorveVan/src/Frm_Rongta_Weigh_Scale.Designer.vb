@@ -89,14 +89,14 @@ Partial Class Frm_Rongta_Weigh_Scale
         'Lbl_Netweight
         '
         Me.Lbl_Netweight.AutoSize = True
-        Me.Lbl_Netweight.Location = New System.Drawing.Point(20, 122)
+        Me.Lbl_Netweight.Location = New System.Drawing.Point(20, 90)
         Me.Lbl_Netweight.Name = "Lbl_Netweight"
         Me.Lbl_Netweight.Text = "Net weight"
         '
         'Lbl_Weight
         '
         Me.Lbl_Weight.AutoSize = True
-        Me.Lbl_Weight.Location = New System.Drawing.Point(140, 112)
+        Me.Lbl_Weight.Location = New System.Drawing.Point(140, 80)
         Me.Lbl_Weight.Name = "Lbl_Weight"
         Me.Lbl_Weight.Size = New System.Drawing.Size(250, 48)
         Me.Lbl_Weight.Text = "0.000"
@@ -108,7 +108,7 @@ Partial Class Frm_Rongta_Weigh_Scale
         '
         'Cmd_Reset_Weight
         '
-        Me.Cmd_Reset_Weight.Location = New System.Drawing.Point(280, 168)
+        Me.Cmd_Reset_Weight.Location = New System.Drawing.Point(280, 136)
         Me.Cmd_Reset_Weight.Name = "Cmd_Reset_Weight"
         Me.Cmd_Reset_Weight.Size = New System.Drawing.Size(110, 26)
         Me.Cmd_Reset_Weight.TabIndex = 4
@@ -118,13 +118,13 @@ Partial Class Frm_Rongta_Weigh_Scale
         'Lbl_Status
         '
         Me.Lbl_Status.AutoSize = True
-        Me.Lbl_Status.Location = New System.Drawing.Point(20, 174)
+        Me.Lbl_Status.Location = New System.Drawing.Point(20, 142)
         Me.Lbl_Status.Name = "Lbl_Status"
         Me.Lbl_Status.Text = ""
         '
         'Chk_Show_Log
         '
-        Me.Chk_Show_Log.Location = New System.Drawing.Point(20, 204)
+        Me.Chk_Show_Log.Location = New System.Drawing.Point(20, 172)
         Me.Chk_Show_Log.Name = "Chk_Show_Log"
         Me.Chk_Show_Log.TabIndex = 5
         Me.Chk_Show_Log.Text = "Log"
@@ -132,7 +132,7 @@ Partial Class Frm_Rongta_Weigh_Scale
         '
         'Txt_Log
         '
-        Me.Txt_Log.Location = New System.Drawing.Point(20, 228)
+        Me.Txt_Log.Location = New System.Drawing.Point(20, 196)
         Me.Txt_Log.Name = "Txt_Log"
         Me.Txt_Log.Size = New System.Drawing.Size(370, 120)
         Me.Txt_Log.TabIndex = 6
@@ -149,7 +149,7 @@ Partial Class Frm_Rongta_Weigh_Scale
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(410, 362)
+        Me.ClientSize = New System.Drawing.Size(410, 330)
         Me.Controls.Add(Me.Lbl_Com)
         Me.Controls.Add(Me.Cbo_Com_Port)
         Me.Controls.Add(Me.Lbl_BaundRate)

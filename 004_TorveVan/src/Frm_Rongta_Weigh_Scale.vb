@@ -32,8 +32,12 @@ Public Class Frm_Rongta_Weigh_Scale
     End Sub
 
     Private Sub Frm_Rongta_Weigh_Scale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The program's own culture is kept; only the captions' language follows it.
-        TorveVan.ResourceCulture.SetCurrentCulture(Threading.Thread.CurrentThread.CurrentCulture.Name)
+        ' The captions' language follows the culture; the program's own culture is put back.
+        Dim X_Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim X_UI_Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
+        TorveVan.ResourceCulture.SetCurrentCulture(X_UI_Culture.Name)
+        Threading.Thread.CurrentThread.CurrentCulture = X_Culture
+        Threading.Thread.CurrentThread.CurrentUICulture = X_UI_Culture
         Lbl_Com.Text = TorveVan.ResourceCulture.GetString("com")
         Lbl_BaundRate.Text = TorveVan.ResourceCulture.GetString("BaundRate")
         Cmd_Open_Com.Text = TorveVan.ResourceCulture.GetString("OpenCOM")
