@@ -438,10 +438,14 @@ Namespace C1.Win.C1FlexGrid
             End Get
         End Property
 
-        ''' <summary>Rows.DefaultSize, or taller when the grid's font needs it.</summary>
+        ''' <summary>
+        ''' Rows.DefaultSize, or taller when the grid's font needs it: the inner grid draws no
+        ''' text at all in a cell lower than the text's drawn height plus 4, which can exceed
+        ''' Font.Height (8.25pt Microsoft Sans Serif: 13, drawn 14).
+        ''' </summary>
         Friend ReadOnly Property DefaultRowHeight() As Integer
             Get
-                Return Math.Max(m_Rows.DefaultSize, Font.Height + 4)
+                Return Math.Max(m_Rows.DefaultSize, Math.Max(Font.Height, TextRenderer.MeasureText("Ag", Font).Height) + 4)
             End Get
         End Property
 
