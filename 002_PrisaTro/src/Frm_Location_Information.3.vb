@@ -164,22 +164,22 @@ Partial Public Class Frm_Location_Information
 
     End Sub
 
-    Private Sub Cmd_MD_Save_GotFocus(sender As Object, e As EventArgs)
+    Private Sub Cmd_MD_Save_GotFocus(sender As Object, e As EventArgs) Handles Cmd_MD_Save.GotFocus
         Cmd_MD_Save.BaseColor = Color.Bisque
     End Sub
 
-    Private Sub Cmd_MD_Save_LostFocus(sender As Object, e As EventArgs)
+    Private Sub Cmd_MD_Save_LostFocus(sender As Object, e As EventArgs) Handles Cmd_MD_Save.LostFocus
         Cmd_MD_Save.BaseColor = X_Base_Color
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub Cmd_MD_Exit_GotFocus(sender As Object, e As EventArgs)
+    Private Sub Cmd_MD_Exit_GotFocus(sender As Object, e As EventArgs) Handles Cmd_MD_Exit.GotFocus
         Cmd_MD_Exit.BaseColor = Color.Bisque
     End Sub
 
-    Private Sub Cmd_MD_Exit_LostFocus(sender As Object, e As EventArgs)
+    Private Sub Cmd_MD_Exit_LostFocus(sender As Object, e As EventArgs) Handles Cmd_MD_Exit.LostFocus
         Cmd_MD_Exit.BaseColor = X_Base_Color
     End Sub
 

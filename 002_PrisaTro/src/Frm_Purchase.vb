@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Frm_Purchase
+Partial Public Class Frm_Purchase
     Inherits System.Windows.Forms.Form
 
     'Required by the Windows Form Designer

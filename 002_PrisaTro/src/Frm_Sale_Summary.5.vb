@@ -207,10 +207,10 @@ Partial Public Class Frm_Sale_Summary
             Exit Sub
         End If
         X_Serv_ip = X_Report.GetReportForOnLineWeb(True, "DemoOutlet", "<PASSWORD>", "SQL", "DemoOutlet" _
-                    , "192.168.1.253,2433", "DemoOutlet", "<PASSWORD>", X_Error_String)
+                    , XX_SQL_SERVER_NM, "DemoOutlet", "<PASSWORD>", X_Error_String)
 
         X_Ds1 = X_Report.WeekDayTotalOrders(True, "DemoOutlet", "<PASSWORD>", "SQL", "DemoOutlet" _
-                , "192.168.1.253,2433", "DemoOutlet", "<PASSWORD>", 12, X_Error_String)
+                , XX_SQL_SERVER_NM, "DemoOutlet", "<PASSWORD>", 12, X_Error_String)
 
         Dim X_Report_Cashier_Date As Reports
         X_Report_Cashier_Date = New Reports(XX_POS_Local, XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name _

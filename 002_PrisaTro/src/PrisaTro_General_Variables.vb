@@ -492,6 +492,25 @@ Public Partial Module PrisaTro_General_Variables
         Return DS
     End Function
     ''' <summary>
+    ''' ExecuteSQL for a statement whose values come as parameters: X_Values fill @P1, @P2, ... in
+    ''' order. On failure X_Error holds the message.
+    ''' </summary>
+    Public Function ExecuteSQL_With_Parameters(ByVal pSQl As String, ByRef X_Error As String, ByVal X_Values As List(Of Object)) As Integer
+        X_Error = ""
+        Using myConnection As New SqlConnection(CStr(BuildSQLConnectionString())), myCommand As New SqlCommand(pSQl, myConnection)
+            For I As Integer = 0 To X_Values.Count - 1
+                myCommand.Parameters.AddWithValue("@P" & (I + 1), X_Values(I))
+            Next
+            Try
+                myConnection.Open()
+                Return myCommand.ExecuteNonQuery()
+            Catch ex As Exception
+                X_Error = ex.Message
+            End Try
+        End Using
+        Return 0
+    End Function
+    ''' <summary>
     ''' Turns a quoted location list such as 'A','B' (from Frm_Selection_FI_LOC_MASTER) into
     ''' parameter names for an IN (...) list, adding each name's value to X_Values.
     ''' </summary>
