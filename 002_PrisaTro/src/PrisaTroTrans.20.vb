@@ -379,6 +379,11 @@ Partial Public Class PrisaTroTrans
                     SQLstr1 = SQLstr1 & ",Addl5=N'" & Ds_XML_Values.Tables(0).Rows(0).Item("Addl5").ToString.Trim & "'"
                 End If
                 If M_MS_Access_Database = True Then
+                    SQLstr1 = SQLstr1 & ",City='" & Ds_XML_Values.Tables(0).Rows(0).Item("City").ToString.Trim.Replace("'", "''") & "'"
+                Else
+                    SQLstr1 = SQLstr1 & ",City=N'" & Ds_XML_Values.Tables(0).Rows(0).Item("City").ToString.Trim.Replace("'", "''") & "'"
+                End If
+                If M_MS_Access_Database = True Then
                     SQLstr1 = SQLstr1 & ",EmailID='" & Ds_XML_Values.Tables(0).Rows(0).Item("EmailID").ToString.Trim & "'"
                 Else
                     SQLstr1 = SQLstr1 & ",EmailID=N'" & Ds_XML_Values.Tables(0).Rows(0).Item("EmailID").ToString.Trim & "'"

@@ -66,8 +66,8 @@ Partial Public Class Reports
         End If
 
 
-        MReport_SQL_User = X_SQL_USER_NAME
-        MReport_SQL_Password = X_SQL_PWD
+        M_SQL_User = X_SQL_USER_NAME
+        M_SQL_Password = X_SQL_PWD
 
         M_User_Login_Status_Succeed = False
         M_Form_Ratio_Height = M_Screen_Height / 600
@@ -100,15 +100,15 @@ Partial Public Class Reports
         End If
 
         M_Local_Station = X_Local_Station
-        MReport_IXBEVO_SQL_DB_NAME = M_DB_Name.ToString.Trim
+        M_IXBEVO_SQL_DB_NAME = M_DB_Name.ToString.Trim
         M_IXBEVO_DB_Path_For_access = M_DB_Name.ToString.Trim
 
         ' For Access the server name was never checked above, so it may be Nothing here and is
         ' stored as empty.
         If X_SQL_SERVER_NM Is Nothing Then
-            MReport_IXBEVO_SQL_SERVER_NAME = ""
+            M_IXBEVO_SQL_SERVER_NAME = ""
         Else
-            MReport_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM.ToString.Trim
+            M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM.ToString.Trim
         End If
 
         M_User_Name = X_IXBEVO_User_Name

@@ -21,7 +21,7 @@ Partial Public Class Frm_Main_Entry
     ''' End: a missing Access file, a failed station lookup, a failed TCP query, or an empty mode
     ''' table.
     ''' </summary>
-    Private Sub Frm_Main_Entry_Load(sender As Object, e As EventArgs)
+    Private Sub Frm_Main_Entry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Loc_C As String = ""
         Dim Loc_Ratio As Single = 1
         lbl_Company_Name.Text = ""
@@ -149,7 +149,6 @@ Partial Public Class Frm_Main_Entry
         Me.Hide()
 
         M_Proc_Open_Connection_Gloablly()
-        X_Button_Color = Main.M_Proc_Get_Button_Color
 
         Reset_Logic_ISDemoOver("App001")
         If Val(M_Form_Ratio_Height) <> 1 Then
@@ -193,8 +192,9 @@ Partial Public Class Frm_Main_Entry
         Loc_Sql_Str = Loc_Sql_Str & " order by Language_ID"
         LOC_DS_REF_REMOVEOLD = GetDataSet(Loc_Sql_Str, Loc_Err_Str, "", True)
         ' Language 1 always comes first, followed by the other active languages. When the query
-        ' returns one row or fewer, the fixed English/Arabic pair below is used instead.
-        If LOC_DS_REF_REMOVEOLD.Tables(0).Rows.Count > 1 Then
+        ' returns one row or fewer, or fails (a new database has no FI_Language_Master yet), the
+        ' fixed English/Arabic pair below is used instead.
+        If LOC_DS_REF_REMOVEOLD IsNot Nothing AndAlso LOC_DS_REF_REMOVEOLD.Tables(0).Rows.Count > 1 Then
             ReDim XX_Language_Array(LOC_DS_REF_REMOVEOLD.Tables(0).Rows.Count - 1)
             ReDim XX_Language_Name_Array(LOC_DS_REF_REMOVEOLD.Tables(0).Rows.Count - 1)
             For LOOP_A As Int16 = 0 To LOC_DS_REF_REMOVEOLD.Tables(0).Rows.Count - 1
@@ -234,6 +234,8 @@ Partial Public Class Frm_Main_Entry
         Else
             M_DB_TYPE = "ACCESS"
         End If
+        ' Read through a PrisaTro connection, which needs M_DB_TYPE.
+        X_Button_Color = Main.M_Proc_Get_Button_Color
 
         Me.Hide()
 
@@ -245,10 +247,13 @@ Partial Public Class Frm_Main_Entry
         End If
 
 
-        Set_Variables_from_FI_Company_MASTER(Loc_Err_Str)
-        ' The ampersand is doubled so the label shows a literal "&" instead of treating it as a
-        ' mnemonic prefix.
-        lbl_Company_Name.Text = M_Company_Data.Name.Trim.Replace("&", "&&")
+        ' Without a company row (a new database) the station lookup below fails too and leads to
+        ' the update.
+        If Set_Variables_from_FI_Company_MASTER(Loc_Err_Str) = True Then
+            ' The ampersand is doubled so the label shows a literal "&" instead of treating it as
+            ' a mnemonic prefix.
+            lbl_Company_Name.Text = M_Company_Data.Name.Trim.Replace("&", "&&")
+        End If
 
 
         ' A station with port 0 is forced to PC, so it queries the database directly rather than
@@ -272,11 +277,18 @@ Partial Public Class Frm_Main_Entry
             LOC_DS_REF_REMOVEOLD = GetDataSet(Loc_Sql_Str, Loc_Err_Str, "", True)
         End If
 
-        ' After a query error, a Server gets one update pass before exiting. Any error ends the
-        ' application either way, so the next start runs against the updated database.
+        ' After a query error (a new database has no FI_StationMaster), a Server gets one update
+        ' pass, the same as below for a missing station row, and asks for a restart. Any error
+        ' ends the application either way, so the next start runs against the updated database.
         If Loc_Err_Str.Trim <> "" Then
             If M_POS_CLIENT_SERVER = "Server" Then
                 Call DoUpdateDataBase()
+                Dim Loc_DB_New As New PrisaTroTrans(True, "", "", M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, "")
+                Call Loc_DB_New.Update_Database()
+                Call Loc_DB_New.CommonUpdate_IXBEVO_AND_TMATSHOSP(True)
+                Dim Loc_Restart As New MsgBoxThinkSoft(M_MsgBox_Title, "Please Restart Application", "", True, 0, True)
+                Loc_Restart.ShowDialog()
+                Loc_Restart.Dispose()
                 End
             End If
         End If
@@ -745,6 +757,8 @@ Partial Public Class Frm_Main_Entry
                     If IsDBNull(LOC_DS_REF_REMOVEOLD.Tables(0).Rows(0).Item(0)) = False Then
                         Cmd_Change_Laungage.Tag = 1
                         Cmd_Change_Laungage.Tag = LOC_DS_REF_REMOVEOLD.Tables(0).Rows(0).Item(0).ToString.Trim
+                        ' The stored language is applied as is, not advanced to the next one.
+                        XX_StartForLanguage = True
                         Cmd_Change_Laungage_Click(Nothing, Nothing)
                     End If
                 End If

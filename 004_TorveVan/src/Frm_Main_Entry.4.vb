@@ -267,7 +267,7 @@ Partial Public Class Frm_Main_Entry
         F1.Dispose()
     End Sub
 
-    Private Sub Frm_Main_Entry_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Frm_Main_Entry_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
     End Sub
 
     ''' <summary>

@@ -20,7 +20,7 @@ Partial Public Class Frm_Main_Entry
     ''' <summary>
     ''' The mode buttons keep their colour while the pointer moves over them or they take the focus.
     ''' </summary>
-    Private Sub X_Cmd_Mb_Button_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub X_Cmd_Mb_Button_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Mb_Button.MouseMove
         sender.BaseColor = X_Button_Color
     End Sub
 
@@ -93,13 +93,24 @@ Partial Public Class Frm_Main_Entry
     End Sub
 
     ''' <summary>
-    ''' The mode buttons of the main screen; each button's Tag is its MODE_MASTER code. Billing
+    ''' The user logged in for one action is logged out when it ends.
+    ''' </summary>
+    Private Sub XX_Log_Out()
+        M_User_ID = 0
+        M_User_Name = ""
+        M_User_First_Name = ""
+        M_Authorise_Code = ""
+    End Sub
+
+    ''' <summary>
+    ''' The mode buttons of the main screen (copies of the hidden Cmd_Mb_Button, which has no
+    ''' mode); each button's Tag is its MODE_MASTER code. Billing
     ''' modes 1-6 (and 101-104) need the user's authorise code and the right of the same number
     ''' (101 also for Cashier OUT). A billing mode stays open, one bill after another, until the
     ''' user logs out of it on its selection screen.
     ''' </summary>
-    Private Sub Button_Action(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim X_Mode_Code As Integer = Val(sender.Tag.ToString.Trim)
+    Private Sub Button_Action(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Mb_Button.Click
+        Dim X_Mode_Code As Integer = Val((sender.Tag & "").Trim)
         Dim X_Message As String = ""
 
         ' A mode captioned "NA" is switched off for this station or company.
@@ -167,6 +178,7 @@ Partial Public Class Frm_Main_Entry
                         .ShowDialog()
                         If .X_Return_Value = 1 Then
                             M_Proc_ShutDown_Restart_LogOff("ShutDown")
+                            Me.Enabled = True
                             Me.Close()
                         End If
                         .Dispose()
@@ -178,7 +190,12 @@ Partial Public Class Frm_Main_Entry
                 Case 999
                     With New MsgBoxThinkSoft(M_MsgBox_Title, "Are You Sure to Exit Program.......?", "YesNo", True, 0, True)
                         .ShowDialog()
-                        If .X_Return_Value = 1 Then Me.Close()
+                        If .X_Return_Value = 1 Then
+                            ' A dialog that hides itself leaves this form disabled under Mono, and a
+                            ' disabled form is not closed.
+                            Me.Enabled = True
+                            Me.Close()
+                        End If
                         .Dispose()
                     End With
 
@@ -188,12 +205,7 @@ Partial Public Class Frm_Main_Entry
         Catch ex As Exception
             XX_Message(ex.Message.Trim)
         Finally
-            If X_Mode_Code <> 999 And X_Mode_Code <> 107 And X_Mode_Code <> 109 Then
-                M_User_ID = 0
-                M_User_Name = ""
-                M_User_First_Name = ""
-                M_Authorise_Code = ""
-            End If
+            If X_Mode_Code <> 999 And X_Mode_Code <> 107 And X_Mode_Code <> 109 Then XX_Log_Out()
         End Try
     End Sub
 
@@ -254,6 +266,84 @@ Partial Public Class Frm_Main_Entry
             End If
         Next
         XX_Message("Uploaded Bills : " & X_Done & X_Failed)
+    End Sub
+
+    Private Sub Cmd_MB_Station_Detail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_Station_Detail.Click
+        Dim F_Station As New Frm_Station_Detail(Txt_Station_Details.Text)
+        F_Station.ShowDialog()
+        F_Station.Dispose()
+    End Sub
+
+    Private Sub Cmd_MB_Feedback_Complaints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_Feedback_Complaints.Click
+        Dim F_FeedBack As New Frm_FeedBackSuggestion
+        F_FeedBack.ShowDialog()
+        F_FeedBack.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' The daily sale report (the back office's Day Cash Summary), for a user with its right 1019.
+    ''' </summary>
+    Private Sub Cmd_CDSR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_CDSR.Click
+        If XX_Login_For_Right(1019) = False Then Exit Sub
+        Dim F_Report As New Frm_Day_Cash_Summary(True, M_User_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_Company_Data.LOC_CODE.Trim, M_Date_Format & " hh:mm tt", M_FI_StationMaster.StationID)
+        F_Report.ShowDialog()
+        F_Report.Dispose()
+        XX_Log_Out()
+    End Sub
+
+    ''' <summary>
+    ''' The sale summary (the back office's Sale Summary), for a user with its right 1016.
+    ''' </summary>
+    Private Sub Cmd_MB_Sale_Report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_Sale_Report.Click
+        If XX_Login_For_Right(1016) = False Then Exit Sub
+        Dim F_Report As New Frm_Sale_Summary(True, M_SQL_User, M_SQL_Password, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_Company_Data.LOC_CODE.Trim, M_Date_Format & " hh:mm tt", M_FI_StationMaster.StationID, X_Language_ID_Selected, M_SQL_User)
+        F_Report.ShowDialog()
+        F_Report.Dispose()
+        XX_Log_Out()
+    End Sub
+
+    ''' <summary>
+    ''' A user checks in or out of duty at this station with the authorise code (User_Check_IN,
+    ''' listed by the back office's Check IN/OUT Logs).
+    ''' </summary>
+    Private Sub Cmd_MD_Check_IN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MD_Check_IN.Click, Cmd_MD_Check_OUT.Click
+        Dim X_Authorize_Code As String = ""
+        Dim X_User_ID_From_Code As Long = 0
+        Dim X_User_ID As Short = 0
+        Dim X_Name_Or_Message As String = ""
+        Dim X_Job_Title As String = ""
+        Dim X_Rate_Display As Boolean = False
+        Dim X_Message As String = ""
+
+        M_Proc_Get_Authorize_Code(X_Authorize_Code, X_User_ID_From_Code, True)
+        If X_Authorize_Code.Trim = "" Then Exit Sub
+        If M_Proc_Login_User_Check(X_Authorize_Code, X_User_ID, X_Name_Or_Message, X_Job_Title, X_Rate_Display) = False Then
+            XX_Message(X_Name_Or_Message)
+            Exit Sub
+        End If
+        Dim X_Check_User_ID As Integer = X_User_ID
+        Dim ClsObj As New PrisaTro.PrisaTroTrans(True, X_Name_Or_Message, "", M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, "")
+        Dim X_Saved As Boolean
+        If sender Is Cmd_MD_Check_IN Then
+            X_Saved = ClsObj.M_Proc_Save_Check_IN_User(M_Company_Data.LOC_CODE, X_Check_User_ID, M_FI_StationMaster.StationID, M_FI_StationMaster.StationName, M_ComputerName, M_Computer_IP, M_MAC_ADDRESS, M_Computer_User_Name, X_Message)
+        Else
+            X_Saved = ClsObj.M_Proc_Save_Check_OUT_User(M_Company_Data.LOC_CODE, X_Check_User_ID, M_FI_StationMaster.StationID, M_FI_StationMaster.StationName, M_ComputerName, M_Computer_IP, M_MAC_ADDRESS, M_Computer_User_Name, X_Message)
+        End If
+        ' The success message ends with a colon for the user's name.
+        XX_Message(X_Message & IIf(X_Saved, X_Name_Or_Message, ""))
+    End Sub
+
+    Private Sub Timer_For_Print_Que_Checking_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_For_Print_Que_Checking.Tick
+        Dim X_Msg_To_Be_Displayed As Boolean = True
+        M_Proc_IS_Any_Pending_KOT_Printing_JOB(X_Msg_To_Be_Displayed)
+    End Sub
+
+    ''' <summary>
+    ''' The two labels show how this location is linked to the back office; a touch screen shows no
+    ''' tooltip, so a click tells it.
+    ''' </summary>
+    Private Sub lbl_inventory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_inventory.Click, lbl_invoice.Click
+        XX_Message(IIf(sender Is lbl_inventory, "Real Time Deduction of Inventory ON", "Real Time Invoice Generation in BackOffice"))
     End Sub
 
 End Class

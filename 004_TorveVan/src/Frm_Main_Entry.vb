@@ -54,11 +54,11 @@ Partial Public Class Frm_Main_Entry
     Friend WithEvents lbl_Cloud_Email_ID As System.Windows.Forms.Label
     Friend WithEvents Cmd_Cloud_Details As System.Windows.Forms.Button
 
-    Private Sub Main_Pnl_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Main_Pnl_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Pnl_Main.Paint
 
     End Sub
 
-    Private Sub Frm_Main_Entry_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Frm_Main_Entry_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Dim X_Loop As Int16 = 0
 
         If X_Load_Screen = True Then ''This Flage statement is use to below code of this Event is not executed...whenever LoadingFrom is Displayed.
@@ -98,7 +98,7 @@ Partial Public Class Frm_Main_Entry
 
     End Sub
 
-    Private Sub Frm_Main_Entry_Disposed(ByVal sender As Object, ByVal e1 As System.EventArgs)
+    Private Sub Frm_Main_Entry_Disposed(ByVal sender As Object, ByVal e1 As System.EventArgs) Handles Me.Disposed
         Dim strSqlQuery As String = ""
         Dim strSqlErrorMsg As String = ""
 
@@ -127,16 +127,16 @@ Partial Public Class Frm_Main_Entry
 
     End Sub
 
-    Private Sub Frm_Main_Entry_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Frm_Main_Entry_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' FormClosed runs after FormClosing, so the logout record is written before the pole
         ' display port is closed.
         M_Pole_Display_Com_Port_Close(M_Pole_Display_Com_Port)
     End Sub
 
-    Private Sub Frm_Main_Entry_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Frm_Main_Entry_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         M_Proc_Log_IN_OUT_Record("LogOUT")
     End Sub
-    Private Sub Frm_Main_Entry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Frm_Main_Entry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ''Scan Card
         If e.KeyValue = Keys.Enter Then
             ' The card reader sends digits followed by Enter. Non-numeric characters are stripped
@@ -153,7 +153,7 @@ Partial Public Class Frm_Main_Entry
             XX_Form_Key_Press_KeyChar = XX_Form_Key_Press_KeyChar + Chr(e.KeyValue).ToString.Trim
         End If
     End Sub
-    Private Sub Frm_Main_Entry_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub Frm_Main_Entry_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ''Scan Card
         XXCtn = 0
     End Sub

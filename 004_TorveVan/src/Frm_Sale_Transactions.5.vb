@@ -141,9 +141,8 @@ Partial Public Class Frm_Sale_Transactions
     ''' <summary>
     ''' Adds one bill line for the item in X_Tag (Add_Tag layout) at X_Default_Qty, then resets that
     ''' quantity to 1. The rate is X_Rate when above 0, else the part after "::" in X_Text (combo
-    ''' components), else the item's price for the mode (M_Proc_Get_Price). A quantity of 0, a line
-    ''' without a rate (combo components aside) or a required service provider not chosen adds
-    ''' nothing.
+    ''' components), else the item's price for the mode (M_Proc_Get_Price). A quantity of 0, a sale
+    ''' item without a rate or a required service provider not chosen adds nothing.
     ''' </summary>
     Private Sub Insert_Item(ByVal X_Tag As String, ByVal X_Text As String, ByVal X_Rate As Double, ByVal X_Service_Provider_ID As Integer, ByVal X_ComboID As Long, ByVal X_Service_Provider_Name As String, ByVal X_Name_Display As String, ByVal X_PackageID As Integer)
         Dim X_Part() As String = X_Tag.Split("|")
@@ -191,8 +190,9 @@ Partial Public Class Frm_Sale_Transactions
                 X_Line_Rate = M_Proc_Get_Price(X_Part(0), X_Price_Ds, X_Item_Desc, X_ItemID, X_Desc_Changed)
             End If
         End If
-        ' Only a combo's component lines may stay without a rate; their price is in the combo line.
-        If X_Line_Rate <= 0 And Not (X_ComboID > 0 And X_ComboID <> X_ItemID) Then
+        ' A sale item needs a rate. Notes (non-barcode items), a combo's component lines (their price
+        ' is in the combo line) and package services may stay without one.
+        If X_Line_Rate <= 0 And X_Item.Item("BAR_CODE_NON_BAR_CODE").ToString.Trim = "B" And Not (X_ComboID > 0 And X_ComboID <> X_ItemID) And X_PackageID = 0 Then
             With New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry Rate not defined for Item : " & X_Item_Desc & "......!", "", True, 0, True)
                 .ShowDialog()
                 .Dispose()

@@ -58,6 +58,8 @@ Partial Public Class Frm_Sale_Transactions
             End If
         End If
 
+        XX_Current_Grp_Cd = X_Grp_Cd
+        XX_Current_Grp_Name = X_Grp_Name
         XXLastGroupBtnPressed = GetUpperCode(X_Grp_Cd, XXLastGroup_Name_BtnPressed)
         If M_FI_StationMaster.StationType = "TAB" Then
             Dim TabDetail As DataSet = New DataSet("SocketDetail")
@@ -219,7 +221,7 @@ Partial Public Class Frm_Sale_Transactions
                 '-----------
 
 
-                If File.Exists(My.Application.Info.DirectoryPath & "\Pictures\Items\" & Tbl_Items.Tables(0).Rows(ii - 1).Item("item_cd").ToString.Trim & ".jpg") Or File.Exists(My.Application.Info.DirectoryPath & "\Pictures\Items\" & Tbl_Items.Tables(0).Rows(ii - 1).Item("item_cd").ToString.Trim & ".jpeg") Then
+                If Not XX_Pictures_Off AndAlso (File.Exists(My.Application.Info.DirectoryPath & "\Pictures\Items\" & Tbl_Items.Tables(0).Rows(ii - 1).Item("item_cd").ToString.Trim & ".jpg") Or File.Exists(My.Application.Info.DirectoryPath & "\Pictures\Items\" & Tbl_Items.Tables(0).Rows(ii - 1).Item("item_cd").ToString.Trim & ".jpeg")) Then
                     Cmd_MB_Item_Desc(ii) = New Label()
                     Dim XX_Button_Height As Int16 = 0
                     XX_Button_Height = Cmd_MB_Item(ii).Height

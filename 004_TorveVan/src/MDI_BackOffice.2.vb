@@ -8,8 +8,10 @@ Partial Public Class MDI_BackOffice
     ''' Builds the menu for the logged-in user in this order: rights, deployment role, language,
     ''' font, license, then business type. Each later step can hide what an earlier one showed.
     ''' </summary>
-    Private Sub MDI_BackOffice_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MDI_BackOffice_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Booking_Str As String = ""
+        ' The menus take the language chosen on the main screen.
+        XX_LanguageID = M_Second_Language_ID
         ' RightAccess holds the right's own ID when the user owns it and NULL otherwise. Only IDs
         ' 1000 to 8999 are read, which is the Tag range filtered in SetAllMenuItems.
         X_Str = " SELECT  A.Right_ID,A.Right_name,A.Menu_Name"
@@ -502,7 +504,7 @@ Partial Public Class MDI_BackOffice
             If (item.GetType Is GetType(ToolStripMenuItem)) Then
                 Dim menu As ToolStripMenuItem = DirectCast(item, ToolStripMenuItem)
                 If menu.Tag IsNot Nothing Then
-                    Dim dr() As DataRow = X_Ds_Oth_Lan.Tables(0).Select("Right_Id=" & menu.Tag.ToString.Trim)
+                    Dim dr() As DataRow = X_Ds_Oth_Lan.Tables(0).Select("Right_Id=" & Val(menu.Tag.ToString))
 
                     If dr.Count > 0 Then
                         If dr(0).Item("Right_name").ToString.Trim <> "" Then

@@ -48,7 +48,7 @@ Partial Public Class MDI_BackOffice
     Private X_Error As String
     Private X_Ds As DataSet
     ''' <summary>
-    ''' Like every Integer field, this starts at 0 until it is assigned.
+    ''' The language the main screen had chosen when the back office opened (1 is English).
     ''' </summary>
     Private XX_LanguageID As Integer
     Private X_Ds_Oth_Lan As DataSet

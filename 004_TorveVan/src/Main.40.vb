@@ -6,7 +6,7 @@ Partial Module Main
 
     ''' <summary>Rights checked by M_Proc_Check_Actions_Rights, by their FI_Rights_Master ID.</summary>
     Public Enum eActions
-        Re_Print_Bill = 129
+        Re_Print_Bill = 1061
     End Enum
 
     ''' <summary>

@@ -580,7 +580,7 @@ Namespace SqlServer
             End Select
             If t.IsWord("NULL") Then Return "NULL"
             If t.IsWord("CURRENT_TIMESTAMP") Then Return "tsql_getdate()"
-            ' A dotted name: drop dbo, map master..sysdatabases.
+            ' A dotted name: drop dbo, map master..sysdatabases and INFORMATION_SCHEMA.TABLES.
             Dim names As New List(Of String)
             Dim i = a
             While i < b
@@ -594,6 +594,9 @@ Namespace SqlServer
                 i += 1
             End While
             If names.Count >= 2 AndAlso names(names.Count - 1).Equals("sysdatabases", StringComparison.OrdinalIgnoreCase) Then Return E.SysDatabases()
+            If names.Count = 2 AndAlso names(0).Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase) AndAlso names(1).Equals("TABLES", StringComparison.OrdinalIgnoreCase) Then
+                Return "(SELECT " & Translator.Lit(E.DatabaseName) & " AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, 'BASE TABLE' AS TABLE_TYPE FROM sqlite_master WHERE type = 'table' AND name NOT LIKE 'sqlite%') AS TABLES"
+            End If
             If names.Count >= 2 AndAlso names(0).Equals("master", StringComparison.OrdinalIgnoreCase) Then names.RemoveAt(0)
             While names.Count >= 2 AndAlso (names(0) = "" OrElse names(0).Equals("dbo", StringComparison.OrdinalIgnoreCase) OrElse names(0).Equals(E.DatabaseName, StringComparison.OrdinalIgnoreCase))
                 names.RemoveAt(0)
