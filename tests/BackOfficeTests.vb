@@ -190,7 +190,7 @@ Public Class BackOfficeTests
             Return New Object()() {
                 ({"Mnu_Create_INDEX", "Indexes created"}), ({"Mnu_Create_Table_Relation", "Table relations created"}),
                 ({"Mnu_Refresh_Stock_Balance", "Stock Balance refreshed"}), ({"Mnu_Recalc_Invoice", "Recalculated"}),
-                ({"Mnu_ReProcess_BackOffice_Invoice", "Re-Processed Bills : 0"}), ({"Mnu_UnRegister_License", "Demo Version"}),
+                ({"Mnu_ReProcess_BackOffice_Invoice", "Uploaded Bills : 0"}), ({"Mnu_UnRegister_License", "Demo Version"}),
                 ({"Mnu_Export_Master_To_Define_Another_Language", "Master names exported"}), ({"UpdateDatabaseToolStripMenuItem", "Database updated"})}
         End Get
     End Property

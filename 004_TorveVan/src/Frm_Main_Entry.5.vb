@@ -45,7 +45,7 @@ Partial Public Class Frm_Main_Entry
     ''' Brings this station's database up to the program's layout (the same steps as the update
     ''' offered at start) and records the program version the station now runs.
     ''' </summary>
-    Private Sub DoUpdateDataBase()
+    Friend Sub DoUpdateDataBase()
         Dim M_PrisaTroTrans As New PrisaTro.PrisaTroTrans(True, "", "", M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, M_SQL_Password)
         M_PrisaTroTrans.Startup_Update()
         M_PrisaTroTrans.M_Proc_Update_Database_001()
@@ -252,7 +252,7 @@ Partial Public Class Frm_Main_Entry
     ''' Posts to the back office every settled bill of this location that has no back-office
     ''' invoice yet.
     ''' </summary>
-    Private Sub XX_Upload_Sales_To_BackOffice()
+    Friend Sub XX_Upload_Sales_To_BackOffice()
         Dim X_Err As String = ""
         Dim X_Failed As String = ""
         Dim X_Done As Integer = 0

@@ -43,10 +43,8 @@ Partial Public Class MDI_BackOffice
     Private Sub UpdateDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateDatabaseToolStripMenuItem.Click
         If XX_Ask("Are you sure to update the database " & M_IXBEVO_SQL_DB_NAME & "......?") = False Then Exit Sub
         M_Proc_Write_Report_Click_Record("Update Database")
+        M_Frm_Main_Entry.DoUpdateDataBase()
         Dim Loc_DB As PrisaTroTrans = XX_PrisaTroTrans()
-        Loc_DB.Startup_Update()
-        Loc_DB.M_Proc_Update_Database_001()
-        StartUp_Update()
         Loc_DB.Update_Database()
         Loc_DB.CommonUpdate_IXBEVO_AND_TMATSHOSP(True)
         M_Proc_Open_Connection_Gloablly()
@@ -297,19 +295,7 @@ Partial Public Class MDI_BackOffice
     End Sub
 
     Private Sub Mnu_ReProcess_BackOffice_Invoice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_ReProcess_BackOffice_Invoice.Click
-        Dim X_Err As String = ""
-        Dim X_Failed As String = ""
-        Dim X_Done As Integer = 0
-        Dim X_Bills As DataSet = GetDataSet_With_Parameters("select ref_no from FI_giishead_SETTLED where loc_code=? and (IXBEVO_REF_NO_SI_NO is null or IXBEVO_REF_NO_SI_NO='') order by ref_no", X_Err, M_Company_Data.LOC_CODE.Trim)
-        If X_Bills Is Nothing Then Exit Sub
-        For Each X_Row As DataRow In X_Bills.Tables(0).Rows
-            If Proc_Save_IXBEVO_Sale_Invoice(M_Company_Data.LOC_CODE.Trim, X_Row("ref_no"), "Settle", X_Err) Then
-                X_Done += 1
-            Else
-                X_Failed = X_Failed & vbCrLf & X_Row("ref_no").ToString & " : " & X_Err
-            End If
-        Next
-        XX_Message("Re-Processed Bills : " & X_Done & X_Failed)
+        M_Frm_Main_Entry.XX_Upload_Sales_To_BackOffice()
     End Sub
 
     Private Sub Mnu_Extend_Package_Expiry_Date_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Extend_Package_Expiry_Date.Click
