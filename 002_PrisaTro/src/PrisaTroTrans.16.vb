@@ -501,7 +501,8 @@ Partial Public Class PrisaTroTrans
         Dim mError_1 As String = ""
 
         ' Both dates must parse, otherwise nothing is copied or deleted. Each bound is placed
-        ' between # delimiters and is included in the range.
+        ' between # delimiters, which each statement swaps for the database's own (M_Dt_S: # on
+        ' Access, ' on SQL Server), and is included in the range.
         If Not M_Proc_Is_Date_Text(X_From_DD_MMM_YYYY) OrElse Not M_Proc_Is_Date_Text(X_TO_DD_MMM_YYYY) Then
             Return False
         End If
@@ -510,45 +511,45 @@ Partial Public Class PrisaTroTrans
 
 
         mTrans_1 = "SELECT * INTO FI_GIISFTR_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "  FROM FI_GIISFTR_SETTLED WHERE REF_NO IN (SELECT REF_NO FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
         mTrans_1 = "DELETE FROM FI_GIISFTR_SETTLED WHERE REF_NO IN (SELECT REF_NO FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
         '----CASHIER IN OUT TABLE-----
 
         mTrans_1 = "SELECT * INTO FI_Cashier_IN_OUT_Log_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_Cashier_IN_OUT_Log WHERE Record_ID IN (SELECT Record_ID_FI_Cashier_IN_OUT_Log FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
         mTrans_1 = "delete from FI_Cashier_IN_OUT_Log WHERE Record_ID IN (SELECT Record_ID_FI_Cashier_IN_OUT_Log FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
 
         mTrans_1 = "SELECT * INTO FI_PAY_REC_OTHERS_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_PAY_REC_OTHERS WHERE Record_ID IN (SELECT Record_ID_FI_Cashier_IN_OUT_Log FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
         mTrans_1 = "delete from FI_PAY_REC_OTHERS WHERE Record_ID IN (SELECT Record_ID_FI_Cashier_IN_OUT_Log FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
 
         ' This table is filtered on its own Loginout column, not through the settled headers.
         mTrans_1 = "SELECT * INTO FI_StationLogIN_OutRecord_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_StationLogIN_OutRecord where Loginout >=#" & X_From_DD_MMM_YYYY & "# and Loginout <=#" & X_TO_DD_MMM_YYYY & "#"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
         mTrans_1 = "delete from FI_StationLogIN_OutRecord where Loginout >=#" & X_From_DD_MMM_YYYY & "# and Loginout <=#" & X_TO_DD_MMM_YYYY & "#"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
         mTrans_1 = "SELECT * INTO FI_Payment_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_Payment_SETTLED where Invoice_ID IN (SELECT REF_NO FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
         mTrans_1 = "delete from FI_Payment_SETTLED where Invoice_ID IN (SELECT REF_NO FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
 
         mTrans_1 = "SELECT * INTO FI_giishead_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " FROM FI_giishead_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
         ' This header delete must stay last, because all earlier steps select through these rows.
         mTrans_1 = "DELETE FROM FI_giishead_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#"
-        ExecuteSQL(mTrans_1, mError_1)
+        ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
         Return True
 

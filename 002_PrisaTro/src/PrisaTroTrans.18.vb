@@ -165,10 +165,11 @@ Partial Public Class PrisaTroTrans
                 XTotal_Amount_Paid = X_Amount_Paid
 
                 For X1 As Short = 0 To CShort(xds.Tables(0).Rows.Count - 1)
-                    ' The base-currency value of a payment is rate times BC_Amount_Tendered,
-                    ' rounded to 4 places. The 4-place rounding is kept all through the
-                    ' reconciliation so the totals check at the end compares like with like.
-                    XBC_AmountPaid = Math.Round(xds.Tables(0).Rows(X1).Item("Currency_Conversion") * xds.Tables(0).Rows(X1).Item("BC_Amount_Tendered"), 4)
+                    ' The base-currency value of a payment is BC_Amount_Tendered (the tendered
+                    ' foreign amount already converted), rounded to 4 places. The 4-place rounding
+                    ' is kept all through the reconciliation so the totals check at the end
+                    ' compares like with like.
+                    XBC_AmountPaid = Math.Round(xds.Tables(0).Rows(X1).Item("BC_Amount_Tendered"), 4)
 
                     ' Absolute values are compared, so a negative amount is judged by its size.
                     ' While the remainder is larger than this payment, the payment is used in full

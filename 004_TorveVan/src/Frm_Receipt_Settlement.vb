@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Settles one open bill: each payment-method button takes an amount on the keypad and saves it as
-''' one FI_Payment row (PrisaTroTrans.M_Proc_Save_FI_Payment). Once the payments cover the bill it
+''' one FI_Payment row (M_Proc_Settle_Invoice). Once the payments cover the bill it
 ''' is moved to the settled tables, the receipt prints (M_Proc_After_Receipt) and the form closes;
 ''' before that Exit leaves the bill open with the payments made so far.
 ''' </summary>
@@ -51,8 +51,9 @@ Public Class Frm_Receipt_Settlement
     End Sub
 
     ''' <summary>
-    ''' Lists the bill's payments and works out the balance; a payment counts at its conversion
-    ''' times its tendered amount, as M_Proc_Save_FI_Payment counts it.
+    ''' Lists the bill's payments and works out the balance; a payment counts at its amount in the
+    ''' base currency (BC_Amount_Tendered, the conversion times the amount tendered), as the
+    ''' receipts count it.
     ''' </summary>
     Private Sub Load_Payments()
         Dim X_Error As String = ""
@@ -63,7 +64,7 @@ Public Class Frm_Receipt_Settlement
         If X_Ds Is Nothing Then Exit Sub
         XX_Balance = XX_Net_Amount
         For Each X_Row As DataRow In X_Ds.Tables(0).Rows
-            XX_Balance = XX_Balance - Val(X_Row.Item("Conversion").ToString) * Val(X_Row.Item("BC_Amount_Tendered").ToString)
+            XX_Balance = XX_Balance - Val(X_Row.Item("BC_Amount_Tendered").ToString)
         Next
         XX_Balance = Math.Round(XX_Balance, M_Company_Data.Rate_Decimal)
         fg1.DataSource = X_Ds.Tables(0)
@@ -84,32 +85,16 @@ Public Class Frm_Receipt_Settlement
         X_Input.Dispose()
         If X_Amount <= 0 Then Exit Sub
 
-        Dim Data_Source As New DataSet("FI_Payment")
-        Dim DataTable1 As DataTable = M_Proce_Create_Table_Receipt()
-        Dim DR As DataRow = DataTable1.NewRow
-        DR("LOC_CODE") = M_Company_Data.LOC_CODE.Trim
-        DR("Payment_ID") = 0
-        DR("Payment_Date") = M_Cashier_IN_Datetime
-        DR("Cashier_log_ID") = M_Cashier_ID
-        DR("Record_ID_FI_Cashier_IN_OUT_Log") = M_Record_ID_FI_Cashier_IN_OUT_Log
-        DR("Invoice_ID") = XX_Invoice_No
-        DR("Payment_Code") = X_Method.Item("Code")
-        DR("FC_Amount_Tendered") = X_Amount
-        DR("Currency_Conversion") = X_Conversion
-        DR("BC_Amount_Tendered") = X_Amount
-        DR("BC_AmountPaid") = 0
-        DR("Last_4Digit_Card_No") = ""
-        DR("Approval_Code") = ""
-        DataTable1.Rows.Add(DR)
-        Data_Source.Tables.Add(DataTable1)
-
+        ' The payment is saved through M_Proc_Settle_Invoice, which checks the demo limit and the
+        ' cashier log-in first and tells the user itself when one of them refuses.
         Dim X_Return_String As String = ""
         Dim R_Ref_No As Integer = 0
-        Dim MyPrisaTroTrans As New PrisaTro.PrisaTroTrans(True, M_User_First_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, "")
-        If MyPrisaTroTrans.M_Proc_Save_FI_Payment("ADD", M_Company_Data.LOC_CODE, Data_Source.GetXml, M_ComputerName, M_Proc_Get_Local_IP(), GetMacAddress(), "", X_Return_String, R_Ref_No) = False Then
-            Dim X_Msg As New MsgBoxThinkSoft(M_MsgBox_Title, X_Return_String, "", True, 0, True)
-            X_Msg.ShowDialog()
-            X_Msg.Dispose()
+        If M_Proc_Settle_Invoice(X_Method.Item("Code").ToString.Trim & "|" & X_Method.Item("Name").ToString.Trim.Replace("|", " ") & "||" & X_Conversion.ToString(Globalization.CultureInfo.InvariantCulture) & "|" & X_Amount.ToString(Globalization.CultureInfo.InvariantCulture), XX_Invoice_No, X_Return_String, "", "", R_Ref_No) = False Then
+            If X_Return_String.Trim <> "" Then
+                Dim X_Msg As New MsgBoxThinkSoft(M_MsgBox_Title, X_Return_String, "", True, 0, True)
+                X_Msg.ShowDialog()
+                X_Msg.Dispose()
+            End If
             Exit Sub
         End If
         M_Proc_Open_Connection_Gloablly()

@@ -376,6 +376,20 @@ Partial Public Class Frm_Sale_Transactions
         Catch ex As Exception
             XX_Message(ex.Message)
         End Try
+        ' The item-wise discount writes the saved lines' new rates to FI_GIISFTR: the grid reads
+        ' them back (the lines not saved yet stay as they are).
+        If X_Method = "ItemWise" And XX_Bill_No > 0 Then
+            Dim X_Err As String = ""
+            Dim X_Lines As DataSet = GetDataSet_With_Parameters("select Record_No,Rate,Rate_WOT,Rate_WTT,TAX1_RAmt,TAX2_RAmt from FI_GIISFTR where REF_NO=?", X_Err, XX_Bill_No)
+            For R As Integer = 1 To fg1.Rows.Count - 1
+                If X_Lines Is Nothing OrElse (fg1(R, fg1.Cols.IndexOf("Record_No")) & "").ToString.Trim = "" Then Continue For
+                For Each X_Line As DataRow In X_Lines.Tables(0).Select("Record_No=" & Val(fg1(R, fg1.Cols.IndexOf("Record_No")) & ""))
+                    For Each X_Col As String In New String() {"Rate", "Rate_WOT", "Rate_WTT", "TAX1_RAmt", "TAX2_RAmt"}
+                        fg1(R, fg1.Cols.IndexOf(X_Col)) = X_Line(X_Col).ToString.Trim
+                    Next
+                Next
+            Next
+        End If
         Calc_Total_Value_INVOICE(fg1, lbl_Gross_Value, lbl_Net_Value, lbl_Discount_Value, lbl_TAX_Value)
         Re_Assign_Value_For_Second_Screen()
     End Sub

@@ -434,7 +434,9 @@ Partial Module Main
 
     Function M_Proc_Remove_Non_Numeric_Charactor(ByVal X_Input_String As String) As String
         Dim X_Return As String = ""
-        X_Return = X_Input_String
+        For Each X_Char As Char In X_Input_String
+            If Char.IsDigit(X_Char) Then X_Return = X_Return & X_Char
+        Next
         Return X_Return
     End Function
 

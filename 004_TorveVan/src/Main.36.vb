@@ -332,9 +332,10 @@ Partial Module Main
 
 
             For X As Short = 0 To dsf_With_Different_Name.Tables(0).Rows.Count - 1
-                ' A limit of zero means no limit set and is raised to 100. After this, only a
+                ' A limit of zero means no limit set and is raised to 100; so does a null limit,
+                ' which the update routine that adds the column also takes as 0. After this, only a
                 ' negative limit fails the >= 0 test and marks the bill as having a locked item.
-                If Val(dsf_With_Different_Name.Tables(0).Rows(X).Item("Max_Allow_Discount_Per")) = 0 Then dsf_With_Different_Name.Tables(0).Rows(X).Item("Max_Allow_Discount_Per") = 100
+                If Val(dsf_With_Different_Name.Tables(0).Rows(X).Item("Max_Allow_Discount_Per") & "") = 0 Then dsf_With_Different_Name.Tables(0).Rows(X).Item("Max_Allow_Discount_Per") = 100
             Next
             For X As Short = 0 To dsf_With_Different_Name.Tables(0).Rows.Count - 1
                 X_Total_Bill_Amount = 0

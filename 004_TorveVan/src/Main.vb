@@ -208,13 +208,19 @@ Partial Module Main
     End Sub
 
     ''' <summary>
-    ''' The program's dialogs close by hiding themselves; Mono then leaves the other forms disabled,
-    ''' so once no dialog is shown they are enabled again.
+    ''' The program's dialogs close by hiding themselves; Mono then leaves the forms below them
+    ''' disabled, so the dialog now on top (the last modal form shown) is enabled again, and once
+    ''' no dialog is shown every form is.
     ''' </summary>
     Public Sub M_Proc_Enable_Forms_After_Dialog(ByVal sender As Object, ByVal e As EventArgs)
+        Dim X_Top_Dialog As Form = Nothing
         For Each X_Form As Form In Application.OpenForms
-            If X_Form.Modal AndAlso X_Form.Visible Then Exit Sub
+            If X_Form.Modal AndAlso X_Form.Visible Then X_Top_Dialog = X_Form
         Next
+        If X_Top_Dialog IsNot Nothing Then
+            If Not X_Top_Dialog.Enabled Then X_Top_Dialog.Enabled = True
+            Exit Sub
+        End If
         For Each X_Form As Form In Application.OpenForms
             If Not X_Form.Enabled Then X_Form.Enabled = True
         Next

@@ -1,0 +1,483 @@
+Imports System.Data
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' 004's billing screen (Frm_Sale_Transactions) as the main screen's Counter button opens it
+''' (Button_Action, M_Proc_Invoice), against a fresh database as the program's first start leaves
+''' it, with a menu of three items (Tea 5.00, Coffee 7.50, Water without a price). What the user does
+''' on the billing screen is the test's Bill script; the windows the program opens on the way are
+''' answered as they open and kept in Opened with their messages. The demo bills are counted in a
+''' folder of the test's own (XDG_CONFIG_HOME), never in the user's.
+''' </summary>
+Public Class BillingTests
+
+    Private Shared ReadOnly App As Assembly = Assembly.Load("TorveVan")
+    Private Shared ReadOnly Globals As Type = App.GetType("TorveVan.General_Variables")
+    Private Shared ReadOnly Main As Type = App.GetType("TorveVan.Main")
+
+    ''' <summary>
+    ''' Answers each window the program opens, once, after the window's own message loop has started
+    ''' (through BeginInvoke, so that a window an answer opens is answered in turn): the authorise
+    ''' code with Code, the counter selection with counter 1CR01 the first time and its log out
+    ''' after, the billing screen with the test's Bill script, a keypad with the next of Amounts
+    ''' (else its own value), a payment screen with its first method (cash) at the balance, a list
+    ''' with its first row, a message with Yes or OK; the script of Scripts for a window of that
+    ''' name; any other window closed.
+    ''' </summary>
+    Private NotInheritable Class Answerer
+        Implements IDisposable
+        Public ReadOnly Opened As New List(Of String)
+        Public ReadOnly Amounts As New Queue(Of String)
+        Public ReadOnly Scripts As New Dictionary(Of String, Action(Of Form))
+        Public Code As String = "1"
+        Public Counter As String = "1CR01"
+        Private ReadOnly m_Answered As New HashSet(Of Form)
+        Private ReadOnly m_Timer As New Timer With {.Interval = 100}
+
+        Public Sub New()
+            AddHandler m_Timer.Tick, AddressOf Answer
+            m_Timer.Start()
+        End Sub
+
+        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+            Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+            If top Is Nothing OrElse Not m_Answered.Add(top) Then Exit Sub
+            Dim message = top.Controls.Find("lbl_Message", True)
+            ' Mono's MessageBox (MsgBox) draws its text, which it keeps in msgbox_text.
+            Dim drawn = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Opened.Add(top.GetType().Name & If(message.Length > 0, ": " & message(0).Text, If(drawn IsNot Nothing, ": " & CStr(drawn.GetValue(top)), "")))
+            top.BeginInvoke(New Action(Sub() Reply(top)))
+        End Sub
+
+        Private Sub Reply(ByVal f As Form)
+            Try
+                Act(f)
+            Catch ex As Exception
+                Opened.Add("Error: " & ex.Message)
+            End Try
+            If f.Visible Then f.Hide()
+        End Sub
+
+        Private Sub Act(ByVal f As Form)
+            Dim script As Action(Of Form) = Nothing
+            If Scripts.TryGetValue(f.GetType().Name, script) Then
+                ' A script is the user's one visit; a window of that name opened again is closed.
+                Scripts.Remove(f.GetType().Name)
+                script(f)
+                Exit Sub
+            End If
+            Select Case f.GetType().Name
+                Case "Frm_Check_Authorize_Code"
+                    f.Controls.Find("Txt_String", True)(0).Text = Code
+                    Press(f, "Cmd_MB_Enter")
+                Case "Frm_Counter_Selection"
+                    If Counter = "" Then
+                        Press(f, "Cmd_MB_Exit")
+                    Else
+                        f.Controls.Find("Pnl_Tables", True)(0).Controls.OfType(Of Button)().First(Function(b) CStr(b.Tag) = Counter).PerformClick()
+                        Counter = ""
+                    End If
+                Case "Frm_Multi_Qty"
+                    If Amounts.Count > 0 Then f.Controls.Find("TextBox1", True)(0).Text = Amounts.Dequeue()
+                    Press(f, "Cmd_MB_Enter")
+                Case "Frm_Receipt_Settlement"
+                    f.Controls.Find("Pnl_Payment_Methods", True)(0).Controls.OfType(Of Button)().First().PerformClick()
+                    If f.Visible Then Press(f, "Cmd_MB_Exit")
+                Case "Frm_Help"
+                    Dim grid = DirectCast(f.Controls.Find("fg1", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+                    If grid.Rows.Count > 1 Then grid.Row = 1
+                    Press(f, "Cmd_Select")
+                Case "MsgBoxThinkSoft"
+                    Press(f, If(f.Controls.Find("Cmd_MB_Yes", True)(0).Visible, "Cmd_MB_Yes", "Cmd_MB_OK"))
+                Case Else
+                    f.DialogResult = DialogResult.Yes
+            End Select
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_Timer.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Clicks a button of a window, once the window a dialog left disabled is enabled
+    ''' again (what Sub main's idle handler does between a user's clicks).</summary>
+    Private Shared Sub Press(ByVal f As Control, ByVal name As String)
+        Main.GetMethod("M_Proc_Enable_Forms_After_Dialog").Invoke(Nothing, {Nothing, EventArgs.Empty})
+        Dim button = DirectCast(f.Controls.Find(name, True)(0), Button)
+        If Not (button.Visible AndAlso button.Enabled) Then Throw New InvalidOperationException(name & " can't be clicked")
+        button.PerformClick()
+    End Sub
+
+    Private Shared Sub SetGlobal(ByVal name As String, ByVal value As Object)
+        Globals.GetField(name).SetValue(Nothing, value)
+    End Sub
+
+    ''' <summary>An item button of the billing screen (its Tag starts with the item code).</summary>
+    Private Shared Sub ClickItem(ByVal bill As Form, ByVal code As String)
+        Dim buttons As New List(Of Control)
+        Dim pending As New Queue(Of Control)(bill.Controls.Cast(Of Control)())
+        While pending.Count > 0
+            Dim c = pending.Dequeue()
+            If TypeOf c Is ThinkSoftLib001.ThinkSoftLib001 AndAlso CStr(c.Tag & "").StartsWith(code & "|") Then buttons.Add(c)
+            For Each child As Control In c.Controls
+                pending.Enqueue(child)
+            Next
+        End While
+        Main.GetMethod("M_Proc_Enable_Forms_After_Dialog").Invoke(Nothing, {Nothing, EventArgs.Empty})
+        DirectCast(buttons.First(Function(b) b.Visible), Button).PerformClick()
+    End Sub
+
+    Private Shared Function Grid(ByVal bill As Form) As C1.Win.C1FlexGrid.C1FlexGrid
+        Return DirectCast(bill.Controls.Find("fg1", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+    End Function
+
+    ''' <summary>
+    ''' A database as the program's first start and its update leave it, with the owner (user 1,
+    ''' authorise code 1) logged out and the main screen started on it (as Sub main starts it from
+    ''' POS.ini: MSSQL on the SQL Server stand-in, station STATION1, this computer the server), which
+    ''' registers the station; then the menu: group Drinks with Tea 5.00, Coffee 7.50 and Water
+    ''' without a price, saved as the item master saves them (no discount limit: 0) unless noLimit
+    ''' leaves the limit unset, as 003's item posting (Transactions) does.
+    ''' </summary>
+    Private Shared Function Start(ByVal db As TestDatabase, Optional ByVal noLimit As Object = 0) As Form
+        SetGlobal("M_Type_Of_DataBase", "MSSQL")
+        SetGlobal("M_MS_Access_Database", False)
+        SetGlobal("M_MS_Sql_Database", True)
+        SetGlobal("M_Dt_S", "'")
+        SetGlobal("M_IXBEVO_SQL_SERVER_NAME", db.Server)
+        SetGlobal("M_IXBEVO_SQL_DB_NAME", db.Name)
+        SetGlobal("M_IXBEVO_DB_Path_For_access", db.Name)
+        SetGlobal("M_SQL_User", TestDatabase.User)
+        SetGlobal("M_SQL_Password", TestDatabase.Password)
+        SetGlobal("M_POS_CLIENT_SERVER", "Server")
+        ' A new process holds no cashier session until the start reads one.
+        SetGlobal("M_Record_ID_FI_Cashier_IN_OUT_Log", CShort(0))
+        SetGlobal("M_Screen_Height", CDbl(Screen.PrimaryScreen.Bounds.Height))
+        SetGlobal("M_Screen_Width", CDbl(Screen.PrimaryScreen.Bounds.Width))
+        SetGlobal("M_Form_Ratio_Height", Screen.PrimaryScreen.Bounds.Height / 600)
+        SetGlobal("M_Form_Ratio_Width", Screen.PrimaryScreen.Bounds.Width / 800)
+        Dim station As ValueType = CType(Globals.GetField("M_FI_StationMaster").GetValue(Nothing), ValueType)
+        station.GetType().GetField("StationName").SetValue(station, "STATION1")
+        SetGlobal("M_FI_StationMaster", station)
+        ' The first start's own update (004's StartUp_Update makes MODE_MASTER and the cashier log),
+        ' with the update of the next start after it, as BackOfficeTests brings its database up.
+        Main.GetMethod("M_Proc_Open_Connection_Gloablly").Invoke(Nothing, Nothing)
+        Main.GetMethod("StartUp_Update").Invoke(Nothing, Nothing)
+        Dim p As New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "")
+        p.Startup_Update()
+        p.M_Proc_Update_Database_001()
+        Main.GetMethod("StartUp_Update").Invoke(Nothing, Nothing)
+        p.Update_Database()
+        p.CommonUpdate_IXBEVO_AND_TMATSHOSP(True)
+        Dim mainScreen = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.Frm_Main_Entry")), Form)
+        Main.GetField("M_Frm_Main_Entry").SetValue(Nothing, mainScreen)
+        mainScreen.Show()
+        Application.DoEvents()
+        db.Execute("insert into FI_GRP_MASTER(GRP_CD,GRP_SNAME,GRP_NAME,GROUP_YN,FOR_GRP_CD,LEVEL_TEXT,GRP_SNAME_SL,Font_Size,Status,Order_By,Group_Button_Base_Color_ARGB,Group_Button_Fore_Color_ARGB) values('00002','Drinks','Drinks','Y','00001','00001/00002','',8.5,'Active',1,'255,255,215,0','255,0,0,0')")
+        For Each item In {({"T01", "Tea", 5, 1}), ({"T02", "Coffee", 7.5, 2}), ({"T03", "Water", 0, 3})}
+            db.Execute("insert into FI_ITMMAST(ITEM_CD,ITEM_DESC,UNIT,SALE_PRICE,USER_NAME,ACTIVE_INACTIVE,TYPE_OF_ITEM,BAR_CODE_NON_BAR_CODE,ALLOW_CHANGE_RATE,GRP_CD,Make_Time,Service_Provider_Require,ItemID," &
+                       "Dine_IN_Price,Drive_Through_Price,Counter_Price,Delivery_Price,Corporate_Price,Staff_Price,Product_Mode,ITEM_DESC_SL,Order_By,IMEI_Req,Change_Name_Allow,TAX1,TAX2,TAX_Price_Mode,MC_PER,SC_PER,Max_Allow_Discount_Per," &
+                       "Item_Button_Base_Color_ARGB,Item_Button_Fore_Color_ARGB,Item_Button_Font_Name,Item_Button_Font_Size,Item_Button_Font_Bold) " &
+                       "values(@p0,@p1,'PCS',@p2,'ADMIN','A','Sale','B','N','00002',0,'No',@p3,0,0,0,0,0,0,'Single','',@p3,'No','No',0,0,'NA',0,0,@p4,'255,192,192,192','255,0,0,0','Arial',8,1)", item(0), item(1), item(2), item(3), noLimit)
+        Next
+        Return mainScreen
+    End Function
+
+    ''' <summary>Clicks a mode button of the main screen, once the forms a dialog left disabled are
+    ''' enabled again, and comes back when the mode is left.</summary>
+    Private Shared Sub ClickMode(ByVal mainScreen As Form, ByVal mode As String)
+        Main.GetMethod("M_Proc_Enable_Forms_After_Dialog").Invoke(Nothing, {Nothing, EventArgs.Empty})
+        mainScreen.Controls.Find("Pnl_Main", True)(0).Controls.OfType(Of Button)().First(Function(b) CStr(b.Tag) = mode).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Runs a test on a fresh database with the program started on it and the demo bills counted in
+    ''' a folder of its own; Sub main's idle handler enables the forms a dialog left disabled.
+    ''' </summary>
+    Private Shared Sub WithProgram(ByVal test As Action(Of TestDatabase, Answerer, Form), Optional ByVal noLimit As Object = 0)
+        Dim config = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        Dim demo = Path.Combine(Path.GetTempPath(), "billing-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(demo)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", demo)
+        Dim idle As EventHandler = Sub(s, e) Main.GetMethod("M_Proc_Enable_Forms_After_Dialog").Invoke(Nothing, {s, e})
+        AddHandler Application.Idle, idle
+        Try
+            Dim db = TestDatabase.CreateFirstStarted()
+            Using answers As New Answerer, mainScreen = Start(db, noLimit)
+                test(db, answers, mainScreen)
+            End Using
+        Finally
+            RemoveHandler Application.Idle, idle
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
+            Directory.Delete(demo, True)
+        End Try
+    End Sub
+
+    ''' <summary>Logs the owner in as this station's cashier (Cashier IN, 100 in the drawer).</summary>
+    Private Shared Sub CashierIn(ByVal answers As Answerer, ByVal mainScreen As Form)
+        answers.Amounts.Enqueue("100")
+        ClickMode(mainScreen, "101")
+    End Sub
+
+    ''' <summary>A Counter order at counter 1CR01: the billing screen does what bill says.</summary>
+    Private Shared Sub CounterOrder(ByVal answers As Answerer, ByVal mainScreen As Form, ByVal bill As Action(Of Form))
+        answers.Counter = "1CR01"
+        answers.Scripts("Frm_Sale_Transactions") = bill
+        ClickMode(mainScreen, "2")
+    End Sub
+
+    <Fact>
+    Public Sub Order_Saved_ReadsBackWithItsLinesAndTotals()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        Dim head = db.Query("select REF_NO,OrderType,D_C_P_REF_NO,Gross_Amount,Discount_Amount,Net_Amount,userID from FI_giishead")
+                        Assert.Equal(1, head.Rows.Count)
+                        Assert.Equal(2, CInt(head.Rows(0)("OrderType")))
+                        Assert.Equal("1CR01", CStr(head.Rows(0)("D_C_P_REF_NO")).Trim())
+                        Assert.Equal(17.5, CDbl(head.Rows(0)("Gross_Amount")))
+                        Assert.Equal(17.5, CDbl(head.Rows(0)("Net_Amount")))
+                        Assert.Equal(1, CInt(head.Rows(0)("userID")))
+                        Dim lines = db.Query("select ITEM_CD,QTY,RATE from FI_giisftr where REF_NO=@p0 order by Record_No", head.Rows(0)("REF_NO"))
+                        Assert.Equal({"T01:1:5", "T01:1:5", "T02:1:7.5"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)).Trim() & ":" & CDbl(r(1)) & ":" & CDbl(r(2))))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub KotPrint_GivesTheNewLinesTheNextKotNumber()
+        WithProgram(Sub(db, answers, mainScreen)
+                        Dim shown As New List(Of String)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              Press(bill, "Cmd_KOT_Print_2")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_KOT_Print_2")
+                                                              For r = 1 To Grid(bill).Rows.Count - 1
+                                                                  shown.Add(CStr(Grid(bill)(r, Grid(bill).Cols.IndexOf("KOTNO"))))
+                                                              Next
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        Assert.Equal({"1", "2"}, shown)
+                        Dim lines = db.Query("select ITEM_CD,KOTNO from FI_giisftr order by Record_No")
+                        Assert.Equal({"T01:1", "T02:2"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)).Trim() & ":" & CInt(r(1))))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Cash_SettlesTheBill_IntoTheSettledTables()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CashierIn(answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_MB_Cash")
+                                                          End Sub)
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_giishead")))
+                        Assert.Equal(12.5, CDbl(db.Scalar("select Net_Amount from FI_giishead_SETTLED")))
+                        Assert.Equal(2, CInt(db.Scalar("select count(*) from FI_giisftr_SETTLED")))
+                        Dim paid = db.Query("select Payment_Code,BC_Amount_Tendered,BC_AmountPaid from FI_Payment_SETTLED")
+                        Assert.Equal(1, paid.Rows.Count)
+                        Assert.Equal(1, CInt(paid.Rows(0)(0)))
+                        Assert.Equal(12.5, CDbl(paid.Rows(0)(2)))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Settle_TakesTheBalanceOnThePaymentScreen_AndSettles()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CashierIn(answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_MB_Settle")
+                                                          End Sub)
+                        Assert.Contains(answers.Opened, Function(o) o.StartsWith("Frm_Receipt_Settlement"))
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_giishead")))
+                        Assert.Equal(7.5, CDbl(db.Scalar("select BC_Amount_Tendered from FI_Payment_SETTLED where Payment_Code=1")))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Settle_WithoutACashierCheckIn_IsRefused()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              Press(bill, "Cmd_MB_Cash")
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        Assert.Contains("MsgBoxThinkSoft: Sorry there is problem in Cashier Log-In", answers.Opened)
+                        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_giishead")))
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_Payment")))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Settle_PastTheDemoLimit_IsRefused()
+        Dim limit = Globals.GetField("M_Product_Serial_Max_Limit").GetValue(Nothing)
+        SetGlobal("M_Product_Serial_Max_Limit", CShort(1))
+        Try
+            WithProgram(Sub(db, answers, mainScreen)
+                            CashierIn(answers, mainScreen)
+                            CounterOrder(answers, mainScreen, Sub(bill)
+                                                                  ClickItem(bill, "T01")
+                                                                  Press(bill, "Cmd_MB_Cash")
+                                                              End Sub)
+                            Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_giishead_SETTLED")))
+                            CounterOrder(answers, mainScreen, Sub(bill)
+                                                                  ClickItem(bill, "T02")
+                                                                  Press(bill, "Cmd_MB_Settle")
+                                                                  Press(bill, "Cmd_Save")
+                                                              End Sub)
+                            Assert.Contains("MessageBoxForm: Sorry The limit of demo version is over...", answers.Opened)
+                            Assert.Contains("Frm_Register_License", answers.Opened)
+                            Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_giishead_SETTLED")))
+                            Assert.Equal(7.5, CDbl(db.Scalar("select Net_Amount from FI_giishead")))
+                            Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_Payment")))
+                        End Sub)
+        Finally
+            SetGlobal("M_Product_Serial_Max_Limit", limit)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ItemWithoutARate_IsRefused()
+        WithProgram(Sub(db, answers, mainScreen)
+                        Dim lines = -1
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T03")
+                                                              lines = Grid(bill).Rows.Count - 1
+                                                              Press(bill, "Cmd_MB_Cancel")
+                                                          End Sub)
+                        Assert.Contains("MsgBoxThinkSoft: Sorry Rate not defined for Item : Water......!", answers.Opened)
+                        Assert.Equal(0, lines)
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_giishead")))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VoidBill_RemovesTheBill_AndLogsItsItems()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_KOT_Print_2")
+                                                              Press(bill, "Cmd_MB_Void_Bill")
+                                                          End Sub)
+                        Assert.Contains("MsgBoxThinkSoft: Are You Sure to Void this Bill.......?", answers.Opened)
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_giishead")))
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_giisftr")))
+                        Dim logged = db.Query("select ITEM_DESC,Button_Pressed from FI_DELETED_ITEM_BF_SAVE order by ITEM_DESC")
+                        Assert.Equal({"Coffee:Void", "Tea:Void"}, logged.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)).Trim() & ":" & CStr(r(1)).Trim()))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Split_MovesTheSelectedLineToANewBill()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_KOT_Print_2")
+                                                              Grid(bill).Row = 2
+                                                              Press(bill, "Cmd_Split_Bill")
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        Dim bills = db.Query("select a.REF_NO,a.D_C_P_REF_NO,b.ITEM_CD from FI_giishead a,FI_giisftr b where a.REF_NO=b.REF_NO order by a.REF_NO")
+                        Assert.Equal({"1CR01:T01", "1CR01:T02"}, bills.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(1)).Trim() & ":" & CStr(r(2)).Trim()))
+                        Assert.NotEqual(CInt(bills.Rows(0)(0)), CInt(bills.Rows(1)(0)))
+                        Assert.Contains("MsgBoxThinkSoft: New Bill No : " & CInt(bills.Rows(1)(0)), answers.Opened)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ItemWiseDiscount_ShowsTheNewRates_AndTheSavedBillKeepsThem()
+        WithProgram(Sub(db, answers, mainScreen)
+                        db.Execute("insert into Discount_Remark(Remarks) values(@p0)", "Regular guest")
+                        Dim shown = ""
+                        answers.Scripts("Frm_Discount_By_Percentage_OR_By_Amount") = Sub(f) Press(f, "Cmd_MB_ItemWise")
+                        answers.Scripts("Frm_Discount_ItemWise") = Sub(f)
+                                                                       DirectCast(f.Controls.Find("fg1", True)(0), C1.Win.C1FlexGrid.C1FlexGrid).Row = 1
+                                                                       answers.Amounts.Enqueue("20")
+                                                                       Press(f, "Cmd_MB_Disc_Per")
+                                                                       Press(f, "Cmd_MB_Save")
+                                                                   End Sub
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_KOT_Print_2")
+                                                              Press(bill, "Cmd_MB_Define_Discount")
+                                                              shown = Val(CStr(Grid(bill)(1, Grid(bill).Cols.IndexOf("Rate")))) & " " & bill.Controls.Find("lbl_Gross_Value", True)(0).Text
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        Assert.Equal("4 11.50", shown)
+                        Assert.Equal(4.0, CDbl(db.Scalar("select RATE from FI_giisftr where ITEM_CD='T01'")))
+                        Assert.Equal(11.5, CDbl(db.Scalar("select Net_Amount from FI_giishead")))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PercentageDiscount_OnItemsWithoutADiscountLimit_IsGiven()
+        WithProgram(Sub(db, answers, mainScreen)
+                        db.Execute("insert into Discount_Remark(Remarks) values(@p0)", "Regular guest")
+                        answers.Scripts("Frm_Discount_By_Percentage_OR_By_Amount") = Sub(f) Press(f, "Cmd_MB_Percentage")
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_KOT_Print_2")
+                                                              answers.Amounts.Enqueue("10")
+                                                              Press(bill, "Cmd_MB_Define_Discount")
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        Assert.Equal(1.25, CDbl(db.Scalar("select Discount_Amount from FI_giishead")))
+                        Assert.Equal(11.25, CDbl(db.Scalar("select Net_Amount from FI_giishead")))
+                    End Sub, noLimit:=DBNull.Value)
+    End Sub
+
+    ''' <summary>A menu item of a form's menus, at any depth.</summary>
+    Private Shared Function MenuItem(ByVal form As Form, ByVal name As String) As ToolStripItem
+        Dim items = form.MainMenuStrip.Items.Cast(Of ToolStripItem)().ToList()
+        While items.Count > 0
+            Dim found = items.FirstOrDefault(Function(i) i.Name = name)
+            If found IsNot Nothing Then Return found
+            items = items.OfType(Of ToolStripMenuItem)().SelectMany(Function(i) i.DropDownItems.Cast(Of ToolStripItem)()).ToList()
+        End While
+        Throw New ArgumentException("no menu item " & name)
+    End Function
+
+    <Fact>
+    Public Sub DeleteTransactions_BetweenDates_RemovesTheSettledBills_AndKeepsACopy()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CashierIn(answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              Press(bill, "Cmd_MB_Cash")
+                                                          End Sub)
+                        Dim settled = CInt(db.Scalar("select REF_NO from FI_giishead_SETTLED"))
+                        ' The back office's Delete Transactions asks for its own code.
+                        answers.Scripts("MDI_BackOffice") = Sub(f)
+                                                                answers.Code = "37924792"
+                                                                MenuItem(f, "Mnu_Delete_Transaction").PerformClick()
+                                                            End Sub
+                        answers.Scripts("Frm_Delete_Transactions") = Sub(f)
+                                                                         DirectCast(f.Controls.Find("Dt_From", True)(0), DateTimePicker).Value = Today
+                                                                         DirectCast(f.Controls.Find("Dt_To", True)(0), DateTimePicker).Value = Today
+                                                                         Press(f, "Cmd_MB_Delete_From_To")
+                                                                     End Sub
+                        ClickMode(mainScreen, "103")
+                        Assert.Contains("MsgBoxThinkSoft: SuccessFully Deleted Tranactions.........!", answers.Opened)
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_giishead_SETTLED")))
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_giisftr_SETTLED")))
+                        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_Payment_SETTLED")))
+                        Dim copy = CStr(db.Scalar("select TABLE_NAME from INFORMATION_SCHEMA.TABLES where TABLE_NAME like 'FI_giishead_SETTLED%' and TABLE_NAME <> 'FI_giishead_SETTLED'"))
+                        Assert.Equal(settled, CInt(db.Scalar("select REF_NO from " & copy)))
+                    End Sub)
+    End Sub
+
+End Class

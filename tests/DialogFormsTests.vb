@@ -1,0 +1,215 @@
+Imports System.Data
+Imports System.Drawing
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Text
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' 004's dialogs that the billing screen and the main screen open, driven through their keys as a
+''' user presses them, and what their callers read back; and the TAB station's query to its server
+''' station over TCP.
+''' </summary>
+Public Class DialogFormsTests
+
+    ''' <summary>Presses the keypad key whose caption (Tag) is each of <paramref name="keys"/>, then the named button.</summary>
+    Private Shared Sub Press(ByVal form As Form, ByVal keys As IEnumerable(Of String), ByVal button As String)
+        Dim pad = ModalAnswerer.Find(Of Panel)(form, "Pnl_Key_Pad")
+        For Each key In keys
+            pad.Controls.OfType(Of Button)().Single(Function(b) CStr(b.Tag) = key).PerformClick()
+        Next
+        ModalAnswerer.Find(Of Button)(form, button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub QuantityKeypad_ReplacesTheDefault_TakesOnePoint_AndExitGivesNothing()
+        Dim shownFirst = ""
+        Using answers As New ModalAnswerer, pad As New TorveVan.Frm_Multi_Qty("Please Enter Cashier IN Amount", 5)
+            answers.Answer = Function(f)
+                                 If f IsNot pad Then Return False
+                                 shownFirst = pad.TextBox1.Text
+                                 Press(f, {"1", ".", "5", ".", "0", "Back", "0"}, "Cmd_MB_Enter")
+                                 Return True
+                             End Function
+            pad.ShowDialog()
+            Assert.Equal("5", shownFirst)
+            Assert.Equal("1.50", pad.XX_Entered_String)
+        End Using
+        Using answers As New ModalAnswerer, pad As New TorveVan.Frm_Multi_Qty("Qty", 2)
+            answers.Answer = Function(f)
+                                 If f IsNot pad Then Return False
+                                 Press(f, {"7", "Clear", "3"}, "Cmd_MB_Exit")
+                                 Return True
+                             End Function
+            pad.ShowDialog()
+            Assert.Equal("", pad.XX_Entered_String)
+            Assert.Equal("", pad.TextBox1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AuthorizeCode_OnAKeyPadStation_IsWhatIsTypedOnTheKeypad()
+        Using StartedDatabase.Keep("M_FI_StationMaster")
+            StartedDatabase.SetStation("Default_PassWord_Screen", "Key Pad")
+            Dim hint = StartedDatabase.Main.GetField("M_Frm_Check_Authorize_Code_Load_Add_Caption")
+            hint.SetValue(Nothing, "5*6*")
+            Dim getCode = StartedDatabase.Main.GetMethod("M_Proc_Get_Authorize_Code")
+            Dim caption = ""
+            Using answers As New ModalAnswerer
+                answers.Answer = Function(f)
+                                     If f.GetType().Name <> "Frm_Check_Authorize_Code" Then Return False
+                                     caption = f.Text
+                                     Press(f, {"4", "3", "2", "9", "Back", "1"}, "Cmd_MB_Enter")
+                                     Return True
+                                 End Function
+                Dim args As Object() = {"", 0L, True, CShort(0)}
+                getCode.Invoke(Nothing, args)
+                Assert.Equal("4321", args(0))
+                Assert.EndsWith("(5*6*)", caption)
+                Assert.Equal("", hint.GetValue(Nothing))
+
+                answers.Answer = Function(f)
+                                     If f.GetType().Name <> "Frm_Check_Authorize_Code" Then Return False
+                                     caption = f.Text
+                                     Press(f, {"4", "3"}, "Cmd_MB_Exit")
+                                     Return True
+                                 End Function
+                args = {"", 0L, True, CShort(0)}
+                getCode.Invoke(Nothing, args)
+                Assert.Equal("", args(0))
+                Assert.DoesNotContain("(", caption)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>A bill on a table (or counter) in a mode, printed or not, with its net amount.</summary>
+    Private Shared Sub OpenBill(ByVal db As TestDatabase, ByVal number As Integer, ByVal table As String, ByVal mode As Integer, ByVal printed As Integer, ByVal net As Decimal)
+        db.Execute("insert into FI_GIISHEAD (REF_NO, D_C_P_REF_NO, OrderType, CustomerID, REF_DATE, Net_Amount, Print_Seq_Number_Bill, LOC_CODE) values (@p0, @p1, @p2, 0, @p3, @p4, @p5, '00002')",
+                   number, table, mode, DateTime.Now, net, printed)
+    End Sub
+
+    <Fact>
+    Public Sub ExistingBills_OfTheTableInTheMode_AreListed_AndThePickedOneOrNewIsReturned()
+        Using StartedDatabase.Keep("M_Mode_Type")
+            Dim db = StartedDatabase.Create()
+            OpenBill(db, 11, "T5", 1, 1, 236.25D)
+            OpenBill(db, 12, "T5", 1, 0, 40D)
+            OpenBill(db, 13, "T6", 1, 0, 10D)
+            OpenBill(db, 14, "T5", 2, 0, 10D)
+            StartedDatabase.SetGlobal("M_Mode_Type", 1)
+            Dim bills As List(Of String) = Nothing
+            Using answers As New ModalAnswerer, list As New TorveVan.Frm_Check_Existing_Invoice("T5", 0)
+                answers.Answer = Function(f)
+                                     If f IsNot list Then Return False
+                                     Dim buttons = ModalAnswerer.Find(Of Panel)(f, "Pnl_Invoices").Controls.OfType(Of ThinkSoftLib001.ThinkSoftLib001)().ToList()
+                                     bills = buttons.Select(Function(b) b.Text.Replace(vbNewLine, " ") & " " & b.BaseColor.Name).ToList()
+                                     buttons.Single(Function(b) CStr(b.Tag) = "12").PerformClick()
+                                     Return True
+                                 End Function
+                list.ShowDialog()
+                Assert.Equal({"Bill : 11 236.25 DarkOrange", "Bill : 12 40.00 Green"}, bills)
+                Assert.Equal("12", list.XX_Result_Invoice_No)
+            End Using
+            Using answers As New ModalAnswerer, list As New TorveVan.Frm_Check_Existing_Invoice("T5", 0)
+                answers.Answer = Function(f)
+                                     If f IsNot list Then Return False
+                                     ModalAnswerer.Find(Of Button)(f, "Cmd_MB_New").PerformClick()
+                                     Return True
+                                 End Function
+                list.ShowDialog()
+                Assert.Equal("New", list.XX_Result_Invoice_No)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TableSelection_ShowsEachActiveGroupsTables_OpenOnesGreen_AndReturnsThePickedTable()
+        Using StartedDatabase.Keep("M_Form_Ratio_Height", "M_Form_Ratio_Width")
+            Dim db = StartedDatabase.Create()
+            ' Group 1, Main Dine-In Room, is the one the first start makes.
+            For Each group In {({2, "Terrace", "Active"}), ({3, "Old Wing", "InActive"})}
+                db.Execute("insert into FI_TABLE_GROUP_MASTER (TABLE_GRP_CD, TABLE_GRP_NAME, LOC_CODE, Status) values (@p0, @p1, '00002', @p2)", group(0), group(1), group(2))
+            Next
+            ' Each table takes a slot of the template the first start lays out.
+            Dim slots = db.Query("select sr_no, Pos_X, Pos_Y from FI_Table_Template_Master where sr_no in (1, 2, 3) order by sr_no").Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(1)) & "," & CInt(r(2))).ToList()
+            For Each table In {({1, "T1", 1}), ({2, "T2", 1}), ({3, "T9", 2})}
+                db.Execute("insert into FI_Table_Master (Table_no, Nos_Of_Persons, FI_Table_Template_Master_sr_no, loc_code, Table_Grp_cd) values (@p0, 4, @p1, '00002', @p2)", table(1), table(0), table(2))
+            Next
+            OpenBill(db, 21, "T2", 1, 0, 10D)
+            OpenBill(db, 22, "T1", 2, 0, 10D)
+            Dim seen As New List(Of String)
+            ' At the template's own scale (an 800 x 600 screen), the tables sit at their slots.
+            StartedDatabase.SetGlobal("M_Form_Ratio_Height", 1.0)
+            StartedDatabase.SetGlobal("M_Form_Ratio_Width", 1.0)
+            Using answers As New ModalAnswerer, picker As New TorveVan.Frm_Table_Selection
+                answers.Answer = Function(f)
+                                     If f IsNot picker Then Return False
+                                     Dim groups = ModalAnswerer.Find(Of Panel)(f, "Pnl_Table_Group").Controls.OfType(Of ThinkSoftLib001.ThinkSoftLib001)().ToList()
+                                     Dim tables = Function() String.Join(" ", ModalAnswerer.Find(Of Panel)(f, "Pnl_Tables").Controls.OfType(Of ThinkSoftLib001.ThinkSoftLib001)().
+                                                      Select(Function(b) b.Text & "@" & b.Left & "," & b.Top & If(b.BaseColor = Color.Green, ":open", "")))
+                                     seen.Add(String.Join(" ", groups.Select(Function(b) b.Text & If(b.BaseColor = Color.Tan, "*", ""))) & " | " & tables())
+                                     groups(1).PerformClick()
+                                     seen.Add(String.Join(" ", groups.Select(Function(b) b.Text & If(b.BaseColor = Color.Tan, "*", ""))) & " | " & tables())
+                                     ModalAnswerer.Find(Of Panel)(f, "Pnl_Tables").Controls.OfType(Of Button)().Single().PerformClick()
+                                     Return True
+                                 End Function
+                picker.ShowDialog()
+                Assert.Equal({"Main Dine-In Room* Terrace | T1@" & slots(0) & " T2@" & slots(1) & ":open", "Main Dine-In Room Terrace* | T9@" & slots(2)}, seen)
+                Assert.Equal("T9", picker.XX_Selected_Table)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TabStationQuery_GoesToTheServerStation_AndItsReplyComesBackAsADataSet()
+        Using StartedDatabase.Keep("M_FI_StationMaster")
+            Dim listener As New TcpListener(IPAddress.Loopback, 0)
+            listener.Start()
+            Dim port = DirectCast(listener.LocalEndpoint, IPEndPoint).Port
+            StartedDatabase.SetStation("SERVER_IP", "127.0.0.1")
+            StartedDatabase.SetStation("SERVER_PORT", port)
+            StartedDatabase.SetStation("StationID", CShort(3))
+            ' The server station: reads one request up to its end marker and answers with two items.
+            Dim request As DataSet = Nothing
+            Dim server = Threading.Tasks.Task.Run(Sub()
+                                                      Using client = listener.AcceptTcpClient(), stream = client.GetStream()
+                                                          Dim received As New IO.MemoryStream
+                                                          Dim buffer(4095) As Byte
+                                                          Do
+                                                              Dim n = stream.Read(buffer, 0, buffer.Length)
+                                                              received.Write(buffer, 0, n)
+                                                              If n = 0 OrElse Array.IndexOf(buffer, CByte(3), 0, n) >= 0 Then Exit Do
+                                                          Loop
+                                                          Dim text = Encoding.UTF8.GetString(received.ToArray()).Trim(ChrW(2), ChrW(3))
+                                                          request = New DataSet()
+                                                          request.ReadXml(New IO.StringReader(text))
+                                                          Dim reply = Encoding.UTF8.GetBytes(ChrW(2) & "<DS><RS><ITEM_CD>T001</ITEM_CD><ITEM_DESC>Masala Tea</ITEM_DESC></RS><RS><ITEM_CD>C001</ITEM_CD><ITEM_DESC>Cold Coffee</ITEM_DESC></RS></DS>" & ChrW(3))
+                                                          stream.Write(reply, 0, reply.Length)
+                                                      End Using
+                                                  End Sub)
+            Dim query = StartedDatabase.Main.GetMethod("GetDataSet_FROM_TCPSERVER")
+            Using answers As New ModalAnswerer
+                Dim args As Object() = {"select ITEM_CD,ITEM_DESC from FI_ITMMAST", New DataSet(), True, Nothing}
+                Assert.True(CBool(query.Invoke(Nothing, args)))
+                Assert.True(server.Wait(5000))
+                Dim items = DirectCast(args(1), DataSet).Tables(0)
+                Assert.Equal({"T001 Masala Tea", "C001 Cold Coffee"}, items.Rows.Cast(Of DataRow)().Select(Function(r) r("ITEM_CD") & " " & r("ITEM_DESC")))
+                Dim sent = request.Tables("SOCK_DATA").Rows(0)
+                Assert.Equal("RQ_EXECUTE_QUERY", sent("REQUEST"))
+                Assert.Equal("select ITEM_CD,ITEM_DESC from FI_ITMMAST", sent("QUERY"))
+                Assert.Equal("select ITEM_CD,ITEM_DESC from FI_ITMMAST", sent("SQL_COMMAND"))
+                Assert.Equal("3", sent("STATION_ID"))
+                Assert.Empty(answers.Told)
+
+                ' With the server station gone the query fails, and the user is told why.
+                listener.Stop()
+                args = {"select ITEM_CD from FI_ITMMAST", New DataSet(), True, Nothing}
+                Assert.False(CBool(query.Invoke(Nothing, args)))
+                Assert.Contains(answers.Told, Function(t) t.StartsWith("Executing Query : "))
+            End Using
+        End Using
+    End Sub
+
+End Class

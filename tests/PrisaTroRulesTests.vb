@@ -1,0 +1,156 @@
+Imports System.Data
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The rules 002's saves and reports rest on, against a fresh database as the program's first
+''' start leaves it: a bill's totals and tax as PrisaTroTrans.M_Proc_Save_INVOICE works them out,
+''' the next reference number of a document type, and the day's cash summary as its form shows it.
+''' </summary>
+Public Class PrisaTroRulesTests
+
+    ''' <summary>
+    ''' 002's save layer on the database, with 002's company settings loaded from FI_Company_MASTER
+    ''' as the main screen's Load leaves them (the 002 Reports that M_Monthly_Pending_Bill_List
+    ''' makes loads them); the save reads the location from them.
+    ''' </summary>
+    Private Shared Function Trans(ByVal db As TestDatabase) As PrisaTro.PrisaTroTrans
+        Dim p As New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "")
+        Dim failure = ""
+        Assert.True(PrisaTro.PrisaTro_General_Variables.Set_Variables_from_FI_Company_MASTER(failure), failure)
+        Return p
+    End Function
+
+    ''' <summary>
+    ''' A bill as the billing screen sends it (Frm_Sale_Transactions.XX_Save_Invoice): its header
+    ''' and one line per item (code, name, quantity, rate), every value as text. A line's tax
+    ''' comes from the item master.
+    ''' </summary>
+    Private Shared Function Bill(ByVal discount As String, ParamArray lines()() As String) As String
+        Dim head As New DataTable("GIISHEAD")
+        For Each column In {"REF_NO", "D_C_P_REF_NO", "OrderType", "CustomerID", "REF_DATE", "PARTY_CD", "Discount_Amount", "Disc_Per", "PARTY_DETAIL_PARTY_CD", "PAX", "USERID", "USERNAME", "STATIONID", "STATIONNAME", "LOC_CODE", "Driver_Id", "Driver_Name", "bill_note", "TRN", "Disc_Remark_H", "Mode_Code_Link", "Kot_Remarks"}
+            head.Columns.Add(column, GetType(String))
+        Next
+        Dim now = Format(DateTime.Now, "dd-MMM-yyyy hh:mm:ss tt")
+        head.Rows.Add("0", "T5", "1", "0", now, " ", discount, "", " ", "2", "1", "ADMIN", "1", "STATION1", "00002", "0", "", "", "", "", "0", "")
+        Dim ftr As New DataTable("GIISFTR")
+        For Each column In {"ITEM_CD", "ITEM_DESC", "QTY", "RATE", "FTR_REF_DATE", "USERID", "USERNAME", "STATIONID", "STATIONNAME", "SERVICE_PROVIDER_ID", "ItemID", "ComboID", "IMEI1", "IMEI2", "Item_Return_Remark", "TAX_Price_Mode", "TAX1", "TAX2", "MC_PER", "SC_PER", "Name_Display", "Unique_ID", "PackageID", "PackageRecordID", "LOC_CODE", "Record_No", "App_ID"}
+            ftr.Columns.Add(column, GetType(String))
+        Next
+        For i = 0 To lines.Length - 1
+            Dim l = lines(i)
+            ftr.Rows.Add(l(0), l(1), l(2), l(3), now, "1", "ADMIN", "1", "STATION1", "0", "0", "0", "", "", "", "", "0", "0", "0", "0", l(1), Guid.NewGuid().ToString("N"), "0", "0", "00002", (i + 1).ToString(), "0")
+        Next
+        Dim ds As New DataSet("INVOICE")
+        ds.Tables.Add(head)
+        ds.Tables.Add(ftr)
+        Return ds.GetXml()
+    End Function
+
+    ''' <summary>A menu item with 5% tax (TAX1) in the given price mode and no charges.</summary>
+    Private Shared Sub Item(ByVal db As TestDatabase, ByVal code As String, ByVal name As String, ByVal id As Integer, ByVal mode As String)
+        db.Execute("insert into FI_ITMMAST (ITEM_CD, ITEM_DESC, ItemID, TAX1, TAX2, TAX_Price_Mode, MC_PER, SC_PER) values (@p0, @p1, @p2, 5, 0, @p3, 0, 0)", code, name, id, mode)
+    End Sub
+
+    <Fact>
+    Public Sub Invoice_WithTwoTaxedLinesAndADiscount_SavesItsGrossTaxAndNet()
+        Dim db = StartedDatabase.Create()
+        db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2", "U.A.E.")
+        Item(db, "T001", "Masala Tea", 1, "Exclusive")
+        Item(db, "C001", "Cold Coffee", 2, "Exclusive")
+        Dim message = ""
+        Dim invoice As Long = 0
+        Using answers As New ModalAnswerer
+            ' Two teas at 100 and a coffee at 50, 5% tax on top, 25 off the bill (a tenth of 250).
+            Dim saved = Trans(db).M_Proc_Save_INVOICE(0, "00002", Bill("25", {"T001", "Masala Tea", "2", "100"}, {"C001", "Cold Coffee", "1", "50"}), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, invoice)
+            Assert.True(saved, message)
+            Assert.Empty(answers.Told)
+        End Using
+        Assert.Equal(1L, invoice)
+        Dim head = db.Query("select Gross_Amount, Discount_Amount, TAX_AMOUNT, TAX1_AMOUNT, TAX2_AMOUNT, INV_Amount_WO_TAX, INV_Amount_WT_TAX, Net_Amount from FI_GIISHEAD where REF_NO = 1").Rows(0)
+        ' The tax is taken on the discounted price: 4.50 a tea, 2.25 the coffee.
+        Assert.Equal(261.25D, Convert.ToDecimal(head("Gross_Amount")))
+        Assert.Equal(25D, Convert.ToDecimal(head("Discount_Amount")))
+        Assert.Equal(11.25D, Convert.ToDecimal(head("TAX_AMOUNT")))
+        Assert.Equal(11.25D, Convert.ToDecimal(head("TAX1_AMOUNT")))
+        Assert.Equal(0D, Convert.ToDecimal(head("TAX2_AMOUNT")))
+        Assert.Equal(225D, Convert.ToDecimal(head("INV_Amount_WO_TAX")))
+        Assert.Equal(236.25D, Convert.ToDecimal(head("INV_Amount_WT_TAX")))
+        Assert.Equal(236.25D, Convert.ToDecimal(head("Net_Amount")))
+        Dim lines = db.Query("select ITEM_CD, Rate_WOT, TAX1_RAmt, Rate_WTT from FI_GIISFTR where REF_NO = 1 order by Record_No")
+        Assert.Equal({"T001|90|4.5|94.5", "C001|45|2.25|47.25"},
+                     lines.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", CStr(r(0)).Trim(), Convert.ToDecimal(r(1)).ToString("0.##"), Convert.ToDecimal(r(2)).ToString("0.##"), Convert.ToDecimal(r(3)).ToString("0.##"))))
+        Assert.Equal(1, CInt(db.Scalar("select LAST_REF_NO from FI_LAST_REF_NO")))
+    End Sub
+
+    <Fact>
+    Public Sub Invoice_MixingTaxInclusiveAndExclusiveLines_IsRefused_AndLeavesNothing()
+        Dim db = StartedDatabase.Create()
+        db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2", "U.A.E.")
+        Item(db, "T001", "Masala Tea", 1, "Exclusive")
+        Item(db, "C001", "Cold Coffee", 2, "Inclusive")
+        Dim message = ""
+        Dim invoice As Long = 0
+        Using answers As New ModalAnswerer
+            Assert.False(Trans(db).M_Proc_Save_INVOICE(0, "00002", Bill("0", {"T001", "Masala Tea", "1", "100"}, {"C001", "Cold Coffee", "1", "50"}), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, invoice))
+        End Using
+        Assert.Contains("TAX Different Price Method (Inclusive+Exclusive) Not allowed In one Bill", message)
+        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_GIISHEAD")))
+        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_GIISFTR")))
+        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_LAST_REF_NO where LAST_REF_NO > 0")))
+    End Sub
+
+    <Fact>
+    Public Sub NewRefNo_FollowsTheLastNumber_KeepingItsWidthPrefixAndSuffix()
+        Dim db = StartedDatabase.Create()
+        For Each last In {({"P", "PI000099"}), ({"S", "SI999"}), ({"R", "RC-0009/A"}), ({"X", "OPENING"})}
+            db.Execute("insert into RefNoRecord (Type, Last_No) values (@p0, @p1)", last(0), last(1))
+        Next
+        Trans(db)
+        Using answers As New ModalAnswerer
+            Assert.Equal("PI000100", PrisaTro.PrisaTro_General_Variables.GetNewRefNo("P"))
+            Assert.Equal("SI1000", PrisaTro.PrisaTro_General_Variables.GetNewRefNo("S"))
+            Assert.Equal("RC-0010/A", PrisaTro.PrisaTro_General_Variables.GetNewRefNo("R"))
+            Assert.Equal("OPENING1", PrisaTro.PrisaTro_General_Variables.GetNewRefNo("X"))
+            Assert.Equal("", PrisaTro.PrisaTro_General_Variables.GetNewRefNo("Q"))
+            Assert.Empty(answers.Told)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DayCashSummary_ShowsEachCashierSessionOfTheDay_WithItsCashAndTotal()
+        Dim db = StartedDatabase.Create()
+        db.Execute("insert into FI_USERMAST (User_ID, First_name, Job_Tile_ID, loc_code, Authorize_Code) values (2, 'Salma', 1, '00002', '4321')")
+        Dim today = DateTime.Today
+        For Each session In {({7, today.AddHours(8)}), ({8, today.AddDays(-1).AddHours(8)}), ({9, today.AddHours(15)})}
+            db.Execute("insert into FI_Cashier_IN_OUT_Log (Record_ID, User_ID, StationID, Cashier_IN_Datetime, Cashier_IN_Amount, LOC_CODE) values (@p0, 2, 1, @p1, 100, '00002')", session(0), session(1))
+        Next
+        ' Session 7 took 100 and 50 in cash (payment code 1) and 80 by card; session 8 was yesterday.
+        Dim id = 0
+        For Each payment In {({7, 1, 100D}), ({7, 1, 50D}), ({7, 2, 80D}), ({8, 1, 999D})}
+            id += 1
+            db.Execute("insert into FI_Payment_SETTLED (Payment_ID, Invoice_ID, Cashier_log_ID, Record_ID_FI_Cashier_IN_OUT_Log, Payment_Code, FC_Amount_Tendered, Currency_Conversion, BC_Amount_Tendered, BC_AmountPaid, LOC_CODE) " &
+                       "values (@p0, @p0, @p1, @p1, @p2, @p3, 1, @p3, @p3, '00002')", id, payment(0), payment(1), payment(2))
+        Next
+        Trans(db)
+        PrisaTro.PrisaTro_General_Variables.M_Company_Data.MCB = "LOCAL"
+        Dim shown As List(Of String()) = Nothing
+        Using answers As New ModalAnswerer, form As New PrisaTro.Frm_Day_Cash_Summary(True, "ADMIN", "", "MSSQL", db.Name, db.Server, "00002", "dd/MM/yyyy", 1)
+            answers.Answer = Function(f)
+                                 If TypeOf f IsNot PrisaTro.Frm_Report_Viewer Then Return False
+                                 shown = ModalAnswerer.Shown(ModalAnswerer.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "fg1"))
+                                 f.Close()
+                                 Return True
+                             End Function
+            form.Show()
+            Application.DoEvents()
+            ModalAnswerer.Find(Of Button)(form, "Cmd_MD_Sale_Summary").PerformClick()
+            Assert.DoesNotContain(answers.Told, Function(t) t.Contains("not found") OrElse t.Contains("rror"))
+        End Using
+        Assert.NotNull(shown)
+        Dim head = shown(0).ToList()
+        Dim cells = Function(row As String()) String.Join("|", {"Process ID", "Cashier", "Cash Amount", "Total Amount"}.Select(Function(c) row(head.IndexOf(c))))
+        Assert.Equal({"7|Salma|150.00|230.00", "9|Salma||"}, shown.Skip(1).Select(cells))
+    End Sub
+
+End Class
