@@ -257,14 +257,16 @@ Public Class BackOfficeTests
     Public Sub Load_ShowsTheMenusInTheMainScreensLanguage()
         Dim db = BackOfficeDatabase()
         Dim arabic = CStr(db.Scalar("select Right_name from FI_Rights_Master_Oth_lan where Language_ID=2 and Right_ID=1044")).Trim()
-        Main.GetField("M_Second_Language_ID").SetValue(Nothing, 2)
+        Dim mainScreen = Main.GetField("M_Frm_Main_Entry").GetValue(Nothing)
+        Dim selected = mainScreen.GetType().GetField("X_Language_ID_Selected")
+        selected.SetValue(mainScreen, 2)
         Try
             Using form = BackOffice()
                 Assert.Equal(arabic, Item(form, "Mnu_Card_Master").Text)
                 Assert.False(Item(form, "Mnu_Export_Master_To_Define_Another_Language").Available)
             End Using
         Finally
-            Main.GetField("M_Second_Language_ID").SetValue(Nothing, 1)
+            selected.SetValue(mainScreen, 1)
         End Try
     End Sub
 

@@ -40,6 +40,8 @@ Public Class Frm_Master_Data_Grid
     Private Sub Cmd_MB_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_Save.Click
         If XX_Table Is Nothing Then Exit Sub
         Dg_Data.EndEdit()
+        ' The row being edited reaches the table only once its edit is ended.
+        Me.BindingContext(XX_Table).EndCurrentEdit()
         Dim X_Actions As New Dictionary(Of DataRowState, String) From {{DataRowState.Added, "ADD"}, {DataRowState.Modified, "MODIFY"}, {DataRowState.Deleted, "DELETE"}}
         Dim X_Messages As String = ""
         Dim X_Rows As Integer = 0

@@ -11,7 +11,7 @@ Partial Public Class MDI_BackOffice
     Private Sub MDI_BackOffice_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Booking_Str As String = ""
         ' The menus take the language chosen on the main screen.
-        XX_LanguageID = M_Second_Language_ID
+        XX_LanguageID = M_Frm_Main_Entry.X_Language_ID_Selected
         ' RightAccess holds the right's own ID when the user owns it and NULL otherwise. Only IDs
         ' 1000 to 8999 are read, which is the Tag range filtered in SetAllMenuItems.
         X_Str = " SELECT  A.Right_ID,A.Right_name,A.Menu_Name"
