@@ -296,8 +296,12 @@ Public Class BackOfficeTests
                                        grid = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Name = "Frm_Master_Data_Grid")
                                        If grid Is Nothing Then Exit Sub
                                        typer.Stop()
-                                       Dim rows = DirectCast(Find(Of DataGridView)(grid, "Dg_Data").DataSource, DataTable)
-                                       rows.Rows.Add(DBNull.Value, "Salim", "0509998887", "Active", "")
+                                       Dim cells = Find(Of DataGridView)(grid, "Dg_Data")
+                                       Dim blank = cells.Rows.Count - 1
+                                       cells(1, blank).Value = "Salim"
+                                       cells(2, blank).Value = "0509998887"
+                                       cells(3, blank).Value = "Active"
+                                       Dim rows = DirectCast(cells.DataSource, DataTable)
                                        rows.Rows.Add(DBNull.Value, "", "0509998886", "Active", "")
                                        Find(Of Button)(grid, "Cmd_MB_Save").PerformClick()
                                        Find(Of Button)(grid, "Cmd_MB_Exit").PerformClick()

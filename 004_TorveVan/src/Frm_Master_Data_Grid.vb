@@ -1,6 +1,6 @@
 ''' <summary>
 ''' A small master kept as the rows of a grid (drivers, staff, table groups, other providers):
-''' rows are added at the foot of the grid, changed in place or deleted with the Delete key; Save
+''' rows are added in the blank row at the foot of the grid, changed in place or deleted with the Delete key; Save
 ''' hands each added, changed and deleted row to the master's own save routine (ADD, MODIFY,
 ''' DELETE), which checks it, and shows what the routine answered. The key column is given by the
 ''' routine.
@@ -33,6 +33,10 @@ Public Class Frm_Master_Data_Grid
         Dim X_Ds As DataSet = GetDataSet_With_Parameters(XX_Select, X_Error, XX_Values)
         If X_Ds Is Nothing Then Exit Sub
         XX_Table = X_Ds.Tables(0)
+        ' Mono's grid loses what is typed into its own new row, so a new row is a blank row of the
+        ' table at the foot of the grid, left out of the save while it stays blank.
+        XX_Table.Rows.Add()
+        Dg_Data.AllowUserToAddRows = False
         Dg_Data.DataSource = XX_Table
         Dg_Data.Columns(XX_Key).ReadOnly = True
     End Sub
@@ -46,6 +50,7 @@ Public Class Frm_Master_Data_Grid
         Dim X_Messages As String = ""
         Dim X_Rows As Integer = 0
         For Each X_Row As DataRow In XX_Table.Rows
+            If X_Row.RowState = DataRowState.Added AndAlso X_Row.ItemArray.All(Function(X_Value) (X_Value & "").ToString.Trim = "") Then Continue For
             If X_Actions.ContainsKey(X_Row.RowState) Then
                 Dim X_Result As String = ""
                 XX_Save(X_Actions(X_Row.RowState), X_Row, X_Result)
