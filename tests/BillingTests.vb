@@ -176,7 +176,7 @@ Public Class BillingTests
         Main.GetField("M_Frm_Main_Entry").SetValue(Nothing, mainScreen)
         mainScreen.Show()
         Application.DoEvents()
-        db.Execute("insert into FI_GRP_MASTER(GRP_CD,GRP_SNAME,GRP_NAME,GROUP_YN,FOR_GRP_CD,LEVEL_TEXT,GRP_SNAME_SL,Font_Size,Status,Order_By,Group_Button_Base_Color_ARGB,Group_Button_Fore_Color_ARGB) values('00002','Drinks','Drinks','Y','00001','00001/00002','',8.5,'Active',1,'255,255,215,0','255,0,0,0')")
+        db.Execute("insert into FI_GRP_MASTER(GRP_CD,GRP_SNAME,GRP_NAME,GROUP_YN,FOR_GRP_CD,LEVEL_TEXT,GRP_SNAME_SL,Font_Size,Status,Order_By,Group_Button_Base_Color_ARGB,Group_Button_Fore_Color_ARGB) values('00002','Drinks','Drinks','Y','00001','00001/00002','',8.5,NULL,1,'255,255,215,0','255,0,0,0')")
         For Each item In {({"T01", "Tea", 5, 1}), ({"T02", "Coffee", 7.5, 2}), ({"T03", "Water", 0, 3})}
             db.Execute("insert into FI_ITMMAST(ITEM_CD,ITEM_DESC,UNIT,SALE_PRICE,USER_NAME,ACTIVE_INACTIVE,TYPE_OF_ITEM,BAR_CODE_NON_BAR_CODE,ALLOW_CHANGE_RATE,GRP_CD,Make_Time,Service_Provider_Require,ItemID," &
                        "Dine_IN_Price,Drive_Through_Price,Counter_Price,Delivery_Price,Corporate_Price,Staff_Price,Product_Mode,ITEM_DESC_SL,Order_By,IMEI_Req,Change_Name_Allow,TAX1,TAX2,TAX_Price_Mode,MC_PER,SC_PER,Max_Allow_Discount_Per," &

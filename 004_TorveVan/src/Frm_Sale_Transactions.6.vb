@@ -60,11 +60,12 @@ Partial Public Class Frm_Sale_Transactions
 
     ''' <summary>
     ''' One button per active group under the root group, paged like the item buttons; a group
-    ''' button fills the items of its group.
+    ''' button fills the items of its group. A group saved without a status counts as active, as
+    ''' the start-up update makes it.
     ''' </summary>
     Private Sub XX_Fill_Groups()
         Dim X_Err As String = ""
-        Dim X_Ds As DataSet = GetDataSet_With_Parameters("select GRP_CD,GRP_SNAME,GRP_SNAME_SL,Group_Button_Base_Color_ARGB,Group_Button_Fore_Color_ARGB from FI_GRP_MASTER where FOR_GRP_CD=? and GRP_CD<>? and Status=? order by Order_By,GRP_SNAME", X_Err, "00001", "00001", "Active")
+        Dim X_Ds As DataSet = GetDataSet_With_Parameters("select GRP_CD,GRP_SNAME,GRP_SNAME_SL,Group_Button_Base_Color_ARGB,Group_Button_Fore_Color_ARGB from FI_GRP_MASTER where FOR_GRP_CD=? and GRP_CD<>? and (Status=? or Status is null) order by Order_By,GRP_SNAME", X_Err, "00001", "00001", "Active")
         If X_Ds Is Nothing OrElse X_Ds.Tables(0).Rows.Count = 0 Then Exit Sub
         Dim X_Per_Row As Integer = Math.Max(Pnl_Main_Group.Width \ (Cmd_MB_Main_Group.Width + 2), 1)
         Dim X_Per_Frame As Integer = X_Per_Row * Math.Max(Pnl_Main_Group.Height \ (Cmd_MB_Main_Group.Height + 2), 1)
