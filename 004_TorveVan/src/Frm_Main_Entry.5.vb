@@ -105,9 +105,10 @@ Partial Public Class Frm_Main_Entry
     ''' <summary>
     ''' The mode buttons of the main screen (copies of the hidden Cmd_Mb_Button, which has no
     ''' mode); each button's Tag is its MODE_MASTER code. Billing
-    ''' modes 1-6 (and 101-104) need the user's authorise code and the right of the same number
+    ''' modes 1-6 (and 101-105) need the user's authorise code and the right of the same number
     ''' (101 also for Cashier OUT). A billing mode stays open, one bill after another, until the
-    ''' user logs out of it on its selection screen.
+    ''' user logs out of it on its selection screen. Payment/Receipt (105) is for the checked-in
+    ''' cashier.
     ''' </summary>
     Private Sub Button_Action(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Mb_Button.Click
         Dim X_Mode_Code As Integer = Val((sender.Tag & "").Trim)
@@ -172,6 +173,13 @@ Partial Public Class Frm_Main_Entry
                     F_Select.Dispose()
                     If X_Action = "Download" Then XX_Download_From_BackOffice()
                     If X_Action = "Upload" Then XX_Upload_Sales_To_BackOffice()
+
+                Case 105
+                    If XX_Login_For_Right(105) = False Then Exit Sub
+                    If Check_Cashier_LogIN() = False Then Exit Sub
+                    Dim F_Pay_Rec As New Frm_Payment_Receipt
+                    F_Pay_Rec.ShowDialog()
+                    F_Pay_Rec.Dispose()
 
                 Case 107
                     With New MsgBoxThinkSoft(M_MsgBox_Title, "Are You Sure to Shutdown Computer.......?", "YesNo", True, 0, True)
