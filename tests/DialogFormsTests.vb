@@ -162,53 +162,60 @@ Public Class DialogFormsTests
         End Using
     End Sub
 
+    ''' <summary>A port nothing listens on yet.</summary>
+    Friend Shared Function FreePort() As Integer
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port = DirectCast(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        Return port
+    End Function
+
+    ''' <summary>The server station is the program itself: its main screen, started on a station
+    ''' whose POS.ini sets LISTINING PORT, answers a TAB station's ping, query and command there
+    ''' until it closes.</summary>
     <Fact>
     Public Sub TabStationQuery_GoesToTheServerStation_AndItsReplyComesBackAsADataSet()
-        Using StartedDatabase.Keep("M_FI_StationMaster")
-            Dim listener As New TcpListener(IPAddress.Loopback, 0)
-            listener.Start()
-            Dim port = DirectCast(listener.LocalEndpoint, IPEndPoint).Port
+        Using kept = StartedDatabase.Keep("M_FI_StationMaster"), answers As New ModalAnswerer
+            Dim db = StartedDatabase.Create()
+            db.Execute("insert into FI_ITMMAST (ITEM_CD, ITEM_DESC) values ('T001', 'Masala Tea')")
+            db.Execute("insert into FI_ITMMAST (ITEM_CD, ITEM_DESC) values ('C001', 'Cold Coffee')")
+            Dim port = FreePort()
+            StartedDatabase.SetStation("Port_No", port)
             StartedDatabase.SetStation("SERVER_IP", "127.0.0.1")
             StartedDatabase.SetStation("SERVER_PORT", port)
-            StartedDatabase.SetStation("StationID", CShort(3))
-            ' The server station: reads one request up to its end marker and answers with two items.
-            Dim request As DataSet = Nothing
-            Dim server = Threading.Tasks.Task.Run(Sub()
-                                                      Using client = listener.AcceptTcpClient(), stream = client.GetStream()
-                                                          Dim received As New IO.MemoryStream
-                                                          Dim buffer(4095) As Byte
-                                                          Do
-                                                              Dim n = stream.Read(buffer, 0, buffer.Length)
-                                                              received.Write(buffer, 0, n)
-                                                              If n = 0 OrElse Array.IndexOf(buffer, CByte(3), 0, n) >= 0 Then Exit Do
-                                                          Loop
-                                                          Dim text = Encoding.UTF8.GetString(received.ToArray()).Trim(ChrW(2), ChrW(3))
-                                                          request = New DataSet()
-                                                          request.ReadXml(New IO.StringReader(text))
-                                                          Dim reply = Encoding.UTF8.GetBytes(ChrW(2) & "<DS><RS><ITEM_CD>T001</ITEM_CD><ITEM_DESC>Masala Tea</ITEM_DESC></RS><RS><ITEM_CD>C001</ITEM_CD><ITEM_DESC>Cold Coffee</ITEM_DESC></RS></DS>" & ChrW(3))
-                                                          stream.Write(reply, 0, reply.Length)
-                                                      End Using
-                                                  End Sub)
-            Dim query = StartedDatabase.Main.GetMethod("GetDataSet_FROM_TCPSERVER")
-            Using answers As New ModalAnswerer
-                Dim args As Object() = {"select ITEM_CD,ITEM_DESC from FI_ITMMAST", New DataSet(), True, Nothing}
-                Assert.True(CBool(query.Invoke(Nothing, args)))
-                Assert.True(server.Wait(5000))
-                Dim items = DirectCast(args(1), DataSet).Tables(0)
-                Assert.Equal({"T001 Masala Tea", "C001 Cold Coffee"}, items.Rows.Cast(Of DataRow)().Select(Function(r) r("ITEM_CD") & " " & r("ITEM_DESC")))
-                Dim sent = request.Tables("SOCK_DATA").Rows(0)
-                Assert.Equal("RQ_EXECUTE_QUERY", sent("REQUEST"))
-                Assert.Equal("select ITEM_CD,ITEM_DESC from FI_ITMMAST", sent("QUERY"))
-                Assert.Equal("select ITEM_CD,ITEM_DESC from FI_ITMMAST", sent("SQL_COMMAND"))
-                Assert.Equal("3", sent("STATION_ID"))
-                Assert.Empty(answers.Told)
+            Dim mainScreen = StartTests.Start(db.Server, db.Name)
+            Try
+                Using stationForm As New TorveVan.Frm_FI_StationMaster
+                    stationForm.Show()
+                    answers.Told.Clear()
+                    ModalAnswerer.Find(Of Button)(stationForm, "Cmd_Check_Connection").PerformClick()
+                    Assert.Equal({"Successfully Communicated..........!"}, answers.Told)
+                End Using
+                answers.Told.Clear()
 
-                ' With the server station gone the query fails, and the user is told why.
-                listener.Stop()
-                args = {"select ITEM_CD from FI_ITMMAST", New DataSet(), True, Nothing}
-                Assert.False(CBool(query.Invoke(Nothing, args)))
-                Assert.Contains(answers.Told, Function(t) t.StartsWith("Executing Query : "))
-            End Using
+                ' The reply keeps the column that holds only NULLs.
+                Dim query = StartedDatabase.Main.GetMethod("GetDataSet_FROM_TCPSERVER")
+                Dim args As Object() = {"select ITEM_CD,ITEM_DESC,ITEM_DESC_SL from FI_ITMMAST order by ITEM_CD", New DataSet(), True, Nothing}
+                Assert.True(CBool(query.Invoke(Nothing, args)))
+                Dim items = DirectCast(args(1), DataSet).Tables(0)
+                Assert.Equal({"C001 Cold Coffee ", "T001 Masala Tea "}, items.Rows.Cast(Of DataRow)().Select(Function(r) r("ITEM_CD") & " " & r("ITEM_DESC") & " " & r("ITEM_DESC_SL").ToString()))
+
+                Dim command = StartedDatabase.Main.GetMethod("ExecuteSQL_FROM_TCPSERVER")
+                Assert.True(CBool(command.Invoke(Nothing, {"update FI_ITMMAST set ITEM_DESC = 'Iced Coffee' where ITEM_CD = 'C001'", True, Nothing})))
+                Assert.Equal("Iced Coffee", db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = 'C001'"))
+                ' A command the server fails on gets no reply.
+                Assert.False(CBool(command.Invoke(Nothing, {"update NO_SUCH_TABLE set X = 1", True, Nothing})))
+                Assert.Empty(answers.Told)
+            Finally
+                mainScreen.Close()
+                mainScreen.Dispose()
+            End Try
+
+            ' With the server station closed the query fails, and the user is told why.
+            Dim again As Object() = {"select ITEM_CD from FI_ITMMAST", New DataSet(), True, Nothing}
+            Assert.False(CBool(StartedDatabase.Main.GetMethod("GetDataSet_FROM_TCPSERVER").Invoke(Nothing, again)))
+            Assert.Contains(answers.Told, Function(t) t.StartsWith("Executing Query : "))
         End Using
     End Sub
 

@@ -358,6 +358,7 @@ Partial Public Class Frm_Main_Entry
             End If
         End If
         Call Check_Record_IN_Station_ID()
+        M_Proc_Start_Listening()
 
         M_Demo_Module(M_Frm_Main_Entry.Cmd_MB_Register_License, False)
         If M_Window_User_IS_From_Remote_Session = False Then
