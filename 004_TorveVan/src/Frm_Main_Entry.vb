@@ -113,6 +113,7 @@ Partial Public Class Frm_Main_Entry
 
         End Try
 
+        M_Proc_Stop_Listening()
         M_Proc_Close_Connection_Gloablly()
 
         M_Proc_Kot_Close_Connection_Gloablly()
@@ -131,7 +132,6 @@ Partial Public Class Frm_Main_Entry
         ' FormClosed runs after FormClosing, so the logout record is written before the pole
         ' display port is closed.
         M_Pole_Display_Com_Port_Close(M_Pole_Display_Com_Port)
-        M_Proc_Stop_Listening()
     End Sub
 
     Private Sub Frm_Main_Entry_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
