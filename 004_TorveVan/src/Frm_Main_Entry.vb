@@ -113,6 +113,7 @@ Partial Public Class Frm_Main_Entry
 
         End Try
 
+        M_Proc_Stop_Listening()
         M_Proc_Close_Connection_Gloablly()
 
         M_Proc_Kot_Close_Connection_Gloablly()
