@@ -24,7 +24,7 @@ Public Class BackOfficeTests
         Public Typed As String = ""
         ''' <summary>A window of this type name the test answers itself.</summary>
         Public Leave As String = ""
-        ''' <summary>A list (004's Frm_Help) selects the row whose first column is Pick.</summary>
+        ''' <summary>A list (Frm_Help) selects the row whose first column is Pick.</summary>
         Public Pick As String = ""
         Private ReadOnly m_Timer As New Timer With {.Interval = 100}
 
@@ -39,12 +39,17 @@ Public Class BackOfficeTests
                 Opened.Add(f.GetType().Name & ": " & If(message.Length > 0, message(0).Text, f.Text))
                 If f.Controls.Find("Cmd_MB_Yes", True).Any(Function(c) c.Visible) Then
                     DirectCast(f.Controls.Find("Cmd_MB_Yes", True)(0), Button).PerformClick()
-                ElseIf f.GetType().FullName = "TorveVan.Frm_Help" AndAlso Pick <> "" Then
+                    ' Yes, and the list's Select, end their dialog with Hide, after which Mono
+                    ' leaves a dialog under it disabled; a DialogResult ends it the way Mono
+                    ' re-enables that one from.
+                    f.DialogResult = DialogResult.OK
+                ElseIf f.GetType().Name = "Frm_Help" AndAlso Pick <> "" Then
                     Dim grid = DirectCast(f.Controls.Find("fg1", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
                     For r = 1 To grid.Rows.Count - 1
                         If CStr(grid(r, 1)).Trim = Pick Then grid.Row = r
                     Next
                     DirectCast(f.Controls.Find("Cmd_Select", True)(0), Button).PerformClick()
+                    f.DialogResult = DialogResult.OK
                 ElseIf f.GetType().Name = "Frm_Key_Board_INPUT" Then
                     f.Controls.Find("Txt_input", True)(0).Text = Typed
                     f.Hide()

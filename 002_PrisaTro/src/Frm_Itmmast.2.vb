@@ -159,27 +159,52 @@ Partial Public Class Frm_Itmmast
     End Sub
 
     ''' <summary>
-    ''' Shows the stock item with this code; False when there is none.
+    ''' Shows the item with this code as M_Proc_FI_Itmmast_GETDATA reads it, with its locations
+    ''' and linked stock items, and opens the fields for the chosen action; False when there is
+    ''' none.
     ''' </summary>
     Private Function Fill_Item_Data(ByVal X_Item_Cd As String) As Boolean
-        Dim X_Error As String = ""
-        Dim X_Ds As DataSet = GetDataSet_With_Parameters("select ITEM_CD,ITEM_DESC,ITEM_DESC_SL,UNIT,AVG_COST from ITMMAST where ITEM_CD=@P1", X_Error, New List(Of Object) From {X_Item_Cd.Trim})
-        If X_Ds Is Nothing OrElse X_Ds.Tables(0).Rows.Count = 0 Then Return False
-        With X_Ds.Tables(0).Rows(0)
+        Dim X_Trans As New PrisaTroTrans(XX_POS_Local, XX_IXBEVO_User_Name, XX_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, "")
+        Dim X_Result As String = ""
+        If X_Trans.M_Proc_FI_Itmmast_GETDATA(X_Item_Cd, X_Result, X_item_ds, False) = False Then Return False
+        X_First_Load_KI = True
+        With X_item_ds.Tables("FI_ITMMAST").Rows(0)
             TXT_ID.Text = .Item("ITEM_CD").ToString.Trim
+            DB_ItemID.Value = Val(.Item("ItemID").ToString)
             TXT_ITEM_DESC.Text = .Item("ITEM_DESC").ToString.Trim
             TXT_ITEM_DESC_SL.Text = .Item("ITEM_DESC_SL").ToString.Trim
             Cbo_Unit.Text = .Item("UNIT").ToString.Trim
-            db_Item_Cost.Value = Val(.Item("AVG_COST").ToString)
+            CBO_GRP_MASTER.SelectedValue = .Item("GRP_CD").ToString.Trim
+            Cbo_ACTIVE_INACTIVE.SelectedValue = .Item("ACTIVE_INACTIVE").ToString.Trim
+            cbo_BAR_CODE_NON_BAR_CODE.SelectedValue = .Item("BAR_CODE_NON_BAR_CODE").ToString.Trim
+            cbo_change_rate_allow.SelectedValue = .Item("ALLOW_CHANGE_RATE").ToString.Trim
+            M_Proc_Combo_Selected_Text(Cbo_Type_Of_Item, .Item("TYPE_OF_ITEM").ToString)
+            Cbo_IMEI_Req.Text = .Item("IMEI_Req").ToString.Trim
+            Cbo_TAX_Price_Mode.Text = .Item("TAX_Price_Mode").ToString.Trim
+            Txt_Bar_Code.Text = .Item("BarCode").ToString.Trim
+            Txt_Ingredients.Text = .Item("Ingredients").ToString.Trim
+            Db_Rate.Value = Val(.Item("SALE_PRICE").ToString)
+            db_Item_Cost.Value = Val(.Item("item_cost").ToString)
+            db_TAX1.Value = Val(.Item("TAX1").ToString)
+            db_TAX2.Value = Val(.Item("TAX2").ToString)
+            db_MC_PER.Value = Val(.Item("Municipality Charges %").ToString)
+            db_SC_PER.Value = Val(.Item("Service Charges %").ToString)
+            Db_Max_Allow_Discount_Per.Value = Val(.Item("MaxDiscAllowed%").ToString)
         End With
+        FG_Location.DataSource = X_item_ds.Tables("FI_ITMMAST_LOCATION")
+        M_Proc_Fg_Beautification(FG_Location, True)
+        fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST.DataSource = X_item_ds.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST")
+        X_First_Load_KI = False
+        M_Proc_Set_ADD_MODIFY_DELETE_BUTTONS(CStr(LBL_ACTION.Tag), TS_Menu, GrpBox_Form_Detial, FlowLayoutPanel1, True)
         Return True
     End Function
 
     ''' <summary>
-    ''' Picks a stock item from the list and shows it.
+    ''' Picks an item from the list and shows it for the chosen action (Modify when none is).
     ''' </summary>
     Private Sub Cmd_MB_Call_Item_Help_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cmd_MB_Call_Item_Help.Click
-        Dim X_Picked As Array = Proc_Item_Help("", "", Cmd_MB_Call_Item_Help, "Items", False, False)
+        If CStr(LBL_ACTION.Tag) = "" Or CStr(LBL_ACTION.Tag) = "ADD" Then Set_Action("MODIFY")
+        Dim X_Picked As Array = Proc_Item_Help("select ITEM_CD as [Code],ITEM_DESC as [Name],SALE_PRICE as [Price] from FI_ITMMAST order by ITEM_DESC", "", Cmd_MB_Call_Item_Help, "Items", False, False)
         If X_Picked Is Nothing OrElse X_Picked(0).ToString = "" Then Exit Sub
         Fill_Item_Data(X_Picked(0).ToString)
     End Sub
@@ -189,11 +214,12 @@ Partial Public Class Frm_Itmmast
     End Sub
 
     ''' <summary>
-    ''' Enter on a code shows that item, or the list when the code is not an item.
+    ''' Enter on a new item's code goes on; otherwise it shows that item, or the list when the
+    ''' code is not an item.
     ''' </summary>
     Private Sub TXT_ID_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TXT_ID.KeyPress
         If e.KeyChar <> vbCr Or TXT_ID.Text.Trim = "" Then Exit Sub
-        If Fill_Item_Data(TXT_ID.Text) Then
+        If CStr(LBL_ACTION.Tag) = "ADD" OrElse Fill_Item_Data(TXT_ID.Text) Then
             XX_SEND_KEY(sender, e)
         Else
             Cmd_MB_Call_Item_Help_Click(sender, e)
@@ -233,7 +259,7 @@ Partial Public Class Frm_Itmmast
             Dim X_Error As String = "", X_Errors As String = ""
             For I As Integer = 1 To X_Form.fg1.Rows.Count - 1
                 If M_Proc_C1_Get_data_From_Cell(X_Form.fg1.Rows(I), 0) = "" Then Exit For
-                ExecuteSQL_With_Parameters("update ITMMAST set ITEM_DESC_SL=@P1 where " & IIf(X_By_Code, "ITEM_CD", "ITEM_DESC") & "=@P2", X_Error, New List(Of Object) From {
+                ExecuteSQL_With_Parameters("update FI_ITMMAST set ITEM_DESC_SL=@P1 where " & IIf(X_By_Code, "ITEM_CD", "ITEM_DESC") & "=@P2", X_Error, New List(Of Object) From {
                     M_Proc_C1_Get_data_From_Cell(X_Form.fg1.Rows(I), 1), M_Proc_C1_Get_data_From_Cell(X_Form.fg1.Rows(I), 0)})
                 If X_Error.Trim <> "" Then X_Errors = X_Errors & vbCrLf & X_Error
             Next
@@ -267,4 +293,224 @@ Partial Public Class Frm_Itmmast
     Private Sub TextBox1_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox1.GotFocus
         TXT_ID.Focus()
     End Sub
+#Region "Form events"
+    ''' <summary>
+    ''' Sets up the form as the menu opens it: the toolbar of the user's rights for the menu, the
+    ''' Save / Exit buttons (shaped like the hidden ThinkSoftLib0011), the lists of the combos and
+    ''' the location grid. Nothing can be saved until Add, Modify or Delete is chosen.
+    ''' </summary>
+    Private Sub Frm_Itmmast_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        M_Proc_TS_Menu_Generate(XX_IXBEVO_User_Name, X_Frm_FI_Itmmast_Menu_Name, TS_Menu, XX_POS_Local)
+        ReDim X_Array_TSI(TS_Menu.Items.Count - 1)
+        For I As Integer = 0 To TS_Menu.Items.Count - 1
+            X_Array_TSI(I) = TS_Menu.Items(I)
+            AddHandler X_Array_TSI(I).Click, AddressOf X_TS_Menu_Item_Click
+        Next
+        Dim X_Captions() As String = {"Save", "Exit"}
+        ReDim X_Array_MB_Button(X_Captions.Length - 1)
+        For I As Integer = 0 To X_Captions.Length - 1
+            X_Array_MB_Button(I) = New ThinkSoftLib001.ThinkSoftLib001
+            M_Proc_Transfer_Property_MB_BUTTON(ThinkSoftLib0011, X_Array_MB_Button(I), False)
+            X_Array_MB_Button(I).Name = "Cmd_MB_" & X_Captions(I)
+            X_Array_MB_Button(I).Text = X_Captions(I)
+            X_Array_MB_Button(I).Tag = X_Captions(I).ToUpper
+            FlowLayoutPanel1.Controls.Add(X_Array_MB_Button(I))
+        Next
+        AddHandler X_Array_MB_Button(0).Click, AddressOf X_Cmd_MB_Save_Click
+        AddHandler X_Array_MB_Button(1).Click, AddressOf X_Cmd_MB_Exit_Click
+
+        X_First_Load_KI = True
+        M_Proc_Fill_Combo_Box("FI_GRP_MASTER", CBO_GRP_MASTER, ComboBoxStyle.DropDownList, Nothing)
+        M_Proc_Fill_Combo_Box("UNIT_MASTER", Cbo_Unit, ComboBoxStyle.DropDown, Nothing)
+        M_Proc_Fill_Combo_Box("select 'A' as [Code],'Active' as [NAME] union all select 'I','InActive'", Cbo_ACTIVE_INACTIVE, ComboBoxStyle.DropDownList, Nothing)
+        M_Proc_Fill_Combo_Box("select 'B' as [Code],'BarCode' as [NAME] union all select 'N','Non-BarCode'", cbo_BAR_CODE_NON_BAR_CODE, ComboBoxStyle.DropDownList, Nothing)
+        M_Proc_Fill_Combo_Box("select 'N' as [Code],'No' as [NAME] union all select 'Y','Yes'", cbo_change_rate_allow, ComboBoxStyle.DropDownList, Nothing)
+        M_Proc_Fill_Combo_Box("CATEGORY MASTER", Cbo_Type_Of_Item, ComboBoxStyle.DropDownList, Nothing)
+        Cbo_IMEI_Req.Items.AddRange(New Object() {"No", "Yes"})
+        Cbo_IMEI_Req.SelectedIndex = 0
+        Cbo_TAX_Price_Mode.Items.AddRange(New Object() {"NA", "Inclusive", "Exclusive"})
+        Cbo_TAX_Price_Mode.SelectedIndex = 0
+        Dim X_Error As String = ""
+        Dim X_Ds As DataSet = GetDataSet("select TAX_TEXT,TAX_NAME from FI_TAX_NAME", X_Error, "", True)
+        If X_Error.Trim = "" Then
+            For Each X_Row As DataRow In X_Ds.Tables(0).Rows
+                If X_Row("TAX_TEXT").ToString.Trim = "TAX1" Then Txt_TAX1_NAME.Text = X_Row("TAX_NAME").ToString.Trim
+                If X_Row("TAX_TEXT").ToString.Trim = "TAX2" Then Txt_TAX2_NAME.Text = X_Row("TAX_NAME").ToString.Trim
+            Next
+        End If
+        lbl_TAX1_NAME_value.Text = Txt_TAX1_NAME.Text
+        lbl_TAX2_NAME_value.Text = Txt_TAX2_NAME.Text
+        XX_TAX_Country = M_Get_TAX_Country()
+        lbl_TAX_Message.Visible = (XX_TAX_Country = "" Or XX_TAX_Country = "NA")
+        Fill_Locations()
+        X_First_Load_KI = False
+        LBL_ACTION.Tag = ""
+        LBL_ACTION.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' The location grid for a new item: every single (non-group) location, ticked.
+    ''' </summary>
+    Private Sub Fill_Locations()
+        Dim X_Error As String = ""
+        Dim X_Ds As DataSet = GetDataSet("select '1' as [Check],loc_sname as [Location],loc_code from FI_LOC_MASTER where GROUP_YN='N' order by loc_sname", X_Error, "", True)
+        If X_Error.Trim <> "" Then Exit Sub
+        FG_Location.DataSource = X_Ds.Tables(0)
+        M_Proc_Fg_Beautification(FG_Location, True)
+    End Sub
+
+    ''' <summary>
+    ''' Puts the form into the mode of the toolbar button (ADD, MODIFY, DELETE, VIEW); HELP picks
+    ''' the item to modify, delete or view.
+    ''' </summary>
+    Private Sub X_TS_Menu_Item_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If CStr(CType(sender, ToolStripItem).Tag) = "HELP" Then
+            Cmd_MB_Call_Item_Help_Click(Cmd_MB_Call_Item_Help, e)
+            Exit Sub
+        End If
+        Set_Action(CStr(CType(sender, ToolStripItem).Tag))
+    End Sub
+
+    Private Sub Set_Action(ByVal X_Action As String)
+        Clear_Objects()
+        LBL_ACTION.Tag = X_Action
+        LBL_ACTION.Text = X_Action
+        M_Proc_Set_ADD_MODIFY_DELETE_BUTTONS(X_Action, TS_Menu, GrpBox_Form_Detial, FlowLayoutPanel1, False)
+        If X_Action = "ADD" Then
+            Fill_Locations()
+            TXT_ID.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Empties the entry fields for the next item.
+    ''' </summary>
+    Private Sub Clear_Objects()
+        For Each X_Text As Control In New Control() {TXT_ID, TXT_ITEM_DESC, Cbo_Unit, TXT_ITEM_DESC_SL, Txt_Bar_Code, Txt_Alias_01, Txt_Ingredients}
+            X_Text.Text = ""
+        Next
+        For Each X_Number As NumericUpDown In New NumericUpDown() {DB_ItemID, Db_Rate, db_Item_Cost, db_MIN_STK_LEVEL, db_MAX_STK_LEVEL}
+            X_Number.Value = X_Number.Minimum
+        Next
+        X_item_ds = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' The action must be ADD, MODIFY or DELETE; to add or modify, the item needs a name, a unit
+    ''' and a group.
+    ''' </summary>
+    Private Function Check_Data(ByRef X_Result As String, ByVal X_Action As String) As Boolean
+        X_Result = ""
+        If X_Action <> "ADD" And X_Action <> "MODIFY" And X_Action <> "DELETE" Then
+            X_Result = "Please select Add / Modify / Delete.......!"
+        ElseIf X_Action <> "DELETE" Then
+            If TXT_ITEM_DESC.Text.Trim = "" Then X_Result = X_Result & "Please enter Description.......!" & vbCrLf
+            If Cbo_Unit.Text.Trim = "" Then X_Result = X_Result & "Please enter Unit.......!" & vbCrLf
+            If (CBO_GRP_MASTER.SelectedValue & "").Trim = "" Then X_Result = X_Result & "Please select Group.......!" & vbCrLf
+        End If
+        Return X_Result = ""
+    End Function
+
+    ''' <summary>
+    ''' A value of the loaded item for a column this form has no field for, so that saving keeps
+    ''' it; a new item takes the default the menu item form (Frm_FI_Itmmast) starts with.
+    ''' </summary>
+    Private Function Kept_Value(ByVal X_Column As String, ByVal X_Default As Object) As Object
+        If X_item_ds Is Nothing Then Return X_Default
+        Dim X_Value As Object = X_item_ds.Tables("FI_ITMMAST").Rows(0).Item(X_Column)
+        Return IIf(IsDBNull(X_Value) OrElse X_Value.ToString.Trim = "", X_Default, X_Value)
+    End Function
+
+    ''' <summary>
+    ''' The form's values as M_Proc_Transaction_FI_Itmmast reads them: table FI_ITMMAST (one row),
+    ''' FI_ITMMAST_LOCATION (a row per location of FG_Location, column 1 the tick, the loc_code
+    ''' column the location) and FI_ITMMAST_LINK_IXBEVO_ITMMAST (the stock items linked in the
+    ''' recipe grid).
+    ''' </summary>
+    Private Function Create_DataSet_For_Saving_Data() As DataSet
+        Dim X_DataSet As New DataSet("FIITMMAST")
+        Dim X_Item As DataTable = X_DataSet.Tables.Add("FI_ITMMAST")
+        Dim X_Prices() As Object = {Kept_Value("Dine_IN_Price", 0), Kept_Value("Counter_Price", 0), Kept_Value("Delivery_Price", 0), Kept_Value("Corporate_Price", 0), Kept_Value("Drive_Through_Price", 0), Kept_Value("Staff_Price", 0)}
+        Dim X_Values As New Dictionary(Of String, Object) From {
+            {"ITEM_CD", TXT_ID.Text.Trim}, {"ITEMID", DB_ItemID.Value}, {"ITEM_DESC", TXT_ITEM_DESC.Text.Trim}, {"UNIT", Cbo_Unit.Text.Trim},
+            {"SALE_PRICE", Db_Rate.Value}, {"USER_NAME", XX_IXBEVO_User_Name}, {"ACTIVE_INACTIVE", Cbo_ACTIVE_INACTIVE.SelectedValue & ""},
+            {"TYPE_OF_ITEM", Cbo_Type_Of_Item.Text.Trim}, {"BAR_CODE_NON_BAR_CODE", cbo_BAR_CODE_NON_BAR_CODE.SelectedValue & ""},
+            {"ALLOW_CHANGE_RATE", cbo_change_rate_allow.SelectedValue & ""}, {"GRP_CD", CBO_GRP_MASTER.SelectedValue & ""}, {"GRP_SNAME", CBO_GRP_MASTER.Text.Trim},
+            {"MAKE_TIME", Kept_Value("MAKE_TIME", 0)}, {"SERVICE_PROVIDER_REQUIRE", Kept_Value("SERVICE_PROVIDER_REQUIRE", "No")},
+            {"Dine_IN_Price", X_Prices(0)}, {"Counter_Price", X_Prices(1)}, {"Delivery_Price", X_Prices(2)}, {"Corporate_Price", X_Prices(3)},
+            {"Drive_Through_Price", X_Prices(4)}, {"Staff_Price", X_Prices(5)},
+            {"Product_Mode", Kept_Value("Product_Mode", "Single")}, {"ITEM_DESC_SL", TXT_ITEM_DESC_SL.Text.Trim},
+            {"Order_By", Kept_Value("Order_By", 0)}, {"BarCode", Txt_Bar_Code.Text.Trim}, {"Single_Inventory_Item", Kept_Value("Single_Inventory_Item", "No")},
+            {"item_cost", db_Item_Cost.Value}, {"IMEI_Req", Cbo_IMEI_Req.Text.Trim}, {"Change_Name_Allow", Kept_Value("Change_Name_Allow", "No")},
+            {"KOT_Display_At_Station_ID", Kept_Value("KOT_Display_At_Station_ID", 0)}, {"Ingredients", Txt_Ingredients.Text.Trim},
+            {"Food_Dept_Name", Kept_Value("Food_Dept_NameX", "")}, {"Allow_KOT_Void_Time", Kept_Value("Allow_KOT_Void_Time", 0)},
+            {"TAX1", db_TAX1.Value}, {"TAX2", db_TAX2.Value}, {"TAX_Price_Mode", Cbo_TAX_Price_Mode.Text.Trim}, {"MC_PER", db_MC_PER.Value}, {"SC_PER", db_SC_PER.Value},
+            {"Max_Allow_Discount_Per", Db_Max_Allow_Discount_Per.Value}, {"Veg_Non_Veg", Kept_Value("Veg_Non_Veg", "Vegetarian")},
+            {"Handle_Inventory", Kept_Value("Handle_Inventory", "0")}, {"MIN_STK_LEVEL", db_MIN_STK_LEVEL.Value}, {"MAX_STK_LEVEL", db_MAX_STK_LEVEL.Value}}
+        For Each X_Pair In X_Values
+            X_Item.Columns.Add(X_Pair.Key)
+        Next
+        X_Item.Rows.Add(X_Values.Values.ToArray)
+
+        Dim X_Location As DataTable = X_DataSet.Tables.Add("FI_ITMMAST_LOCATION")
+        For Each X_Column As String In {"SELECTED", "LOC_CODE", "ITEM_CD", "SALE_PRICE", "Dine_IN_Price", "Counter_Price", "Delivery_Price", "Corporate_Price", "Drive_Through_Price", "Staff_Price", "ACTIVE_INACTIVE"}
+            X_Location.Columns.Add(X_Column)
+        Next
+        For I As Integer = 1 To FG_Location.Rows.Count - 1
+            X_Location.Rows.Add(IIf(FG_Location(I, 1) & "" = "1" Or FG_Location(I, 1) & "" = "True", "1", "0"), FG_Location(I, FG_Location.Cols.IndexOf("loc_code")) & "", TXT_ID.Text.Trim, Db_Rate.Value,
+                                X_Prices(0), X_Prices(1), X_Prices(2), X_Prices(3), X_Prices(4), X_Prices(5), "1")
+        Next
+
+        Dim X_Link As DataTable = X_DataSet.Tables.Add("FI_ITMMAST_LINK_IXBEVO_ITMMAST")
+        For Each X_Column As String In {"ITEM_CD", "IXBEVO_ITEM_CD", "CONVERSION_FACTOR", "Deduct_BOM_Y_N"}
+            X_Link.Columns.Add(X_Column)
+        Next
+        With fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST
+            For I As Integer = 1 To .Rows.Count - 1
+                If .Cols.IndexOf("IXBEVO_ITEM_CD") > 0 AndAlso (.Item(I, .Cols.IndexOf("IXBEVO_ITEM_CD")) & "").Trim <> "" Then
+                    X_Link.Rows.Add(TXT_ID.Text.Trim, .Item(I, .Cols.IndexOf("IXBEVO_ITEM_CD")) & "", Val(.Item(I, .Cols.IndexOf("CONVERSION_FACTOR")) & ""), .Item(I, .Cols.IndexOf("Deduct_BOM_Y_N")) & "")
+                End If
+            Next
+        End With
+        Return X_DataSet
+    End Function
+
+    ''' <summary>
+    ''' Checks the form with Check_Data and saves it under the action held in LBL_ACTION.Tag
+    ''' through M_Proc_Transaction_FI_Itmmast, as Frm_FI_Itmmast saves. Returns False if the check
+    ''' or the transaction fails, with the message in X_Result.
+    ''' </summary>
+    Private Function Save_Data(ByRef X_Result As String) As Boolean
+        If Check_Data(X_Result, CStr(LBL_ACTION.Tag)) = False Then Return False
+        Dim X_Trans As New PrisaTroTrans(XX_POS_Local, XX_IXBEVO_User_Name, XX_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, "")
+        If X_Trans.M_Proc_Transaction_FI_Itmmast(M_Proc_DataTable_XML(Create_DataSet_For_Saving_Data()), CStr(LBL_ACTION.Tag), X_Result, XX_POS_Local) = False Then Return False
+        MsgBox(X_Result, MsgBoxStyle.Information)
+        Clear_Objects()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Saves the form under the chosen action; a deletion is asked for first.
+    ''' </summary>
+    Private Sub X_Cmd_MB_Save_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim X_Result As String = ""
+        If CStr(LBL_ACTION.Tag) = "DELETE" Then
+            Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to delete item : " & TXT_ITEM_DESC.Text.Trim & "  ......?", "YesNo", True)
+            X_MsgBox.ShowDialog()
+            Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = 1)
+            X_MsgBox.Dispose()
+            If X_Yes = False Then Exit Sub
+        End If
+        If Save_Data(X_Result) = False Then
+            Show_Message(X_Result)
+        ElseIf CStr(LBL_ACTION.Tag) <> "ADD" Then
+            Set_Action(CStr(LBL_ACTION.Tag))
+        End If
+    End Sub
+
+    Private Sub X_Cmd_MB_Exit_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Me.Close()
+    End Sub
+#End Region
+
 End Class

@@ -118,5 +118,19 @@ Partial Public Class Frm_Itmmast
     Dim X_Default_Value_MC_PER As Double
     Dim X_Default_Value_SC_PER As Double
 
+    ''' <summary>
+    ''' X_Menu_Name is the menu ID the form was opened from.
+    ''' </summary>
+    Public Sub New(ByVal X_POS_Local As Boolean, ByVal X_IXBEVO_User_Name As String, ByVal X_IXBEVO_User_Password As String, ByVal X_Db_Type As String, ByVal X_DB_Name As String, ByVal X_SQL_SERVER_NM As String, ByVal X_Loc_Code As String, ByVal X_Menu_Name As String)
+        InitializeComponent()
+        XX_POS_Local = X_POS_Local
+        XX_IXBEVO_User_Name = X_IXBEVO_User_Name
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_Db_Type = X_Db_Type
+        XX_DB_Name = X_DB_Name
+        XX_SQL_SERVER_NM = X_SQL_SERVER_NM
+        XX_Loc_Code = X_Loc_Code
+        X_Frm_FI_Itmmast_Menu_Name = X_Menu_Name
+    End Sub
 
 End Class

@@ -173,7 +173,7 @@ Partial Public Class MDI_BackOffice
     End Sub
 
     Private Sub Mnu_Itmmast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Itmmast.Click
-        XX_Show_Form(New Frm_Itmmast)
+        XX_Show_Form(New Frm_Itmmast(True, M_User_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_Company_Data.LOC_CODE.Trim, "1056"))
     End Sub
 
     Private Sub Mnu_Driver_Master_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Driver_Master.Click
