@@ -407,31 +407,10 @@ Public Class BackOfficeTests
 #Region "Frm_FI_POS_Configuration"
 
 
-    ''' <summary>
-    ''' The inventory masters the POS configuration's lists offer, one of each, as the inventory
-    ''' back office would have them: the templates of the four documents, a location, a customer
-    ''' and a supplier, the sale and purchase accounts, a currency, a branch and a cost centre.
-    ''' </summary>
-    Private Shared Sub InventoryMasters(ByVal db As TestDatabase)
-        For Each document In {({"DO", "Delivery Order"}), ({"SI", "Sale"}), ({"PU", "Purchase"}), ({"PR", "Purchase Return"})}
-            db.Execute("insert into RefNoRecord(Type,Trancation_Type,Document_Type) values(@p0,@p1,@p1)", document(0), document(1))
-        Next
-        db.Execute("insert into LOC_MASTER(LOC_CODE,LOC_SNAME,LOC_NAME,GROUP_YN) values('00002','STORE','MAIN STORE','N')")
-        db.Execute("insert into PTMAST(PARTY_CD,PARTY_NM,ACC_TYPE) values('00101','CASH CUSTOMER','DEBITOR')")
-        db.Execute("insert into PTMAST(PARTY_CD,PARTY_NM,ACC_TYPE) values('00102','FOOD SUPPLIER','CREDITOR')")
-        For Each account In {({"00043", "FOOD SALE", "00001-00030-"}), ({"00044", "FOOD PURCHASE", "00001-00032-"}), ({"00045", "FOOD PURCHASE RETURN", "00001-00032-"})}
-            db.Execute("insert into acccodemast(ACC_CODE,ACC_CODE_DESC,TYPE_GROUP_VENDOR) values(@p0,@p1,'V')", account(0), account(1))
-            db.Execute("insert into acccoderela(ACC_CODE,LEVEL_TEXT) values(@p0,@p1)", account(0), account(2) & account(0))
-        Next
-        db.Execute("insert into CurrencyMast(Currency_Short_Name,Conv_Factor) values('AED',1)")
-        db.Execute("insert into TBL_BRANCH_MASTER(BRANCH_CODE,BRANCH_SNAME,GROUP_YN) values('00002','MAIN','N')")
-        db.Execute("insert into COSTCENTER_MASTER(COST_CODE,COST_NAME,GROUP_YN) values('00002','KITCHEN','N')")
-    End Sub
-
+    ''' <summary>On a new database: the lists offer the back-office masters' base rows of the schema.</summary>
     <Fact>
     Public Sub PosConfiguration_RowSaved_ThenDeleted()
         Dim db = BackOfficeDatabase()
-        InventoryMasters(db)
         Using answers As New Answerer
             Dim form = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.Frm_FI_POS_Configuration")), Form)
             form.Show()

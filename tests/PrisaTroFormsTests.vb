@@ -74,7 +74,7 @@ Public Class PrisaTroFormsTests
     ''' <summary>
     ''' A button of the flow panel at the bottom, found by its tag (SAVE, EXIT, ...).
     ''' </summary>
-    Private Shared Sub ClickPanel(ByVal form As Form, ByVal tag As String)
+    Friend Shared Sub ClickPanel(ByVal form As Form, ByVal tag As String)
         Find(Of FlowLayoutPanel)(form, "FlowLayoutPanel1").Controls.OfType(Of Button)().First(Function(c) CStr(c.Tag) = tag).PerformClick()
         Application.DoEvents()
     End Sub
@@ -226,38 +226,30 @@ Public Class PrisaTroFormsTests
     Private Const Password As String = "secret"
 
     ''' <summary>
-    ''' The masters a purchase names: the user who posts it, cost centre MAIN, branch COMMON, sale
-    ''' executive Default, supplier Fresh Farms and the purchase and purchase-return accounts,
-    ''' automatic numbering for types P and PR, store SHOP with items R001 and R002 (ten of each in
-    ''' stock) and location 00002's purchase settings.
+    ''' The masters a purchase names beyond the schema's base rows (cost centre MAIN, branch COMMON,
+    ''' sale executive Default, the purchase and purchase-return accounts 00042 and 00043, automatic
+    ''' numbering PI and PR, store MAIN): the user who posts it, supplier Fresh Farms, items R001
+    ''' and R002 (ten of each in stock at the store) and location 00002's purchase settings.
     ''' </summary>
     Private Shared Function PurchaseDatabase() As TestDatabase
         Dim db = StoreDatabase()
         db.Execute("insert into usermast (user_name, PASS_WORD, user_desc) values (@p0, @p1, @p2)", User, Password, "Back office")
-        db.Execute("insert into COSTCENTER_MASTER (COST_CODE, COST_SNAME, COST_NAME, GROUP_YN) values (@p0, @p1, @p2, @p3)", "00002", "MAIN", "MAIN", "N")
-        db.Execute("insert into TBL_BRANCH_MASTER (BRANCH_CODE, BRANCH_SNAME, GROUP_YN) values (@p0, @p1, @p2)", "00002", "COMMON", "N")
-        db.Execute("insert into SalesExecutavieMast (SalePer_Id, SalePer_Name) values (@p0, @p1)", 1, "Default")
-        For Each party In {({"00201", "Fresh Farms", "CREDITOR"}), ({"00041", "Purchases", "P"}), ({"00047", "Purchase Returns", "P"})}
-            db.Execute("insert into ptmast (party_cd, party_nm, acc_type, Active_InActive) values (@p0, @p1, @p2, @p3)", party(0), party(1), party(2), "A")
-            db.Execute("insert into acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, DEBIT_MM_VAL, CREDIT_MM_VAL, CL_BAL_VAL) values (@p0, @p1, @p2, @p2, @p2, @p2)", party(0), party(1), 0D)
-        Next
-        db.Execute("insert into RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) values (@p0, @p1, @p2, @p3, @p4, @p5)", "P", "Purchase", "Purchase", "Auto", "PI000000", "No")
-        db.Execute("insert into RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) values (@p0, @p1, @p2, @p3, @p4, @p5)", "PR", "Purchase Return", "Purchase Return", "Auto", "PR000000", "No")
-        db.Execute("insert into loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD) values (@p0, @p1, @p2, @p3, @p4)", "00001", "SHOP", "SHOP", "N", "00001")
+        db.Execute("insert into ptmast (party_cd, party_nm, acc_type, Active_InActive) values (@p0, @p1, @p2, @p3)", "00201", "Fresh Farms", "CREDITOR", "A")
+        db.Execute("insert into acccodemast (acc_code, acc_code_desc, OP_BAL_VAL) values (@p0, @p1, @p2)", "00201", "Fresh Farms", 0D)
         For Each item In {"R001", "R002"}
             db.Execute("insert into itmmast (item_cd, item_desc, unit, grp_cd, AVG_COST, cl_stk, Active_InActive, Inv_NonInv) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)", item, "RAW " & item, "KG", "00001", 4D, 10D, "A", "I")
-            db.Execute("insert into TBL_STKITEMS (ITEM_CD, LOC_CODE, CL_STK, AVG_COST) values (@p0, @p1, @p2, @p3)", item, "00001", 10D, 4D)
+            db.Execute("insert into TBL_STKITEMS (ITEM_CD, LOC_CODE, CL_STK, AVG_COST) values (@p0, @p1, @p2, @p3)", item, "00002", 10D, 4D)
         Next
         db.Execute("insert into FI_POS_LOC_TO_IXBEVO_LOC_LINK (Pos_Loc_Code, Purchase_Template_Code, Debit_to_PURCHASE, curr_code_PURCHASE, Conv_Fac_PURCHASE, COST_CODE_PURCHASE, Branch_code_PURCHASE, Ixbevo_Loc_Code_PURCHASE, " &
                    "Purchase_Return_Template_Code, Credit_to_PURCHASE_RETURN, curr_code_PURCHASE_RETURN, Conv_Fac_PURCHASE_RETURN, COST_CODE_PURCHASE_RETURN, Branch_code_PURCHASE_RETURN, Ixbevo_Loc_Code_PURCHASE_RETURN) " &
-                   "values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p3, @p4, @p5, @p6, @p7)", "00002", "P", "00041", "DHS", 1D, "00002", "00002", "00001", "PR", "00047")
+                   "values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p3, @p4, @p5, @p6, @p7)", "00002", "PI", "00042", "DHS", 1D, "00002", "00002", "00002", "PR", "00043")
         Return db
     End Function
 
     ''' <summary>
     ''' Types a line as a user does: the item code and Enter, then quantity and rate.
     ''' </summary>
-    Private Shared Sub TypeLine(ByVal form As Form, ByVal row As Integer, ByVal item As String, ByVal qty As Decimal, ByVal rate As Decimal)
+    Friend Shared Sub TypeLine(ByVal form As Form, ByVal row As Integer, ByVal item As String, ByVal qty As Decimal, ByVal rate As Decimal)
         Dim grid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(form, "Fg1")
         grid(row, "ITEM_CD") = item
         grid.Row = row
@@ -288,13 +280,13 @@ Public Class PrisaTroFormsTests
                 Assert.Equal(31.5D, Find(Of NumericUpDown)(form, "DB_SP_TOTAL_AMOUNT_WITH_VAT").Value)
                 ClickPanel(form, "SAVE")
             End Using
-            Dim head = db.Query("select REF_NO, TYPE, TOTAL_VALUE, DISCOUNT_AMOUNT, PARTY_CD, DEBIT_CREDIT_TO from GIISHEAD where TTYPE_CD = @p0", "P")
+            Dim head = db.Query("select REF_NO, TYPE, TOTAL_VALUE, DISCOUNT_AMOUNT, PARTY_CD, DEBIT_CREDIT_TO from GIISHEAD where TTYPE_CD = @p0", "PI")
             Assert.True(1 = head.Rows.Count, String.Join(" | ", answers.Told))
             Assert.Equal("PI000001", CStr(head.Rows(0)("REF_NO")).Trim())
             Assert.Equal(31.5D, Convert.ToDecimal(head.Rows(0)("TOTAL_VALUE")))
             Assert.Equal(3.5D, Convert.ToDecimal(head.Rows(0)("DISCOUNT_AMOUNT")))
             Assert.Equal("00201", CStr(head.Rows(0)("PARTY_CD")).Trim())
-            Assert.Equal("00041", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
+            Assert.Equal("00042", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
             Dim lines = db.Query("select ITEM_CD, QTY, RATE from GIISFTR where REF_NO = @p0 order by RECORD_NO", "PI000001")
             Assert.Equal(2, lines.Rows.Count)
             Assert.Equal(3D, Convert.ToDecimal(lines.Rows(1)("QTY")))
@@ -312,7 +304,7 @@ Public Class PrisaTroFormsTests
             head = db.Query("select REF_NO, TOTAL_VALUE, DEBIT_CREDIT_TO from GIISHEAD where TTYPE_CD = @p0", "PR")
             Assert.True(1 = head.Rows.Count, String.Join(" | ", answers.Told))
             Assert.Equal(10D, Convert.ToDecimal(head.Rows(0)("TOTAL_VALUE")))
-            Assert.Equal("00047", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
+            Assert.Equal("00043", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
             Assert.Equal(11D, Convert.ToDecimal(db.Scalar("select CL_STK from TBL_STKITEMS where ITEM_CD = @p0", "R001")))
         End Using
     End Sub

@@ -255,10 +255,12 @@ Partial Public Class MDI_BackOffice
 #Region "Transactions"
 
     Private Sub Mnu_Purchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Purchase.Click
+        M_User_PassWord = ""
         XX_Show_Form(New Frm_Purchase(True, M_User_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_Company_Data.LOC_CODE.Trim))
     End Sub
 
     Private Sub Mnu_Purchase_Return_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Purchase_Return.Click
+        M_User_PassWord = ""
         XX_Show_Form(New Frm_Purchase_Return(True, M_User_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_Company_Data.LOC_CODE.Trim))
     End Sub
 

@@ -697,9 +697,9 @@ CREATE TABLE acccodemast (
     acc_code varchar(40) NOT NULL PRIMARY KEY,
     acc_code_desc nvarchar(100),
     OP_BAL_VAL decimal(18,3),
-    DEBIT_MM_VAL decimal(18,3),
-    CREDIT_MM_VAL decimal(18,3),
-    CL_BAL_VAL decimal(18,3),
+    DEBIT_MM_VAL decimal(18,3) DEFAULT 0,
+    CREDIT_MM_VAL decimal(18,3) DEFAULT 0,
+    CL_BAL_VAL decimal(18,3) DEFAULT 0,
     type_group_vendor varchar(10),
     hidden varchar(10),
     ORIGINAL_SYSTEM_AC varchar(10)
@@ -989,6 +989,59 @@ CREATE TABLE ThinkChatMessage (
     SentOn datetime,
     FromDevice varchar(100)
 )
+GO
+
+-- Base rows of the back-office masters, the ones the back office's own jobs read before a user
+-- can add any: the owner as a back-office user (003 Check_User_Login: the owner's first name,
+-- with the empty password the back office passes); one store location, cost centre and branch
+-- (COMMON, the branch the sale upload names), currency, the numbering of the four documents the
+-- POS configuration offers, the sale executive Default the postings name; customer group COMMON
+-- and ledger group CREDITORS, under which the purchase screen creates its suppliers; and the
+-- sale, purchase and purchase return accounts the POS configuration lists (by their level text,
+-- 00030 sales, 00032 purchases). Postings add to the balance columns, which start at 0.
+INSERT INTO usermast (user_name, PASS_WORD) VALUES ('Administrator', '')
+GO
+INSERT INTO loc_master (loc_code, loc_sname, loc_name, GROUP_YN) VALUES ('00002', 'MAIN', 'MAIN STORE', 'N')
+GO
+INSERT INTO COSTCENTER_MASTER (COST_CODE, COST_SNAME, COST_NAME, GROUP_YN) VALUES ('00002', 'MAIN', 'MAIN', 'N')
+GO
+INSERT INTO TBL_BRANCH_MASTER (BRANCH_CODE, BRANCH_SNAME, GROUP_YN) VALUES ('00002', 'COMMON', 'N')
+GO
+INSERT INTO CurrencyMast (Currency_Short_Name, Conv_Factor) VALUES ('DHS', 1)
+GO
+INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('DO', 'Delivery Order', 'Delivery Order', 'Auto', 'DO000000', 'No')
+GO
+INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('SI', 'Sale', 'Sale', 'Auto', 'SI000000', 'No')
+GO
+INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('PI', 'Purchase', 'Purchase', 'Auto', 'PI000000', 'No')
+GO
+INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('PR', 'Purchase Return', 'Purchase Return', 'Auto', 'PR000000', 'No')
+GO
+INSERT INTO SalesExecutavieMast (SalePer_Id, SalePer_Name) VALUES (1, 'Default')
+GO
+INSERT INTO Cust_Grp_Mast (grp_cd, grp_desc) VALUES ('1', 'COMMON')
+GO
+INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00020', 'CREDITORS', 0, 'G')
+GO
+INSERT INTO acccoderela (acc_code, level_text) VALUES ('00020', '00020')
+GO
+INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00041', 'SALES', 0, 'V')
+GO
+INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00041', '00030', '00030-00041')
+GO
+INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00041', 'SALES', 'GENERAL', 'A')
+GO
+INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00042', 'PURCHASE', 0, 'V')
+GO
+INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00042', '00032', '00032-00042')
+GO
+INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00042', 'PURCHASE', 'GENERAL', 'A')
+GO
+INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00043', 'PURCHASE RETURN', 0, 'V')
+GO
+INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00043', '00032', '00032-00043')
+GO
+INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00043', 'PURCHASE RETURN', 'GENERAL', 'A')
 GO
 
 -- History tables: a copy of each table the history inserts name, plus the HS_ columns.
