@@ -143,7 +143,7 @@ Public Class BackOfficeTests
     Public Shared ReadOnly Property FormItems As IEnumerable(Of Object())
         Get
             Return New Object()() {
-                ({"Mnu_Company_Information", "Frm_Location_Information"}), ({"Mnu_User_Master", "Frm_User_Master"}), ({"Mnu_User_Right_Master", "Frm_User_Master"}),
+                ({"Mnu_Company_Information", "Frm_Location_Information"}), ({"Mnu_User_Master", "Frm_User_Master"}), ({"Mnu_User_Right_Master", "Frm_Help"}),
                 ({"Mnu_TableGroupMaster", "Frm_Master_Data_Grid"}), ({"Mnu_TableView", "Frm_Help"}), ({"Mnu_Fi_Loc_Master", "Frm_Selection_FI_LOC_MASTER"}),
                 ({"Mnu_FI_POS_Configuration", "Frm_FI_POS_Configuration"}), ({"Mnu_Discount_HappyHour_Configuration", "Frm_Discount_Scheme"}),
                 ({"Mnu_Grp_Master", "Frm_Master_Data_Grid"}), ({"Mnu_Loc_Master", "Frm_Master_Data_Grid"}), ({"Mnu_Itmmast", "Frm_Itmmast"}),

@@ -76,3 +76,72 @@ Partial Public Class BackOfficeTests
     End Sub
 
 End Class
+
+''' <summary>
+''' The back office's User Rights Master on the database of the program's first start: a new user
+''' given the owner's rights starts a billing mode with his own code.
+''' </summary>
+Partial Public Class StartTests
+
+    <Fact>
+    Public Sub UserRightsMaster_GivesANewUserTheOwnersRights_AndHeStartsCounter()
+        Dim db = m_First.Db
+        Dim mainScreen As Form
+        Using answers As New Answerer
+            mainScreen = NextStart()
+        End Using
+        db.Execute("delete from FI_User_Rights_Master where User_ID = 2")
+        db.Execute("delete from FI_USERMAST where User_ID = 2")
+        db.Execute("insert into FI_USERMAST(User_ID,First_name,Middle_name,Last_name,Job_Tile_ID,Mobile_No,loc_code,Authorize_Code,Preferred_Language_ID,Active_InActive) values(2,'Cashier2','','',1,'','00002','22',1,'Active')")
+
+        ' The owner in the back office, twice: user 2, who has no rights yet, is refused as the
+        ' user to copy from; then user 1 from the first list, user 2 from the second.
+        Dim told As New List(Of String)
+        Dim picks As New Queue(Of String)({"2", "1", "1", "2"})
+        Dim picker As New Timer With {.Interval = 100}
+        AddHandler picker.Tick, Sub()
+                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
+                                        Dim message = f.Controls.Find("lbl_Message", True)
+                                        If f.GetType().Name = "Frm_Help" Then
+                                            told.Add(f.Text)
+                                            Dim grid = DirectCast(f.Controls.Find("fg1", True)(0), C1.Win.C1FlexGrid.C1FlexGrid)
+                                            Dim pick = picks.Dequeue()
+                                            For r = 1 To grid.Rows.Count - 1
+                                                If CStr(grid(r, 1)).Trim = pick Then grid.Row = r
+                                            Next
+                                            DirectCast(f.Controls.Find("Cmd_Select", True)(0), Button).PerformClick()
+                                        ElseIf message.Length > 0 Then
+                                            told.Add(message(0).Text)
+                                            DirectCast(f.Controls.Find("Cmd_MB_OK", True)(0), Button).PerformClick()
+                                        Else
+                                            told.Add(f.Name)
+                                            f.Hide()
+                                        End If
+                                    Next
+                                End Sub
+        SetGlobal("M_User_ID", CShort(1))
+        SetGlobal("M_User_Name", "Administrator")
+        picker.Start()
+        Using backOffice = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.MDI_BackOffice")), Form)
+            backOffice.Show()
+            Application.DoEvents()
+            Dim items = backOffice.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(i) i.DropDownItems.OfType(Of ToolStripMenuItem)())
+            Dim rights = items.SelectMany(Function(i) i.DropDownItems.OfType(Of ToolStripMenuItem)()).Concat(items).First(Function(i) i.Name = "Mnu_User_Right_Master")
+            rights.PerformClick()
+            Application.DoEvents()
+            rights.PerformClick()
+            Application.DoEvents()
+        End Using
+        picker.Dispose()
+        SetGlobal("M_User_ID", CShort(0))
+        Assert.True(told.Count = 6 AndAlso told(0).StartsWith("Copy Rights From User") AndAlso told(1).StartsWith("Give Rights To User"), String.Join(" | ", told))
+        Assert.Equal({"Sorry From User does not have any right......!", "SuccessFully defined rights.........!"}, {told(2), told(5)})
+
+        Using answers As New Answerer With {.Code = "22"}
+            ClickMode(mainScreen, "2")
+            Assert.Contains("Frm_Sale_Transactions", answers.Opened)
+        End Using
+        mainScreen.Dispose()
+    End Sub
+
+End Class

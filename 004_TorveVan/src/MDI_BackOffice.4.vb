@@ -106,9 +106,36 @@ Partial Public Class MDI_BackOffice
         XX_Show_Form(New PrisaTro.Frm_Location_Information(True, M_User_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_Company_Data.LOC_CODE.Trim))
     End Sub
 
-    Private Sub Mnu_User_Master_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_User_Master.Click, Mnu_User_Right_Master.Click
+    Private Sub Mnu_User_Master_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_User_Master.Click
         XX_Show_Form(New Frm_User_Master(True, M_User_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_Company_Data.LOC_CODE.Trim, XX_LanguageID))
     End Sub
+
+    ''' <summary>
+    ''' Gives a user the rights of another at this location (M_Proc_Save_FI_User_From_To_Rights):
+    ''' the user to copy from, then the user to give them to, each picked from the list of users.
+    ''' The owner (user 1) holds every right without rows of his own (M_Proc_Login_User_Right_Check),
+    ''' so copied from, he is first given his rows, every right of FI_Rights_Master.
+    ''' </summary>
+    Private Sub Mnu_User_Right_Master_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_User_Right_Master.Click
+        Dim X_From_User As Object = XX_Pick_User("Copy Rights From User")
+        If X_From_User Is Nothing Then Exit Sub
+        Dim X_To_User As Object = XX_Pick_User("Give Rights To User")
+        If X_To_User Is Nothing Then Exit Sub
+        Dim X_Result As String = ""
+        If Val(X_From_User & "") = 1 Then
+            ExecuteSQL_With_Parameters("insert into FI_User_Rights_Master(Loc_Code,User_ID,Right_ID) select ?,1,Right_ID from FI_Rights_Master where Right_ID not in(select Right_ID from FI_User_Rights_Master where User_ID=1 and Loc_Code=?)", X_Result, M_Company_Data.LOC_CODE.Trim, M_Company_Data.LOC_CODE.Trim)
+        End If
+        If X_Result = "" Then XX_PrisaTroTrans().M_Proc_Save_FI_User_From_To_Rights(M_Company_Data.LOC_CODE.Trim, Val(X_From_User & ""), Val(X_To_User & ""), M_ComputerName, M_Computer_IP, M_MAC_ADDRESS, M_Computer_User_Name, X_Result)
+        XX_Message(X_Result)
+    End Sub
+
+    ''' <summary>The User_ID of the user picked from the list of users, or Nothing.</summary>
+    Private Function XX_Pick_User(ByVal X_Caption As String) As Object
+        Dim X_Help As New Frm_Help(X_Caption, "select User_ID,First_name,Last_name,Active_InActive from FI_USERMAST order by User_ID", Nothing, Nothing, Me, Nothing, "")
+        X_Help.ShowDialog()
+        XX_Pick_User = IIf(X_Help.X_Selected, X_Help.fg1(X_Help.fg1.Row, X_Help.fg1.Cols.IndexOf("User_ID")), Nothing)
+        X_Help.Dispose()
+    End Function
 
     Private Sub Mnu_TableGroupMaster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_TableGroupMaster.Click
         Dim X_Grid As New Frm_Master_Data_Grid("Table Group Master", "select TABLE_GRP_CD,TABLE_GRP_NAME,Status from FI_TABLE_GROUP_MASTER where LOC_CODE=? order by TABLE_GRP_CD", "TABLE_GRP_CD",
