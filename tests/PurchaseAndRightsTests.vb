@@ -11,7 +11,7 @@ Partial Public Class BackOfficeTests
 
     ''' <summary>
     ''' Opens a form of the back office through its menu item and, once it shows, works it with
-    ''' work (the windows it opens answered as they open), then closes it through its Exit button.
+    ''' work (the windows it opens answered as they open), then closes it as its Exit button does.
     ''' </summary>
     Private Shared Sub WorkForm(ByVal office As Form, ByVal answers As Answerer, ByVal menu As String, ByVal name As String, ByVal work As Action(Of Form))
         answers.Leave = name
@@ -21,8 +21,7 @@ Partial Public Class BackOfficeTests
                                     If form Is Nothing Then Exit Sub
                                     worker.Stop()
                                     work(form)
-                                    form.Enabled = True
-                                    PrisaTroFormsTests.ClickPanel(form, "EXIT")
+                                    form.Close()
                                 End Sub
         worker.Start()
         Click(office, menu)
@@ -38,15 +37,13 @@ Partial Public Class BackOfficeTests
         db.Execute("insert into itmmast (item_cd, item_desc, unit, AVG_COST, cl_stk, Active_InActive, Inv_NonInv) values (@p0, @p1, @p2, @p3, @p3, @p4, @p5)", "R*T001", "Tea Leaves", "PCS", 0D, "A", "I")
         db.Execute("insert into TBL_STKITEMS (ITEM_CD, LOC_CODE, CL_STK, AVG_COST) values (@p0, @p1, @p2, @p2)", "R*T001", "00002", 0D)
         Using answers As New Answerer With {.Typed = "Fresh Farms"}
-            ' The location's purchase settings, on the lists' only rows.
-            Dim config = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.Frm_FI_POS_Configuration")), Form)
-            config.Show()
-            Application.DoEvents()
-            Find(Of TextBox)(config, "Txt_Pos_Loc_Code").Text = "00002"
-            Find(Of Button)(config, "MB_Cmd_Process").PerformClick()
-            config.Dispose()
-
             Using office = BackOffice()
+                ' The location's purchase settings, on the lists' only rows.
+                WorkForm(office, answers, "Mnu_FI_POS_Configuration", "Frm_FI_POS_Configuration",
+                         Sub(form)
+                             Find(Of TextBox)(form, "Txt_Pos_Loc_Code").Text = "00002"
+                             Find(Of Button)(form, "MB_Cmd_Process").PerformClick()
+                         End Sub)
                 WorkForm(office, answers, "Mnu_Purchase", "Frm_Purchase",
                          Sub(form)
                              Find(Of Button)(form, "Cmd_Create_Modify_Supplier").PerformClick()
