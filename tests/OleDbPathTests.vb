@@ -22,7 +22,7 @@ Public Class OleDbPathTests
 
     Private Shared Function CurrencyDatabase() As TestDatabase
         Dim db = TestDatabase.Create()
-        db.Execute("insert into CurrencyMast (Currency_Short_Name, Conv_Factor) values (@p0, @p1)", "EUR", 4.25D)
+        db.Execute("update CurrencyMast set Currency_Short_Name = @p0, Conv_Factor = @p1", "EUR", 4.25D)
         Return db
     End Function
 

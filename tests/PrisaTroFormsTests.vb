@@ -227,8 +227,8 @@ Public Class PrisaTroFormsTests
 
     ''' <summary>
     ''' The masters a purchase names beyond the schema's base rows (cost centre MAIN, branch COMMON,
-    ''' sale executive Default, the purchase and purchase-return accounts 00042 and 00043, automatic
-    ''' numbering PI and PR, store MAIN): the user who posts it, supplier Fresh Farms, items R001
+    ''' sale executive Default, the purchase and purchase-return accounts 00041 and 00047, automatic
+    ''' numbering P and PR, store MAIN): the user who posts it, supplier Fresh Farms, items R001
     ''' and R002 (ten of each in stock at the store) and location 00002's purchase settings.
     ''' </summary>
     Private Shared Function PurchaseDatabase() As TestDatabase
@@ -242,7 +242,7 @@ Public Class PrisaTroFormsTests
         Next
         db.Execute("insert into FI_POS_LOC_TO_IXBEVO_LOC_LINK (Pos_Loc_Code, Purchase_Template_Code, Debit_to_PURCHASE, curr_code_PURCHASE, Conv_Fac_PURCHASE, COST_CODE_PURCHASE, Branch_code_PURCHASE, Ixbevo_Loc_Code_PURCHASE, " &
                    "Purchase_Return_Template_Code, Credit_to_PURCHASE_RETURN, curr_code_PURCHASE_RETURN, Conv_Fac_PURCHASE_RETURN, COST_CODE_PURCHASE_RETURN, Branch_code_PURCHASE_RETURN, Ixbevo_Loc_Code_PURCHASE_RETURN) " &
-                   "values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p3, @p4, @p5, @p6, @p7)", "00002", "PI", "00042", "DHS", 1D, "00002", "00002", "00002", "PR", "00043")
+                   "values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p3, @p4, @p5, @p6, @p7)", "00002", "P", "00041", "DHS", 1D, "00002", "00002", "00002", "PR", "00047")
         Return db
     End Function
 
@@ -280,13 +280,13 @@ Public Class PrisaTroFormsTests
                 Assert.Equal(31.5D, Find(Of NumericUpDown)(form, "DB_SP_TOTAL_AMOUNT_WITH_VAT").Value)
                 ClickPanel(form, "SAVE")
             End Using
-            Dim head = db.Query("select REF_NO, TYPE, TOTAL_VALUE, DISCOUNT_AMOUNT, PARTY_CD, DEBIT_CREDIT_TO from GIISHEAD where TTYPE_CD = @p0", "PI")
+            Dim head = db.Query("select REF_NO, TYPE, TOTAL_VALUE, DISCOUNT_AMOUNT, PARTY_CD, DEBIT_CREDIT_TO from GIISHEAD where TTYPE_CD = @p0", "P")
             Assert.True(1 = head.Rows.Count, String.Join(" | ", answers.Told))
             Assert.Equal("PI000001", CStr(head.Rows(0)("REF_NO")).Trim())
             Assert.Equal(31.5D, Convert.ToDecimal(head.Rows(0)("TOTAL_VALUE")))
             Assert.Equal(3.5D, Convert.ToDecimal(head.Rows(0)("DISCOUNT_AMOUNT")))
             Assert.Equal("00201", CStr(head.Rows(0)("PARTY_CD")).Trim())
-            Assert.Equal("00042", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
+            Assert.Equal("00041", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
             Dim lines = db.Query("select ITEM_CD, QTY, RATE from GIISFTR where REF_NO = @p0 order by RECORD_NO", "PI000001")
             Assert.Equal(2, lines.Rows.Count)
             Assert.Equal(3D, Convert.ToDecimal(lines.Rows(1)("QTY")))
@@ -304,7 +304,7 @@ Public Class PrisaTroFormsTests
             head = db.Query("select REF_NO, TOTAL_VALUE, DEBIT_CREDIT_TO from GIISHEAD where TTYPE_CD = @p0", "PR")
             Assert.True(1 = head.Rows.Count, String.Join(" | ", answers.Told))
             Assert.Equal(10D, Convert.ToDecimal(head.Rows(0)("TOTAL_VALUE")))
-            Assert.Equal("00043", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
+            Assert.Equal("00047", CStr(head.Rows(0)("DEBIT_CREDIT_TO")).Trim())
             Assert.Equal(11D, Convert.ToDecimal(db.Scalar("select CL_STK from TBL_STKITEMS where ITEM_CD = @p0", "R001")))
         End Using
     End Sub

@@ -14,20 +14,17 @@ Public Class VelriTiaSaleTests
     Private Const Cashier As String = "CASHIER"
     Private Const CashierPassword As String = "secret"
 
-    ''' <summary>A fresh database with the masters the template's invoice names: the cashier, cost
-    ''' centre MAIN, branch COMMON, sale executive Default, the parties and their accounts, the
-    ''' automatic sale numbering, location SHOP and its six items with ten of each in stock.</summary>
+    ''' <summary>A fresh database with the masters the template's invoice names beyond the schema's
+    ''' base rows (cost centre MAIN, branch COMMON, sale executive Default, the account Cash Sales,
+    ''' the automatic sale numbering): the cashier, the other parties and their accounts, location
+    ''' SHOP and its six items with ten of each in stock.</summary>
     Private Shared Function SaleDatabase() As TestDatabase
         Dim db = TestDatabase.CreateFirstStarted()
         db.Execute("insert into usermast (user_name, PASS_WORD, user_desc, Discount_PassWord_Required, Sale_Price_Right) values (@p0, @p1, @p2, @p3, @p4)", Cashier, CashierPassword, "Cashier", "Yes", "No")
-        db.Execute("insert into COSTCENTER_MASTER (COST_CODE, COST_SNAME, COST_NAME, GROUP_YN) values (@p0, @p1, @p2, @p3)", "00001", "MAIN", "MAIN", "N")
-        db.Execute("insert into TBL_BRANCH_MASTER (BRANCH_CODE, BRANCH_SNAME, GROUP_YN) values (@p0, @p1, @p2)", "00001", "COMMON", "N")
-        db.Execute("insert into SalesExecutavieMast (SalePer_Id, SalePer_Name) values (@p0, @p1)", 1, "Default")
-        For Each party In {({"00101", "Sample Trading Co.", "C"}), ({"00043", "Cash Sales", "S"}), ({"00001", "Cash in hand", "B"})}
+        For Each party In {({"00101", "Sample Trading Co.", "C"}), ({"00001", "Cash in hand", "B"})}
             db.Execute("insert into ptmast (party_cd, party_nm, acc_type, Active_InActive) values (@p0, @p1, @p2, @p3)", party(0), party(1), party(2), "A")
             db.Execute("insert into acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, DEBIT_MM_VAL, CREDIT_MM_VAL, CL_BAL_VAL) values (@p0, @p1, @p2, @p2, @p2, @p2)", party(0), party(1), 0D)
         Next
-        db.Execute("insert into RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) values (@p0, @p1, @p2, @p3, @p4, @p5)", "S", "Sale", "Sale", "Auto", "SI000000", "No")
         db.Execute("insert into loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD) values (@p0, @p1, @p2, @p3, @p4)", "00001", "SHOP", "SHOP", "N", "00001")
         For i = 1 To 6
             Dim item = "Z00000000" & i

@@ -1,8 +1,8 @@
 -- Schema of a new store database: the tables the program reads and writes but that its own
 -- update routines (StartUp_Update, PrisaTroTrans.Startup_Update, M_Proc_Update_Database_001,
 -- Update_Database, CommonUpdate_IXBEVO_AND_TMATSHOSP, Update_Menu_and_Location_Tables,
--- CreateIndex) do not create on SQL Server, with the columns the code uses, and the one company
--- row a first start needs. The update routines create every other table at the first start and
+-- CreateIndex) do not create on SQL Server, with the columns the code uses, the one company
+-- row a first start needs and the back-office masters' base rows. The update routines create every other table at the first start and
 -- add their later columns with ALTER TABLE ADD, so those columns are left out here.
 -- Batches are separated by GO lines.
 
@@ -993,12 +993,13 @@ GO
 
 -- Base rows of the back-office masters, the ones the back office's own jobs read before a user
 -- can add any: the owner as a back-office user (003 Check_User_Login: the owner's first name,
--- with the empty password the back office passes); one store location, cost centre and branch
--- (COMMON, the branch the sale upload names), currency, the numbering of the four documents the
--- POS configuration offers, the sale executive Default the postings name; customer group COMMON
--- and ledger group CREDITORS, under which the purchase screen creates its suppliers; and the
--- sale, purchase and purchase return accounts the POS configuration lists (by their level text,
--- 00030 sales, 00032 purchases). Postings add to the balance columns, which start at 0.
+-- with the empty password the back office passes); store, cost centre and branch COMMON, currency
+-- DHS, the numbering of the four documents the POS configuration offers, sale executive Default,
+-- customer group COMMON and ledger group CREDITORS, under which the purchase screen creates its
+-- suppliers; and the sale, purchase and purchase return accounts the POS configuration lists by
+-- their level text (00030 sales, 00032 purchases). The codes are those the first commit names:
+-- the location link's defaults (PrisaTroTrans.3), the supplier group of
+-- FrmSupplierMast_BACKOFFICE, 003's sale and delivery templates. Balances start at 0.
 INSERT INTO usermast (user_name, PASS_WORD) VALUES ('Administrator', '')
 GO
 INSERT INTO loc_master (loc_code, loc_sname, loc_name, GROUP_YN) VALUES ('00002', 'MAIN', 'MAIN STORE', 'N')
@@ -1011,9 +1012,9 @@ INSERT INTO CurrencyMast (Currency_Short_Name, Conv_Factor) VALUES ('DHS', 1)
 GO
 INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('DO', 'Delivery Order', 'Delivery Order', 'Auto', 'DO000000', 'No')
 GO
-INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('SI', 'Sale', 'Sale', 'Auto', 'SI000000', 'No')
+INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('S', 'Sale', 'Sale', 'Auto', 'SI000000', 'No')
 GO
-INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('PI', 'Purchase', 'Purchase', 'Auto', 'PI000000', 'No')
+INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('P', 'Purchase', 'Purchase', 'Auto', 'PI000000', 'No')
 GO
 INSERT INTO RefNoRecord (Type, Document_Type, Trancation_Type, Number_Type, Last_No, Transfers) VALUES ('PR', 'Purchase Return', 'Purchase Return', 'Auto', 'PR000000', 'No')
 GO
@@ -1021,27 +1022,27 @@ INSERT INTO SalesExecutavieMast (SalePer_Id, SalePer_Name) VALUES (1, 'Default')
 GO
 INSERT INTO Cust_Grp_Mast (grp_cd, grp_desc) VALUES ('1', 'COMMON')
 GO
-INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00020', 'CREDITORS', 0, 'G')
+INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00023', 'CREDITORS', 0, 'G')
 GO
-INSERT INTO acccoderela (acc_code, level_text) VALUES ('00020', '00020')
+INSERT INTO acccoderela (acc_code, level_text) VALUES ('00023', '00023')
 GO
-INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00041', 'SALES', 0, 'V')
+INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00043', 'Cash Sales', 0, 'V')
 GO
-INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00041', '00030', '00030-00041')
+INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00043', '00030', '00030-00043')
 GO
-INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00041', 'SALES', 'GENERAL', 'A')
+INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00043', 'Cash Sales', 'GENERAL', 'A')
 GO
-INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00042', 'PURCHASE', 0, 'V')
+INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00041', 'PURCHASE', 0, 'V')
 GO
-INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00042', '00032', '00032-00042')
+INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00041', '00032', '00032-00041')
 GO
-INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00042', 'PURCHASE', 'GENERAL', 'A')
+INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00041', 'PURCHASE', 'GENERAL', 'A')
 GO
-INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00043', 'PURCHASE RETURN', 0, 'V')
+INSERT INTO acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, type_group_vendor) VALUES ('00047', 'PURCHASE RETURN', 0, 'V')
 GO
-INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00043', '00032', '00032-00043')
+INSERT INTO acccoderela (acc_code, for_acc_code, level_text) VALUES ('00047', '00032', '00032-00047')
 GO
-INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00043', 'PURCHASE RETURN', 'GENERAL', 'A')
+INSERT INTO ptmast (party_cd, party_nm, acc_type, Active_InActive) VALUES ('00047', 'PURCHASE RETURN', 'GENERAL', 'A')
 GO
 
 -- History tables: a copy of each table the history inserts name, plus the HS_ columns.
