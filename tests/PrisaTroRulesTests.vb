@@ -103,6 +103,7 @@ Public Class PrisaTroRulesTests
     <Fact>
     Public Sub NewRefNo_FollowsTheLastNumber_KeepingItsWidthPrefixAndSuffix()
         Dim db = StartedDatabase.Create()
+        db.Execute("delete from RefNoRecord")
         For Each last In {({"P", "PI000099"}), ({"S", "SI999"}), ({"R", "RC-0009/A"}), ({"X", "OPENING"})}
             db.Execute("insert into RefNoRecord (Type, Last_No) values (@p0, @p1)", last(0), last(1))
         Next
