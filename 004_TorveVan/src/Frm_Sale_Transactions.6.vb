@@ -372,6 +372,8 @@ Partial Public Class Frm_Sale_Transactions
         Dim X_Passed_User As Integer = 0
         Dim X_Method As String = ""
         If M_Proc_Check_Actions_Rights(IIf(XX_Bill_No > 0 AndAlso ISBillPrinted(XX_Bill_No), 129, 125), True, X_Passed_User) = False Then Exit Sub
+        ' The discount is checked against the bill's lines in the database: the new ones are saved first.
+        If Is_New_Invoice(fg1) AndAlso XX_Save_Invoice() = False Then Exit Sub
         Try
             M_Proc_Discount(lbl_Gross_Value, lbl_Discount_Value, lbl_Net_Value, fg1, XX_Bill_No, XX_Disc_Per, lbl_TAX_Value, X_Method, Txt_Disc_Remark_H)
         Catch ex As Exception
