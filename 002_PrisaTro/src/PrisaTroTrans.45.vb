@@ -254,6 +254,25 @@ Partial Public Class PrisaTroTrans
                     End If
                 End If
             End If
+            ' The scheme is written whole: a new one (Unique_ID 0) takes the next number, a saved one
+            ' is written again under its own. Detail rows carry the grid's columns (item_cd,
+            ' offer_rate, OrgPrice, Mon_Price ... Sun_Price); the item's ItemID is read by its code.
+            If Unique_ID = 0 Then
+                X_Table = GetDataSet_FROM_CURRENT_SESSION_NEW("select max(Unique_ID) from Discount_Scheme_Header", X_VB_Error, True)
+                If X_VB_Error.Trim <> "" Then Throw New Exception(X_VB_Error)
+                Unique_ID = Val(X_Table.Tables(0).Rows(0).Item(0) & "") + 1
+            End If
+            Dim X_Head As DataRow = X_xml_Data.Tables("Discount_Scheme_Header").Rows(0)
+            M_Proc_Execute_Current_Session_With_Parameters_NEW("delete from Discount_Scheme_Detail where Unique_ID=@p0", Unique_ID)
+            M_Proc_Execute_Current_Session_With_Parameters_NEW("delete from Discount_Scheme_Header where Unique_ID=@p0", Unique_ID)
+            M_Proc_Execute_Current_Session_With_Parameters_NEW("insert into Discount_Scheme_Header(Unique_ID,Loc_Code,From_Dt,To_Dt,From_Time,To_Time,For_Mode,Discount_By,Status,Created_UID,Created_UName,Remarks) values(@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11)",
+                Unique_ID, X_Loc_code, CDate(X_Head("From_Dt")), CDate(X_Head("To_Dt")), X_Head("From_Time"), X_Head("To_Time"), X_Head("For_Mode"), X_Head("Discount_By"), X_Head("Status"), Val(X_Head("Created_UID")), X_Head("Created_UName"), X_Head("Remarks"))
+            If X_xml_Data.Tables.IndexOf("Discount_Scheme_Detail") > 0 Then
+                For Each X_Line As DataRow In X_xml_Data.Tables("Discount_Scheme_Detail").Rows
+                    M_Proc_Execute_Current_Session_With_Parameters_NEW("insert into Discount_Scheme_Detail(Unique_ID,Item_Cd,ItemId,Offer_Rate,Org_Rate,Mon_Price,Tue_Price,Wed_Price,Thu_Price,Fri_Price,Sat_Price,Sun_Price) select @p0,ITEM_CD,ItemID,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10 from FI_ITMMAST where ITEM_CD=@p1",
+                        Unique_ID, X_Line("item_cd"), Val(X_Line("offer_rate")), Val(X_Line("OrgPrice")), Val(X_Line("Mon_Price")), Val(X_Line("Tue_Price")), Val(X_Line("Wed_Price")), Val(X_Line("Thu_Price")), Val(X_Line("Fri_Price")), Val(X_Line("Sat_Price")), Val(X_Line("Sun_Price")))
+                Next
+            End If
 
 
         Catch ex As Exception
@@ -299,6 +318,21 @@ Partial Public Class PrisaTroTrans
         X_Return_String = "SuccessFully Saved..."
         M_Proc_Save_Discount_Scheme = True
     End Function
+
+    ''' <summary>
+    ''' Runs one statement of the open SQL Server transaction with its values as @p0, @p1 ...; an
+    ''' error throws.
+    ''' </summary>
+    Private Sub M_Proc_Execute_Current_Session_With_Parameters_NEW(ByVal pSQl As String, ByVal ParamArray pValues() As Object)
+        Dim X_Error As String = ""
+        mSqlCommand.Parameters.Clear()
+        For I As Integer = 0 To pValues.Length - 1
+            mSqlCommand.Parameters.AddWithValue("@p" & I, pValues(I))
+        Next
+        ExecuteSQL_Current_Session_NEW(pSQl, X_Error)
+        mSqlCommand.Parameters.Clear()
+        If X_Error <> "" Then Throw New Exception(X_Error)
+    End Sub
 
     ''' <summary>
     ''' Doubles single quotes so the value stays inside one SQL string literal, for example Joe's

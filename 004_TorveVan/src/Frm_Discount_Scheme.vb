@@ -64,6 +64,35 @@ Public Class Frm_Discount_Scheme
         fg1.Rows.Count = 1
 
         ChageButton("Start")
+        ReadData()
+    End Sub
+
+    ''' <summary>
+    ''' The location's last saved scheme, shown as it was saved; Save writes it again under its
+    ''' number (txt_Unique_ID).
+    ''' </summary>
+    Private Sub ReadData()
+        Dim M_ErrMsg As String = ""
+        Dim tmp_rs As DataSet = GetDataSet_With_Parameters("select top 1 * from Discount_Scheme_Header where Loc_Code=? order by Unique_ID desc", M_ErrMsg, M_Company_Data.LOC_CODE)
+        If tmp_rs Is Nothing OrElse tmp_rs.Tables(0).Rows.Count = 0 Then Exit Sub
+        Dim tmp_Head As DataRow = tmp_rs.Tables(0).Rows(0)
+        txt_Unique_ID.Text = tmp_Head("Unique_ID").ToString
+        Dt_From_Dt.Value = tmp_Head("From_Dt")
+        Dt_To_Dt.Value = tmp_Head("To_Dt")
+        DT_From_Time.Value = Today.Add(TimeSpan.Parse(tmp_Head("From_Time").ToString))
+        DT_To_Time.Value = Today.Add(TimeSpan.Parse(tmp_Head("To_Time").ToString))
+        ' For_Mode holds the mode numbers (1 Dine In ... 6 Staff), in the list's order.
+        For Each tmp_Mode As String In tmp_Head("For_Mode").ToString.Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+            Ckh_For_Mode.SetItemChecked(Val(tmp_Mode) - 1, True)
+        Next
+        Cbo_Discounted_By.Text = tmp_Head("Discount_By").ToString.Trim
+        Cbo_Status.SelectedIndex = Cbo_Status.FindString(tmp_Head("Status").ToString)
+        Txt_Remarks.Text = tmp_Head("Remarks") & ""
+        tmp_rs = GetDataSet_With_Parameters("select b.ITEM_DESC,a.Offer_Rate as [offer_rate],a.Org_Rate as [OrgPrice],a.Mon_Price,a.Tue_Price,a.Wed_Price,a.Thu_Price,a.Fri_Price,a.Sat_Price,a.Sun_Price,a.Item_Cd as [item_cd],(select grp_sname from fi_grp_master where grp_cd = b.grp_cd) as [GroupName] from Discount_Scheme_Detail a,fi_itmmast b where a.ItemId=b.ItemID and a.Unique_ID=?", M_ErrMsg, Val(txt_Unique_ID.Text))
+        If tmp_rs Is Nothing Then Exit Sub
+        fg1.DataSource = tmp_rs.Tables(0)
+        M_Proc_Fg_Beautification(fg1, True)
+        ChageButton("NonStart")
     End Sub
     Private Sub FillData(ByVal X_GrpCd As String)
         Dim M_Qry As String = ""
@@ -116,16 +145,31 @@ Public Class Frm_Discount_Scheme
 
     End Sub
 
-    Private Sub SaveData()
-
-    End Sub
+    ''' <summary>
+    ''' The scheme as M_Proc_Save_Discount_Scheme reads it: one Discount_Scheme_Header row (dates as
+    ''' dd-MMM-yyyy, times as HH:mm, the checked modes' numbers, the status's first letter) and the
+    ''' grid's rows as Discount_Scheme_Detail.
+    ''' </summary>
+    Private Function SaveData() As String
+        Dim tmp_Ds As New DataSet
+        Dim tmp_Head As DataTable = tmp_Ds.Tables.Add("Discount_Scheme_Header")
+        For Each tmp_Col As String In {"From_Dt", "To_Dt", "From_Time", "To_Time", "For_Mode", "Discount_By", "Status", "Created_UID", "Created_UName", "Remarks"}
+            tmp_Head.Columns.Add(tmp_Col)
+        Next
+        tmp_Head.Rows.Add(Format(Dt_From_Dt.Value, "dd-MMM-yyyy"), Format(Dt_To_Dt.Value, "dd-MMM-yyyy"), Format(DT_From_Time.Value, "HH:mm"), Format(DT_To_Time.Value, "HH:mm"),
+                          String.Join(",", Ckh_For_Mode.CheckedIndices.Cast(Of Integer).Select(Function(i) i + 1)), Cbo_Discounted_By.Text, Cbo_Status.Text.Substring(0, 1), M_User_ID, M_User_Name, Txt_Remarks.Text.Trim)
+        Dim tmp_Detail As DataTable = CType(fg1.DataSource, DataTable).Copy
+        tmp_Detail.TableName = "Discount_Scheme_Detail"
+        tmp_Ds.Tables.Add(tmp_Detail)
+        Return tmp_Ds.GetXml
+    End Function
 
     Private Sub Cbo_Discounted_By_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Cbo_Discounted_By.SelectedIndexChanged
 
     End Sub
 
     Private Sub Cmd_Save_Click(sender As Object, e As EventArgs) Handles Cmd_Save.Click
-        Dim tmp_str As String = ""
+        Dim tmp_str As String = SaveData()
         Dim LocalIP As String = M_Proc_Get_Local_IP()
         Dim M_Qry As String = ""
         Dim M_MAC_ID As String = GetMacAddress()
@@ -137,7 +181,7 @@ Public Class Frm_Discount_Scheme
         Dim tmp_blnRes As Boolean = False
         ' On failure M_ErrMsg holds the message shown below; on success the screen returns to
         ' Start.
-        tmp_blnRes = tObjHpTL.M_Proc_Save_Discount_Scheme(0, M_Company_Data.LOC_CODE, tmp_str, M_ComputerName, LocalIP, M_MAC_ID, M_Qry, M_ErrMsg)
+        tmp_blnRes = tObjHpTL.M_Proc_Save_Discount_Scheme(Val(txt_Unique_ID.Text), M_Company_Data.LOC_CODE, tmp_str, M_ComputerName, LocalIP, M_MAC_ID, M_Qry, M_ErrMsg)
 
         If tmp_blnRes = True Then
             ChageButton("Start")
@@ -150,6 +194,7 @@ Public Class Frm_Discount_Scheme
     Private Sub Cmd_Reset_Click(sender As Object, e As EventArgs) Handles Cmd_Reset.Click
         fg1.DataSource = Nothing
         fg1.Rows.Count = 1
+        txt_Unique_ID.Text = ""
         ChageButton("Start")
     End Sub
 

@@ -1534,6 +1534,7 @@ Partial Module Main
         M_Sql_String = M_Sql_String & ",constraint  PK_FI_Location_Department_Inventory_Handle Primary key(Rest_Loc_code,Food_Dept_Code,itemid)"
         M_Sql_String = M_Sql_String & ")"
         ExecuteSQL(M_Sql_String, M_Value)
+        Call HappyHourCreateModule()
 
     End Function
     '-----------------------------------------------------------------------------------------------------
