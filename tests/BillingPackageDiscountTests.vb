@@ -18,13 +18,14 @@ Partial Public Class BillingTests
                         CounterOrder(answers, mainScreen, Sub(bill)
                                                               ClickItem(bill, "T01")
                                                               Press(bill, "Cmd_MB_Mode")
+                                                              ' No to the offer of the package history.
+                                                              answers.Scripts("MsgBoxThinkSoft") = Sub(f) Press(f, "Cmd_MB_No")
                                                               Press(bill, "Cmd_Mb_Take_Package")
                                                               lines = Grid(bill).Rows.Count - 1
                                                               Press(bill, "Cmd_Save")
                                                           End Sub)
                         Assert.Contains("MsgBoxThinkSoft: Sorry No any Pending items from Pakcage, Do you want to see History........!", answers.Opened)
-                        Assert.Contains("MessageBoxForm: Sorry record not found", answers.Opened)
-                        Assert.DoesNotContain(answers.Opened, Function(o) o.StartsWith("Error"))
+                        Assert.DoesNotContain(answers.Opened, Function(o) o.StartsWith("Error") OrElse o.StartsWith("FI_Package_Selection"))
                         Assert.Equal(1, lines)
                         Assert.Equal(7, CInt(db.Scalar("select CustomerID from FI_giishead")))
                     End Sub)

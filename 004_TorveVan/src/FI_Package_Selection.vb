@@ -54,7 +54,7 @@ Public Class FI_Package_Selection
 
         MyDs = GetDataSet(MyStr, X_MsgResult, "", True)
 
-        ' With no active package rows, the form offers the history and then closes itself inside
+        ' With no active package rows, the form offers the history and then ends its dialog inside
         ' Load, so XXSelected stays False (disposed there, its ShowDialog would throw).
         If MyDs.Tables(0).Rows.Count = 0 Then
             Dim MsgBox_Obj As New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry No any Pending items from Pakcage, Do you want to see History........!", "YesNo", True, 0, True)
@@ -68,7 +68,7 @@ Public Class FI_Package_Selection
             MsgBox_Obj.Dispose()
 
             fg1.Clear()
-            Me.Close()
+            Me.DialogResult = DialogResult.Cancel
 
             Exit Sub
         Else
