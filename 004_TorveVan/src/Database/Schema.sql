@@ -153,9 +153,10 @@ GO
 -- Rate_WOT / TAX1_RAmt / TAX2_RAmt / Rate_WTT columns, and no routine adds those, Cashier_ID or
 -- Cashier_Name to the SETTLED copies; the settle inserts name them all, so they are here from
 -- the start, as are the three totals StartUp_Update adds (the copy may be made before it runs).
+-- The key on REF_NO is left to the program's routines (Update_Database, Create_Relation).
 -- ---------------------------------------------------------------------------------------------
 CREATE TABLE FI_giishead (
-    REF_NO int NOT NULL PRIMARY KEY,
+    REF_NO int NOT NULL,
     REF_DATE datetime,
     PARTY_CD varchar(40),
     Party_Detail_Party_cd varchar(40),
@@ -468,11 +469,12 @@ CREATE TABLE RefNoRecord (
 )
 GO
 CREATE TABLE loc_master (
-    loc_code varchar(10) NOT NULL PRIMARY KEY,
-    loc_sname varchar(40),
-    loc_name varchar(100),
+    LOC_CODE varchar(10) NOT NULL PRIMARY KEY,
+    LOC_SNAME varchar(40),
+    LOC_NAME varchar(100),
     GROUP_YN varchar(10),
-    FOR_GRP_CD varchar(10)
+    FOR_GRP_CD varchar(10),
+    LEVEL_TEXT varchar(200)
 )
 GO
 CREATE TABLE COSTCENTER_MASTER (
@@ -988,6 +990,31 @@ CREATE TABLE ThinkChatMessage (
     ToStatusID varchar(10),
     SentOn datetime,
     FromDevice varchar(100)
+)
+GO
+
+-- Print designs. Update_Database creates FI_BILL_FORMAT_DESIGN (skipped, as here it exists) and
+-- copies it to FI_RECEIPT_FORMAT_DESIGN and FI_KOT_FOMAT_DESIGN (SELECT * INTO), but no routine
+-- adds the option columns that the design forms and the printing write and read, so the table
+-- carries them from the start and the copies take them.
+CREATE TABLE FI_BILL_FORMAT_DESIGN (
+    F_NAME nvarchar(120) NOT NULL,
+    F_TEXT nvarchar(512),
+    F_LEFT float,
+    F_TOP float,
+    F_FONT_NAME nvarchar(60),
+    F_FONT_SIZE float,
+    F_FONT_ALIGN varchar(40),
+    F_FONT_BOLD_Y_N varchar(10),
+    F_FONT_COLOR varchar(50),
+    F_REPORT_PART varchar(50),
+    F_VISIBLE varchar(40),
+    LTOL_TAX varchar(10),
+    Line_Gap float,
+    Amt_WO_TAX_For_In_Method varchar(10),
+    TAX_BreakUp_Requred varchar(10),
+    KOT_No_Required varchar(10),
+    CONSTRAINT PK_FI_BILL_FORMAT_DESIGN_F_NAME PRIMARY KEY(F_NAME)
 )
 GO
 
