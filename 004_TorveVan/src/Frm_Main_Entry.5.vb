@@ -50,6 +50,7 @@ Partial Public Class Frm_Main_Entry
         M_PrisaTroTrans.Startup_Update()
         M_PrisaTroTrans.M_Proc_Update_Database_001()
         StartUp_Update()
+        Call New VelriTia.Transactions("SAPOSRetailOffice", "NR", M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, "").Update_Databse_Start_Up()
         Dim X_Err As String = ""
         ExecuteSQL_With_Parameters("update FI_StationMaster set POS_Updated_Version_DateTime=? where StationName=?", X_Err, M_POS_Updated_Version_DateTime, M_FI_StationMaster.StationName.Trim)
         If X_Err.Trim <> "" Then Logevent("DoUpdateDataBase : " & X_Err)
