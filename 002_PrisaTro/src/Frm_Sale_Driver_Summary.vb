@@ -1,5 +1,4 @@
 Imports Thinksoft.Data
-Imports System.String
 Imports System.IO.Ports
 Imports System.Drawing.Printing
 Imports C1.C1Excel
