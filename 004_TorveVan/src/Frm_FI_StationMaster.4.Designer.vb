@@ -321,7 +321,7 @@ Partial Class Frm_FI_StationMaster
         Me.Tab_Main.Controls.Add(Me.Tab_SMS)
         Me.Tab_Main.Location = New System.Drawing.Point(0, 0)
         Me.Tab_Main.Name = "Tab_Main"
-        Me.Tab_Main.Size = New System.Drawing.Size(920, 640)
+        Me.Tab_Main.Size = New System.Drawing.Size(784, 561)
         Me.Tab_Main.TabIndex = 0
         Me.Tab_Main.Dock = System.Windows.Forms.DockStyle.Fill
         '
@@ -330,7 +330,7 @@ Partial Class Frm_FI_StationMaster
         Me.Tab01.Controls.Add(Me.Panel1)
         Me.Tab01.Location = New System.Drawing.Point(4, 22)
         Me.Tab01.Name = "Tab01"
-        Me.Tab01.Size = New System.Drawing.Size(912, 614)
+        Me.Tab01.Size = New System.Drawing.Size(776, 535)
         Me.Tab01.TabIndex = 1
         Me.Tab01.Text = "Station"
         '
@@ -350,7 +350,7 @@ Partial Class Frm_FI_StationMaster
         Me.Tab02.Controls.Add(Me.Cmd_MB_Exit_02)
         Me.Tab02.Location = New System.Drawing.Point(4, 22)
         Me.Tab02.Name = "Tab02"
-        Me.Tab02.Size = New System.Drawing.Size(912, 614)
+        Me.Tab02.Size = New System.Drawing.Size(776, 535)
         Me.Tab02.TabIndex = 2
         Me.Tab02.Text = "Pole Display and Caller ID"
         '
@@ -360,7 +360,7 @@ Partial Class Frm_FI_StationMaster
         Me.Tab02_EmailSettings.Controls.Add(Me.Panel2)
         Me.Tab02_EmailSettings.Location = New System.Drawing.Point(4, 22)
         Me.Tab02_EmailSettings.Name = "Tab02_EmailSettings"
-        Me.Tab02_EmailSettings.Size = New System.Drawing.Size(912, 614)
+        Me.Tab02_EmailSettings.Size = New System.Drawing.Size(776, 535)
         Me.Tab02_EmailSettings.TabIndex = 3
         Me.Tab02_EmailSettings.Text = "Email Settings"
         '
@@ -373,7 +373,7 @@ Partial Class Frm_FI_StationMaster
         Me.PLU_SETTINGS.Controls.Add(Me.Grp_Weighing_Scale)
         Me.PLU_SETTINGS.Location = New System.Drawing.Point(4, 22)
         Me.PLU_SETTINGS.Name = "PLU_SETTINGS"
-        Me.PLU_SETTINGS.Size = New System.Drawing.Size(912, 614)
+        Me.PLU_SETTINGS.Size = New System.Drawing.Size(776, 535)
         Me.PLU_SETTINGS.TabIndex = 4
         Me.PLU_SETTINGS.Text = "PLU and Weighing Scale"
         '
@@ -382,7 +382,7 @@ Partial Class Frm_FI_StationMaster
         Me.tbl_Station_Other_Settings.Controls.Add(Me.Panel4)
         Me.tbl_Station_Other_Settings.Location = New System.Drawing.Point(4, 22)
         Me.tbl_Station_Other_Settings.Name = "tbl_Station_Other_Settings"
-        Me.tbl_Station_Other_Settings.Size = New System.Drawing.Size(912, 614)
+        Me.tbl_Station_Other_Settings.Size = New System.Drawing.Size(776, 535)
         Me.tbl_Station_Other_Settings.TabIndex = 5
         Me.tbl_Station_Other_Settings.Text = "Other Settings"
         '
@@ -391,7 +391,7 @@ Partial Class Frm_FI_StationMaster
         Me.Tab_SMS.Controls.Add(Me.Panel6)
         Me.Tab_SMS.Location = New System.Drawing.Point(4, 22)
         Me.Tab_SMS.Name = "Tab_SMS"
-        Me.Tab_SMS.Size = New System.Drawing.Size(912, 614)
+        Me.Tab_SMS.Size = New System.Drawing.Size(776, 535)
         Me.Tab_SMS.TabIndex = 6
         Me.Tab_SMS.Text = "SMS"
         '
@@ -424,7 +424,7 @@ Partial Class Frm_FI_StationMaster
         Me.Panel1.Controls.Add(Me.Cmd_MB_Exit_01)
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(912, 614)
+        Me.Panel1.Size = New System.Drawing.Size(776, 535)
         Me.Panel1.TabIndex = 7
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
         '
@@ -456,7 +456,7 @@ Partial Class Frm_FI_StationMaster
         Me.GroupBox4.Controls.Add(Me.Db_Numbers_OF_Counter)
         Me.GroupBox4.Location = New System.Drawing.Point(8, 8)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(430, 420)
+        Me.GroupBox4.Size = New System.Drawing.Size(370, 420)
         Me.GroupBox4.TabIndex = 8
         Me.GroupBox4.Text = "Printing"
         '
@@ -471,7 +471,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_Station_ID.Location = New System.Drawing.Point(200, 22)
         Me.Txt_Station_ID.Name = "Txt_Station_ID"
-        Me.Txt_Station_ID.Size = New System.Drawing.Size(220, 20)
+        Me.Txt_Station_ID.Size = New System.Drawing.Size(160, 20)
         Me.Txt_Station_ID.TabIndex = 9
         Me.Txt_Station_ID.ReadOnly = True
         '
@@ -486,7 +486,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_Station_Name.Location = New System.Drawing.Point(200, 52)
         Me.Txt_Station_Name.Name = "Txt_Station_Name"
-        Me.Txt_Station_Name.Size = New System.Drawing.Size(220, 20)
+        Me.Txt_Station_Name.Size = New System.Drawing.Size(160, 20)
         Me.Txt_Station_Name.TabIndex = 10
         Me.Txt_Station_Name.ReadOnly = True
         '
@@ -501,7 +501,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_Bill_Printer.Location = New System.Drawing.Point(200, 82)
         Me.Cbo_Bill_Printer.Name = "Cbo_Bill_Printer"
-        Me.Cbo_Bill_Printer.Size = New System.Drawing.Size(220, 20)
+        Me.Cbo_Bill_Printer.Size = New System.Drawing.Size(160, 20)
         Me.Cbo_Bill_Printer.TabIndex = 11
         '
         'Label4
@@ -515,7 +515,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_Receipt_Printer.Location = New System.Drawing.Point(200, 112)
         Me.Cbo_Receipt_Printer.Name = "Cbo_Receipt_Printer"
-        Me.Cbo_Receipt_Printer.Size = New System.Drawing.Size(220, 20)
+        Me.Cbo_Receipt_Printer.Size = New System.Drawing.Size(160, 20)
         Me.Cbo_Receipt_Printer.TabIndex = 12
         '
         'Label25
@@ -529,7 +529,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_Bill_Print_Format.Location = New System.Drawing.Point(200, 142)
         Me.Cbo_Bill_Print_Format.Name = "Cbo_Bill_Print_Format"
-        Me.Cbo_Bill_Print_Format.Size = New System.Drawing.Size(220, 20)
+        Me.Cbo_Bill_Print_Format.Size = New System.Drawing.Size(160, 20)
         Me.Cbo_Bill_Print_Format.TabIndex = 13
         Me.Cbo_Bill_Print_Format.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
@@ -544,7 +544,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_Receipt_Print_Format.Location = New System.Drawing.Point(200, 172)
         Me.Cbo_Receipt_Print_Format.Name = "Cbo_Receipt_Print_Format"
-        Me.Cbo_Receipt_Print_Format.Size = New System.Drawing.Size(220, 20)
+        Me.Cbo_Receipt_Print_Format.Size = New System.Drawing.Size(160, 20)
         Me.Cbo_Receipt_Print_Format.TabIndex = 14
         Me.Cbo_Receipt_Print_Format.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
@@ -559,7 +559,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.db_Counter_PrintCopy.Location = New System.Drawing.Point(200, 202)
         Me.db_Counter_PrintCopy.Name = "db_Counter_PrintCopy"
-        Me.db_Counter_PrintCopy.Size = New System.Drawing.Size(220, 20)
+        Me.db_Counter_PrintCopy.Size = New System.Drawing.Size(160, 20)
         Me.db_Counter_PrintCopy.TabIndex = 15
         '
         'Label9
@@ -573,7 +573,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.db_Delivery_PrintCopy.Location = New System.Drawing.Point(200, 232)
         Me.db_Delivery_PrintCopy.Name = "db_Delivery_PrintCopy"
-        Me.db_Delivery_PrintCopy.Size = New System.Drawing.Size(220, 20)
+        Me.db_Delivery_PrintCopy.Size = New System.Drawing.Size(160, 20)
         Me.db_Delivery_PrintCopy.TabIndex = 16
         '
         'Label12
@@ -587,7 +587,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.db_Counter_PrintCopy_RECEIPT.Location = New System.Drawing.Point(200, 262)
         Me.db_Counter_PrintCopy_RECEIPT.Name = "db_Counter_PrintCopy_RECEIPT"
-        Me.db_Counter_PrintCopy_RECEIPT.Size = New System.Drawing.Size(220, 20)
+        Me.db_Counter_PrintCopy_RECEIPT.Size = New System.Drawing.Size(160, 20)
         Me.db_Counter_PrintCopy_RECEIPT.TabIndex = 17
         '
         'Label11
@@ -601,7 +601,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.db_Delivery_PrintCopy_RECEIPT.Location = New System.Drawing.Point(200, 292)
         Me.db_Delivery_PrintCopy_RECEIPT.Name = "db_Delivery_PrintCopy_RECEIPT"
-        Me.db_Delivery_PrintCopy_RECEIPT.Size = New System.Drawing.Size(220, 20)
+        Me.db_Delivery_PrintCopy_RECEIPT.Size = New System.Drawing.Size(160, 20)
         Me.db_Delivery_PrintCopy_RECEIPT.TabIndex = 18
         '
         'Label14
@@ -615,7 +615,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.db_DineIN_PrintCopy_RECEIPT.Location = New System.Drawing.Point(200, 322)
         Me.db_DineIN_PrintCopy_RECEIPT.Name = "db_DineIN_PrintCopy_RECEIPT"
-        Me.db_DineIN_PrintCopy_RECEIPT.Size = New System.Drawing.Size(220, 20)
+        Me.db_DineIN_PrintCopy_RECEIPT.Size = New System.Drawing.Size(160, 20)
         Me.db_DineIN_PrintCopy_RECEIPT.TabIndex = 19
         '
         'Label15
@@ -629,157 +629,157 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Db_Numbers_OF_Counter.Location = New System.Drawing.Point(200, 352)
         Me.Db_Numbers_OF_Counter.Name = "Db_Numbers_OF_Counter"
-        Me.Db_Numbers_OF_Counter.Size = New System.Drawing.Size(220, 20)
+        Me.Db_Numbers_OF_Counter.Size = New System.Drawing.Size(160, 20)
         Me.Db_Numbers_OF_Counter.TabIndex = 20
         Me.Db_Numbers_OF_Counter.Maximum = New Decimal(New Integer() {999, 0, 0, 0})
         '
         'Label39
         '
         Me.Label39.AutoSize = True
-        Me.Label39.Location = New System.Drawing.Point(450, 18)
+        Me.Label39.Location = New System.Drawing.Point(390, 18)
         Me.Label39.Name = "Label39"
         Me.Label39.Text = "Password Screen :"
         '
         'Cbo_Default_PassWord_Screen
         '
-        Me.Cbo_Default_PassWord_Screen.Location = New System.Drawing.Point(650, 14)
+        Me.Cbo_Default_PassWord_Screen.Location = New System.Drawing.Point(590, 14)
         Me.Cbo_Default_PassWord_Screen.Name = "Cbo_Default_PassWord_Screen"
-        Me.Cbo_Default_PassWord_Screen.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_Default_PassWord_Screen.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_Default_PassWord_Screen.TabIndex = 21
         Me.Cbo_Default_PassWord_Screen.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label40
         '
         Me.Label40.AutoSize = True
-        Me.Label40.Location = New System.Drawing.Point(450, 48)
+        Me.Label40.Location = New System.Drawing.Point(390, 48)
         Me.Label40.Name = "Label40"
         Me.Label40.Text = "Dine In Log Off :"
         '
         'Cbo_DineIN_LogOff
         '
-        Me.Cbo_DineIN_LogOff.Location = New System.Drawing.Point(650, 44)
+        Me.Cbo_DineIN_LogOff.Location = New System.Drawing.Point(590, 44)
         Me.Cbo_DineIN_LogOff.Name = "Cbo_DineIN_LogOff"
-        Me.Cbo_DineIN_LogOff.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_DineIN_LogOff.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_DineIN_LogOff.TabIndex = 22
         Me.Cbo_DineIN_LogOff.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label41
         '
         Me.Label41.AutoSize = True
-        Me.Label41.Location = New System.Drawing.Point(450, 78)
+        Me.Label41.Location = New System.Drawing.Point(390, 78)
         Me.Label41.Name = "Label41"
         Me.Label41.Text = "KOT Display Required :"
         '
         'Cbo_KOT_DISPLAY_REQUIRED
         '
-        Me.Cbo_KOT_DISPLAY_REQUIRED.Location = New System.Drawing.Point(650, 74)
+        Me.Cbo_KOT_DISPLAY_REQUIRED.Location = New System.Drawing.Point(590, 74)
         Me.Cbo_KOT_DISPLAY_REQUIRED.Name = "Cbo_KOT_DISPLAY_REQUIRED"
-        Me.Cbo_KOT_DISPLAY_REQUIRED.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_KOT_DISPLAY_REQUIRED.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_KOT_DISPLAY_REQUIRED.TabIndex = 23
         Me.Cbo_KOT_DISPLAY_REQUIRED.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label43
         '
         Me.Label43.AutoSize = True
-        Me.Label43.Location = New System.Drawing.Point(450, 108)
+        Me.Label43.Location = New System.Drawing.Point(390, 108)
         Me.Label43.Name = "Label43"
         Me.Label43.Text = "KOT Display At :"
         '
         'Cbo_KOT_DISPLAY_REQUIRED_AT
         '
-        Me.Cbo_KOT_DISPLAY_REQUIRED_AT.Location = New System.Drawing.Point(650, 104)
+        Me.Cbo_KOT_DISPLAY_REQUIRED_AT.Location = New System.Drawing.Point(590, 104)
         Me.Cbo_KOT_DISPLAY_REQUIRED_AT.Name = "Cbo_KOT_DISPLAY_REQUIRED_AT"
-        Me.Cbo_KOT_DISPLAY_REQUIRED_AT.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_KOT_DISPLAY_REQUIRED_AT.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_KOT_DISPLAY_REQUIRED_AT.TabIndex = 24
         Me.Cbo_KOT_DISPLAY_REQUIRED_AT.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label42
         '
         Me.Label42.AutoSize = True
-        Me.Label42.Location = New System.Drawing.Point(450, 138)
+        Me.Label42.Location = New System.Drawing.Point(390, 138)
         Me.Label42.Name = "Label42"
         Me.Label42.Text = "KOT Food Acceptance :"
         '
         'Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED
         '
-        Me.Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED.Location = New System.Drawing.Point(650, 134)
+        Me.Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED.Location = New System.Drawing.Point(590, 134)
         Me.Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED.Name = "Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED"
-        Me.Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED.TabIndex = 25
         Me.Cbo_KOT_FOOD_ACCEPTANCE_REQUIRED.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label55
         '
         Me.Label55.AutoSize = True
-        Me.Label55.Location = New System.Drawing.Point(450, 168)
+        Me.Label55.Location = New System.Drawing.Point(390, 168)
         Me.Label55.Name = "Label55"
         Me.Label55.Text = "Code With Item Name :"
         '
         'Cbo_Code_Req_With_Name
         '
-        Me.Cbo_Code_Req_With_Name.Location = New System.Drawing.Point(650, 164)
+        Me.Cbo_Code_Req_With_Name.Location = New System.Drawing.Point(590, 164)
         Me.Cbo_Code_Req_With_Name.Name = "Cbo_Code_Req_With_Name"
-        Me.Cbo_Code_Req_With_Name.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_Code_Req_With_Name.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_Code_Req_With_Name.TabIndex = 26
         Me.Cbo_Code_Req_With_Name.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label56
         '
         Me.Label56.AutoSize = True
-        Me.Label56.Location = New System.Drawing.Point(450, 198)
+        Me.Label56.Location = New System.Drawing.Point(390, 198)
         Me.Label56.Name = "Label56"
         Me.Label56.Text = "KOT Monitor Print :"
         '
         'Cbo_KOT_Monitor_Print_Req
         '
-        Me.Cbo_KOT_Monitor_Print_Req.Location = New System.Drawing.Point(650, 194)
+        Me.Cbo_KOT_Monitor_Print_Req.Location = New System.Drawing.Point(590, 194)
         Me.Cbo_KOT_Monitor_Print_Req.Name = "Cbo_KOT_Monitor_Print_Req"
-        Me.Cbo_KOT_Monitor_Print_Req.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_KOT_Monitor_Print_Req.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_KOT_Monitor_Print_Req.TabIndex = 27
         Me.Cbo_KOT_Monitor_Print_Req.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label74
         '
         Me.Label74.AutoSize = True
-        Me.Label74.Location = New System.Drawing.Point(450, 228)
+        Me.Label74.Location = New System.Drawing.Point(390, 228)
         Me.Label74.Name = "Label74"
         Me.Label74.Text = "KOT Pending Print Alert :"
         '
         'Cbo_KOT_Printing_Pending_Alert_Required
         '
-        Me.Cbo_KOT_Printing_Pending_Alert_Required.Location = New System.Drawing.Point(650, 224)
+        Me.Cbo_KOT_Printing_Pending_Alert_Required.Location = New System.Drawing.Point(590, 224)
         Me.Cbo_KOT_Printing_Pending_Alert_Required.Name = "Cbo_KOT_Printing_Pending_Alert_Required"
-        Me.Cbo_KOT_Printing_Pending_Alert_Required.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_KOT_Printing_Pending_Alert_Required.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_KOT_Printing_Pending_Alert_Required.TabIndex = 28
         Me.Cbo_KOT_Printing_Pending_Alert_Required.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label75
         '
         Me.Label75.AutoSize = True
-        Me.Label75.Location = New System.Drawing.Point(450, 258)
+        Me.Label75.Location = New System.Drawing.Point(390, 258)
         Me.Label75.Name = "Label75"
         Me.Label75.Text = "Customer Blank Screen :"
         '
         'Cbo_Customer_Default_Blank_Screen
         '
-        Me.Cbo_Customer_Default_Blank_Screen.Location = New System.Drawing.Point(650, 254)
+        Me.Cbo_Customer_Default_Blank_Screen.Location = New System.Drawing.Point(590, 254)
         Me.Cbo_Customer_Default_Blank_Screen.Name = "Cbo_Customer_Default_Blank_Screen"
-        Me.Cbo_Customer_Default_Blank_Screen.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_Customer_Default_Blank_Screen.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_Customer_Default_Blank_Screen.TabIndex = 29
         Me.Cbo_Customer_Default_Blank_Screen.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Label73
         '
         Me.Label73.AutoSize = True
-        Me.Label73.Location = New System.Drawing.Point(450, 288)
+        Me.Label73.Location = New System.Drawing.Point(390, 288)
         Me.Label73.Name = "Label73"
         Me.Label73.Text = "Bill Details Position :"
         '
         'Cbo_Bill_Details_Position
         '
-        Me.Cbo_Bill_Details_Position.Location = New System.Drawing.Point(650, 284)
+        Me.Cbo_Bill_Details_Position.Location = New System.Drawing.Point(590, 284)
         Me.Cbo_Bill_Details_Position.Name = "Cbo_Bill_Details_Position"
-        Me.Cbo_Bill_Details_Position.Size = New System.Drawing.Size(240, 20)
+        Me.Cbo_Bill_Details_Position.Size = New System.Drawing.Size(180, 20)
         Me.Cbo_Bill_Details_Position.TabIndex = 30
         Me.Cbo_Bill_Details_Position.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
@@ -794,9 +794,9 @@ Partial Class Frm_FI_StationMaster
         Me.GroupBox3.Controls.Add(Me.Label28)
         Me.GroupBox3.Controls.Add(Me.DB_SERVER_PORT)
         Me.GroupBox3.Controls.Add(Me.Cmd_Check_Connection)
-        Me.GroupBox3.Location = New System.Drawing.Point(450, 320)
+        Me.GroupBox3.Location = New System.Drawing.Point(390, 320)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(450, 190)
+        Me.GroupBox3.Size = New System.Drawing.Size(380, 190)
         Me.GroupBox3.TabIndex = 31
         Me.GroupBox3.Text = "TAB Station Communication (POS.ini)"
         '
@@ -811,7 +811,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_Station_Type.Location = New System.Drawing.Point(200, 22)
         Me.Cbo_Station_Type.Name = "Cbo_Station_Type"
-        Me.Cbo_Station_Type.Size = New System.Drawing.Size(200, 20)
+        Me.Cbo_Station_Type.Size = New System.Drawing.Size(160, 20)
         Me.Cbo_Station_Type.TabIndex = 32
         Me.Cbo_Station_Type.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
@@ -826,7 +826,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Db_Port_No.Location = New System.Drawing.Point(200, 52)
         Me.Db_Port_No.Name = "Db_Port_No"
-        Me.Db_Port_No.Size = New System.Drawing.Size(200, 20)
+        Me.Db_Port_No.Size = New System.Drawing.Size(160, 20)
         Me.Db_Port_No.TabIndex = 33
         Me.Db_Port_No.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         '
@@ -841,7 +841,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_SERVER_IP.Location = New System.Drawing.Point(200, 82)
         Me.Txt_SERVER_IP.Name = "Txt_SERVER_IP"
-        Me.Txt_SERVER_IP.Size = New System.Drawing.Size(200, 20)
+        Me.Txt_SERVER_IP.Size = New System.Drawing.Size(160, 20)
         Me.Txt_SERVER_IP.TabIndex = 34
         '
         'Label28
@@ -855,7 +855,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.DB_SERVER_PORT.Location = New System.Drawing.Point(200, 112)
         Me.DB_SERVER_PORT.Name = "DB_SERVER_PORT"
-        Me.DB_SERVER_PORT.Size = New System.Drawing.Size(200, 20)
+        Me.DB_SERVER_PORT.Size = New System.Drawing.Size(160, 20)
         Me.DB_SERVER_PORT.TabIndex = 35
         Me.DB_SERVER_PORT.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         '
@@ -882,7 +882,7 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Station_List.PressColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Station_List.PressStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Station_List.Radius = 10
-        Me.Cmd_MB_Station_List.Size = New System.Drawing.Size(150, 45)
+        Me.Cmd_MB_Station_List.Size = New System.Drawing.Size(120, 45)
         Me.Cmd_MB_Station_List.TabIndex = 37
         Me.Cmd_MB_Station_List.Text = "Station List"
         Me.Cmd_MB_Station_List.UseVisualStyleBackColor = False
@@ -894,14 +894,14 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Save_Para01.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Save_Para01.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Save_Para01.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Save_Para01.Location = New System.Drawing.Point(590, 540)
+        Me.Cmd_MB_Save_Para01.Location = New System.Drawing.Point(133, 440)
         Me.Cmd_MB_Save_Para01.Name = "Cmd_MB_Save_Para01"
         Me.Cmd_MB_Save_Para01.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Save_Para01.OnStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Save_Para01.PressColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Save_Para01.PressStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Save_Para01.Radius = 10
-        Me.Cmd_MB_Save_Para01.Size = New System.Drawing.Size(150, 45)
+        Me.Cmd_MB_Save_Para01.Size = New System.Drawing.Size(120, 45)
         Me.Cmd_MB_Save_Para01.TabIndex = 38
         Me.Cmd_MB_Save_Para01.Text = "Save"
         Me.Cmd_MB_Save_Para01.UseVisualStyleBackColor = False
@@ -913,14 +913,14 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Exit_01.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Exit_01.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Exit_01.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Exit_01.Location = New System.Drawing.Point(750, 540)
+        Me.Cmd_MB_Exit_01.Location = New System.Drawing.Point(258, 440)
         Me.Cmd_MB_Exit_01.Name = "Cmd_MB_Exit_01"
         Me.Cmd_MB_Exit_01.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Exit_01.OnStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Exit_01.PressColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Exit_01.PressStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Exit_01.Radius = 10
-        Me.Cmd_MB_Exit_01.Size = New System.Drawing.Size(150, 45)
+        Me.Cmd_MB_Exit_01.Size = New System.Drawing.Size(120, 45)
         Me.Cmd_MB_Exit_01.TabIndex = 39
         Me.Cmd_MB_Exit_01.Text = "Exit"
         Me.Cmd_MB_Exit_01.UseVisualStyleBackColor = False
@@ -1008,7 +1008,7 @@ Partial Class Frm_FI_StationMaster
         Me.GroupBox2.Controls.Add(Me.TAB_CALLER_SETTING)
         Me.GroupBox2.Location = New System.Drawing.Point(10, 144)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(890, 250)
+        Me.GroupBox2.Size = New System.Drawing.Size(756, 250)
         Me.GroupBox2.TabIndex = 45
         Me.GroupBox2.Text = "Caller ID"
         '
@@ -1021,7 +1021,7 @@ Partial Class Frm_FI_StationMaster
         Me.TAB_CALLER_SETTING.Controls.Add(Me.Line5)
         Me.TAB_CALLER_SETTING.Location = New System.Drawing.Point(10, 20)
         Me.TAB_CALLER_SETTING.Name = "TAB_CALLER_SETTING"
-        Me.TAB_CALLER_SETTING.Size = New System.Drawing.Size(870, 220)
+        Me.TAB_CALLER_SETTING.Size = New System.Drawing.Size(736, 220)
         Me.TAB_CALLER_SETTING.TabIndex = 46
         '
         'Line1
@@ -1036,7 +1036,7 @@ Partial Class Frm_FI_StationMaster
         Me.Line1.Controls.Add(Me.Cmd_MB_Line1_TEST)
         Me.Line1.Location = New System.Drawing.Point(4, 22)
         Me.Line1.Name = "Line1"
-        Me.Line1.Size = New System.Drawing.Size(862, 194)
+        Me.Line1.Size = New System.Drawing.Size(728, 194)
         Me.Line1.TabIndex = 47
         Me.Line1.Text = "Line 1"
         '
@@ -1122,7 +1122,7 @@ Partial Class Frm_FI_StationMaster
         Me.Line2.Controls.Add(Me.Cmd_MB_Line2_TEST)
         Me.Line2.Location = New System.Drawing.Point(4, 22)
         Me.Line2.Name = "Line2"
-        Me.Line2.Size = New System.Drawing.Size(862, 194)
+        Me.Line2.Size = New System.Drawing.Size(728, 194)
         Me.Line2.TabIndex = 52
         Me.Line2.Text = "Line 2"
         '
@@ -1208,7 +1208,7 @@ Partial Class Frm_FI_StationMaster
         Me.Line3.Controls.Add(Me.Cmd_MB_Line3_TEST)
         Me.Line3.Location = New System.Drawing.Point(4, 22)
         Me.Line3.Name = "Line3"
-        Me.Line3.Size = New System.Drawing.Size(862, 194)
+        Me.Line3.Size = New System.Drawing.Size(728, 194)
         Me.Line3.TabIndex = 57
         Me.Line3.Text = "Line 3"
         '
@@ -1294,7 +1294,7 @@ Partial Class Frm_FI_StationMaster
         Me.Line4.Controls.Add(Me.Cmd_MB_Line4_TEST)
         Me.Line4.Location = New System.Drawing.Point(4, 22)
         Me.Line4.Name = "Line4"
-        Me.Line4.Size = New System.Drawing.Size(862, 194)
+        Me.Line4.Size = New System.Drawing.Size(728, 194)
         Me.Line4.TabIndex = 62
         Me.Line4.Text = "Line 4"
         '
@@ -1380,7 +1380,7 @@ Partial Class Frm_FI_StationMaster
         Me.Line5.Controls.Add(Me.Cmd_MB_Line5_TEST)
         Me.Line5.Location = New System.Drawing.Point(4, 22)
         Me.Line5.Name = "Line5"
-        Me.Line5.Size = New System.Drawing.Size(862, 194)
+        Me.Line5.Size = New System.Drawing.Size(728, 194)
         Me.Line5.TabIndex = 67
         Me.Line5.Text = "Line 5"
         '
@@ -1461,7 +1461,7 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Save_Para02.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Save_Para02.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Save_Para02.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Save_Para02.Location = New System.Drawing.Point(590, 540)
+        Me.Cmd_MB_Save_Para02.Location = New System.Drawing.Point(460, 480)
         Me.Cmd_MB_Save_Para02.Name = "Cmd_MB_Save_Para02"
         Me.Cmd_MB_Save_Para02.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Save_Para02.OnStrokeColor = System.Drawing.Color.Indigo
@@ -1480,7 +1480,7 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Exit_02.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Exit_02.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Exit_02.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Exit_02.Location = New System.Drawing.Point(750, 540)
+        Me.Cmd_MB_Exit_02.Location = New System.Drawing.Point(620, 480)
         Me.Cmd_MB_Exit_02.Name = "Cmd_MB_Exit_02"
         Me.Cmd_MB_Exit_02.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Exit_02.OnStrokeColor = System.Drawing.Color.Indigo
@@ -1518,7 +1518,7 @@ Partial Class Frm_FI_StationMaster
         Me.GroupBox1.Controls.Add(Me.Cmd_Mb_delete_Old_Pending_Email)
         Me.GroupBox1.Location = New System.Drawing.Point(10, 10)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(520, 420)
+        Me.GroupBox1.Size = New System.Drawing.Size(400, 420)
         Me.GroupBox1.TabIndex = 74
         Me.GroupBox1.Text = "Outgoing Email (SMTP)"
         '
@@ -1533,7 +1533,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_Email_ID.Location = New System.Drawing.Point(170, 24)
         Me.Txt_Email_ID.Name = "Txt_Email_ID"
-        Me.Txt_Email_ID.Size = New System.Drawing.Size(330, 20)
+        Me.Txt_Email_ID.Size = New System.Drawing.Size(220, 20)
         Me.Txt_Email_ID.TabIndex = 75
         '
         'Label22
@@ -1547,7 +1547,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_PassWord.Location = New System.Drawing.Point(170, 54)
         Me.Txt_PassWord.Name = "Txt_PassWord"
-        Me.Txt_PassWord.Size = New System.Drawing.Size(330, 20)
+        Me.Txt_PassWord.Size = New System.Drawing.Size(220, 20)
         Me.Txt_PassWord.TabIndex = 76
         Me.Txt_PassWord.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         '
@@ -1562,7 +1562,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.txt_SMPT_Address.Location = New System.Drawing.Point(170, 84)
         Me.txt_SMPT_Address.Name = "txt_SMPT_Address"
-        Me.txt_SMPT_Address.Size = New System.Drawing.Size(330, 20)
+        Me.txt_SMPT_Address.Size = New System.Drawing.Size(220, 20)
         Me.txt_SMPT_Address.TabIndex = 77
         '
         'Label17
@@ -1576,7 +1576,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_Port_No.Location = New System.Drawing.Point(170, 114)
         Me.Txt_Port_No.Name = "Txt_Port_No"
-        Me.Txt_Port_No.Size = New System.Drawing.Size(330, 20)
+        Me.Txt_Port_No.Size = New System.Drawing.Size(220, 20)
         Me.Txt_Port_No.TabIndex = 78
         '
         'Label16
@@ -1590,7 +1590,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_SSL.Location = New System.Drawing.Point(170, 144)
         Me.Cbo_SSL.Name = "Cbo_SSL"
-        Me.Cbo_SSL.Size = New System.Drawing.Size(330, 20)
+        Me.Cbo_SSL.Size = New System.Drawing.Size(220, 20)
         Me.Cbo_SSL.TabIndex = 79
         Me.Cbo_SSL.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
@@ -1605,7 +1605,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_To_Email_ID.Location = New System.Drawing.Point(170, 174)
         Me.Txt_To_Email_ID.Name = "Txt_To_Email_ID"
-        Me.Txt_To_Email_ID.Size = New System.Drawing.Size(330, 20)
+        Me.Txt_To_Email_ID.Size = New System.Drawing.Size(220, 20)
         Me.Txt_To_Email_ID.TabIndex = 80
         '
         'Label19
@@ -1619,7 +1619,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_CC_Email_ID.Location = New System.Drawing.Point(170, 204)
         Me.Txt_CC_Email_ID.Name = "Txt_CC_Email_ID"
-        Me.Txt_CC_Email_ID.Size = New System.Drawing.Size(330, 20)
+        Me.Txt_CC_Email_ID.Size = New System.Drawing.Size(220, 20)
         Me.Txt_CC_Email_ID.TabIndex = 81
         '
         'Label18
@@ -1633,7 +1633,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_BCC_Email_ID.Location = New System.Drawing.Point(170, 234)
         Me.Txt_BCC_Email_ID.Name = "Txt_BCC_Email_ID"
-        Me.Txt_BCC_Email_ID.Size = New System.Drawing.Size(330, 20)
+        Me.Txt_BCC_Email_ID.Size = New System.Drawing.Size(220, 20)
         Me.Txt_BCC_Email_ID.TabIndex = 82
         '
         'Label24
@@ -1647,24 +1647,24 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_Send_Closing_Report.Location = New System.Drawing.Point(170, 264)
         Me.Cbo_Send_Closing_Report.Name = "Cbo_Send_Closing_Report"
-        Me.Cbo_Send_Closing_Report.Size = New System.Drawing.Size(330, 20)
+        Me.Cbo_Send_Closing_Report.Size = New System.Drawing.Size(220, 20)
         Me.Cbo_Send_Closing_Report.TabIndex = 83
         Me.Cbo_Send_Closing_Report.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'Cmd_Check_Email
         '
-        Me.Cmd_Check_Email.Location = New System.Drawing.Point(170, 300)
+        Me.Cmd_Check_Email.Location = New System.Drawing.Point(10, 300)
         Me.Cmd_Check_Email.Name = "Cmd_Check_Email"
-        Me.Cmd_Check_Email.Size = New System.Drawing.Size(160, 30)
+        Me.Cmd_Check_Email.Size = New System.Drawing.Size(185, 30)
         Me.Cmd_Check_Email.TabIndex = 84
         Me.Cmd_Check_Email.Text = "Check && Save"
         Me.Cmd_Check_Email.UseVisualStyleBackColor = True
         '
         'Cmd_Remove_SMTP
         '
-        Me.Cmd_Remove_SMTP.Location = New System.Drawing.Point(340, 300)
+        Me.Cmd_Remove_SMTP.Location = New System.Drawing.Point(205, 300)
         Me.Cmd_Remove_SMTP.Name = "Cmd_Remove_SMTP"
-        Me.Cmd_Remove_SMTP.Size = New System.Drawing.Size(160, 30)
+        Me.Cmd_Remove_SMTP.Size = New System.Drawing.Size(185, 30)
         Me.Cmd_Remove_SMTP.TabIndex = 85
         Me.Cmd_Remove_SMTP.Text = "Remove SMTP"
         Me.Cmd_Remove_SMTP.UseVisualStyleBackColor = True
@@ -1676,14 +1676,14 @@ Partial Class Frm_FI_StationMaster
         Me.MB_Cmd_SMTP_Details.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.MB_Cmd_SMTP_Details.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.MB_Cmd_SMTP_Details.ForeColor = System.Drawing.Color.White
-        Me.MB_Cmd_SMTP_Details.Location = New System.Drawing.Point(170, 345)
+        Me.MB_Cmd_SMTP_Details.Location = New System.Drawing.Point(10, 345)
         Me.MB_Cmd_SMTP_Details.Name = "MB_Cmd_SMTP_Details"
         Me.MB_Cmd_SMTP_Details.OnColor = System.Drawing.Color.Indigo
         Me.MB_Cmd_SMTP_Details.OnStrokeColor = System.Drawing.Color.Indigo
         Me.MB_Cmd_SMTP_Details.PressColor = System.Drawing.Color.Indigo
         Me.MB_Cmd_SMTP_Details.PressStrokeColor = System.Drawing.Color.Indigo
         Me.MB_Cmd_SMTP_Details.Radius = 10
-        Me.MB_Cmd_SMTP_Details.Size = New System.Drawing.Size(160, 45)
+        Me.MB_Cmd_SMTP_Details.Size = New System.Drawing.Size(185, 45)
         Me.MB_Cmd_SMTP_Details.TabIndex = 86
         Me.MB_Cmd_SMTP_Details.Text = "SMTP Details"
         Me.MB_Cmd_SMTP_Details.UseVisualStyleBackColor = False
@@ -1695,14 +1695,14 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_Mb_delete_Old_Pending_Email.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_Mb_delete_Old_Pending_Email.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_Mb_delete_Old_Pending_Email.ForeColor = System.Drawing.Color.White
-        Me.Cmd_Mb_delete_Old_Pending_Email.Location = New System.Drawing.Point(340, 345)
+        Me.Cmd_Mb_delete_Old_Pending_Email.Location = New System.Drawing.Point(205, 345)
         Me.Cmd_Mb_delete_Old_Pending_Email.Name = "Cmd_Mb_delete_Old_Pending_Email"
         Me.Cmd_Mb_delete_Old_Pending_Email.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_Mb_delete_Old_Pending_Email.OnStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_Mb_delete_Old_Pending_Email.PressColor = System.Drawing.Color.Indigo
         Me.Cmd_Mb_delete_Old_Pending_Email.PressStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_Mb_delete_Old_Pending_Email.Radius = 10
-        Me.Cmd_Mb_delete_Old_Pending_Email.Size = New System.Drawing.Size(160, 45)
+        Me.Cmd_Mb_delete_Old_Pending_Email.Size = New System.Drawing.Size(185, 45)
         Me.Cmd_Mb_delete_Old_Pending_Email.TabIndex = 87
         Me.Cmd_Mb_delete_Old_Pending_Email.Text = "Delete Pending Email"
         Me.Cmd_Mb_delete_Old_Pending_Email.UseVisualStyleBackColor = False
@@ -1721,9 +1721,9 @@ Partial Class Frm_FI_StationMaster
         Me.Panel2.Controls.Add(Me.Label45)
         Me.Panel2.Controls.Add(Me.Cbo_Send_Consolidated_Sale_Summary)
         Me.Panel2.Controls.Add(Me.Cmd_MN_Save_Send_Detail)
-        Me.Panel2.Location = New System.Drawing.Point(540, 10)
+        Me.Panel2.Location = New System.Drawing.Point(420, 10)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(360, 420)
+        Me.Panel2.Size = New System.Drawing.Size(350, 420)
         Me.Panel2.TabIndex = 88
         Me.Panel2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         '
@@ -1841,7 +1841,7 @@ Partial Class Frm_FI_StationMaster
         Me.Panel3.Controls.Add(Me.Db_PLU_AMOUNT_LENGTH)
         Me.Panel3.Location = New System.Drawing.Point(10, 10)
         Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(430, 200)
+        Me.Panel3.Size = New System.Drawing.Size(370, 200)
         Me.Panel3.TabIndex = 95
         Me.Panel3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         '
@@ -1912,9 +1912,9 @@ Partial Class Frm_FI_StationMaster
         Me.Panel8.Controls.Add(Me.Db_PLU_RATE_START)
         Me.Panel8.Controls.Add(Me.Label67)
         Me.Panel8.Controls.Add(Me.DB_PLU_RATE_LENGTH)
-        Me.Panel8.Location = New System.Drawing.Point(450, 10)
+        Me.Panel8.Location = New System.Drawing.Point(390, 10)
         Me.Panel8.Name = "Panel8"
-        Me.Panel8.Size = New System.Drawing.Size(450, 200)
+        Me.Panel8.Size = New System.Drawing.Size(380, 200)
         Me.Panel8.TabIndex = 100
         Me.Panel8.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         '
@@ -1989,7 +1989,7 @@ Partial Class Frm_FI_StationMaster
         Me.t.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.t.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.t.ForeColor = System.Drawing.Color.White
-        Me.t.Location = New System.Drawing.Point(450, 220)
+        Me.t.Location = New System.Drawing.Point(390, 220)
         Me.t.Name = "t"
         Me.t.OnColor = System.Drawing.Color.Indigo
         Me.t.OnStrokeColor = System.Drawing.Color.Indigo
@@ -2008,7 +2008,7 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Test.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Test.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Test.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Test.Location = New System.Drawing.Point(640, 220)
+        Me.Cmd_MB_Test.Location = New System.Drawing.Point(580, 220)
         Me.Cmd_MB_Test.Name = "Cmd_MB_Test"
         Me.Cmd_MB_Test.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Test.OnStrokeColor = System.Drawing.Color.Indigo
@@ -2035,7 +2035,7 @@ Partial Class Frm_FI_StationMaster
         Me.Grp_Weighing_Scale.Controls.Add(Me.Cmd_MB_Rongta_Settings)
         Me.Grp_Weighing_Scale.Location = New System.Drawing.Point(10, 280)
         Me.Grp_Weighing_Scale.Name = "Grp_Weighing_Scale"
-        Me.Grp_Weighing_Scale.Size = New System.Drawing.Size(890, 200)
+        Me.Grp_Weighing_Scale.Size = New System.Drawing.Size(756, 200)
         Me.Grp_Weighing_Scale.TabIndex = 107
         Me.Grp_Weighing_Scale.Text = "Weighing Scale"
         '
@@ -2111,14 +2111,14 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Weighing_Scale_Parameters.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Weighing_Scale_Parameters.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Weighing_Scale_Parameters.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Weighing_Scale_Parameters.Location = New System.Drawing.Point(440, 46)
+        Me.Cmd_MB_Weighing_Scale_Parameters.Location = New System.Drawing.Point(410, 46)
         Me.Cmd_MB_Weighing_Scale_Parameters.Name = "Cmd_MB_Weighing_Scale_Parameters"
         Me.Cmd_MB_Weighing_Scale_Parameters.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Weighing_Scale_Parameters.OnStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Weighing_Scale_Parameters.PressColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Weighing_Scale_Parameters.PressStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Weighing_Scale_Parameters.Radius = 10
-        Me.Cmd_MB_Weighing_Scale_Parameters.Size = New System.Drawing.Size(190, 45)
+        Me.Cmd_MB_Weighing_Scale_Parameters.Size = New System.Drawing.Size(165, 45)
         Me.Cmd_MB_Weighing_Scale_Parameters.TabIndex = 112
         Me.Cmd_MB_Weighing_Scale_Parameters.Text = "Save Scale Settings"
         Me.Cmd_MB_Weighing_Scale_Parameters.UseVisualStyleBackColor = False
@@ -2130,14 +2130,14 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Rongta_Settings.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Rongta_Settings.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Rongta_Settings.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Rongta_Settings.Location = New System.Drawing.Point(640, 46)
+        Me.Cmd_MB_Rongta_Settings.Location = New System.Drawing.Point(585, 46)
         Me.Cmd_MB_Rongta_Settings.Name = "Cmd_MB_Rongta_Settings"
         Me.Cmd_MB_Rongta_Settings.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Rongta_Settings.OnStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Rongta_Settings.PressColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Rongta_Settings.PressStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Rongta_Settings.Radius = 10
-        Me.Cmd_MB_Rongta_Settings.Size = New System.Drawing.Size(190, 45)
+        Me.Cmd_MB_Rongta_Settings.Size = New System.Drawing.Size(165, 45)
         Me.Cmd_MB_Rongta_Settings.TabIndex = 113
         Me.Cmd_MB_Rongta_Settings.Text = "RONGTA Scale"
         Me.Cmd_MB_Rongta_Settings.UseVisualStyleBackColor = False
@@ -2154,7 +2154,7 @@ Partial Class Frm_FI_StationMaster
         Me.Panel4.Controls.Add(Me.Cmd_MB_Exit)
         Me.Panel4.Location = New System.Drawing.Point(0, 0)
         Me.Panel4.Name = "Panel4"
-        Me.Panel4.Size = New System.Drawing.Size(912, 614)
+        Me.Panel4.Size = New System.Drawing.Size(776, 535)
         Me.Panel4.TabIndex = 114
         Me.Panel4.Dock = System.Windows.Forms.DockStyle.Fill
         '
@@ -2167,7 +2167,7 @@ Partial Class Frm_FI_StationMaster
         Me.GroupBox5.Controls.Add(Me.db_MESS_RPB)
         Me.GroupBox5.Location = New System.Drawing.Point(10, 10)
         Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(430, 110)
+        Me.GroupBox5.Size = New System.Drawing.Size(370, 110)
         Me.GroupBox5.TabIndex = 115
         Me.GroupBox5.Text = "Monthly Bills"
         '
@@ -2215,7 +2215,7 @@ Partial Class Frm_FI_StationMaster
         Me.Panel5.Controls.Add(Me.Cbo_StockDisplay_BO)
         Me.Panel5.Location = New System.Drawing.Point(10, 130)
         Me.Panel5.Name = "Panel5"
-        Me.Panel5.Size = New System.Drawing.Size(430, 44)
+        Me.Panel5.Size = New System.Drawing.Size(370, 44)
         Me.Panel5.TabIndex = 119
         '
         'Label47
@@ -2241,7 +2241,7 @@ Partial Class Frm_FI_StationMaster
         Me.GroupBox6.Controls.Add(Me.Cbo_Additional_Billing_Printer_COUNTER)
         Me.GroupBox6.Location = New System.Drawing.Point(10, 180)
         Me.GroupBox6.Name = "GroupBox6"
-        Me.GroupBox6.Size = New System.Drawing.Size(430, 100)
+        Me.GroupBox6.Size = New System.Drawing.Size(370, 100)
         Me.GroupBox6.TabIndex = 121
         Me.GroupBox6.Text = "Additional Billing Printer"
         '
@@ -2256,7 +2256,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_Additional_Billing_Printer_DELIVERY.Location = New System.Drawing.Point(130, 24)
         Me.Cbo_Additional_Billing_Printer_DELIVERY.Name = "Cbo_Additional_Billing_Printer_DELIVERY"
-        Me.Cbo_Additional_Billing_Printer_DELIVERY.Size = New System.Drawing.Size(280, 20)
+        Me.Cbo_Additional_Billing_Printer_DELIVERY.Size = New System.Drawing.Size(230, 20)
         Me.Cbo_Additional_Billing_Printer_DELIVERY.TabIndex = 122
         '
         'Label49
@@ -2270,7 +2270,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Cbo_Additional_Billing_Printer_COUNTER.Location = New System.Drawing.Point(130, 54)
         Me.Cbo_Additional_Billing_Printer_COUNTER.Name = "Cbo_Additional_Billing_Printer_COUNTER"
-        Me.Cbo_Additional_Billing_Printer_COUNTER.Size = New System.Drawing.Size(280, 20)
+        Me.Cbo_Additional_Billing_Printer_COUNTER.Size = New System.Drawing.Size(230, 20)
         Me.Cbo_Additional_Billing_Printer_COUNTER.TabIndex = 123
         '
         'Panel7
@@ -2281,9 +2281,9 @@ Partial Class Frm_FI_StationMaster
         Me.Panel7.Controls.Add(Me.CkhList_Direct_Email_Required)
         Me.Panel7.Controls.Add(Me.Label13)
         Me.Panel7.Controls.Add(Me.Chk_TableGroup)
-        Me.Panel7.Location = New System.Drawing.Point(450, 10)
+        Me.Panel7.Location = New System.Drawing.Point(390, 10)
         Me.Panel7.Name = "Panel7"
-        Me.Panel7.Size = New System.Drawing.Size(450, 520)
+        Me.Panel7.Size = New System.Drawing.Size(380, 520)
         Me.Panel7.TabIndex = 124
         '
         'Label65
@@ -2297,7 +2297,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.CkhList_Station_For.Location = New System.Drawing.Point(0, 24)
         Me.CkhList_Station_For.Name = "CkhList_Station_For"
-        Me.CkhList_Station_For.Size = New System.Drawing.Size(440, 170)
+        Me.CkhList_Station_For.Size = New System.Drawing.Size(380, 170)
         Me.CkhList_Station_For.TabIndex = 125
         Me.CkhList_Station_For.CheckOnClick = True
         '
@@ -2312,7 +2312,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.CkhList_Direct_Email_Required.Location = New System.Drawing.Point(0, 224)
         Me.CkhList_Direct_Email_Required.Name = "CkhList_Direct_Email_Required"
-        Me.CkhList_Direct_Email_Required.Size = New System.Drawing.Size(440, 110)
+        Me.CkhList_Direct_Email_Required.Size = New System.Drawing.Size(380, 110)
         Me.CkhList_Direct_Email_Required.TabIndex = 126
         Me.CkhList_Direct_Email_Required.CheckOnClick = True
         '
@@ -2327,7 +2327,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Chk_TableGroup.Location = New System.Drawing.Point(0, 364)
         Me.Chk_TableGroup.Name = "Chk_TableGroup"
-        Me.Chk_TableGroup.Size = New System.Drawing.Size(440, 150)
+        Me.Chk_TableGroup.Size = New System.Drawing.Size(380, 150)
         Me.Chk_TableGroup.TabIndex = 127
         Me.Chk_TableGroup.CheckOnClick = True
         '
@@ -2345,7 +2345,7 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_Web_Settings.PressColor = System.Drawing.Color.Indigo
         Me.Cmd_Web_Settings.PressStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_Web_Settings.Radius = 10
-        Me.Cmd_Web_Settings.Size = New System.Drawing.Size(200, 45)
+        Me.Cmd_Web_Settings.Size = New System.Drawing.Size(175, 45)
         Me.Cmd_Web_Settings.TabIndex = 128
         Me.Cmd_Web_Settings.Text = "Web App Config"
         Me.Cmd_Web_Settings.UseVisualStyleBackColor = False
@@ -2357,14 +2357,14 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_Web_Stations_Settings.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_Web_Stations_Settings.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_Web_Stations_Settings.ForeColor = System.Drawing.Color.White
-        Me.Cmd_Web_Stations_Settings.Location = New System.Drawing.Point(220, 300)
+        Me.Cmd_Web_Stations_Settings.Location = New System.Drawing.Point(195, 300)
         Me.Cmd_Web_Stations_Settings.Name = "Cmd_Web_Stations_Settings"
         Me.Cmd_Web_Stations_Settings.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_Web_Stations_Settings.OnStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_Web_Stations_Settings.PressColor = System.Drawing.Color.Indigo
         Me.Cmd_Web_Stations_Settings.PressStrokeColor = System.Drawing.Color.Indigo
         Me.Cmd_Web_Stations_Settings.Radius = 10
-        Me.Cmd_Web_Stations_Settings.Size = New System.Drawing.Size(200, 45)
+        Me.Cmd_Web_Stations_Settings.Size = New System.Drawing.Size(175, 45)
         Me.Cmd_Web_Stations_Settings.TabIndex = 129
         Me.Cmd_Web_Stations_Settings.Text = "Web Stations"
         Me.Cmd_Web_Stations_Settings.UseVisualStyleBackColor = False
@@ -2376,7 +2376,7 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Save_Other_Settings.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Save_Other_Settings.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Save_Other_Settings.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Save_Other_Settings.Location = New System.Drawing.Point(590, 540)
+        Me.Cmd_MB_Save_Other_Settings.Location = New System.Drawing.Point(60, 480)
         Me.Cmd_MB_Save_Other_Settings.Name = "Cmd_MB_Save_Other_Settings"
         Me.Cmd_MB_Save_Other_Settings.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Save_Other_Settings.OnStrokeColor = System.Drawing.Color.Indigo
@@ -2395,7 +2395,7 @@ Partial Class Frm_FI_StationMaster
         Me.Cmd_MB_Exit.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Cmd_MB_Exit.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold)
         Me.Cmd_MB_Exit.ForeColor = System.Drawing.Color.White
-        Me.Cmd_MB_Exit.Location = New System.Drawing.Point(750, 540)
+        Me.Cmd_MB_Exit.Location = New System.Drawing.Point(220, 480)
         Me.Cmd_MB_Exit.Name = "Cmd_MB_Exit"
         Me.Cmd_MB_Exit.OnColor = System.Drawing.Color.Indigo
         Me.Cmd_MB_Exit.OnStrokeColor = System.Drawing.Color.Indigo
@@ -2420,7 +2420,7 @@ Partial Class Frm_FI_StationMaster
         Me.Panel6.Controls.Add(Me.TabControl1)
         Me.Panel6.Location = New System.Drawing.Point(0, 0)
         Me.Panel6.Name = "Panel6"
-        Me.Panel6.Size = New System.Drawing.Size(912, 614)
+        Me.Panel6.Size = New System.Drawing.Size(776, 535)
         Me.Panel6.TabIndex = 132
         Me.Panel6.Dock = System.Windows.Forms.DockStyle.Fill
         '
@@ -2435,7 +2435,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_SMS_COMMAND.Location = New System.Drawing.Point(160, 14)
         Me.Txt_SMS_COMMAND.Name = "Txt_SMS_COMMAND"
-        Me.Txt_SMS_COMMAND.Size = New System.Drawing.Size(500, 56)
+        Me.Txt_SMS_COMMAND.Size = New System.Drawing.Size(480, 56)
         Me.Txt_SMS_COMMAND.TabIndex = 133
         '
         'Label51
@@ -2449,7 +2449,7 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_SMS_TO.Location = New System.Drawing.Point(160, 80)
         Me.Txt_SMS_TO.Name = "Txt_SMS_TO"
-        Me.Txt_SMS_TO.Size = New System.Drawing.Size(500, 20)
+        Me.Txt_SMS_TO.Size = New System.Drawing.Size(480, 20)
         Me.Txt_SMS_TO.TabIndex = 134
         '
         'Label52
@@ -2463,12 +2463,12 @@ Partial Class Frm_FI_StationMaster
         '
         Me.Txt_SMS_MESSAGE.Location = New System.Drawing.Point(160, 110)
         Me.Txt_SMS_MESSAGE.Name = "Txt_SMS_MESSAGE"
-        Me.Txt_SMS_MESSAGE.Size = New System.Drawing.Size(500, 20)
+        Me.Txt_SMS_MESSAGE.Size = New System.Drawing.Size(480, 20)
         Me.Txt_SMS_MESSAGE.TabIndex = 135
         '
         'Cmd_Save_SMS_Command
         '
-        Me.Cmd_Save_SMS_Command.Location = New System.Drawing.Point(680, 14)
+        Me.Cmd_Save_SMS_Command.Location = New System.Drawing.Point(660, 14)
         Me.Cmd_Save_SMS_Command.Name = "Cmd_Save_SMS_Command"
         Me.Cmd_Save_SMS_Command.Size = New System.Drawing.Size(100, 30)
         Me.Cmd_Save_SMS_Command.TabIndex = 136
@@ -2477,7 +2477,7 @@ Partial Class Frm_FI_StationMaster
         '
         'Cmd_Test
         '
-        Me.Cmd_Test.Location = New System.Drawing.Point(680, 50)
+        Me.Cmd_Test.Location = New System.Drawing.Point(660, 50)
         Me.Cmd_Test.Name = "Cmd_Test"
         Me.Cmd_Test.Size = New System.Drawing.Size(100, 30)
         Me.Cmd_Test.TabIndex = 137
@@ -2491,7 +2491,7 @@ Partial Class Frm_FI_StationMaster
         Me.TabControl1.Controls.Add(Me.TabPage3)
         Me.TabControl1.Location = New System.Drawing.Point(10, 150)
         Me.TabControl1.Name = "TabControl1"
-        Me.TabControl1.Size = New System.Drawing.Size(890, 300)
+        Me.TabControl1.Size = New System.Drawing.Size(756, 300)
         Me.TabControl1.TabIndex = 138
         '
         'TabPage1
@@ -2499,7 +2499,7 @@ Partial Class Frm_FI_StationMaster
         Me.TabPage1.Controls.Add(Me.Pnl_Grp01)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Size = New System.Drawing.Size(882, 274)
+        Me.TabPage1.Size = New System.Drawing.Size(748, 274)
         Me.TabPage1.TabIndex = 139
         Me.TabPage1.Text = "Invoice"
         '
@@ -2513,7 +2513,7 @@ Partial Class Frm_FI_StationMaster
         Me.Pnl_Grp01.Controls.Add(Me.Cmd_Std_Message_Invoice_End)
         Me.Pnl_Grp01.Location = New System.Drawing.Point(0, 0)
         Me.Pnl_Grp01.Name = "Pnl_Grp01"
-        Me.Pnl_Grp01.Size = New System.Drawing.Size(882, 274)
+        Me.Pnl_Grp01.Size = New System.Drawing.Size(748, 274)
         Me.Pnl_Grp01.TabIndex = 140
         Me.Pnl_Grp01.Dock = System.Windows.Forms.DockStyle.Fill
         '
@@ -2568,7 +2568,7 @@ Partial Class Frm_FI_StationMaster
         Me.TabPage2.Controls.Add(Me.Pnl_Group02)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.Size = New System.Drawing.Size(882, 274)
+        Me.TabPage2.Size = New System.Drawing.Size(748, 274)
         Me.TabPage2.TabIndex = 145
         Me.TabPage2.Text = "Delivery"
         '
@@ -2582,7 +2582,7 @@ Partial Class Frm_FI_StationMaster
         Me.Pnl_Group02.Controls.Add(Me.Cmd_MB_Std_Message_At_Driver_Allocation)
         Me.Pnl_Group02.Location = New System.Drawing.Point(0, 0)
         Me.Pnl_Group02.Name = "Pnl_Group02"
-        Me.Pnl_Group02.Size = New System.Drawing.Size(882, 274)
+        Me.Pnl_Group02.Size = New System.Drawing.Size(748, 274)
         Me.Pnl_Group02.TabIndex = 146
         Me.Pnl_Group02.Dock = System.Windows.Forms.DockStyle.Fill
         '
@@ -2641,7 +2641,7 @@ Partial Class Frm_FI_StationMaster
         Me.TabPage3.Controls.Add(Me.TextBox2)
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
-        Me.TabPage3.Size = New System.Drawing.Size(882, 274)
+        Me.TabPage3.Size = New System.Drawing.Size(748, 274)
         Me.TabPage3.TabIndex = 151
         Me.TabPage3.Text = "Appointment"
         '
@@ -2689,7 +2689,7 @@ Partial Class Frm_FI_StationMaster
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(920, 640)
+        Me.ClientSize = New System.Drawing.Size(784, 561)
         Me.Controls.Add(Me.Tab_Main)
         Me.Name = "Frm_FI_StationMaster"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
