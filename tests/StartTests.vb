@@ -6,9 +6,9 @@ Imports Xunit
 
 ''' <summary>
 ''' The database the program's first start leaves: a new database made from the schema script, on
-''' which FirstStartProcess runs the first start in a process of its own (the program ends its
-''' process when it is done). Its exit code and what it showed are kept for the test of the first
-''' start; the other tests start the program again on this database.
+''' which FirstStartProcess (the entry of this assembly) runs the first start in a process of its
+''' own (the program ends its process when it is done). Its exit code and what it showed are kept
+''' for the test of the first start; the other tests start the program again on this database.
 ''' </summary>
 Public NotInheritable Class FirstStartedDatabase
 
@@ -20,8 +20,7 @@ Public NotInheritable Class FirstStartedDatabase
 
     Public Sub New()
         Db = TestDatabase.Create()
-        Dim runner = Environment.GetCommandLineArgs()(0)
-        Dim info As New ProcessStartInfo("mono", """" & runner & """ """ & GetType(FirstStartProcess).Assembly.Location & """ -method Tests.FirstStartProcess.Run -noshadow -parallel none") With {
+        Dim info As New ProcessStartInfo("mono", """" & GetType(FirstStartProcess).Assembly.Location & """") With {
             .UseShellExecute = False, .RedirectStandardOutput = True}
         info.EnvironmentVariables(DatabaseVariable) = Db.Name
         Using child = Process.Start(info)
@@ -37,19 +36,18 @@ End Class
 
 ''' <summary>
 ''' The first start of the program on a new database, in the process FirstStartedDatabase starts
-''' for it; in any other run it does nothing. It writes each window the start opens to the output.
+''' for it: the entry of this assembly, not a test. It writes each window the start opens to the
+''' output; should the start come back to the main screen, it says so and ends with 1.
 ''' </summary>
 Public Class FirstStartProcess
 
-    <Fact>
-    Public Sub Run()
-        Dim name = Environment.GetEnvironmentVariable(FirstStartedDatabase.DatabaseVariable)
-        If name Is Nothing Then Return
+    Public Shared Function Main() As Integer
         Using answers As New StartTests.Answerer With {.Told = Sub(text) Console.WriteLine("Opened " & text)}
-            StartTests.Start(Environment.GetEnvironmentVariable("TEST_SQL_SERVER"), name)
+            StartTests.Start(Environment.GetEnvironmentVariable("TEST_SQL_SERVER"), Environment.GetEnvironmentVariable(FirstStartedDatabase.DatabaseVariable))
         End Using
-        Assert.True(False, "the first start came back to the main screen")
-    End Sub
+        Console.WriteLine("The first start came back to the main screen")
+        Return 1
+    End Function
 
 End Class
 
@@ -196,8 +194,8 @@ Public Class StartTests
     Public Sub FirstStart_OnANewDatabase_UpdatesItAsksForARestartAndEnds()
         Assert.Equal(0, m_First.ExitCode)
         Assert.Contains("Opened MsgBoxThinkSoft: Please Restart Application", m_First.Output)
-        ' The program ended its process itself; the test in it never finished.
-        Assert.DoesNotContain("Total:", m_First.Output)
+        ' The program ended its process itself.
+        Assert.DoesNotContain("came back to the main screen", m_First.Output)
         Dim db = m_First.Db
         Assert.Equal("Demo Restaurant", db.Scalar("select COMP_NAME from FI_Company_MASTER"))
         Assert.Equal("1", db.Scalar("select Authorize_Code from FI_USERMAST where User_ID = 1"))
