@@ -144,6 +144,8 @@ Public Class BackOfficeTests
         Get
             Return New Object()() {
                 ({"Mnu_Company_Information", "Frm_Location_Information"}), ({"Mnu_User_Master", "Frm_User_Master"}), ({"Mnu_User_Right_Master", "Frm_User_Master"}),
+                ({"Mnu_Station_Information", "Frm_FI_StationMaster"}), ({"Mnu_Invoice_Printing_Design", "Frm_Bill_Printing_Design_TEMPLATE"}),
+                ({"Mnu_Receipt_Printing_Design", "Frm_Receipt_Printing_Design_TEMPLATE"}), ({"Mnu_KOT_Printing_Design", "Frm_KOT_Printing_Design_TEMPLATE"}),
                 ({"Mnu_TableGroupMaster", "Frm_Master_Data_Grid"}), ({"Mnu_TableView", "Frm_Help"}), ({"Mnu_Fi_Loc_Master", "Frm_Selection_FI_LOC_MASTER"}),
                 ({"Mnu_FI_POS_Configuration", "Frm_FI_POS_Configuration"}), ({"Mnu_Discount_HappyHour_Configuration", "Frm_Discount_Scheme"}),
                 ({"Mnu_Grp_Master", "Frm_Master_Data_Grid"}), ({"Mnu_Loc_Master", "Frm_Master_Data_Grid"}), ({"Mnu_Itmmast", "Frm_Itmmast"}),
