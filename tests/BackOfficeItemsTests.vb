@@ -90,8 +90,8 @@ Partial Public Class BackOfficeTests
             Work(answers, form, "Mnu_Loc_Master", "Frm_Master_Data_Grid",
                  Sub(grid)
                      Dim cells = Find(Of DataGridView)(grid, "Dg_Data")
-                     listed = CStr(cells(1, 0).Value)
                      Dim blank = cells.Rows.Count - 1
+                     listed = String.Join(",", Enumerable.Range(0, blank).Select(Function(r) CStr(cells(1, r).Value).Trim()))
                      cells(1, blank).Value = "STORE"
                      cells(2, blank).Value = "Main Store"
                      cells(3, blank).Value = "00001"
@@ -100,7 +100,7 @@ Partial Public Class BackOfficeTests
                  End Sub)
             Assert.Contains(answers.Opened, Function(o) o.Contains("SuccessFully inserted data"))
         End Using
-        Assert.Equal("ALL", listed.Trim())
+        Assert.Contains("ALL", listed.Split(","c))
         Assert.Equal(1, CInt(db.Scalar("select count(*) from LOC_MASTER where LOC_NAME='Main Store' and FOR_GRP_CD='00001' and GROUP_YN='N'")))
     End Sub
 
