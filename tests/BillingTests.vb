@@ -480,4 +480,20 @@ Public Class BillingTests
                     End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Receipt_ReadsTheSettledLinesAtTheirRates()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CashierIn(answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_MB_Cash")
+                                                          End Sub)
+                        ' The lines as the receipt print (Main.19) stages and reads them.
+                        Main.GetField("XXX_Invoice_No").SetValue(Nothing, CStr(db.Scalar("select REF_NO from FI_giishead_SETTLED")))
+                        Dim lines = db.Query(CStr(Main.GetMethod("M_Proc_Make_Invoice_String").Invoke(Nothing, {"Temp_Rnd_Receipt_Lines", "Receipt"})))
+                        Assert.Equal({"Coffee:7.5:7.5", "Tea:5:5"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("item_desc")).Trim() & ":" & CDbl(r("Rate")) & ":" & CDbl(r("Org_Rate"))))
+                    End Sub)
+    End Sub
+
 End Class

@@ -693,12 +693,10 @@ Namespace SqlServer
                           Using ins = conn.CreateCommand()
                               ins.CommandText = "INSERT INTO " & Translator.Q(target) & " (" & names & ") VALUES (" & marks & ")"
                               ins.CommandTimeout = BusySeconds
-                              Dim ps = td.Columns.Select(Function(c, j) New SqliteParameter("@c" & j)).ToArray()
-                              ins.Parameters.AddRange(ps)
                               For Each r In q.Raw
-                                  For j = 0 To r.Length - 1
-                                      ps(j).Value = BindValue(r(j))
-                                  Next
+                                  ' New parameters for each row: a parameter keeps the type of its first value (a whole 5 would bind a later 7.5 as the integer 8).
+                                  ins.Parameters.Clear()
+                                  ins.Parameters.AddRange(r.Select(Function(v, j) New SqliteParameter("@c" & j, BindValue(v))).ToArray())
                                   ins.ExecuteNonQuery()
                               Next
                           End Using
