@@ -172,6 +172,7 @@ Public Class BillingTests
         Main.GetMethod("StartUp_Update").Invoke(Nothing, Nothing)
         p.Update_Database()
         p.CommonUpdate_IXBEVO_AND_TMATSHOSP(True)
+        SetGlobal("M_ComputerName", "")
         Dim mainScreen = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.Frm_Main_Entry")), Form)
         Main.GetField("M_Frm_Main_Entry").SetValue(Nothing, mainScreen)
         mainScreen.Show()

@@ -154,6 +154,8 @@ Public Class StartTests
         Dim station As ValueType = CType(Globals.GetField("M_FI_StationMaster").GetValue(Nothing), ValueType)
         station.GetType().GetField("StationName").SetValue(station, "STATION1")
         SetGlobal("M_FI_StationMaster", station)
+        ' The main screen's Load appends the machine's name to M_ComputerName, empty in a new process.
+        SetGlobal("M_ComputerName", "")
         Dim mainScreen = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.Frm_Main_Entry")), Form)
         Main.GetField("M_Frm_Main_Entry").SetValue(Nothing, mainScreen)
         mainScreen.Show()
