@@ -332,7 +332,7 @@ GO
 -- Menu, offers and settings tables of the POS that no routine creates.
 -- ---------------------------------------------------------------------------------------------
 CREATE TABLE FI_ITMMAST_LINK_IXBEVO_ITMMAST (
-    ITEM_CD varchar(30) NOT NULL,
+    ITEM_CD varchar(35) NOT NULL,
     IXBEVO_ITEM_CD varchar(30) NOT NULL,
     CONVERSION_FACTOR decimal(18,5),
     Deduct_BOM_Y_N varchar(10),
