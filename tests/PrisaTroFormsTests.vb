@@ -143,6 +143,7 @@ Public Class PrisaTroFormsTests
             answers.Pick = "T001"
             Find(Of Button)(form, "Cmd_MB_Call_Item_Help").PerformClick()
             Assert.Equal("Masala Tea", Find(Of TextBox)(form, "TXT_ITEM_DESC").Text)
+            Assert.Equal("5.00", Find(Of NumericUpDown)(form, "Db_Rate").Text)
             Find(Of TextBox)(form, "TXT_ITEM_DESC").Text = "Ginger Tea"
             Find(Of NumericUpDown)(form, "Db_Rate").Value = 6.5D
             ClickPanel(form, "SAVE")

@@ -459,6 +459,10 @@ Partial Public Class Frm_FI_Itmmast
         lbl_TAX2_NAME_value.Text = Txt_TAX2_NAME.Text
         XX_TAX_Country = X_Trans.M_Proc_GetFiled("TAX_Country", "FI_Company_MASTER", "1=1")
         lbl_TAX_Message.Visible = (XX_TAX_Country.Trim = "" Or XX_TAX_Country.Trim = "NA")
+        ' The prices show the company's rate decimals (7.50, not 8).
+        For Each X_Price As NumericUpDown In New NumericUpDown() {Db_Rate, db_Dine_IN_Price, DB_Counter_Price, DB_Delivery_Price, DB_Corporate_Sale_Price, DB_Drive_Through_Price, DB_Staff_Price}
+            M_Proc_Format_NumericText(X_Price, 99999999, 0, 2, "Rate")
+        Next
         Fill_Locations()
         X_First_Load_KI = False
         LBL_ACTION.Tag = ""

@@ -342,6 +342,7 @@ Partial Public Class Frm_Itmmast
         lbl_TAX2_NAME_value.Text = Txt_TAX2_NAME.Text
         XX_TAX_Country = M_Get_TAX_Country()
         lbl_TAX_Message.Visible = (XX_TAX_Country = "" Or XX_TAX_Country = "NA")
+        M_Proc_Format_NumericText(Db_Rate, 99999999, 0, 2, "Rate")
         Fill_Locations()
         X_First_Load_KI = False
         LBL_ACTION.Tag = ""
