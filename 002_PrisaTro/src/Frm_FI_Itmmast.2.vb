@@ -571,12 +571,6 @@ Partial Public Class Frm_FI_Itmmast
         Return X_Ds IsNot Nothing AndAlso X_Ds.Tables(0).Rows.Count > 0
     End Function
 
-    Private Sub Show_Message(ByVal X_Message As String)
-        Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, X_Message, "", True)
-        X_MsgBox.ShowDialog()
-        X_MsgBox.Dispose()
-    End Sub
-
     ''' <summary>
     ''' Saves the form under the chosen action; a deletion is asked for first.
     ''' </summary>

@@ -152,12 +152,6 @@ Partial Public Class Frm_Itmmast
         Return X_Strsql
     End Function
 
-    Private Sub Show_Message(ByVal X_Message As String)
-        Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, X_Message, "", True)
-        X_MsgBox.ShowDialog()
-        X_MsgBox.Dispose()
-    End Sub
-
     ''' <summary>
     ''' Shows the item with this code as M_Proc_FI_Itmmast_GETDATA reads it, with its locations
     ''' and linked stock items, and opens the fields for the chosen action; False when there is

@@ -92,12 +92,6 @@ Partial Class Frm_Purchase_Return
         XX_Start_Load_Screen = False
     End Sub
 
-    Private Sub Show_Message(ByVal X_Message As String)
-        Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, X_Message, "", True)
-        X_MsgBox.ShowDialog()
-        X_MsgBox.Dispose()
-    End Sub
-
     ''' <summary>
     ''' Puts the stock item with this code on the grid row, at the location's store and its
     ''' average cost; False when there is no such item.

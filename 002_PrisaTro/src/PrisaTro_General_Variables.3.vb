@@ -352,4 +352,13 @@ Partial Module PrisaTro_General_Variables
         End If
     End Sub
 
+    ''' <summary>
+    ''' The message box with an OK button, under PrisaTro's title.
+    ''' </summary>
+    Friend Sub Show_Message(ByVal X_Message As String)
+        Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, X_Message, "", True)
+        X_MsgBox.ShowDialog()
+        X_MsgBox.Dispose()
+    End Sub
+
 End Module

@@ -224,10 +224,4 @@ Partial Public Class Frm_Customer_Master
         Return False
     End Function
 
-    Private Sub XX_Message(ByVal X_Message As String)
-        Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, X_Message, "", True, 0, True)
-        X_MsgBox.ShowDialog()
-        X_MsgBox.Dispose()
-    End Sub
-
 End Class

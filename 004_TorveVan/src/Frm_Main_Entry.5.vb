@@ -86,13 +86,6 @@ Partial Public Class Frm_Main_Entry
         Return False
     End Function
 
-    Private Sub XX_Message(ByVal X_Text As String)
-        With New MsgBoxThinkSoft(M_MsgBox_Title, X_Text, "", True, 0, True)
-            .ShowDialog()
-            .Dispose()
-        End With
-    End Sub
-
     ''' <summary>
     ''' The user logged in for one action is logged out when it ends.
     ''' </summary>

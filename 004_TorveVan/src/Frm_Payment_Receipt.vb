@@ -83,11 +83,4 @@ Public Class Frm_Payment_Receipt
     Private Sub Cmd_MB_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_Exit.Click
         Me.Close()
     End Sub
-
-    Private Sub XX_Message(ByVal X_Text As String)
-        With New MsgBoxThinkSoft(M_MsgBox_Title, X_Text, "", True, 0, True)
-            .ShowDialog()
-            .Dispose()
-        End With
-    End Sub
 End Class

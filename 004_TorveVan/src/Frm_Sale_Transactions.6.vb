@@ -117,13 +117,6 @@ Partial Public Class Frm_Sale_Transactions
         Txt_Item_CD.Focus()
     End Sub
 
-    Private Sub XX_Message(ByVal X_Text As String)
-        With New MsgBoxThinkSoft(M_MsgBox_Title, X_Text, "", True, 0, True)
-            .ShowDialog()
-            .Dispose()
-        End With
-    End Sub
-
     ''' <summary>
     ''' Saves the bill through PrisaTroTrans.M_Proc_Save_INVOICE: the header always, and the lines
     ''' not saved yet (which get the next record numbers and one new KOT number), then reads the

@@ -13,12 +13,6 @@ Partial Public Class MDI_BackOffice
         X_Form.Dispose()
     End Sub
 
-    Private Sub XX_Message(ByVal X_Message As String)
-        Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, X_Message, "", True, 0, True)
-        X_MsgBox.ShowDialog()
-        X_MsgBox.Dispose()
-    End Sub
-
     Private Function XX_Ask(ByVal X_Question As String) As Boolean
         Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, X_Question, "YesNo", True, 0, True)
         X_MsgBox.ShowDialog()

@@ -1540,4 +1540,14 @@ Partial Module Main
     '-----------------------------------------------------------------------------------------------------
     '=====================================================================================================
 
+    ''' <summary>
+    ''' The program's message box with an OK button, under its title.
+    ''' </summary>
+    Sub XX_Message(ByVal X_Text As String)
+        With New MsgBoxThinkSoft(M_MsgBox_Title, X_Text, "", True, 0, True)
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
 End Module
