@@ -288,6 +288,10 @@ Public Class BillingTests
                         Assert.Equal(1, paid.Rows.Count)
                         Assert.Equal(1, CInt(paid.Rows(0)(0)))
                         Assert.Equal(12.5, CDbl(paid.Rows(0)(2)))
+                        ' The lines as the receipt print (Main.19) stages and reads them, at their rates.
+                        Main.GetField("XXX_Invoice_No").SetValue(Nothing, CStr(db.Scalar("select REF_NO from FI_giishead_SETTLED")))
+                        Dim lines = db.Query(CStr(Main.GetMethod("M_Proc_Make_Invoice_String").Invoke(Nothing, {"Temp_Rnd_Receipt_Lines", "Receipt"})))
+                        Assert.Equal({"Coffee:7.5:7.5", "Tea:5:5"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("item_desc")).Trim() & ":" & CDbl(r("Rate")) & ":" & CDbl(r("Org_Rate"))))
                     End Sub)
     End Sub
 
@@ -478,22 +482,6 @@ Public Class BillingTests
                         Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_Payment_SETTLED")))
                         Dim copy = CStr(db.Scalar("select TABLE_NAME from INFORMATION_SCHEMA.TABLES where TABLE_NAME like 'FI_giishead_SETTLED%' and TABLE_NAME <> 'FI_giishead_SETTLED'"))
                         Assert.Equal(settled, CInt(db.Scalar("select REF_NO from " & copy)))
-                    End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub Receipt_ReadsTheSettledLinesAtTheirRates()
-        WithProgram(Sub(db, answers, mainScreen)
-                        CashierIn(answers, mainScreen)
-                        CounterOrder(answers, mainScreen, Sub(bill)
-                                                              ClickItem(bill, "T01")
-                                                              ClickItem(bill, "T02")
-                                                              Press(bill, "Cmd_MB_Cash")
-                                                          End Sub)
-                        ' The lines as the receipt print (Main.19) stages and reads them.
-                        Main.GetField("XXX_Invoice_No").SetValue(Nothing, CStr(db.Scalar("select REF_NO from FI_giishead_SETTLED")))
-                        Dim lines = db.Query(CStr(Main.GetMethod("M_Proc_Make_Invoice_String").Invoke(Nothing, {"Temp_Rnd_Receipt_Lines", "Receipt"})))
-                        Assert.Equal({"Coffee:7.5:7.5", "Tea:5:5"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("item_desc")).Trim() & ":" & CDbl(r("Rate")) & ":" & CDbl(r("Org_Rate"))))
                     End Sub)
     End Sub
 

@@ -9,21 +9,6 @@ Imports Xunit
 ''' </summary>
 Partial Public Class BackOfficeTests
 
-    ''' <summary>Opens the form from the back office's menu and runs visit on it once it is shown.</summary>
-    Private Shared Sub VisitDiscountScheme(ByVal form As Form, ByVal visit As Action(Of Form))
-        Dim driver As New Timer With {.Interval = 50}
-        AddHandler driver.Tick, Sub()
-                                    Dim scheme = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Name = "Frm_Discount_Scheme" AndAlso f.Visible)
-                                    If scheme Is Nothing Then Exit Sub
-                                    driver.Stop()
-                                    visit(scheme)
-                                    Find(Of Button)(scheme, "Cmd_Exit").PerformClick()
-                                End Sub
-        driver.Start()
-        Click(form, "Mnu_Discount_HappyHour_Configuration")
-        driver.Dispose()
-    End Sub
-
     ''' <summary>An item-wise happy hour (16:00 to 18:00, take away) with Tea at 4.00 on Mondays is
     ''' saved, shown again when the form opens again, and saved again there as the same scheme.</summary>
     <Fact>
@@ -31,25 +16,27 @@ Partial Public Class BackOfficeTests
         Dim db = BackOfficeDatabase()
         db.Execute("insert into FI_ITMMAST(ITEM_CD,ITEM_DESC,ItemID,SALE_PRICE) values('T01','Tea',1,5)")
         Dim shown = ""
-        Using answers As New Answerer With {.Leave = "Frm_Discount_Scheme"}, form = BackOffice()
-            VisitDiscountScheme(form, Sub(scheme)
-                                          Find(Of ComboBox)(scheme, "Cbo_Discounted_By").Text = "Item"
-                                          Find(Of DateTimePicker)(scheme, "DT_From_Time").Value = Today.AddHours(16)
-                                          Find(Of DateTimePicker)(scheme, "DT_To_Time").Value = Today.AddHours(18)
-                                          Find(Of CheckedListBox)(scheme, "Ckh_For_Mode").SetItemChecked(1, True)
-                                          Find(Of Button)(scheme, "Cmd_Fill_Data").PerformClick()
-                                          Dim grid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(scheme, "fg1")
-                                          grid(1, grid.Cols.IndexOf("Mon_Price")) = 4
-                                          Find(Of Button)(scheme, "Cmd_Save").PerformClick()
-                                      End Sub)
-            VisitDiscountScheme(form, Sub(scheme)
-                                          Dim grid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(scheme, "fg1")
-                                          shown = Find(Of ComboBox)(scheme, "Cbo_Discounted_By").Text & " " & Format(Find(Of DateTimePicker)(scheme, "DT_From_Time").Value, "HH:mm") & "-" &
-                                                  Format(Find(Of DateTimePicker)(scheme, "DT_To_Time").Value, "HH:mm") & " " & String.Join(",", Find(Of CheckedListBox)(scheme, "Ckh_For_Mode").CheckedItems.Cast(Of Object)()) &
-                                                  " " & (grid.Rows.Count - 1) & " " & CStr(grid(1, grid.Cols.IndexOf("item_cd"))).Trim() & " " & CDbl(grid(1, grid.Cols.IndexOf("Mon_Price")))
-                                          grid(1, grid.Cols.IndexOf("Mon_Price")) = 3.5
-                                          Find(Of Button)(scheme, "Cmd_Save").PerformClick()
-                                      End Sub)
+        Using answers As New Answerer, form = BackOffice()
+            Work(answers, form, "Mnu_Discount_HappyHour_Configuration", "Frm_Discount_Scheme",
+                 Sub(scheme)
+                     Find(Of ComboBox)(scheme, "Cbo_Discounted_By").Text = "Item"
+                     Find(Of DateTimePicker)(scheme, "DT_From_Time").Value = Today.AddHours(16)
+                     Find(Of DateTimePicker)(scheme, "DT_To_Time").Value = Today.AddHours(18)
+                     Find(Of CheckedListBox)(scheme, "Ckh_For_Mode").SetItemChecked(1, True)
+                     Find(Of Button)(scheme, "Cmd_Fill_Data").PerformClick()
+                     Dim grid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(scheme, "fg1")
+                     grid(1, grid.Cols.IndexOf("Mon_Price")) = 4
+                     Find(Of Button)(scheme, "Cmd_Save").PerformClick()
+                 End Sub)
+            Work(answers, form, "Mnu_Discount_HappyHour_Configuration", "Frm_Discount_Scheme",
+                 Sub(scheme)
+                     Dim grid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(scheme, "fg1")
+                     shown = Find(Of ComboBox)(scheme, "Cbo_Discounted_By").Text & " " & Format(Find(Of DateTimePicker)(scheme, "DT_From_Time").Value, "HH:mm") & "-" &
+                             Format(Find(Of DateTimePicker)(scheme, "DT_To_Time").Value, "HH:mm") & " " & String.Join(",", Find(Of CheckedListBox)(scheme, "Ckh_For_Mode").CheckedItems.Cast(Of Object)()) &
+                             " " & (grid.Rows.Count - 1) & " " & CStr(grid(1, grid.Cols.IndexOf("item_cd"))).Trim() & " " & CDbl(grid(1, grid.Cols.IndexOf("Mon_Price")))
+                     grid(1, grid.Cols.IndexOf("Mon_Price")) = 3.5
+                     Find(Of Button)(scheme, "Cmd_Save").PerformClick()
+                 End Sub)
             Assert.DoesNotContain(answers.Opened, Function(o) o.StartsWith("MessageBoxForm"))
         End Using
         Assert.Equal("Item 16:00-18:00 Take away 1 T01 4", shown)
