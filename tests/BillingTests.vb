@@ -273,6 +273,26 @@ Public Class BillingTests
     End Sub
 
     <Fact>
+    Public Sub KotPrint_OfAnItemWithAKitchenPrinter_BuildsTheTicketAndPrintsIt()
+        WithProgram(Sub(db, answers, mainScreen)
+                        db.Execute("insert into Kitchen_Master(kitchen_no,Kitchen_Name,Printer_Name) values(2,'Hot','KOT-PRINTER')")
+                        db.Execute("update FI_ITMMAST set KITCHEN_NO=2")
+                        Dim before = answers.Opened.Count
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              Press(bill, "Cmd_KOT_Print_2")
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        Assert.DoesNotContain(answers.Opened.Skip(before), Function(m) m.Contains("not created"))
+                        ' The ticket's work table (PrisaTroTrans' KOT<computer><user>_KOT) holds the line for its kitchen's printer;
+                        ' the print itself then reaches the printer, which this machine need not have.
+                        Dim ticket = CStr(db.Scalar("select TABLE_NAME from INFORMATION_SCHEMA.TABLES where TABLE_NAME like 'KOT%' and right(TABLE_NAME,4)='_KOT'"))
+                        Dim lines = db.Query("select item_desc,Printer_Name,ServiceProviderName from " & ticket)
+                        Assert.Equal("Tea:KOT-PRINTER:True", String.Join("|", lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)).Trim() & ":" & CStr(r(1)) & ":" & IsDBNull(r(2)))))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Cash_SettlesTheBill_IntoTheSettledTables()
         WithProgram(Sub(db, answers, mainScreen)
                         CashierIn(answers, mainScreen)

@@ -667,7 +667,8 @@ Namespace SqlServer
             Dim fromIdx = tr.FindTop(1, st.Count, "FROM")
             Dim singleSource = fromIdx < st.Count AndAlso tr.FindTop(fromIdx, st.Count, "JOIN") = st.Count AndAlso
                                tr.SplitCommas(fromIdx + 1, tr.FindTop(fromIdx + 1, st.Count, "WHERE", "GROUP", "ORDER", "HAVING", "UNION")).Count = 1
-            ' A column taken straight from a NOT NULL column stays NOT NULL, unless an outer join or a UNION may bring NULLs.
+            ' A column taken straight from a NOT NULL column stays NOT NULL, unless an outer join or a UNION may bring NULLs;
+            ' an expression or a subquery is nullable.
             Dim keepNotNull = fromIdx < st.Count AndAlso tr.FindTop(fromIdx, st.Count, "LEFT", "RIGHT", "FULL", "OUTER", "UNION") = st.Count
             Dim td As New TableDef With {.Name = target}
             Dim aligned = tr.Items IsNot Nothing AndAlso tr.Items.Count = q.Names.Count AndAlso Not tr.Items.Any(Function(x) x.IsStar)
@@ -675,7 +676,7 @@ Namespace SqlServer
                 Dim nm = q.Names(i)
                 If nm = "" Then Throw New SqlError(1038, "An object or column name is missing or empty. For SELECT INTO statements, verify each column has a name.")
                 If td.Column(nm) IsNot Nothing Then Throw New SqlError(2705, "Column names in each table must be unique. Column name '" & nm & "' in table '" & target & "' is specified more than once.")
-                Dim col As New ColumnDef With {.Name = nm, .NotNull = keepNotNull AndAlso q.NotNull(i)}
+                Dim col As New ColumnDef With {.Name = nm, .NotNull = keepNotNull AndAlso q.NotNull(i) AndAlso (Not aligned OrElse tr.Items(i).IsColumn)}
                 Dim decl = q.Decls(i).ToLowerInvariant()
                 If decl = "integer" AndAlso singleSource AndAlso Not td.Columns.Any(Function(c) c.Identity) Then
                     col.Identity = True : col.TypeText = "int"
