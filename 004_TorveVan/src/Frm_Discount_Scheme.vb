@@ -147,8 +147,8 @@ Public Class Frm_Discount_Scheme
 
     ''' <summary>
     ''' The scheme as M_Proc_Save_Discount_Scheme reads it: one Discount_Scheme_Header row (dates as
-    ''' dd-MMM-yyyy, times as HH:mm, the checked modes' numbers, the status's first letter) and the
-    ''' grid's rows as Discount_Scheme_Detail.
+    ''' dd-MMM-yyyy, times as HH:mm, the checked modes' numbers, the status's first letter) and, for
+    ''' an Item scheme, the grid's rows as Discount_Scheme_Detail (a Bill scheme carries none).
     ''' </summary>
     Private Function SaveData() As String
         Dim tmp_Ds As New DataSet
@@ -160,7 +160,7 @@ Public Class Frm_Discount_Scheme
                           String.Join(",", Ckh_For_Mode.CheckedIndices.Cast(Of Integer).Select(Function(i) i + 1)), Cbo_Discounted_By.Text, Cbo_Status.Text.Substring(0, 1), M_User_ID, M_User_Name, Txt_Remarks.Text.Trim)
         Dim tmp_Detail As DataTable = CType(fg1.DataSource, DataTable).Copy
         tmp_Detail.TableName = "Discount_Scheme_Detail"
-        tmp_Ds.Tables.Add(tmp_Detail)
+        If Cbo_Discounted_By.Text = "Item" Then tmp_Ds.Tables.Add(tmp_Detail)
         Return tmp_Ds.GetXml
     End Function
 
