@@ -84,7 +84,6 @@ Partial Public Class BackOfficeTests
     <Fact>
     Public Sub LocationRawMaterial_ListsTheLocations_AndSavesANewOne()
         Dim db = BackOfficeDatabase()
-        db.Execute("insert into LOC_MASTER(LOC_CODE,LOC_SNAME,LOC_NAME,GROUP_YN,FOR_GRP_CD) values('00001','ALL','ALL LOCATIONS','Y','00000')")
         Dim listed As String = ""
         Using answers As New Answerer, form = BackOffice()
             Work(answers, form, "Mnu_Loc_Master", "Frm_Master_Data_Grid",
@@ -100,8 +99,8 @@ Partial Public Class BackOfficeTests
                  End Sub)
             Assert.Contains(answers.Opened, Function(o) o.Contains("SuccessFully inserted data"))
         End Using
-        Assert.Contains("ALL", listed.Split(","c))
-        Assert.Equal(1, CInt(db.Scalar("select count(*) from LOC_MASTER where LOC_NAME='Main Store' and FOR_GRP_CD='00001' and GROUP_YN='N'")))
+        Assert.Equal("PRIMARY,MAIN", listed)
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from LOC_MASTER where LOC_SNAME='STORE' and LOC_NAME='Main Store' and FOR_GRP_CD='00001' and GROUP_YN='N'")))
     End Sub
 
     <Fact>

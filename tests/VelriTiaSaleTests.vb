@@ -25,11 +25,11 @@ Public Class VelriTiaSaleTests
             db.Execute("insert into ptmast (party_cd, party_nm, acc_type, Active_InActive) values (@p0, @p1, @p2, @p3)", party(0), party(1), party(2), "A")
             db.Execute("insert into acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, DEBIT_MM_VAL, CREDIT_MM_VAL, CL_BAL_VAL) values (@p0, @p1, @p2, @p2, @p2, @p2)", party(0), party(1), 0D)
         Next
-        db.Execute("insert into loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD) values (@p0, @p1, @p2, @p3, @p4)", "00001", "SHOP", "SHOP", "N", "00001")
+        db.Execute("insert into loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD) values (@p0, @p1, @p2, @p3, @p4)", "00003", "SHOP", "SHOP", "N", "00001")
         For i = 1 To 6
             Dim item = "Z00000000" & i
             db.Execute("insert into itmmast (item_cd, item_desc, unit, grp_cd, AVG_COST, cl_stk, Active_InActive, Inv_NonInv) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)", item, "ITEM " & i, "Pkt", "00001", 1D, 10D, "A", "I")
-            db.Execute("insert into TBL_STKITEMS (ITEM_CD, LOC_CODE, CL_STK, AVG_COST) values (@p0, @p1, @p2, @p3)", item, "00001", 10D, 1D)
+            db.Execute("insert into TBL_STKITEMS (ITEM_CD, LOC_CODE, CL_STK, AVG_COST) values (@p0, @p1, @p2, @p3)", item, "00003", 10D, 1D)
         Next
         Return db
     End Function

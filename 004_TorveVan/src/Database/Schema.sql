@@ -1002,9 +1002,14 @@ GO
 -- their level text (00030 sales, 00032 purchases). The codes are those the first commit names:
 -- the location link's defaults (PrisaTroTrans.3), the supplier group of
 -- FrmSupplierMast_BACKOFFICE, 003's sale and delivery templates. Balances start at 0.
+-- The store stands under the root location 00001, the primary group 003's location master
+-- (M_Proc_Transaction_LOC_MASTER) takes as the default parent, written as the root item group is
+-- (its own parent, its code as its level text).
 INSERT INTO usermast (user_name, PASS_WORD) VALUES ('Administrator', '')
 GO
-INSERT INTO loc_master (loc_code, loc_sname, loc_name, GROUP_YN) VALUES ('00002', 'MAIN', 'MAIN STORE', 'N')
+INSERT INTO loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) VALUES ('00001', 'PRIMARY', 'PRIMARY', 'Y', '00001', '00001')
+GO
+INSERT INTO loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) VALUES ('00002', 'MAIN', 'MAIN STORE', 'N', '00001', '0000200001')
 GO
 INSERT INTO COSTCENTER_MASTER (COST_CODE, COST_SNAME, COST_NAME, GROUP_YN) VALUES ('00002', 'MAIN', 'MAIN', 'N')
 GO
