@@ -1004,12 +1004,12 @@ GO
 -- FrmSupplierMast_BACKOFFICE, 003's sale and delivery templates. Balances start at 0.
 -- The store stands under the root location 00001, the primary group 003's location master
 -- (M_Proc_Transaction_LOC_MASTER) takes as the default parent, written as the root item group is
--- (its own parent, its code as its level text).
+-- (its own parent, its code as its level text); the store's level text is written as the accounts' below.
 INSERT INTO usermast (user_name, PASS_WORD) VALUES ('Administrator', '')
 GO
 INSERT INTO loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) VALUES ('00001', 'PRIMARY', 'PRIMARY', 'Y', '00001', '00001')
 GO
-INSERT INTO loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) VALUES ('00002', 'MAIN', 'MAIN STORE', 'N', '00001', '0000200001')
+INSERT INTO loc_master (loc_code, loc_sname, loc_name, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) VALUES ('00002', 'MAIN', 'MAIN STORE', 'N', '00001', '00001-00002')
 GO
 INSERT INTO COSTCENTER_MASTER (COST_CODE, COST_SNAME, COST_NAME, GROUP_YN) VALUES ('00002', 'MAIN', 'MAIN', 'N')
 GO
