@@ -28,6 +28,7 @@ Partial Class Frm_Select_Customer
         Me.fg1 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.Cmd_MB_Select = New ThinkSoftLib001.ThinkSoftLib001()
         Me.Cmd_MB_Exit = New ThinkSoftLib001.ThinkSoftLib001()
+        Me.Cmd_Mb_Create_Customer = New ThinkSoftLib001.ThinkSoftLib001()
         Me.Panel1.SuspendLayout()
         CType(Me.fg1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -100,6 +101,20 @@ Partial Class Frm_Select_Customer
         Me.Cmd_MB_Exit.Text = "Exit"
         Me.Cmd_MB_Exit.UseVisualStyleBackColor = True
         '
+        'Cmd_Mb_Create_Customer
+        '
+        Me.Cmd_Mb_Create_Customer.BackColor = System.Drawing.Color.Transparent
+        Me.Cmd_Mb_Create_Customer.BaseColor = System.Drawing.Color.ForestGreen
+        Me.Cmd_Mb_Create_Customer.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cmd_Mb_Create_Customer.ForeColor = System.Drawing.Color.White
+        Me.Cmd_Mb_Create_Customer.Location = New System.Drawing.Point(288, 418)
+        Me.Cmd_Mb_Create_Customer.Name = "Cmd_Mb_Create_Customer"
+        Me.Cmd_Mb_Create_Customer.Radius = 10
+        Me.Cmd_Mb_Create_Customer.Size = New System.Drawing.Size(125, 40)
+        Me.Cmd_Mb_Create_Customer.TabIndex = 6
+        Me.Cmd_Mb_Create_Customer.Text = "Create New"
+        Me.Cmd_Mb_Create_Customer.UseVisualStyleBackColor = True
+        '
         'Frm_Select_Customer
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -112,6 +127,7 @@ Partial Class Frm_Select_Customer
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Select Customer"
+        Me.Controls.Add(Me.Cmd_Mb_Create_Customer)
         Me.Controls.Add(Me.Cmd_MB_Exit)
         Me.Controls.Add(Me.Cmd_MB_Select)
         Me.Controls.Add(Me.Panel1)
@@ -130,4 +146,5 @@ Partial Class Frm_Select_Customer
     Public WithEvents fg1 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents Cmd_MB_Select As ThinkSoftLib001.ThinkSoftLib001
     Friend WithEvents Cmd_MB_Exit As ThinkSoftLib001.ThinkSoftLib001
+    Friend WithEvents Cmd_Mb_Create_Customer As ThinkSoftLib001.ThinkSoftLib001
 End Class

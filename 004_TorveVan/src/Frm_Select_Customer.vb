@@ -21,6 +21,15 @@ Public Class Frm_Select_Customer
     End Sub
 
     Private Sub Frm_Select_Customer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Load_Customers()
+        Main.Resize_Form(Me)
+        Txt_Search.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' The active customers of the caller type, narrowed by the search box.
+    ''' </summary>
+    Private Sub Load_Customers()
         Dim X_Error As String = ""
         If XX_Caller_Type = 1 Then
             X_Ds = GetDataSet(X_Str_Caller_Corporate_List_Active_Only, X_Error, "", True)
@@ -35,8 +44,6 @@ Public Class Frm_Select_Customer
         fg1.Cols(fg1.Cols.IndexOf("FName")).Width = 200
         fg1.Cols(fg1.Cols.IndexOf("CallerID")).Width = 130
         Filter_Customers()
-        Main.Resize_Form(Me)
-        Txt_Search.Focus()
     End Sub
 
     ''' <summary>
@@ -67,6 +74,28 @@ Public Class Frm_Select_Customer
 
     Private Sub fg1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles fg1.DoubleClick
         Cmd_MB_Select_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' A new customer of the dialog's type (Local, or Corporate for caller type 1) through the
+    ''' Customer Master; once saved, the customer's row is chosen as Select chooses it.
+    ''' </summary>
+    Private Sub Cmd_Mb_Create_Customer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Mb_Create_Customer.Click
+        ' Reset before the dialog so a value above 0 afterwards means a customer was just created.
+        M_Pass_Created_New_x_CallerIDNumber = 0
+        Dim x_form As New Frm_Customer_Master(0, False, False, IIf(XX_Caller_Type = 1, "Corporate", "Local"), "ADD", True, "Customer")
+        x_form.ShowDialog()
+        x_form.Dispose()
+        If M_Pass_Created_New_x_CallerIDNumber = 0 Then Exit Sub
+        Txt_Search.Text = ""
+        Load_Customers()
+        For I As Int32 = 1 To fg1.Rows.Count - 1
+            If Val(fg1(I, fg1.Cols.IndexOf("CallerIDNumber")).ToString) = M_Pass_Created_New_x_CallerIDNumber Then
+                fg1.Row = I
+                Cmd_MB_Select_Click(sender, e)
+                Exit For
+            End If
+        Next
     End Sub
 
     Private Sub Cmd_MB_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_Exit.Click
