@@ -13,7 +13,9 @@ Module GeneralFunctions
         'Function's purpose is to create an appropriate connection string to the database 
         If Not M_MS_Access_Database Then
             Dim X_Connection_String As New OleDb.OleDbConnectionStringBuilder
-            X_Connection_String.ConnectionString = "Provider=SQLOLEDB;Server=" & M_IXBEVO_SQL_SERVER_NAME & "; Database=" & M_IXBEVO_SQL_DB_NAME & "; User ID=" & M_SQL_User & "; Password=" & M_SQL_Password & ";Extended Properties=Connect Timeout=" & M_Connection_Time_Out
+            X_Connection_String.ConnectionString = "Provider=SQLOLEDB;Server=" & M_IXBEVO_SQL_SERVER_NAME & "; Database=" & M_IXBEVO_SQL_DB_NAME & ";Extended Properties=Connect Timeout=" & M_Connection_Time_Out
+            X_Connection_String.Add("User ID", M_SQL_User)
+            X_Connection_String.Add("Password", M_SQL_Password)
             BuildSQLConnectionString = X_Connection_String.ConnectionString.ToString
         Else
             Dim X_Connection_String As New OleDb.OleDbConnectionStringBuilder
