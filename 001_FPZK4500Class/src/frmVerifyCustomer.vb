@@ -103,6 +103,7 @@ Public Class frmVerifyCustomer
         Me.Cursor = Cursors.WaitCursor
         Connect_FPS()
         If intInitEngStatus <> 0 Then
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Cannot connect with FP Device.", strMsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
         End If
@@ -170,6 +171,7 @@ Public Class frmVerifyCustomer
         strSQL += ",(select Authorize_Code from fi_usermast where user_id = a.user_id) as [AuthCode]"
         strSQL += "   from FI_Finger_Print a"
         dsCustomer = GetDataSet(strSQL, strErrMsg, "", True)
+        blnVerified = False
 
         For intRow As Short = 0 To dsCustomer.Tables(0).Rows.Count - 1
             strEnrolledFPTemplate = dsCustomer.Tables(0).Rows(intRow).Item("FP_Data").ToString
@@ -222,7 +224,11 @@ Public Class frmVerifyCustomer
     End Sub
 
     Private Sub AxZKFPEngX1_OnImageReceived(sender As Object, e As AxZKFPEngXControl.IZKFPEngXEvents_OnImageReceivedEvent) Handles AxZKFPEngX1.OnImageReceived
+        Dim imgOld As Image = PictureBox1.Image
         PictureBox1.Image = Nothing
+        If imgOld IsNot Nothing Then
+            imgOld.Dispose()
+        End If
         Dim strFilePath As String
         ' One fixed file in the application folder is overwritten on each image, so it is deleted
         ' before SaveJPG writes the new one.
@@ -240,7 +246,9 @@ Public Class frmVerifyCustomer
         '' Here we declare a filestream object
         objFS = New System.IO.FileStream(strFilePath, IO.FileMode.Open, System.IO.FileAccess.Read)
         '' Here we show the fingerprint template via Picturebox
-        PictureBox1.Image = Image.FromStream(objFS)
+        Using imgTemp As Image = Image.FromStream(objFS)
+            PictureBox1.Image = New Bitmap(imgTemp)
+        End Using
         '' Here we close filestream
         objFS.Close()
         '' Here we declare filestream as nothing..
