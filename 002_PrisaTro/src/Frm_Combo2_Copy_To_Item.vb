@@ -44,7 +44,11 @@ Public Class Frm_Combo2_Copy_To_Item
     End Sub
 
     Private Sub Cmd_Proceed_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cmd_Proceed.Click
-        XX_Combo_To_ItemID = Fg1_Combo_Items(Fg1_Combo_Items.Row, Fg1_Combo_Items.Cols.IndexOf("ItemID"))
+        If Fg1_Combo_Items.Row < Fg1_Combo_Items.Rows.Fixed Then
+            XX_Combo_To_ItemID = 0
+        Else
+            XX_Combo_To_ItemID = Fg1_Combo_Items(Fg1_Combo_Items.Row, Fg1_Combo_Items.Cols.IndexOf("ItemID"))
+        End If
         ' Hide rather than close so the caller can still read XX_Combo_To_ItemID.
         Me.Hide()
     End Sub
