@@ -31,7 +31,7 @@ Public Class Frm_Combo2_Item_Define
         XX_Loc_Code = X_Loc_Code
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
         M_IXBEVO_User_Name = X_IXBEVO_User_Name
-        X_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
         M_IXBEVO_User_Password = X_IXBEVO_User_Password
         XX_Db_Type = X_Db_Type
         ' Only the exact, case-sensitive text "ACCESS" selects the Access database.
@@ -134,7 +134,8 @@ Public Class Frm_Combo2_Item_Define
 
 
         Catch ex As Exception
-
+            XX_ComboID = 0
+            Fg_Combo_Selection.DataSource = Nothing
         End Try
 
     End Sub
@@ -240,7 +241,7 @@ Public Class Frm_Combo2_Item_Define
 
     Private Sub Cmd_Delete_Combo_Click(sender As Object, e As EventArgs) Handles Cmd_Delete_Combo.Click
         Dim X_Combo_Name As String = ""
-        X_Combo_Name = Fg1_Combo_Items.Item(Fg1_Combo_Items.Row, Fg1_Combo_Items.Cols.IndexOf("Name").ToString.Trim)
+        X_Combo_Name = Fg1_Combo_Items.Item(Fg1_Combo_Items.Row, Fg1_Combo_Items.Cols.IndexOf("Name"))
 
         Dim X_Msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to delete combo : " & X_Combo_Name & " ......?", "YesNo", True)
         X_Msg_box.ShowDialog()
