@@ -90,8 +90,8 @@ Public Class Frm_Consumption_Details
         bb = New Reports(XX_POS_Local, XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password)
 
         X_Error = ""
-        ' The To bound here ends at 23:59, while the other reports use 23:59:59.
-        X_Ds = bb.Cash_Drawer_History(Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim, Format(Dt_To.Value, "dd-MMM-yyyy 23:59").Trim, 0, X_Error, xx_ReturnString)
+        ' The To bound here ends at 23:59:59, as in the other reports.
+        X_Ds = bb.Cash_Drawer_History(Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim, Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim, 0, X_Error, xx_ReturnString)
         If X_Error.Trim <> "" Then
             MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
             Exit Sub
@@ -568,7 +568,12 @@ Public Class Frm_Consumption_Details
             X_Str = X_Str & ",FI_GIISFTR_RM_CONSUMPTION.pos_ref_no"
             X_Str = X_Str & ",FI_GIISFTR_RM_CONSUMPTION.pos_record_no"
             X_Str = X_Str & ",FI_GIISFTR_RM_CONSUMPTION.pos_item_cd"
+            X_Error = ""
             ExecuteSQL(X_Str, X_Error)
+            If X_Error.Trim <> "" Then
+                MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+                Exit Sub
+            End If
             ' Re Compute avg cost of every sale item
             X_Str = "Update fi_giisftr_settled "
             X_Str = X_Str & " set fi_giisftr_settled.avg_cost = Temp_abc_cost.Menu_avg_cost "
@@ -584,10 +589,16 @@ Public Class Frm_Consumption_Details
             ' at the placeholder.
             X_Str = X_Str.Replace("Temp_abc_cost", Temp_abc_cost)
 
+            X_Error = ""
             ExecuteSQL(X_Str, X_Error)
+            Dim Z_Update_Error As String = X_Error
             'drop temp table
             X_Str = "drop table " & Temp_abc_cost
             ExecuteSQL(X_Str, X_Error)
+            If Z_Update_Error.Trim <> "" Then
+                MsgBox(Z_Update_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+                Exit Sub
+            End If
             MsgBox("SuccessFully done.............!", MsgBoxStyle.Information, M_MsgBox_Heading)
         End If
 
@@ -736,6 +747,15 @@ Public Class Frm_Consumption_Details
         ' selection therefore reuses the last confirmed choice here, unlike the other
         ' location-filtered reports.
         X_Ds = Bb.Location_Wise_Dept_Wise_Profit_Report(XX_Selected_Locations, frmdate, todate, Report_Type, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            Exit Sub
+        End If
+
+        If X_Ds Is Nothing Then
+            MsgBox("Report not created.....!", MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            Exit Sub
+        End If
 
         Dim X_File_Name_String As String = ""
         ' The chosen text must equal one of the four list entries exactly. Otherwise no layout
@@ -797,7 +817,7 @@ Public Class Frm_Consumption_Details
         Else
             X_Str = X_Str & " and loc_code in (" & X_LocCode & ")"
         End If
-        X_Str = X_Str & " group by loc_code, CAST(Convert(VARCHAR(40), ftr_ref_date, 102) As Date )"
+        X_Str = X_Str & " group by  CAST(Convert(VARCHAR(40), ftr_ref_date, 102) As Date )"
 
         X_Str = X_Str & " union all"
 
