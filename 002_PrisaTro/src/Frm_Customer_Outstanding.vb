@@ -19,7 +19,7 @@ Public Class Frm_Customer_Outstanding
         XX_POS_Local = x_pos_local
         XX_Loc_Code = X_Loc_Code
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
-        X_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
         XX_Db_Type = X_Db_Type
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
@@ -65,7 +65,7 @@ Public Class Frm_Customer_Outstanding
         ' Row 0 is the header, so scanning starts at 1; a tick in column 1 reads as "True" or "1".
         For Y As Integer = 1 To fg1_CUSTOMERS.Rows.Count - 1
             If fg1_CUSTOMERS.Item(Y, 1).ToString.Trim = "True" Or fg1_CUSTOMERS.Item(Y, 1).ToString.Trim = "1" Then
-                X_Customer_Str = X_Customer_Str & fg1_CUSTOMERS.Item(Y, fg1_CUSTOMERS.Cols.IndexOf("CustomerID").ToString.Trim) & ","
+                X_Customer_Str = X_Customer_Str & Convert.ToString(fg1_CUSTOMERS.Item(Y, fg1_CUSTOMERS.Cols.IndexOf("CustomerID"))).Trim & ","
             End If
         Next Y
 
