@@ -60,7 +60,7 @@ Partial Class Frm_Day_Cash_Summary
         '
         'Dt_To
         '
-        Me.Dt_To.CustomFormat = "dd/MM/yyyy hh;mm"
+        Me.Dt_To.CustomFormat = "dd/MM/yyyy hh:mm"
         Me.Dt_To.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Dt_To.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Dt_To.Location = New System.Drawing.Point(130, 50)
