@@ -201,21 +201,21 @@ Public Class Frm_Day_Cash_Summary
         X_Ds = GetDataSet(X_Str, X_Error, "", True)
         If X_Ds.Tables(0).Rows.Count > 0 Then
             XX_Cashier_ID = X_Ds.Tables(0).Rows(0).Item(0)
-            ' Rows(0) is read without a count check. The current station must have a row in
-            ' FI_StationMaster for the slip to print.
+            ' The current station must have a row in FI_StationMaster for the slip to print.
             X_Str = "Select  ReceiptPrinterName from FI_StationMaster where StationID= " & XX_StationID
             X_Ds = GetDataSet(X_Str, X_Error, "", True)
             '------------------------------------------------------------------------------------------
-            F_Rep.Print_Cash_Settle_Report(X_Proc_ID, X_Ds.Tables(0).Rows(0).Item(0).ToString.Trim, XX_Cashier_ID)
+            If X_Ds IsNot Nothing AndAlso X_Ds.Tables.Count > 0 AndAlso X_Ds.Tables(0).Rows.Count > 0 Then
+                F_Rep.Print_Cash_Settle_Report(X_Proc_ID, X_Ds.Tables(0).Rows(0).Item(0).ToString.Trim, XX_Cashier_ID)
+            End If
             '------------------------------------------------------------------------------------------
         End If
-        X_Ds.Dispose()
+        If X_Ds IsNot Nothing Then X_Ds.Dispose()
     End Sub
 
     ''' <summary>
     ''' These two payment handlers pass XX_IXBEVO_User_Password, while the cash handlers pass
-    ''' M_User_PassWord. They also show only the Nothing and empty-table cases, with one shared
-    ''' message.
+    ''' M_User_PassWord. They show one shared message for the Nothing and empty-table cases.
     ''' </summary>
     Private Sub Cmd_Payment_Summary_Click(sender As Object, e As EventArgs) Handles Cmd_Payment_Summary.Click
         Dim X_From_Date As String = ""
@@ -244,7 +244,12 @@ Public Class Frm_Day_Cash_Summary
         Dim F_Rep As New Reports(XX_POS_Local, XX_IXBEVO_User_Name, XX_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password)
         ' The two payment buttons differ only in the boolean before X_Error: True here gives the
         ' summary, False in the detail handler gives the detail.
+        X_Error = ""
         X_Ds = F_Rep.Payment_Mode_Summary(X_From_Date, X_To_Date, "", XX_Locations, False, True, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Heading)
+            Exit Sub
+        End If
         If X_Ds Is Nothing Then
             MsgBox("Sorry Record not found.....!", MsgBoxStyle.Information, M_MsgBox_Heading)
             Exit Sub
@@ -284,7 +289,12 @@ Public Class Frm_Day_Cash_Summary
         '------------------------------------------------------------------------------------------------
         Dim F_Rep As New Reports(XX_POS_Local, XX_IXBEVO_User_Name, XX_IXBEVO_User_Password, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password)
         ' False in this position selects the detail form of Payment_Mode_Summary.
+        X_Error = ""
         X_Ds = F_Rep.Payment_Mode_Summary(X_From_Date, X_To_Date, "", XX_Locations, False, False, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Heading)
+            Exit Sub
+        End If
         If X_Ds Is Nothing Then
             MsgBox("Sorry Record not found.....!", MsgBoxStyle.Information, M_MsgBox_Heading)
             Exit Sub
