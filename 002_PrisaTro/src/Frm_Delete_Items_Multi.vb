@@ -30,7 +30,7 @@ Public Class Frm_Delete_Items_Multi
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
         M_IXBEVO_User_Name = X_IXBEVO_User_Name
-        X_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
         M_IXBEVO_User_Password = X_IXBEVO_User_Password
         XX_DB_Name = X_DB_Name
 
