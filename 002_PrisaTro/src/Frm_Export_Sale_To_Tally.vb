@@ -450,6 +450,9 @@ Public Class Frm_Export_Sale_To_Tally
             If X_Type = "Cashier Date" Then
                 X_Fr = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
                 X_To = Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim
+            Else
+                X_Fr = Format(Dt_From.Value, "dd-MMM-yyyy hh:mm tt").Trim
+                X_To = Format(Dt_To.Value, "dd-MMM-yyyy hh:mm tt").Trim
             End If
             Dim List As New ArrayList
             List.Add("Summary")
@@ -680,10 +683,17 @@ Public Class Frm_Export_Sale_To_Tally
             X_Mdf.Dispose()
         Else
             Dim x_Tx As New PrisaTroTrans(True, "SA", "", XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, "")
+            X_Error = ""
             X_Ds = x_Tx.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT("", Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59", "", "", X_Cs, "No", False, False, "Collection", X_Error, False, 0, "")
-            Dim f = New Frm_Report_Viewer("Item Group Report. Fr. : " & Format(Dt_From.Value, M_Date_Format) + vbCrLf & " To : " & Format(Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim + "ItemGroup", XX_StationID, 1)
-            f.ShowDialog()
-            f.Dispose()
+            If X_Error.Trim <> "" Then
+                MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            ElseIf X_Ds Is Nothing Then
+                MsgBox("Report not created.....!", MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            Else
+                Dim f = New Frm_Report_Viewer("Item Group Report. Fr. : " & Format(Dt_From.Value, M_Date_Format) + vbCrLf & " To : " & Format(Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim + "ItemGroup", XX_StationID, 1)
+                f.ShowDialog()
+                f.Dispose()
+            End If
         End If
     End Sub
     Private Sub Cmd_MB_Date_Detail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_Date_Detail.Click
@@ -703,13 +713,13 @@ Public Class Frm_Export_Sale_To_Tally
         Dim X_Report As New Reports(XX_POS_Local, XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password)
         XX_Selection_Type.ShowDialog()
         X_Selection_Type1 = XX_Selection_Type.X_Return_Text
+        X_Error = ""
         If XX_Selection_Type.X_Return_Text = "ItemName" Then
             X_Ds = X_Report.Item_Summary(Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim, Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim, True, X_Type, "", X_Error, "", False, True)
         Else
             X_Ds = X_Report.Item_Summary_Rate(Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim, Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim, True, 0, X_Type, X_Error, "")
         End If
         XX_Selection_Type.Dispose()
-        X_Error = ""
         If X_Error.Trim <> "" Then
             MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
         Else
