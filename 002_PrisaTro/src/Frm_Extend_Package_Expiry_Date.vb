@@ -20,6 +20,9 @@ Public Class Frm_Extend_Package_Expiry_Date
         ' Add any initialization after the InitializeComponent() call.
         Dim X_Err_Str As String = ""
         Call PrisaTro_General_Variables.Set_Variables_from_FI_Company_MASTER(X_Err_Str)
+        If X_Err_Str <> "" Then
+            MsgBox(X_Err_Str, MsgBoxStyle.Critical)
+        End If
 
         XX_POS_Local = x_pos_local
         XX_Loc_Code = X_Loc_Code
@@ -27,7 +30,7 @@ Public Class Frm_Extend_Package_Expiry_Date
         ' The shared values outlive this form and are overwritten each time one is constructed.
         PrisaTro_General_Variables.M_IXBEVO_User_Name = X_IXBEVO_User_Name
         PrisaTro_General_Variables.M_User_Name = XX_IXBEVO_User_Name
-        X_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
         PrisaTro_General_Variables.M_IXBEVO_User_Password = X_IXBEVO_User_Password
         XX_Db_Type = X_Db_Type
         ' Only "ACCESS" sets the Access flag. Any other type, including an empty string, clears
