@@ -92,9 +92,9 @@ Public Class Frm_FI_Card_Type_Master_Discount
             Txt_Card_Name.Text = fg1(fg1.Row, COL_NO).ToString.Trim
 
             COL_NO = fg1.Cols.IndexOf("Discount_Per")
-            ' A NumericUpDown throws when given a value outside its Minimum and Maximum. The catch
-            ' then skips every field after this one, and those fields keep their old values.
-            db_Discount_Per.Value = fg1(fg1.Row, COL_NO).ToString.Trim
+            ' A NumericUpDown throws when given a value outside its Minimum and Maximum, so the
+            ' value is held within them first.
+            db_Discount_Per.Value = Math.Min(db_Discount_Per.Maximum, Math.Max(db_Discount_Per.Minimum, CDec(Val(fg1(fg1.Row, COL_NO).ToString.Trim))))
 
             COL_NO = fg1.Cols.IndexOf("Discount_Amt")
             db_Discount_Amt.Value = fg1(fg1.Row, COL_NO).ToString.Trim
@@ -258,12 +258,14 @@ Public Class Frm_FI_Card_Type_Master_Discount
         Dim X_MSG_STR As String = "Selecting OWN (Stations Cashier Settlement) will restrict to see pending bill from another stations......"
 
         ' When validation fails, Save_Data has already shown its own message and leaves ERR_Str
-        ' empty, so a second, empty box follows.
+        ' empty, so no second box is shown.
         If Not Save_Data(M_User_ID, ERR_Str) Then
-            Dim msg As MsgBoxThinkSoft
-            msg = New MsgBoxThinkSoft(M_MsgBox_Title, ERR_Str, "", True)
-            msg.ShowDialog()
-            msg.Dispose()
+            If ERR_Str <> "" Then
+                Dim msg As MsgBoxThinkSoft
+                msg = New MsgBoxThinkSoft(M_MsgBox_Title, ERR_Str, "", True)
+                msg.ShowDialog()
+                msg.Dispose()
+            End If
         Else
             Dim msg As MsgBoxThinkSoft
 
