@@ -68,6 +68,8 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
             Row_Changes()
         Catch ex As Exception
             MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation, PrisaTro_General_Variables.M_MsgBox_Title)
+        Finally
+            Tester_Fnt.Dispose()
         End Try
     End Sub
 
@@ -98,6 +100,13 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
             ' so an alias and its lookup here must be renamed together.
             Col_Indx = fg1.Cols.IndexOf("CardName")
             Txt_Card_Name.Text = fg1(fg1.Row, Col_Indx).ToString.Trim
+            Col_Indx = fg1.Cols.IndexOf("Status")
+            Cbo_Status.Text = fg1(fg1.Row, Col_Indx).ToString.Trim
+
+            Col_Indx = fg1.Cols.IndexOf("Card_ID")
+            ' Val turns non-numeric text into 0 rather than throwing.
+            Db_Card_ID.Value = Val(fg1(fg1.Row, Col_Indx).ToString.Trim)
+
             Col_Indx = fg1.Cols.IndexOf("Earn Point Per Amount")
             ' Each assignment converts the cell text to Decimal. Text that does not convert, or a
             ' value above the control's Maximum, throws here, and every field after it keeps its
@@ -105,13 +114,6 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
             db_Earn_Point_Per_Amount.Value = fg1(fg1.Row, Col_Indx).ToString.Trim
             Col_Indx = fg1.Cols.IndexOf("Curr Per Point")
             db_AED_Per_Point.Value = fg1(fg1.Row, Col_Indx).ToString.Trim
-
-            Col_Indx = fg1.Cols.IndexOf("Status")
-            Cbo_Status.Text = fg1(fg1.Row, Col_Indx).ToString.Trim
-
-            Col_Indx = fg1.Cols.IndexOf("Card_ID")
-            ' Val turns non-numeric text into 0 rather than throwing.
-            Db_Card_ID.Value = Val(fg1(fg1.Row, Col_Indx).ToString.Trim)
         Catch ex As Exception
 
         End Try
