@@ -61,6 +61,11 @@ Partial Public Class Frm_FI_Itmmast
 
         X_SQL_Str = "select MCB FROM fi_company_master"
         downloadedData = GetDataSet(X_SQL_Str, X_Err_String, "", True)
+        If X_Err_String.Trim <> "" Then
+            MsgBox(X_Err_String, MsgBoxStyle.Information, M_MsgBox_Title)
+            fm_Import.Dispose()
+            Exit Function
+        End If
         ' Rows(0) throws if fi_company_master returns no row, so the table must hold at least one.
         M_Company_Data.MCB = downloadedData.Tables(0).Rows(0).Item(0).ToString.Trim
 
@@ -110,6 +115,7 @@ Partial Public Class Frm_FI_Itmmast
                 ' the import with nothing saved.
                 If Check_Import_Data(.fg1, X_Err_String) = False Then
                     MsgBox(X_Err_String, MsgBoxStyle.Information, M_MsgBox_Title)
+                    fm_Import.Dispose()
                     Exit Function
                 End If
                 For I As Short = 1 To .fg1.Rows.Count - 1
@@ -118,6 +124,7 @@ Partial Public Class Frm_FI_Itmmast
                     If M_Proc_C1_Get_data_From_Cell(.fg1.Rows(I), 1).ToString.Trim = "" Then
                         Exit For
                     End If
+                    Try
                     XX_Import_Data = True
                     TXT_ID.Text = M_Proc_C1_Get_data_From_Cell(.fg1.Rows(I), 0).ToString.Trim
                     TXT_ITEM_DESC.Text = M_Proc_C1_Get_data_From_Cell(.fg1.Rows(I), 1).ToString.Trim
@@ -125,7 +132,7 @@ Partial Public Class Frm_FI_Itmmast
                     TXT_UNIT.Text = M_Proc_C1_Get_data_From_Cell(.fg1.Rows(I), 3).ToString.Trim
                     ' An empty cell becomes 0. Non-numeric text makes CType throw, and a value
                     ' outside the control's Minimum/Maximum makes NumericUpDown.Value throw.
-                    ' Either one stops the loop, and rows already saved stay saved.
+                    ' Either one skips the row, and its code and message are added to the error list.
                     Db_Rate.Value = CType(IIf(M_Proc_C1_Get_data_From_Cell(.fg1.Rows(I), 4).ToString = "", 0, M_Proc_C1_Get_data_From_Cell(.fg1.Rows(I), 4).ToString).ToString.Trim, Decimal)
 
                     ' The price columns are found by heading text, not by position.
@@ -213,6 +220,9 @@ Partial Public Class Frm_FI_Itmmast
                     If Save_Data(X_Str_Msg, True) = False Then
                         X_Str_Err = X_Str_Err & vbCrLf & "Code : " & TXT_ID.Text.Trim & vbTab & "Error : " & X_Str_Msg
                     End If
+                    Catch ex As Exception
+                        X_Str_Err = X_Str_Err & vbCrLf & "Code : " & TXT_ID.Text.Trim & vbTab & "Error : " & ex.Message
+                    End Try
 
                     ' The form is repainted after each row so the user can watch the values
                     ' change.
@@ -220,15 +230,16 @@ Partial Public Class Frm_FI_Itmmast
                 Next
 
                 ' The error list is copied to the clipboard before it is shown. The success
-                ' message below still appears when some rows failed.
+                ' message below appears only when no row failed.
                 If X_Str_Err.Trim <> "" Then
                     Clipboard.SetText(X_Str_Err.Trim, TextDataFormat.Text)
                     MsgBox("Error : " & vbCrLf & X_Str_Err & vbCrLf & " Already copied in clip board", MsgBoxStyle.Exclamation, M_MsgBox_Title)
                     Dim fm As New MsgBoxThinkSoft(M_MsgBox_Title, "Please open notepad and Press Ctrl+V to see error in detail", "", True)
                     fm.ShowDialog()
                     fm.Dispose()
+                Else
+                    MsgBox("Successfully Import data.......!", MsgBoxStyle.Information, M_MsgBox_Heading)
                 End If
-                MsgBox("Successfully Import data.......!", MsgBoxStyle.Information, M_MsgBox_Heading)
                 XX_Import_Data = False
                 ' Setting the row count to 1 and then to 5000 drops every data row but keeps the
                 ' header, so the next import starts from a blank sheet.
@@ -238,6 +249,7 @@ Partial Public Class Frm_FI_Itmmast
         Else
             fm_Import.fg1.Rows.Count = 1 : fm_Import.fg1.Rows.Count = 5000
         End If
+        fm_Import.Dispose()
     End Function
     Private Function Import_Items_AND_Location() As Boolean
 
