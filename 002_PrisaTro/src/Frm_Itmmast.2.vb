@@ -54,13 +54,13 @@ Partial Public Class Frm_Itmmast
                         X_Staff_Price = Val(M_Proc_C1_Get_data_From_Cell(X_Form_Import_SP_By_Code.fg1.Rows(l_Row), 7).ToString.Trim)
                         Try
                             X_Strsql = "update fi_itmmast set "
-                            X_Strsql += "  sale_price =" & X_sale_price
-                            X_Strsql += " ,Dine_IN_Price =" & X_Dine_IN_Price
-                            X_Strsql += " ,Counter_Price =" & X_Counter_Price
-                            X_Strsql += " ,Delivery_Price =" & X_Delivery_Price
-                            X_Strsql += " ,Corporate_Price =" & X_Corporate_Price
-                            X_Strsql += " ,Drive_Through_Price =" & X_Drive_Through_Price
-                            X_Strsql += " ,Staff_Price =" & X_Staff_Price
+                            X_Strsql += "  sale_price =" & X_sale_price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Dine_IN_Price =" & X_Dine_IN_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Counter_Price =" & X_Counter_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Delivery_Price =" & X_Delivery_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Corporate_Price =" & X_Corporate_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Drive_Through_Price =" & X_Drive_Through_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Staff_Price =" & X_Staff_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
                             ' Doubling apostrophes keeps a code like A'1 inside the literal as
                             ' A''1.
                             X_Strsql += "  where ITEM_CD='" & X_ITEM_CD.Trim.Replace("'", "''") & "'"
@@ -73,6 +73,7 @@ Partial Public Class Frm_Itmmast
                             End If
                         Catch ex As Exception
                             X_EXIT_FALG = ex.Message
+                            X_REMARKS += X_ITEM_CD & " : " & ex.Message & vbCrLf
                         End Try
                     End If
                 Next
@@ -80,7 +81,11 @@ Partial Public Class Frm_Itmmast
                 ' empty rows for the next one on the same reused form.
                 X_Form_Import_SP_By_Code.fg1.Rows.Count = 1
                 X_Form_Import_SP_By_Code.fg1.Rows.Count = 5000
-                MsgBox("SuccessFully Updated......!", MsgBoxStyle.Information, M_MsgBox_Title)
+                If X_REMARKS <> "" Then
+                    MsgBox(X_REMARKS, MsgBoxStyle.Critical, M_MsgBox_Title)
+                Else
+                    MsgBox("SuccessFully Updated......!", MsgBoxStyle.Information, M_MsgBox_Title)
+                End If
             End If
         Else
             X_Form_Import_SP_By_Name.ShowDialog()
@@ -98,13 +103,13 @@ Partial Public Class Frm_Itmmast
                         X_Staff_Price = Val(M_Proc_C1_Get_data_From_Cell(X_Form_Import_SP_By_Name.fg1.Rows(l_Row), 7).ToString.Trim)
                         Try
                             X_Strsql = "update fi_itmmast set "
-                            X_Strsql += " sale_price =" & X_sale_price
-                            X_Strsql += " ,Dine_IN_Price =" & X_Dine_IN_Price
-                            X_Strsql += " ,Counter_Price =" & X_Counter_Price
-                            X_Strsql += " ,Delivery_Price =" & X_Delivery_Price
-                            X_Strsql += " ,Corporate_Price =" & X_Corporate_Price
-                            X_Strsql += " ,Drive_Through_Price =" & X_Drive_Through_Price
-                            X_Strsql += " ,Staff_Price =" & X_Staff_Price
+                            X_Strsql += " sale_price =" & X_sale_price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Dine_IN_Price =" & X_Dine_IN_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Counter_Price =" & X_Counter_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Delivery_Price =" & X_Delivery_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Corporate_Price =" & X_Corporate_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Drive_Through_Price =" & X_Drive_Through_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            X_Strsql += " ,Staff_Price =" & X_Staff_Price.ToString(System.Globalization.CultureInfo.InvariantCulture)
                             ' Every item whose description matches gets these prices, so duplicate
                             ' names are all updated.
                             X_Strsql += " where ITEM_DESC='" & X_ITEM_DESC.Trim.Replace("'", "''") & "'"
@@ -114,12 +119,17 @@ Partial Public Class Frm_Itmmast
                             End If
                         Catch ex As Exception
                             X_EXIT_FALG = ex.Message
+                            X_REMARKS += X_ITEM_DESC & " : " & ex.Message & vbCrLf
                         End Try
                     End If
                 Next
                 X_Form_Import_SP_By_Name.fg1.Rows.Count = 1
                 X_Form_Import_SP_By_Name.fg1.Rows.Count = 5000
-                MsgBox("SuccessFully Updated......!", MsgBoxStyle.Information, M_MsgBox_Title)
+                If X_REMARKS <> "" Then
+                    MsgBox(X_REMARKS, MsgBoxStyle.Critical, M_MsgBox_Title)
+                Else
+                    MsgBox("SuccessFully Updated......!", MsgBoxStyle.Information, M_MsgBox_Title)
+                End If
             End If
         End If
         Frm.Dispose()
