@@ -17,6 +17,7 @@ Public Class Frm_Key_Board_INPUT
     Public X_Select_Row As C1.Win.C1FlexGrid.Row
     Public Sub New(ByVal X_Form_Caption As String, ByVal X_input_Caption As String, ByVal Sender_Form As Object, ByVal X_Multi_Line_For_Text As Boolean, ByVal X_Default_String As String)
         InitializeComponent()
+        Me.Text = X_Form_Caption
         lbl_input_Caption.Text = "Please Enter " & X_input_Caption
         If X_Multi_Line_For_Text = True Then
             Txt_input.Multiline = True
@@ -232,11 +233,13 @@ Public Class Frm_Key_Board_INPUT
     End Sub
     Private Sub Cmd_Select_Click(sender As Object, e As EventArgs) Handles Cmd_MB_Select.Click
         ' Hide, not Close, keeps the form and its values alive for the caller; Exit does the same,
-        ' so the caller cannot tell the two buttons apart.
+        ' and X_Selected tells the caller which of the two buttons was used.
+        X_Selected = True
         Me.Hide()
     End Sub
 
     Private Sub Cmd_MB_Exit_Click(sender As Object, e As EventArgs) Handles Cmd_MB_Exit.Click
+        X_Selected = False
         Me.Hide()
     End Sub
     Private Sub Panel_KeyBoard_Paint(sender As Object, e As PaintEventArgs) Handles Panel_KeyBoard.Paint
