@@ -78,7 +78,7 @@ Partial Public Class Frm_Location_Information
 
         X_SmtpServer = "mail.company.example"
         X_Port_No = "587"
-        X_SSL_needs = False
+        X_SSL_needs = True
         X_Str_MailBody = ""
         X_Str_HTMLBody = ""
 
