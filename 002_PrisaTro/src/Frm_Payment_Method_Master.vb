@@ -53,12 +53,12 @@ Public Class Frm_Payment_Method_Master
             ' Only the first row's LOC_CODE is used.
             Cbo_Location.Items.Add(ds.Tables(0).Rows(0)("LOC_CODE").ToString.Trim)
             ' Setting the index raises SelectedIndexChanged, and that loads the grid. If the
-            ' location query fails or returns no row, the exception is swallowed, the combo stays
+            ' location query fails or returns no row, a message is shown, the combo stays
             ' empty and the grid is not loaded here.
             If Cbo_Location.Items.Count > 0 Then Cbo_Location.SelectedIndex = 0
 
         Catch ex As Exception
-
+            MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation, M_MsgBox_Title)
         End Try
         '
         Call Proc_01()
@@ -145,12 +145,12 @@ Public Class Frm_Payment_Method_Master
             Txt_Name.Text = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Name")).ToString.Trim
             Txt_Name_Of_Country.Text = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Name_Of_Country")).ToString.Trim
             Cbo_Type.Text = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Type")).ToString.Trim
-            ' The trimmed text is converted to Decimal. A value outside the control's Minimum or
-            ' Maximum throws, for example an Order_By above 15000. Because all fields share one
-            ' Try, a throw leaves every later field showing the previous row.
-            Db_Conversion.Value = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Conversion")).ToString.Trim
-            Db_Order_By.Value = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Order_By")).ToString.Trim
-            Db_Fix_Disc_Per.Value = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Fix_Disc_Per")).ToString.Trim
+            ' The trimmed text is converted to Decimal and held within the control's Minimum and
+            ' Maximum, so a value such as an Order_By above 15000 shows as the nearest allowed
+            ' value.
+            Db_Conversion.Value = Fit_To_Range(CDec(fg1.Item(fg1.Row, fg1.Cols.IndexOf("Conversion")).ToString.Trim), Db_Conversion.Minimum, Db_Conversion.Maximum)
+            Db_Order_By.Value = Fit_To_Range(CDec(fg1.Item(fg1.Row, fg1.Cols.IndexOf("Order_By")).ToString.Trim), Db_Order_By.Minimum, Db_Order_By.Maximum)
+            Db_Fix_Disc_Per.Value = Fit_To_Range(CDec(fg1.Item(fg1.Row, fg1.Cols.IndexOf("Fix_Disc_Per")).ToString.Trim), Db_Fix_Disc_Per.Minimum, Db_Fix_Disc_Per.Maximum)
             Dt_Disc_From_Dt.Value = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Disc_From_Dt")).ToString.Trim
             Dt_Disc_To_Dt.Value = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Disc_To_Dt")).ToString.Trim
             Txt_Disc_Remark.Text = fg1.Item(fg1.Row, fg1.Cols.IndexOf("Disc_Remark")).ToString.Trim
@@ -214,6 +214,10 @@ Public Class Frm_Payment_Method_Master
         End Try
 
     End Sub
+
+    Private Function Fit_To_Range(ByVal X_Value As Decimal, ByVal X_Min As Decimal, ByVal X_Max As Decimal) As Decimal
+        Return Math.Min(X_Max, Math.Max(X_Min, X_Value))
+    End Function
 
 
     Private Sub Cmd_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Exit.Click
@@ -375,10 +379,10 @@ Public Class Frm_Payment_Method_Master
         strSql = ""
 
         ' A new record has no code on screen yet. The location rows are therefore keyed by the
-        ' fi_driver_master code whose Auth_Code equals the country-name text. If nothing matches,
-        ' no location rows are written.
-        strSql = "select code from fi_driver_master where Auth_Code='" & Txt_Name_Of_Country.Text.Trim.Replace("'", "''") & "'"
-        DS = GetDataSet(strSql, str_Name, "", True)
+        ' highest FI_Payment_Method_Master code whose Name equals the name on screen. If nothing
+        ' matches, no location rows are written.
+        strSql = "select Code from FI_Payment_Method_Master where Name=@P1 order by Code desc"
+        DS = GetDataSet_With_Parameters(strSql, str_Name, New List(Of Object) From {Txt_Name.Text.Trim})
         If DS.Tables(0).Rows.Count > 0 Then
             Call Add_fi_driver_master_location(DS.Tables(0).Rows(0)(0).ToString.Trim)
         End If
