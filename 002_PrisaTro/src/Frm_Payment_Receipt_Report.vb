@@ -43,7 +43,7 @@ Public Class Frm_Payment_Receipt_Report
         XX_POS_Local = x_pos_local
         XX_Loc_Code = X_Loc_Code
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
-        X_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
         XX_Db_Type = X_Db_Type
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
@@ -161,14 +161,14 @@ Public Class Frm_Payment_Receipt_Report
         Dim date_From As String = ""
         Dim Date_To As String = ""
 
-        ' Outside "Cashier Date", the To bound uses the picker's own time of day rather than the
-        ' end of the day. A picker at 3:45 PM gives "... 03:45 PM".
+        ' Outside "Cashier Date", the To bound runs to 23:59:59 of the To day, so the whole last
+        ' day is included.
         If X_Return = "Cashier Date" Then
             date_From = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
             Date_To = Format(Dt_To.Value, "dd-MMM-yyyy 23:59").Trim
         Else
             date_From = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
-            Date_To = Format(Dt_To.Value, "dd-MMM-yyyy hh:mm tt").Trim
+            Date_To = Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim
         End If
 
 
@@ -211,7 +211,7 @@ Public Class Frm_Payment_Receipt_Report
             date_To = Format(Dt_To.Value, "dd-MMM-yyyy 23:59").Trim
         Else
             date_From = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
-            date_To = Format(Dt_To.Value, "dd-MMM-yyyy hh:mm tt").Trim
+            date_To = Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim
         End If
 
         X_Ds = RP1.Sale_Summary2_Bill_Statement_Item_Wise(date_From, date_To, x_type, "", X_Error)
