@@ -43,6 +43,7 @@ Public Class Frm_Recipes_Management
         ' This call is required by the designer.
         InitializeComponent()
         XX_Loc_Code = X_Loc_Code
+        XX_POS_Local = x_pos_local
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
         M_IXBEVO_User_Name = X_IXBEVO_User_Name
         XX_IXBEVO_User_Password = X_IXBEVO_User_Password
@@ -182,8 +183,8 @@ Public Class Frm_Recipes_Management
 
     End Sub
     ''' <summary>
-    ''' Scanning stops at the first row whose column 1 cell is Nothing. Columns 2 to 4 are required,
-    ''' but only those present in the grid are checked. Every empty cell is collected, so one
+    ''' Scanning stops at the first row whose column 0 cell is blank. Column 1 and columns 2 to 4 are
+    ''' required, but only those present in the grid are checked. Every empty cell is collected, so one
     ''' message lists them all, using grid indexes where row 1 is the first data row.
     ''' </summary>
     Private Function Check_Import_Data(fg1 As C1.Win.C1FlexGrid.C1FlexGrid, ByRef X_Result As String) As Boolean
@@ -191,7 +192,11 @@ Public Class Frm_Recipes_Management
         Dim W_Return_Err_Stock As String = ""
         '------------------------------------------------------------------------------------------------------------
         For K1 As Short = 1 To fg1.Rows.Count - 1
-            If fg1(K1, 1) Is Nothing = False Then
+            If M_Proc_C1_Get_data_From_Cell(fg1.Rows(K1), 0).ToString.Trim <> "" Then
+                If M_Proc_C1_Get_data_From_Cell(fg1.Rows(K1), 1) = "" Then
+                    W_Return_Err_Stock = W_Return_Err_Stock + vbCrLf + "Please enter Data at Row : " + K1.ToString.Trim + " Col : 1"
+                    X_Do_Import = False
+                End If
                 For K2 As Short = 2 To fg1.Cols.Count - 1
                     If K2 = 2 Or _
                                 K2 = 3 Or _
