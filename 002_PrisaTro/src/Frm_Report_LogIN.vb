@@ -76,7 +76,7 @@ Public Class Frm_Report_LogIN
         Cbo_Kitchen_Name.Items.Add("All")
         Cbo_Kitchen_Name.Text = "All"
 
-        X_Ds.Dispose()
+        If X_Ds IsNot Nothing Then X_Ds.Dispose()
 
         Cbo_Prepared_Status.Items.Add("Prepared")
         Cbo_Prepared_Status.Items.Add("Running")
@@ -147,7 +147,7 @@ Public Class Frm_Report_LogIN
         ' The locations sent are the ones the selector returned on this click, not
         ' XX_Selected_Locations. If the selector returns blank, or the database is not "SERVER",
         ' an empty string is passed even when an earlier selection is remembered.
-        X_Ds = X_Report.Cash_Drawer_History(Format(Me.Dt_From.Value, "dd-MMM-yyyy 00:00").Trim, Format(Me.Dt_To.Value, "dd-MMM-yyyy 23:59").Trim, 0, X_Error, X_Locations)
+        X_Ds = X_Report.Cash_Drawer_History(Format(Me.Dt_From.Value, "dd-MMM-yyyy 00:00").Trim, Format(Me.Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim, 0, X_Error, X_Locations)
 
         If X_Error.Trim <> "" Then
             MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
@@ -234,7 +234,7 @@ Public Class Frm_Report_LogIN
             Exit Sub
         End If
 
-        Dim X_Frm As New Frm_Report_Viewer("Reprint Settled Bill History : " & Format(Me.Dt_From.Value, M_Date_Format) & " To : " & Format(Me.Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim & "4", XX_StationID, 1)
+        Dim X_Frm As New Frm_Report_Viewer("Kill Cashier LogIN History : " & Format(Me.Dt_From.Value, M_Date_Format) & " To : " & Format(Me.Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim & "4", XX_StationID, 1)
         X_Frm.ShowDialog()
         X_Frm.Dispose()
     End Sub
@@ -344,7 +344,7 @@ Public Class Frm_Report_LogIN
             Exit Sub
         End If
 
-        Dim X_Frm As New Frm_Report_Viewer(" Void / Cancel Items : " & Format(Me.Dt_From.Value, M_Date_Format) & " To : " & Format(Me.Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim & "OpenSecurity", XX_StationID, 1)
+        Dim X_Frm As New Frm_Report_Viewer(" Open Security Records : " & Format(Me.Dt_From.Value, M_Date_Format) & " To : " & Format(Me.Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim & "OpenSecurity", XX_StationID, 1)
         X_Frm.ShowDialog()
         X_Frm.Dispose()
         ' The viewer is modal, so it has finished with the DataSet by the time the DataSet is
@@ -385,7 +385,7 @@ Public Class Frm_Report_LogIN
             Exit Sub
         End If
 
-        Dim X_Frm As New Frm_Report_Viewer(" Void / Cancel Items : " & Format(Me.Dt_From.Value, M_Date_Format) & " To : " & Format(Me.Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim & "OpenSecurity_DISCOUNT", XX_StationID, 1)
+        Dim X_Frm As New Frm_Report_Viewer(" Open Security Discount Records : " & Format(Me.Dt_From.Value, M_Date_Format) & " To : " & Format(Me.Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim & "OpenSecurity_DISCOUNT", XX_StationID, 1)
         X_Frm.ShowDialog()
         X_Frm.Dispose()
         X_Ds.Dispose()
@@ -717,7 +717,7 @@ Public Class Frm_Report_LogIN
             X_Rate_Decimal = 2
         End If
 
-        X_Ds.Dispose()
+        If X_Ds IsNot Nothing Then X_Ds.Dispose()
         X_DG.Font = M_Font_For_DataGridView_Cell
         If X_DG Is Nothing Then Exit Sub
 
