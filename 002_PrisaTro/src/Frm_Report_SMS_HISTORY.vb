@@ -37,7 +37,7 @@ Public Class Frm_Report_SMS_HISTORY
         XX_POS_Local = x_pos_local
         XX_Loc_Code = X_Loc_Code
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
-        X_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
         XX_Db_Type = X_Db_Type
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
@@ -65,7 +65,7 @@ Public Class Frm_Report_SMS_HISTORY
     Private Sub Cmd_MD_Sale_Summary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim Reports As New Reports(XX_POS_Local, _
                                        XX_IXBEVO_User_Name, _
-                                       M_User_PassWord, _
+                                       XX_IXBEVO_User_Password, _
                                        XX_Db_Type, _
                                        XX_DB_Name, _
                                        XX_SQL_SERVER_NM, _
@@ -100,7 +100,7 @@ Public Class Frm_Report_SMS_HISTORY
     Private Sub Cmd_Open_Security_Record_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim Reports As New Reports(XX_POS_Local, _
                                        XX_IXBEVO_User_Name, _
-                                       M_User_PassWord, _
+                                       XX_IXBEVO_User_Password, _
                                        XX_Db_Type, _
                                        XX_DB_Name, _
                                        XX_SQL_SERVER_NM, _
@@ -139,7 +139,7 @@ Public Class Frm_Report_SMS_HISTORY
     Private Sub Cmd_Open_Security_Record_For_Discount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim Reports As New Reports(XX_POS_Local, _
                                        XX_IXBEVO_User_Name, _
-                                       M_User_PassWord, _
+                                       XX_IXBEVO_User_Password, _
                                        XX_Db_Type, _
                                        XX_DB_Name, _
                                        XX_SQL_SERVER_NM, _
@@ -197,7 +197,7 @@ Public Class Frm_Report_SMS_HISTORY
 
         Dim Reports As New Reports(XX_POS_Local, _
                                    XX_IXBEVO_User_Name, _
-                                   M_User_PassWord, _
+                                   XX_IXBEVO_User_Password, _
                                    XX_Db_Type, _
                                    XX_DB_Name, _
                                    XX_SQL_SERVER_NM, _
