@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Drawing.Printing
 Public Class Frm_Report_Viewer_RICHTEXTBOX
     Private XX_Header As String
+    Private XX_Report_Ds As DataSet
     Private streamToPrint As StringReader
     ''' <summary>
     ''' The header goes into Txt_Header, which exists only after InitializeComponent runs.
@@ -14,12 +15,21 @@ Public Class Frm_Report_Viewer_RICHTEXTBOX
         ' Add any initialization after the InitializeComponent() call.
 
         Txt_Header.Text = X_Header
+        XX_Report_Ds = X_Ds
     End Sub
 
     Private Sub Frm_Report_Viewer_RICHTEXTBOX_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Both controls read the same fixed file, and a missing file raises an exception here.
-        RichTextBox1.LoadFile("c:\aabbcc2.txt", RichTextBoxStreamType.PlainText)
-        ListBox1.Items.AddRange(File.ReadAllLines("c:\aabbcc2.txt"))
+        ' Both controls show the rows of the data set passed to the constructor.
+        Dim XX_Lines As New List(Of String)
+        If XX_Report_Ds IsNot Nothing Then
+            For Each XX_Table As DataTable In XX_Report_Ds.Tables
+                For Each XX_Row As DataRow In XX_Table.Rows
+                    XX_Lines.Add(String.Join(vbTab, XX_Row.ItemArray))
+                Next
+            Next
+        End If
+        RichTextBox1.Lines = XX_Lines.ToArray()
+        ListBox1.Items.AddRange(XX_Lines.ToArray())
 
     End Sub
 
@@ -83,7 +93,7 @@ Public Class Frm_Report_Viewer_RICHTEXTBOX
 
 
         ' Find out whether there are any more lines in the text file.
-        If Not (line Is Nothing) Then
+        If line IsNot Nothing AndAlso streamToPrint.Peek() <> -1 Then
 
             ' If there is, then send the HasMorePages property to true.
             e.HasMorePages = True
