@@ -29,7 +29,7 @@ Public Class Frm_Sale_Item_Qty_Summary
         XX_Loc_Code = X_Loc_Code
 
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
-        X_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
 
         XX_Db_Type = X_Db_Type
         XX_DB_Name = X_DB_Name
@@ -121,8 +121,8 @@ Public Class Frm_Sale_Item_Qty_Summary
             XX_TD = Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim
         End If
 
-        X_Ds = X_Reports.Item_Summary(XX_FD, XX_TD, cDT, X_Settle_OR_Cashier_Date, X_Selection_Mode, X_Error, X_Shift_String, cW, False)
         X_Error = ""
+        X_Ds = X_Reports.Item_Summary(XX_FD, XX_TD, cDT, X_Settle_OR_Cashier_Date, X_Selection_Mode, X_Error, X_Shift_String, cW, False)
         If X_Error.Trim <> "" Then
             MsgBox(X_Error, vbOKOnly + vbExclamation, M_MsgBox_Title)
             Exit Sub
@@ -162,7 +162,7 @@ Public Class Frm_Sale_Item_Qty_Summary
     Private Sub Cmd_MB_Advance_Summary_Click(sender As System.Object, e As System.EventArgs) Handles Cmd_MB_Advance_Summary.Click
         Dim X_Reports As New Reports(XX_POS_Local, XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password)
         X_Error = ""
-        X_Ds = X_Reports.Item_Summary_Advance(Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim, Format(Dt_To.Value, "dd-MMM-yyyy 23:59").Trim, False, "Cashier Date", "", X_Error)
+        X_Ds = X_Reports.Item_Summary_Advance(Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim, Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim, False, "Cashier Date", "", X_Error)
 
         If X_Error.Trim <> "" Then
             MsgBox(X_Error, vbOKOnly + vbExclamation, M_MsgBox_Title)
