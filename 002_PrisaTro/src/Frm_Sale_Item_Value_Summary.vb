@@ -114,8 +114,8 @@ Public Class Frm_Sale_Item_Value_Summary
             ST_Date = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
             En_Date = Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim
         End If
-        X_Ds = RR.Item_Summary(ST_Date, En_Date, XXFlg_Detail_Rate, Filter_Date, XX_Mode, X_Error, X_Data, X_Cashier_Date_Filter, True)
         X_Error = ""
+        X_Ds = RR.Item_Summary(ST_Date, En_Date, XXFlg_Detail_Rate, Filter_Date, XX_Mode, X_Error, X_Data, X_Cashier_Date_Filter, True)
         If X_Error.Trim <> "" Then
             MsgBox(X_Error, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, M_MsgBox_Title)
             Exit Sub
