@@ -90,7 +90,7 @@ Partial Public Class Frm_Sale_Summary
         End If
         ' The text after "|" joins the From and To stamps with the time of the click. The viewer
         ' gets the plain form name as its report key.
-        Dim D As New Frm_Report_Viewer("Sale Rep. Fr. : " + Format(Dt_From.Value, M_Date_Format + " hh:mm:tt") + vbCrLf + " To : " + Format(Dt_To.Value, M_Date_Format + " hh:mm:tt") + "|" + Format(Dt_From.Value, "yyyy_MM_dd_hh:mm:tt") + "_" + Format(Dt_To.Value, "yyyy_MM_dd_hh:mm:tt") + "at" + Format(Now, "yyyymmdd hhmmss"), X_Ds, XX_FROM, XX_StationID, XX_LanguageID)
+        Dim D As New Frm_Report_Viewer("Sale Rep. Fr. : " + Format(Dt_From.Value, M_Date_Format + " hh:mm:tt") + vbCrLf + " To : " + Format(Dt_To.Value, M_Date_Format + " hh:mm:tt") + "|" + Format(Dt_From.Value, "yyyy_MM_dd_hh:mm:tt") + "_" + Format(Dt_To.Value, "yyyy_MM_dd_hh:mm:tt") + "at" + Format(Now, "yyyyMMdd HHmmss"), X_Ds, XX_FROM, XX_StationID, XX_LanguageID)
         D.ShowDialog()
         D.Dispose()
     End Sub
