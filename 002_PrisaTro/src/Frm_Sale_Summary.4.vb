@@ -24,9 +24,9 @@ Partial Public Class Frm_Sale_Summary
         Else
             Dim Date_From As String = ""
             Dim Date_To As String = ""
-            ' Dates are filled only for "Cashier Date". Any other combo text except "Sale Date"
-            ' sends empty from and to strings to the report call.
-            If XX_Date_Type = "Cashier Date" Then
+            ' Dates are filled for every date type that reaches this branch, so the report call
+            ' always receives the chosen range.
+            If XX_Date_Type <> "Sale Date" Then
                 ' Widens the picked days to whole days, from 00:00 on the from date through
                 ' 23:59:59 on the to date. Format takes the month abbreviation from the current
                 ' culture.
@@ -47,6 +47,7 @@ Partial Public Class Frm_Sale_Summary
             ' Each choice pairs a file-name suffix with a backend variant, and the viewer gets the
             ' suffixed name. A new choice needs both a suffix and a call.
             Rpt_Format_File_Name = Me.Name.Trim
+            X_Ds = Nothing
             If X_Item_Name = "Summary" Then
                 Rpt_Title = "Summary Tax+Service+Municipality Report From : " & Format(Dt_From.Value, M_Date_Format) & " To : " & Format(Dt_To.Value, M_Date_Format)
                 Rpt_Format_File_Name = Me.Name.Trim & "_09A"
@@ -192,22 +193,21 @@ Partial Public Class Frm_Sale_Summary
             If X_Item_Name = "Detail" Then
                 Report_Name = Me.Name & "ItemGroupDetail"
 
-                ' The from date carries no time, and the to date is extended with " 23:59" without
-                ' seconds.
-                X_Ds = Reports.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59", "", "", X_Menu_Name, "No", False, False, "Collection", X_Error, False, 0, XX_FilterString, False, False)
+                ' The from date carries no time, and the to date is extended with " 23:59:59".
+                X_Ds = Reports.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59:59", "", "", X_Menu_Name, "No", False, False, "Collection", X_Error, False, 0, XX_FilterString, False, False)
             ElseIf X_Item_Name = "Summary+Mode" Then
                 Report_Name = Me.Name & "ItemGroupSummary_Mode"
 
-                X_Ds = Reports.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59", "", "", X_Menu_Name, "No", False, False, "Collection", X_Error, False, 0, XX_FilterString, True, True)
+                X_Ds = Reports.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59:59", "", "", X_Menu_Name, "No", False, False, "Collection", X_Error, False, 0, XX_FilterString, True, True)
             ElseIf X_Item_Name = "Detail+Mode" Then
                 Report_Name = Me.Name & "Detail_Mode"
 
-                X_Ds = Reports.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59", "", "", X_Menu_Name, "No", False, False, "Collection", X_Error, False, 0, XX_FilterString, True, False)
+                X_Ds = Reports.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59:59", "", "", X_Menu_Name, "No", False, False, "Collection", X_Error, False, 0, XX_FilterString, True, False)
             Else
 
                 Report_Name = Me.Name & "Detail"
 
-                X_Ds = Reports.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59", "", "", X_Menu_Name, "Yes", False, False, "Collection", X_Error, False, 0, XX_FilterString, False, False)
+                X_Ds = Reports.M_Proc_Group_Wise_Stock_Fi_Item_Sale_Summary_RESTAURANT(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") & " 23:59:59", "", "", X_Menu_Name, "Yes", False, False, "Collection", X_Error, False, 0, XX_FilterString, False, False)
             End If
             ' Only Nothing is tested here. A dataset with no rows still opens the viewer.
             If X_Ds Is Nothing Then
@@ -255,6 +255,7 @@ Partial Public Class Frm_Sale_Summary
             Dim REPORT As New Reports(Me.XX_POS_Local, Me.XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password)
             Item_Name_F.ShowDialog()
             XX_Get_Rpt_Type = Item_Name_F.X_Return_Text
+            X_Error = ""
             Dim X_Report_Type As Boolean = False
             ' "ItemName" and "ItemName+Rate" have their own calls. Both Mode entries, and any
             ' other return, go to Item_Summary_Rate_And_Mode.
@@ -274,7 +275,6 @@ Partial Public Class Frm_Sale_Summary
             ' test reads X_Return_Text from it directly.
             Item_Name_F.Dispose()
 
-            X_Error = ""
             If X_Error.Trim <> "" Then
                 MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
                 Exit Sub
@@ -335,14 +335,23 @@ Partial Public Class Frm_Sale_Summary
             Dim XX_From_Date As String = ""
             Dim XX_To_Date As String = ""
             XX_From_Date = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
-            ' Ends at 23:59 without seconds, where the other handlers here use 23:59:59 for
-            ' cashier-date ranges.
-            XX_To_Date = Format(Dt_To.Value, "dd-MMM-yyyy 23:59").Trim
-            ' The two ItemWise choices build their own Reports object and open the viewer right
-            ' after the call. They do not test X_Error, a Nothing dataset or a zero row count.
+            ' Ends at 23:59:59, as the other handlers here use for cashier-date ranges.
+            XX_To_Date = Format(Dt_To.Value, "dd-MMM-yyyy 23:59:59").Trim
+            ' The two ItemWise choices build their own Reports object and open the viewer after
+            ' the call. They test X_Error, a Nothing dataset and a zero row count first.
             If X_Item_Name = "ItemWise Report (DETAIL)" Then
                 Dim XX_Reports As New Reports(Me.XX_POS_Local, Me.XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password)
                 X_Ds = XX_Reports.Sale_Item_Wise_for_compare_bom_consumption(XX_From_Date, XX_To_Date, XX_Date_Type, "Detail", X_Error, X_FilterString)
+                If X_Error.Trim <> "" Then
+                    MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+                    Exit Sub
+                ElseIf X_Ds Is Nothing Then
+                    MsgBox("Report not created.....!", MsgBoxStyle.Exclamation, M_MsgBox_Title)
+                    Exit Sub
+                ElseIf X_Ds.Tables(0).Rows.Count = 0 Then
+                    MsgBox("Record not found.....!", MsgBoxStyle.Exclamation, M_MsgBox_Title)
+                    Exit Sub
+                End If
                 Dim Report As New Frm_Report_Viewer("Sale Invoice (POS) Item Wise From : " & Format(Dt_From.Value, M_Date_Format) & " To : " & Format(Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim & "_SaleDateItemWiseDetail", Me.XX_StationID, Me.XX_LanguageID)
                 Report.ShowDialog()
                 Report.Dispose()
@@ -350,6 +359,16 @@ Partial Public Class Frm_Sale_Summary
             ElseIf X_Item_Name = "ItemWise Report (SUMMARY)" Then
                 Dim XX_Reports As New Reports(Me.XX_POS_Local, Me.XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name, XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password)
                 X_Ds = XX_Reports.Sale_Item_Wise_for_compare_bom_consumption(XX_From_Date, XX_To_Date, XX_Date_Type, "Summary", X_Error, X_FilterString)
+                If X_Error.Trim <> "" Then
+                    MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+                    Exit Sub
+                ElseIf X_Ds Is Nothing Then
+                    MsgBox("Report not created.....!", MsgBoxStyle.Exclamation, M_MsgBox_Title)
+                    Exit Sub
+                ElseIf X_Ds.Tables(0).Rows.Count = 0 Then
+                    MsgBox("Record not found.....!", MsgBoxStyle.Exclamation, M_MsgBox_Title)
+                    Exit Sub
+                End If
                 Dim Report As New Frm_Report_Viewer("Sale Invoice (POS) Item Summary From : " & Format(Dt_From.Value, M_Date_Format) & " To : " & Format(Dt_To.Value, M_Date_Format), X_Ds, Me.Name.Trim & "_SaleDateItemWiseSummary", Me.XX_StationID, Me.XX_LanguageID)
                 Report.ShowDialog()
                 Report.Dispose()
