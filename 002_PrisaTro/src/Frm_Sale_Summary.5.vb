@@ -27,6 +27,7 @@ Partial Public Class Frm_Sale_Summary
 
             ' An empty pick leaves the remembered selection unchanged, so the next dialog opens
             ' with the earlier choice.
+            If X_Selected_Locations Is Nothing Then X_Selected_Locations = ""
             If X_Selected_Locations.Trim = "" Then
             Else
                 XX_Selected_Locations = X_Selected_Locations
@@ -133,6 +134,7 @@ Partial Public Class Frm_Sale_Summary
             X_Selected_Locations = f_Selection.xx_ReturnString
             f_Selection.Dispose()
 
+            If X_Selected_Locations Is Nothing Then X_Selected_Locations = ""
             If X_Selected_Locations.Trim = "" Then
             Else
                 XX_Selected_Locations = X_Selected_Locations
@@ -171,8 +173,8 @@ Partial Public Class Frm_Sale_Summary
             ' The bounds are built inline here. From is the bare date (midnight) and To is the
             ' date with " 23:59", so nothing after 23:59:00 falls inside.
             X_Ds = X_Report.Combo_Item_Sale_Detail(Format(Dt_From.Value, "dd-MMM-yyyy").ToString.Trim, Format(Dt_To.Value, "dd-MMM-yyyy") + " 23:59", "", "", X_Error, 0, X_Selected_Locations, "Collection", X_User_Group)
-            If X_Filter_String.Trim <> "" Then
-                MsgBox(X_Filter_String, MsgBoxStyle.Exclamation, M_MsgBox_Title) : Exit Sub
+            If X_Error IsNot Nothing AndAlso X_Error.Trim <> "" Then
+                MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title) : Exit Sub
             End If
         End If
         If X_Ds Is Nothing Then
