@@ -48,7 +48,7 @@ Partial Class Frm_Sale_User_Summary
         '
         'Dt_From
         '
-        Me.Dt_From.CustomFormat = "dd/MM/yyyy hh:mm"
+        Me.Dt_From.CustomFormat = "dd/MM/yyyy HH:mm"
         Me.Dt_From.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Dt_From.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Dt_From.Location = New System.Drawing.Point(65, 12)
@@ -58,7 +58,7 @@ Partial Class Frm_Sale_User_Summary
         '
         'Dt_To
         '
-        Me.Dt_To.CustomFormat = "dd/MM/yyyy hh:mm"
+        Me.Dt_To.CustomFormat = "dd/MM/yyyy HH:mm"
         Me.Dt_To.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Dt_To.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Dt_To.Location = New System.Drawing.Point(440, 12)
