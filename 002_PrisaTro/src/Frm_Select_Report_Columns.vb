@@ -65,12 +65,13 @@ Public Class Frm_Select_Report_Columns
         X_Str = X_Str + ",'" + XX_Report_Name.Replace("'", "''") + "'"
         X_Str = X_Str + ",'" + X_Str_SQL.Replace("'", "''") + "'"
         X_Str = X_Str + ")"
-        Call ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim = "" Then Call ExecuteSQL(X_Str, X_Error)
 
         If X_Error.Trim <> "" Then
             Dim objmsg = New MsgBoxThinkSoft(M_MsgBox_Title, X_Error, "", True)
             objmsg.ShowDialog()
             objmsg.Dispose()
+            Exit Sub
         End If
 
         Dim Q_Ok = New MsgBoxThinkSoft(M_MsgBox_Title, "SuccessFully Defined.....!", "", True)
