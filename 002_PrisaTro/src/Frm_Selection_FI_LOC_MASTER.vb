@@ -46,9 +46,9 @@ Public Class Frm_Selection_FI_LOC_MASTER
             If XX_Selected_Locations <> "" Then
 
                 For i As Short = 1 To fg1.Rows.Count - 1
-                    ' Expects the quoted list built by Cmd_Process_Click, where each name follows
-                    ' a quote, so a match is found at index 1 or later.
-                    If XX_Selected_Locations.IndexOf(fg1(CInt(i), 2).ToString.Trim) > 0 Then
+                    ' Expects the quoted list built by Cmd_Process_Click, so the name is searched
+                    ' with its quotes, and a match may start at index 0.
+                    If XX_Selected_Locations.IndexOf("'" & fg1(CInt(i), 2).ToString.Trim & "'") >= 0 Then
                         fg1(CInt(i), 1) = "1"
                     End If
                 Next
