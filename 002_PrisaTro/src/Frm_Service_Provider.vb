@@ -62,7 +62,7 @@ Public Class Frm_Service_Provider
                 ExecuteSQL(X_SQL_Str, X_Err_String)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation, M_MsgBox_Title)
         End Try
 
         ' These run outside the Try, so tab order and browse mode are set even when loading fails.
@@ -165,6 +165,8 @@ Public Class Frm_Service_Provider
             Txt_Last_Name.Text = ""
             TXt_Mobile_No.Text = ""
             Cbo_Active_InActive.Text = "Active"
+            Txt_First_name.Enabled = True
+            Cbo_Active_InActive.Enabled = True
 
             Txt_First_name.Focus()
         End If
