@@ -60,7 +60,10 @@ Public Class Frm_Table_Master_Data_Entry
         If OpenFileDialog1.FileName <> "" Then
 
             D_Path = OpenFileDialog1.FileName
-            Dim X_Picture As System.Drawing.Bitmap = New Bitmap(D_Path)
+            Dim X_Picture As System.Drawing.Bitmap
+            Using X_File_Bmp As New Bitmap(D_Path)
+                X_Picture = New Bitmap(X_File_Bmp)
+            End Using
             Cmd_Image.Image = X_Picture
             Cmd_Image.ImageSize = sz
             ' Only the file name is kept. The stored path always points into Pictures\Tables, so
@@ -183,7 +186,10 @@ Public Class Frm_Table_Master_Data_Entry
                     ' "\Pictures\Tables\t1.jpg" becomes "<app dir>\\Pictures\Tables\t1.jpg".
                     D_Path = My.Application.Info.DirectoryPath & "\" & lbl_Picutre_Path.Text.Trim
                     If Dir(D_Path, FileAttribute.Normal) <> "" Then
-                        Dim D_Picture As System.Drawing.Bitmap = New Bitmap(D_Path)
+                        Dim D_Picture As System.Drawing.Bitmap
+                        Using D_File_Bmp As New Bitmap(D_Path)
+                            D_Picture = New Bitmap(D_File_Bmp)
+                        End Using
 
                         Cmd_Image.Width = D_Width
                         Cmd_Image.Height = D_Height
