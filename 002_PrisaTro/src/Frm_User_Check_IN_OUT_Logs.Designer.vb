@@ -43,7 +43,7 @@ Partial Class Frm_User_Check_IN_OUT_Logs
         '
         'Dt_From
         '
-        Me.Dt_From.CustomFormat = "dd/MM/yyyy hh:mm"
+        Me.Dt_From.CustomFormat = "dd/MM/yyyy HH:mm"
         Me.Dt_From.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Dt_From.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Dt_From.Location = New System.Drawing.Point(5, 38)
@@ -53,7 +53,7 @@ Partial Class Frm_User_Check_IN_OUT_Logs
         '
         'Dt_To
         '
-        Me.Dt_To.CustomFormat = "dd/MM/yyyy hh:mm"
+        Me.Dt_To.CustomFormat = "dd/MM/yyyy HH:mm"
         Me.Dt_To.Font = New System.Drawing.Font("Arial", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Dt_To.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Dt_To.Location = New System.Drawing.Point(307, 38)
