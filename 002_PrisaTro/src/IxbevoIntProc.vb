@@ -639,7 +639,7 @@ Public Class IxbevoIntProc : Inherits SqlConnectionUtilities
         End If
 
         Try
-            Dim mailMsg As New System.Net.Mail.MailMessage()
+            Using mailMsg As New System.Net.Mail.MailMessage()
             mailMsg.From = New System.Net.Mail.MailAddress(XSMTP_FROM_EMAIL_ID)
             arrTo = CType(strTo.Split(";"c), String())
             For Ic_ge = 0 To UBound(arrTo, 1)
@@ -676,15 +676,16 @@ Public Class IxbevoIntProc : Inherits SqlConnectionUtilities
             strSub = X_TEST_MSG
             mailMsg.Body = X_Body_Message
 
-            Dim smtpClient As New System.Net.Mail.SmtpClient(XSMTP_ADDRESS)
+            Using smtpClient As New System.Net.Mail.SmtpClient(XSMTP_ADDRESS)
             smtpClient.Port = XSMTP_Authenticate_PORT
             smtpClient.EnableSsl = X_enableSSL
             smtpClient.Credentials = New System.Net.NetworkCredential(XSMTP_FROM_EMAIL_ID, XSMTP_PASSWORD)
             ' The timeout is in milliseconds: 50,000 ms is 50 seconds.
             smtpClient.Timeout = 50000
             smtpClient.Send(mailMsg)
+            End Using
             SQL_Terminate_Err = SQL_Terminate_Err & vbNewLine & "@" & Now.ToString & "-->" & vbTab & "email Sent to {" & strTo & "}"
-            mailMsg.Dispose()
+            End Using
         Catch SME As System.Net.Mail.SmtpException
             X_Result = SME.Message
             Return False
