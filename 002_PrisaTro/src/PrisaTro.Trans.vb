@@ -74,6 +74,13 @@ Partial Public Class PrisaTroTrans
             End If
 
 
+            ' hold the counter row for this transaction before reading it
+            mStrSQLQuery = "update FI_LAST_REF_NO set LAST_REF_NO=LAST_REF_NO"
+            ExecuteSQL_Current_Session_NEW(mStrSQLQuery, mErrorString)
+            If mErrorString.Trim <> "" Then
+                Throw New Exception(mErrorString)
+            End If
+
             mStrSQLQuery = "select LAST_REF_NO from FI_LAST_REF_NO"
             mDataSet1 = GetDataSet_FROM_CURRENT_SESSION_NEW(mStrSQLQuery, mErrorString, True)
             If mErrorString.Trim <> "" Then
@@ -209,7 +216,7 @@ Partial Public Class PrisaTroTrans
             End If
 
             mStrSQLQuery = "DELETE from FI_GIISFTR "
-            mStrSQLQuery = mStrSQLQuery & " WHERE REF_NO =" & SQL_Numeric_Text(mDataSet.Tables(0).Rows(0).Item("ref_no"))
+            mStrSQLQuery = mStrSQLQuery & " WHERE REF_NO in (" & SQL_Numeric_Text(mDataSet.Tables(0).Rows(0).Item("ref_no")) & "," & mNewRefNo & ")"
             mStrSQLQuery = mStrSQLQuery & " AND QTY =0"
 
             ExecuteSQL_Current_Session_NEW(mStrSQLQuery, mErrorString)
