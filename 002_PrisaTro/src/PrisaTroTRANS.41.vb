@@ -21,6 +21,7 @@ Partial Public Class PrisaTroTrans
             X_Return_String = "Action tag is wrong........!"
             Return False
         End If
+        pAction = UCase(pAction.Trim)
 
 
         If pXML.Trim = "" Then
@@ -86,7 +87,7 @@ Partial Public Class PrisaTroTrans
                 strSQL = strSQL & ",ZONE_NAME"
                 strSQL = strSQL & ",Status"
                 strSQL = strSQL & ") values("
-                strSQL = strSQL & "'" & Replace(DS.Tables(0).Rows(0)("LOC_CODE").ToString.Trim, "'", "''") & "'"
+                strSQL = strSQL & "'" & Replace(X_Loc_code.Trim, "'", "''") & "'"
                 strSQL = strSQL & "," & FirstTime & ""
                 ' The N prefix makes SQL Server treat the name as a Unicode literal. Other
                 ' databases take the plain quoted form.
