@@ -57,7 +57,7 @@ Partial Public Class PrisaTroTrans
             For mICol = 0 To mI_Mat_Dt.Tables(X).Columns.Count - 1
                 If mI_Mat_Dt.Tables(X).Columns(mICol).ColumnName.Trim.ToUpper = "GRP_CD" Then
                     mStr = ""
-                    mStr = M_Proc_GetFiled("grp_cd", "fi_grp_master", " grp_cd='" & mI_Mat_Dt.Tables(X).Rows(mIRow)(mICol).ToString.Trim & "'")
+                    mStr = M_Proc_GetFiled("grp_cd", "fi_grp_master", " grp_cd='" & mI_Mat_Dt.Tables(X).Rows(mIRow)(mICol).ToString.Trim.Replace("'", "''") & "'")
                     If mStr.Trim = "" Then
                         X_Result = "Group code not found.....!"
                         Return False
@@ -106,7 +106,7 @@ Partial Public Class PrisaTroTrans
             End If
 
             If pAction = "ADD" Then
-                mStr = "SELECT COUNT(*) FROM FI_ITMMAST WHERE ITEM_DESC ='" & mI_Mat_Dt.Tables(0).Rows(0).Item("ITEM_DESC").ToString.Trim & "'"
+                mStr = "SELECT COUNT(*) FROM FI_ITMMAST WHERE ITEM_DESC ='" & mI_Mat_Dt.Tables(0).Rows(0).Item("ITEM_DESC").ToString.Trim.Replace("'", "''") & "'"
                 mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                 If mErr_Msg.Trim <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -143,7 +143,7 @@ Partial Public Class PrisaTroTrans
                         End If
                     End If
                 End If
-                mStr = "DELETE FROM FI_ITMMAST_LOCATION WHERE ITEM_CD='" & mI_Mat_Dt.Tables("FI_ITMMAST")(0).Item("ITEM_CD").ToString.Trim & "'"
+                mStr = "DELETE FROM FI_ITMMAST_LOCATION WHERE ITEM_CD='" & mI_Mat_Dt.Tables("FI_ITMMAST")(0).Item("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(mStr, mErr_Msg)
                 If mErr_Msg <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -192,7 +192,7 @@ Partial Public Class PrisaTroTrans
                 Throw New Exception(mErr_Msg)
             End If
             If pAction = "MODIFY" Then
-                mStr = "SELECT COUNT(*) FROM FI_ITMMAST WHERE ITEM_DESC ='" & mI_Mat_Dt.Tables(0).Rows(0).Item("ITEM_DESC").ToString.Trim & "'"
+                mStr = "SELECT COUNT(*) FROM FI_ITMMAST WHERE ITEM_DESC ='" & mI_Mat_Dt.Tables(0).Rows(0).Item("ITEM_DESC").ToString.Trim.Replace("'", "''") & "'"
                 mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                 If mErr_Msg.Trim <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -401,7 +401,7 @@ Partial Public Class PrisaTroTrans
                     mStr += ",cl_stk"
                     mVal += "," & 0
                     mStr += ",item_desc"
-                    mVal += ",'" & mI_Mat_Dt.Tables(0).Rows(0).Item("item_desc").ToString.Trim & "'"
+                    mVal += ",'" & mI_Mat_Dt.Tables(0).Rows(0).Item("item_desc").ToString.Trim.Replace("'", "''") & "'"
                     mStr += ",Alias_01"
                     mVal += ",''"
                     mStr += ",Alias_02"
@@ -473,11 +473,11 @@ Partial Public Class PrisaTroTrans
                     mStr += ",Export_To_Zen_Cart"
                     mVal += ",'" & "N" & "'"
                     mStr += ",TAX01"
-                    mVal += "," & mI_Mat_Dt.Tables(0).Rows(0).Item("TAX1").ToString.Trim
+                    mVal += "," & Val(mI_Mat_Dt.Tables(0).Rows(0).Item("TAX1").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     mStr += ",TAX02"
-                    mVal += "," & mI_Mat_Dt.Tables(0).Rows(0).Item("TAX2").ToString.Trim
+                    mVal += "," & Val(mI_Mat_Dt.Tables(0).Rows(0).Item("TAX2").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     mStr += ",DateModified"
-                    mVal += ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm") & "'"
+                    mVal += ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm") & "'"
                     mStr += ",Alias_03"
                     mVal += ",''"
                     mStr += ",Alias_04"
@@ -521,9 +521,9 @@ Partial Public Class PrisaTroTrans
                     mStr += ",Loyalty_Points"
                     mVal += "," & 0
                     mStr += ",MIN_STK_LEVEL"
-                    mVal += "," & mI_Mat_Dt.Tables(0).Rows(0).Item("MIN_STK_LEVEL").ToString.Trim
+                    mVal += "," & Val(mI_Mat_Dt.Tables(0).Rows(0).Item("MIN_STK_LEVEL").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     mStr += ",MAX_STK_LEVEL"
-                    mVal += "," & mI_Mat_Dt.Tables(0).Rows(0).Item("MAX_STK_LEVEL").ToString.Trim
+                    mVal += "," & Val(mI_Mat_Dt.Tables(0).Rows(0).Item("MAX_STK_LEVEL").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     mStr += ") values ("
                     mStr += mVal
                     mStr += ")"
@@ -532,8 +532,8 @@ Partial Public Class PrisaTroTrans
                         Throw New Exception(mErr_Msg)
                     End If
                 Else
-                    mStr = "UPDATE ITMMAST SET MIN_STK_LEVEL=" & mI_Mat_Dt.Tables(0).Rows(0).Item("MIN_STK_LEVEL").ToString.Trim
-                    mStr = mStr & ",MAX_STK_LEVEL=" & mI_Mat_Dt.Tables(0).Rows(0).Item("MAX_STK_LEVEL").ToString.Trim
+                    mStr = "UPDATE ITMMAST SET MIN_STK_LEVEL=" & Val(mI_Mat_Dt.Tables(0).Rows(0).Item("MIN_STK_LEVEL").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                    mStr = mStr & ",MAX_STK_LEVEL=" & Val(mI_Mat_Dt.Tables(0).Rows(0).Item("MAX_STK_LEVEL").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     mStr = mStr & " WHERE ITEM_CD='" & mItemCode & "'"
                     ExecuteSQL_Current_Session_NEW(mStr, mErr_Msg)
                     If mErr_Msg.Trim <> "" Then
