@@ -390,7 +390,8 @@ Partial Public Class PrisaTroTrans
 
             mSql = mSql1 & mSql2
 
-            Return CBool(mSql)
+            ExecuteSQL_Current_Session(mSql, mResult)
+            Return mResult.Trim = ""
         Else
             Return True
         End If
@@ -420,6 +421,7 @@ Partial Public Class PrisaTroTrans
 
         End If
 
+        Try
         mSql = "select * from FI_ITMMAST_LINK_IXBEVO_ITMMAST where item_cd='" & X_Item_Cd.Trim.Replace("'", "''") & "'"
 
         mDataSet = GetDataSet_FROM_CURRENT_SESSION(mSql, mResult)
@@ -462,26 +464,30 @@ Partial Public Class PrisaTroTrans
                     mSql = "insert into " & X_Table_Name & "(item_cd,Qty,For_Item_Cd,Ref_no,Menu_Qty,Record_No,Ref_date,Main_Menu_Item)"
                     mSql = mSql & " values("
                     mSql = mSql & "'" & X_Item_Cd.Trim.Replace("'", "''") & "'"
-                    mSql = mSql & "," & X_Qty
+                    mSql = mSql & "," & M_Proc_Sql_Number_Text(X_Qty)
                     mSql = mSql & ",'" & X_SubAssy_Code.Trim.Replace("'", "''") & "'"
                     mSql = mSql & ",'" & Replace(X_Ref_no, "'", "''") & "'"
-                    mSql = mSql & "," & X_Menu_Qty
+                    mSql = mSql & "," & M_Proc_Sql_Number_Text(X_Menu_Qty)
                     mSql = mSql & "," & X_Record_No
                     mSql = mSql & ",'" & Replace(X_Date_ddMMMyyyy, "'", "''") & "'"
                     mSql = mSql & ",'" & X_Main_Menu_Item.Trim.Replace("'", "''") & "'"
 
                     mSql = mSql & ")"
 
+                    mResult = ""
                     ExecuteSQL_Current_Session(mSql, mResult)
+                    If mResult.Trim <> "" Then Throw New Exception(mResult)
                 End If
             End If
         End If
 
+        Finally
         If X_Start_Connection_Required Then
             mOleDBCommand.Dispose()
             mOleDBCnn.Dispose()
             '
         End If
+        End Try
         '
         '
     End Sub
@@ -512,7 +518,7 @@ Partial Public Class PrisaTroTrans
                       mDataSet.Tables(0).Rows(I)("for_item").ToString.Trim, _
                       X_Ref_no, _
                       X_Table_Name, _
-                      mDataSet.Tables(0).Rows(I)("qty"), _
+                      mDataSet.Tables(0).Rows(I)("qty") * X_Qty, _
                       X_Menu_Qty, _
                       X_Record_No, _
                       X_Ref_Date_ddMMMyyyy, X_Main_Menu_Item)
@@ -530,7 +536,7 @@ Partial Public Class PrisaTroTrans
                     If mDataSet2.Tables.Count > 0 Then
                         If mDataSet2.Tables(0).Rows.Count > 0 Then
                             mStd_Qty_Ixbevo = Val(mDataSet2.Tables(0).Rows(0)(0).ToString)
-                            X_Qty = X_Qty / mStd_Qty_Ixbevo
+                            If mStd_Qty_Ixbevo <> 0 Then X_Qty = X_Qty / mStd_Qty_Ixbevo
                         End If
                     End If
                 End If
@@ -538,16 +544,18 @@ Partial Public Class PrisaTroTrans
                 mSql = "insert into " & X_Table_Name & "(item_cd,Qty,For_Item_Cd,Ref_no,Menu_Qty,Record_No,ref_date,Main_Menu_Item)"
                 mSql = mSql & " values("
                 mSql = mSql & "'" & X_Item_Cd.Trim.Replace("'", "''") & "'"
-                mSql = mSql & "," & X_Qty
+                mSql = mSql & "," & M_Proc_Sql_Number_Text(X_Qty)
                 mSql = mSql & ",'" & X_SubAssy_Code.Trim.Replace("'", "''") & "'"
                 mSql = mSql & ",'" & Replace(X_Ref_no, "'", "''") & "'"
-                mSql = mSql & "," & X_Menu_Qty
+                mSql = mSql & "," & M_Proc_Sql_Number_Text(X_Menu_Qty)
                 mSql = mSql & "," & X_Record_No
                 mSql = mSql & ",'" & Replace(X_Ref_Date_ddMMMyyyy, "'", "''") & "'"
                 mSql = mSql & ",'" & Replace(X_Main_Menu_Item, "'", "''") & "'"
                 mSql = mSql & ")"
 
+                mResult = ""
                 ExecuteSQL_Current_Session(mSql, mResult)
+                If mResult.Trim <> "" Then Throw New Exception(mResult)
             End If
         End If
 
