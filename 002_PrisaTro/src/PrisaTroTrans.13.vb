@@ -25,6 +25,8 @@ Partial Public Class PrisaTroTrans
             Else
                 M_Rec_No = 1
             End If
+        Else
+            M_Rec_No = X_Action_No
         End If
         M_Fields = "HS_Action_No,HS_Action_Mode,HS_Computer_Name,HS_Computer_IP,HS_Computer_MAC_ID,HS_Window_User_Name,HS_IXBEVO_User_Name,HS_TRANS_CLIENTPC_DATE"
         M_Where = M_Rec_No & ",'" & Replace(X_Action_Mode, "'", "''") & "','" & Replace(Trim(M_CLIENT_ComputerName), "'", "''") & "','" & Replace(M_CLIENT_Computer_IP, "'", "''") & "','" & Replace(M_CLIENT_MAC_ADDRESS, "'", "''") & "','" & Replace(M_CLIENT_Computer_User_Name, "'", "''") & "','" & Replace(M_User_Name, "'", "''") & "'"
@@ -85,6 +87,8 @@ Partial Public Class PrisaTroTrans
             Else
                 M_Rec_No = 1
             End If
+        Else
+            M_Rec_No = X_Action_No
         End If
         M_Fields = "HS_Action_No,HS_Action_Mode,HS_Computer_Name,HS_Computer_IP,HS_Computer_MAC_ID,HS_Window_User_Name,HS_IXBEVO_User_Name,HS_TRANS_CLIENTPC_DATE"
         M_Where = M_Rec_No & ",'" & Replace(X_Action_Mode, "'", "''") & "','" & Replace(Trim(M_CLIENT_ComputerName), "'", "''") & "','" & Replace(M_CLIENT_Computer_IP, "'", "''") & "','" & Replace(M_CLIENT_MAC_ADDRESS, "'", "''") & "','" & Replace(M_CLIENT_Computer_User_Name, "'", "''") & "','" & Replace(M_User_Name, "'", "''") & "'"
