@@ -68,7 +68,7 @@ Partial Public Class PrisaTroTrans
 
             '**************************************
 
-            strsql = "select InvoiceID from FI_KOT_AND_Delivery_Management where InvoiceID = " & r_ds.Tables(0).Rows(0)("ref_no").ToString.Trim
+            strsql = "select InvoiceID from FI_KOT_AND_Delivery_Management where InvoiceID = " & Val(r_ds.Tables(0).Rows(0)("ref_no").ToString.Trim)
             mds = GetDataSet_FROM_CURRENT_SESSION_NEW(strsql, strsql_3, True)
             If strsql_3.Trim <> "" Then
                 Throw New Exception(strsql_3)
@@ -212,6 +212,11 @@ Partial Public Class PrisaTroTrans
 
                 '**************************************
                 'Here Making Invoice 
+                strsql = "update FI_LAST_REF_NO set LAST_REF_NO = LAST_REF_NO"
+                ExecuteSQL_Current_Session_NEW(strsql, strsql_3)
+                If strsql_3.Trim <> "" Then
+                    Throw New Exception(strsql_3)
+                End If
                 strsql = "select LAST_REF_NO from FI_LAST_REF_NO"
                 mds = GetDataSet_FROM_CURRENT_SESSION_NEW(strsql, strsql_3, True)
 
@@ -308,19 +313,19 @@ Partial Public Class PrisaTroTrans
                     End If
                 End If
 
-                strsql = strsql & "," & r_ds.Tables("GIISHEAD").Rows(0)("CustomerID").ToString.Trim
+                strsql = strsql & "," & Val(r_ds.Tables("GIISHEAD").Rows(0)("CustomerID").ToString.Trim)
 
                 If M_MS_Access_Database = True Then
                     If r_ds.Tables("GIISHEAD").Rows(0)("bill_note").ToString.Trim = "" Then
                         strsql = strsql & ",' '"
                     Else
-                        strsql = strsql & ",'" & r_ds.Tables("GIISHEAD").Rows(0)("bill_note").ToString.Trim & "'"
+                        strsql = strsql & ",'" & r_ds.Tables("GIISHEAD").Rows(0)("bill_note").ToString.Trim.Replace("'", "''") & "'"
                     End If
                 Else
                     If r_ds.Tables("GIISHEAD").Rows(0)("bill_note").ToString.Trim = "" Then
                         strsql = strsql & ",' '"
                     Else
-                        strsql = strsql & ",N'" & r_ds.Tables("GIISHEAD").Rows(0)("bill_note").ToString.Trim & "'"
+                        strsql = strsql & ",N'" & r_ds.Tables("GIISHEAD").Rows(0)("bill_note").ToString.Trim.Replace("'", "''") & "'"
                     End If
                 End If
 
@@ -401,7 +406,7 @@ Partial Public Class PrisaTroTrans
                         strsql = strsql & "," & r_ds.Tables("GIISHEAD").Rows(0)("STATIONID").ToString.Trim
                         strsql = strsql & ",'" & r_ds.Tables("GIISHEAD").Rows(0)("STATIONNAME").ToString.Trim & "'"
 
-                        strsql = strsql & ",'" & X_MAC_ADDRESS & "'"
+                        strsql = strsql & ",'" & X_MAC_ADDRESS.Replace("'", "''") & "'"
 
                         strsql = strsql & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss tt") & "'"
 
@@ -539,7 +544,7 @@ Partial Public Class PrisaTroTrans
 
                         End If
 
-                        strsql = "SELECT REF_NO,item_desc FROM FI_GIISFTR WHERE Unique_ID = '" & r_ds.Tables("GIISFTR").Rows(I)("unique_ID").ToString.Trim & "'"
+                        strsql = "SELECT REF_NO,item_desc FROM FI_GIISFTR WHERE Unique_ID = '" & r_ds.Tables("GIISFTR").Rows(I)("unique_ID").ToString.Trim.Replace("'", "''") & "'"
 
                         mds = GetDataSet_FROM_CURRENT_SESSION_NEW(strsql, strsql_3, True)
 
@@ -1068,6 +1073,9 @@ Partial Public Class PrisaTroTrans
                     End If
 
                     strsql = "select max(Record_Id) from FI_Account_Transactions"
+                    If M_MS_Sql_Database = True Then
+                        strsql = strsql & " with (tablockx, holdlock)"
+                    End If
                     mds = GetDataSet_FROM_CURRENT_SESSION_NEW(strsql, strsql_3, True)
                     If strsql_3.Trim <> "" Then
                         Throw New Exception(strsql_3)
