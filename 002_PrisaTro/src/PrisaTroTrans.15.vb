@@ -129,61 +129,61 @@ Partial Public Class PrisaTroTrans
 
                 pSQL = pSQL & pInvoiceNo
                 If M_MS_Access_Database Then
-                    pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("D_C_P_REF_NO").ToString.Trim & "'" 'D/C/P Ref No.
+                    pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("D_C_P_REF_NO").ToString.Trim.Replace("'", "''") & "'" 'D/C/P Ref No.
                 Else
-                    pSQL = pSQL & ",N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("D_C_P_REF_NO").ToString.Trim & "'" 'D/C/P Ref No.
+                    pSQL = pSQL & ",N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("D_C_P_REF_NO").ToString.Trim.Replace("'", "''") & "'" 'D/C/P Ref No.
                 End If
 
-                pSQL = pSQL & "," & dsXML.Tables("GIISHEAD").Rows(0).Item("OrderType")
+                pSQL = pSQL & "," & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("OrderType").ToString.Trim))
                 'Order Type
-                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("REF_DATE").ToString.Trim & "'" 'Bill Date
+                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("REF_DATE").ToString.Trim.Replace("'", "''") & "'" 'Bill Date
                 If dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_CD").ToString.Trim <> "" Then
-                    pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_CD").ToString.Trim & "'" 'Table No.
+                    pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_CD").ToString.Trim.Replace("'", "''") & "'" 'Table No.
                 Else
                     pSQL = pSQL & ",' '"
                 End If
 
-                pSQL = pSQL & "," & dsXML.Tables("GIISHEAD").Rows(0).Item("Discount_Amount").ToString.Trim 'Discount Amount
-                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("Disc_per").ToString.Trim & "'" 'Discount Percent
-                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_DETAIL_PARTY_CD").ToString.Trim & "'" 'Party Code
-                pSQL = pSQL & "," & dsXML.Tables("GIISHEAD").Rows(0).Item("PAX").ToString.Trim 'PAX     INT
-                pSQL = pSQL & "," & dsXML.Tables("GIISHEAD").Rows(0).Item("USERID").ToString.Trim 'User Id NUM
-                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("USERNAME").ToString.Trim & "'" 'User Name Char(50)
-                pSQL = pSQL & "," & dsXML.Tables("GIISHEAD").Rows(0).Item("STATIONID").ToString.Trim 'Station Id NUM
-                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("STATIONNAME").ToString.Trim & "'"
-                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("LOC_CODE").ToString.Trim & "'" 'Loc_CODE char(6)
-                pSQL = pSQL & "," & dsXML.Tables("GIISHEAD").Rows(0).Item("Driver_ID").ToString.Trim 'Driver_ID INT
+                pSQL = pSQL & "," & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("Discount_Amount").ToString.Trim)) 'Discount Amount
+                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("Disc_per").ToString.Trim.Replace("'", "''") & "'" 'Discount Percent
+                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_DETAIL_PARTY_CD").ToString.Trim.Replace("'", "''") & "'" 'Party Code
+                pSQL = pSQL & "," & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("PAX").ToString.Trim)) 'PAX     INT
+                pSQL = pSQL & "," & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("USERID").ToString.Trim)) 'User Id NUM
+                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("USERNAME").ToString.Trim.Replace("'", "''") & "'" 'User Name Char(50)
+                pSQL = pSQL & "," & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("STATIONID").ToString.Trim)) 'Station Id NUM
+                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("STATIONNAME").ToString.Trim.Replace("'", "''") & "'"
+                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("LOC_CODE").ToString.Trim.Replace("'", "''") & "'" 'Loc_CODE char(6)
+                pSQL = pSQL & "," & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("Driver_ID").ToString.Trim)) 'Driver_ID INT
                 If dsXML.Tables("GIISHEAD").Rows(0).Item("Driver_Name").ToString.Trim = "" Then
                     pSQL = pSQL & ",' '" 'Driver_Name CHAR(50)
                 Else
                     If M_MS_Access_Database Then
-                        pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("Driver_Name").ToString.Trim & "'" 'Driver_Name CHAR(50)
+                        pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("Driver_Name").ToString.Trim.Replace("'", "''") & "'" 'Driver_Name CHAR(50)
                     Else
-                        pSQL = pSQL & ",N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("Driver_Name").ToString.Trim & "'" 'Driver_Name CHAR(50)
+                        pSQL = pSQL & ",N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("Driver_Name").ToString.Trim.Replace("'", "''") & "'" 'Driver_Name CHAR(50)
                     End If
                 End If
-                pSQL = pSQL & "," & dsXML.Tables("GIISHEAD").Rows(0).Item("CustomerID").ToString.Trim 'CustomerID INT
+                pSQL = pSQL & "," & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("CustomerID").ToString.Trim)) 'CustomerID INT
 
                 If M_MS_Access_Database Then
                     If dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim = "" Then
                         pSQL = pSQL & ",' '" 'bill_note
                     Else
-                        pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim & "'" 'bill_note
+                        pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim.Replace("'", "''") & "'" 'bill_note
                     End If
                 Else
                     If dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim = "" Then
                         pSQL = pSQL & ",' '" 'bill_note
                     Else
-                        pSQL = pSQL & ",N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim & "'" 'bill_note
+                        pSQL = pSQL & ",N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim.Replace("'", "''") & "'" 'bill_note
                     End If
                 End If
 
                 pSQL = pSQL & ",0" 'Print_Seq_Number_Bill     INT
-                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("TRN").ToString.Trim & "'" 'TRN
+                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("TRN").ToString.Trim.Replace("'", "''") & "'" 'TRN
 
                 pSQL = pSQL & ",'" & pRefNoPS.Trim & "'" 'ref_no_with_ps
 
-                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("Disc_Remark_H").ToString.Trim & "'" 'Disc_Remark_H
+                pSQL = pSQL & ",'" & dsXML.Tables("GIISHEAD").Rows(0).Item("Disc_Remark_H").ToString.Trim.Replace("'", "''") & "'" 'Disc_Remark_H
 
                 pSQL = pSQL & ")"
 
@@ -252,36 +252,36 @@ Partial Public Class PrisaTroTrans
                 End If
 
                 pSQL = "update FI_giishead set "
-                pSQL = pSQL & " PAX=" & dsXML.Tables("GIISHEAD").Rows(0).Item("PAX").ToString.Trim
-                pSQL = pSQL & ",OrderType =" & dsXML.Tables("GIISHEAD").Rows(0).Item("OrderType")
-                pSQL = pSQL & ",CustomerID =" & dsXML.Tables("GIISHEAD").Rows(0).Item("CustomerID")
+                pSQL = pSQL & " PAX=" & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("PAX").ToString.Trim))
+                pSQL = pSQL & ",OrderType =" & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("OrderType").ToString.Trim))
+                pSQL = pSQL & ",CustomerID =" & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("CustomerID").ToString.Trim))
                 If M_MS_Access_Database Then
-                    pSQL = pSQL & ",D_C_P_REF_NO ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("D_C_P_REF_NO").ToString.Trim & "'"
+                    pSQL = pSQL & ",D_C_P_REF_NO ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("D_C_P_REF_NO").ToString.Trim.Replace("'", "''") & "'"
                 Else
-                    pSQL = pSQL & ",D_C_P_REF_NO =N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("D_C_P_REF_NO").ToString.Trim & "'"
+                    pSQL = pSQL & ",D_C_P_REF_NO =N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("D_C_P_REF_NO").ToString.Trim.Replace("'", "''") & "'"
                 End If
 
-                pSQL = pSQL & ",PARTY_CD ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_CD").ToString.Trim & "'"
+                pSQL = pSQL & ",PARTY_CD ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_CD").ToString.Trim.Replace("'", "''") & "'"
 
-                pSQL = pSQL & ",PARTY_DETAIL_PARTY_CD ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_DETAIL_PARTY_CD").ToString.Trim & "'"
+                pSQL = pSQL & ",PARTY_DETAIL_PARTY_CD ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("PARTY_DETAIL_PARTY_CD").ToString.Trim.Replace("'", "''") & "'"
 
-                pSQL = pSQL & ",Discount_Amount =" & dsXML.Tables("GIISHEAD").Rows(0).Item("Discount_Amount").ToString.Trim
-                pSQL = pSQL & ",Disc_Per ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("Disc_Per").ToString.Trim & "'"
+                pSQL = pSQL & ",Discount_Amount =" & Str(Val(dsXML.Tables("GIISHEAD").Rows(0).Item("Discount_Amount").ToString.Trim))
+                pSQL = pSQL & ",Disc_Per ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("Disc_Per").ToString.Trim.Replace("'", "''") & "'"
 
                 If dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim <> "" Then
                     If M_MS_Access_Database Then
-                        pSQL = pSQL & ",bill_note ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim & "'"
+                        pSQL = pSQL & ",bill_note ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim.Replace("'", "''") & "'"
                     Else
-                        pSQL = pSQL & ",bill_note =N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim & "'"
+                        pSQL = pSQL & ",bill_note =N'" & dsXML.Tables("GIISHEAD").Rows(0).Item("bill_note").ToString.Trim.Replace("'", "''") & "'"
                     End If
                 Else
                     pSQL = pSQL & ",bill_note =' '"
                 End If
 
-                pSQL = pSQL & ",TRN ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("TRN").ToString.Trim & "'"
+                pSQL = pSQL & ",TRN ='" & dsXML.Tables("GIISHEAD").Rows(0).Item("TRN").ToString.Trim.Replace("'", "''") & "'"
                 pSQL = pSQL & ",ref_no_with_ps='" & Trim(pRefNoPS) & "'"
 
-                pSQL = pSQL & ",Disc_Remark_H='" & dsXML.Tables("GIISHEAD").Rows(0).Item("Disc_Remark_H").ToString.Trim & "'"
+                pSQL = pSQL & ",Disc_Remark_H='" & dsXML.Tables("GIISHEAD").Rows(0).Item("Disc_Remark_H").ToString.Trim.Replace("'", "''") & "'"
 
                 pSQL = pSQL & " where ref_no =" & pInvoiceNo
 
@@ -351,7 +351,7 @@ Partial Public Class PrisaTroTrans
                             Throw New Exception("Please Provide Unique ID for Footer Part........")
                         End If
 
-                        pSQL = "SELECT REF_NO,item_desc FROM FI_GIISFTR WHERE Unique_ID = '" & dsXML.Tables("GIISFTR").Rows(I).Item("unique_ID").ToString.Trim & "'"
+                        pSQL = "SELECT REF_NO,item_desc FROM FI_GIISFTR WHERE Unique_ID = '" & dsXML.Tables("GIISFTR").Rows(I).Item("unique_ID").ToString.Trim.Replace("'", "''") & "'"
                         dsTemp = GetDataSet_FROM_CURRENT_SESSION(pSQL, pErrMsg)
                         If dsTemp.Tables(0).Rows.Count > 0 Then
                             pErrMsg = "Item : " & dsTemp.Tables(0).Rows(0).Item(1).ToString.Trim & "       already Saved At Invoice No : " & dsTemp.Tables(0).Rows(0).Item(0).ToString.Trim
@@ -366,13 +366,13 @@ Partial Public Class PrisaTroTrans
                         End If
 
                         If dsXML.Tables("GIISFTR").Rows(I).Item("IMEI1").ToString.Trim <> "" Then
-                            pSQL = "select IMEI1,REF_NO from FI_GIISFTR WHERE IMEI1='" & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI1").ToString.Trim & "'"
+                            pSQL = "select IMEI1,REF_NO from FI_GIISFTR WHERE IMEI1='" & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI1").ToString.Trim.Replace("'", "''") & "'"
                             dsTemp = GetDataSet_FROM_CURRENT_SESSION(pSQL, pErrMsg)
                             If dsTemp.Tables(0).Rows.Count > 0 Then
                                 pErrMsg = "SR NO1 /IMEI NO1 : " & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI1").ToString.Trim & " alredy entered at invoice : " & dsTemp.Tables(0).Rows(0).Item("REF_NO").ToString.Trim
                                 Throw New Exception(pErrMsg)
                             End If
-                            pSQL = "select IMEI1,REF_NO from FI_GIISFTR_SETTLED WHERE IMEI1='" & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI1").ToString.Trim & "'"
+                            pSQL = "select IMEI1,REF_NO from FI_GIISFTR_SETTLED WHERE IMEI1='" & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI1").ToString.Trim.Replace("'", "''") & "'"
                             dsTemp = GetDataSet_FROM_CURRENT_SESSION(pSQL, pErrMsg)
                             If dsTemp.Tables(0).Rows.Count > 0 Then
                                 pErrMsg = "SR NO1 /IMEI1 NO : " & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI1").ToString.Trim & " alredy entered at invoice : " & dsTemp.Tables(0).Rows(0).Item("REF_NO").ToString.Trim
@@ -381,13 +381,13 @@ Partial Public Class PrisaTroTrans
                         End If
 
                         If dsXML.Tables("GIISFTR").Rows(I).Item("IMEI2").ToString.Trim <> "" Then
-                            pSQL = "select IMEI2,REF_NO from FI_GIISFTR WHERE IMEI2='" & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI2").ToString.Trim & "'"
+                            pSQL = "select IMEI2,REF_NO from FI_GIISFTR WHERE IMEI2='" & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI2").ToString.Trim.Replace("'", "''") & "'"
                             dsTemp = GetDataSet_FROM_CURRENT_SESSION(pSQL, pErrMsg)
                             If dsTemp.Tables(0).Rows.Count > 0 Then
                                 pErrMsg = "SR NO2 /IMEI2 NO : " & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI2").ToString.Trim & " alredy entered at invoice : " & dsTemp.Tables(0).Rows(0).Item("REF_NO").ToString.Trim
                                 Throw New Exception(pErrMsg)
                             End If
-                            pSQL = "select IMEI2,REF_NO from FI_GIISFTR_SETTLED WHERE IMEI2='" & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI2").ToString.Trim & "'"
+                            pSQL = "select IMEI2,REF_NO from FI_GIISFTR_SETTLED WHERE IMEI2='" & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI2").ToString.Trim.Replace("'", "''") & "'"
                             dsTemp = GetDataSet_FROM_CURRENT_SESSION(pSQL, pErrMsg)
                             If dsTemp.Tables(0).Rows.Count > 0 Then
                                 pErrMsg = "SR NO2 /IMEI NO2 : " & dsXML.Tables("GIISFTR").Rows(I).Item("IMEI2").ToString.Trim & " alredy entered at invoice : " & dsTemp.Tables(0).Rows(0).Item("REF_NO").ToString.Trim
@@ -439,7 +439,7 @@ Partial Public Class PrisaTroTrans
             End If
 
             'Insert Into fi_account_transaction
-            pSQL = "select Caller_Type from FI_Caller_Master where CallerIDNumber= " & dsXML.Tables(0).Rows(0).Item("CustomerID").ToString.Trim
+            pSQL = "select Caller_Type from FI_Caller_Master where CallerIDNumber= " & Str(Val(dsXML.Tables(0).Rows(0).Item("CustomerID").ToString.Trim))
             dsTemp = GetDataSet_FROM_CURRENT_SESSION(pSQL, pErrMsg)
 
             Dim pRecordID As Long = 0
