@@ -52,6 +52,7 @@ Partial Public Class PrisaTroTrans
             mSqlCommand.Connection = mSqlCnn
             mSqlBeginTrans = mSqlCnn.BeginTransaction(IsolationLevel.ReadCommitted)
         End If
+        Try
 
         '' get the current curr_decimal from FI_Company_MASTER 
         Xsql = "Select Rate_Decimal from FI_Company_MASTER"
@@ -62,7 +63,6 @@ Partial Public Class PrisaTroTrans
         ' The company rate precision sets how many decimals Net_Amount is rounded to below. Only
         ' the first row is used.
         X_Curr_Decimal = CShort(xds.Tables(0).Rows(0).Item(0).ToString.Trim)
-        Try
             If Xaction = "ADD" Then
                 ' An ADD needs the cashier log row still open, with a null Cashier_OUT_Datetime.
                 ' Any Xaction other than ADD or DELETE skips this check and still inserts.
@@ -83,6 +83,10 @@ Partial Public Class PrisaTroTrans
 
             ' The next id is LAST_NO + 1, or 1 when the table is empty. Example: LAST_NO 41 gives
             ' 42. LAST_NO is written back below in the same transaction.
+            ' Touching the row first holds its lock until commit, so concurrent saves read LAST_NO in turn.
+            Xsql = "update FI_PAYMENT_LAST_NO set LAST_NO=LAST_NO"
+            ExecuteSQL_Current_Session_NEW(Xsql, Xerror)
+            If Xerror.Trim <> "" Then Throw New Exception(Xerror)
             Xsql = "Select LAST_NO from FI_PAYMENT_LAST_NO"
             xds = GetDataSet_FROM_CURRENT_SESSION_NEW(Xsql, Xerror, True)
             If Xerror.Trim <> "" Then Throw New Exception(Xerror)
@@ -176,7 +180,7 @@ Partial Public Class PrisaTroTrans
                     ' and the bill stays open.
                     If Math.Abs(Val(X_Amount_Paid)) > Math.Abs(Val(XBC_AmountPaid)) Then '' Normal Condition When amount tendered is small
                         X_Amount_Paid = Math.Round(Math.Round(X_Amount_Paid, 4) - Math.Round(XBC_AmountPaid, 4), 4)
-                        Xsql = "update FI_Payment set BC_AmountPaid=" & XBC_AmountPaid & " where Payment_ID=" & xds.Tables(0).Rows(X1).Item("Payment_ID").ToString.Trim
+                        Xsql = "update FI_Payment set BC_AmountPaid=" & SqlNumericLiteral(XBC_AmountPaid) & " where Payment_ID=" & xds.Tables(0).Rows(X1).Item("Payment_ID").ToString.Trim
                         ExecuteSQL_Current_Session_NEW(Xsql, Xerror)
                         If Xerror.Trim <> "" Then Throw New Exception(Xerror)
                         ' Returned while the bill is still open.
@@ -210,7 +214,7 @@ Partial Public Class PrisaTroTrans
                             End If
                         End If
                         '' replacing above new conversion rate amot to old tendered amount
-                        Xsql = "update FI_Payment set BC_AmountPaid=" & X_Amount_Paid & " where Payment_ID=" & xds.Tables(0).Rows(X1).Item("Payment_ID").ToString.Trim
+                        Xsql = "update FI_Payment set BC_AmountPaid=" & SqlNumericLiteral(X_Amount_Paid) & " where Payment_ID=" & xds.Tables(0).Rows(X1).Item("Payment_ID").ToString.Trim
                         ExecuteSQL_Current_Session_NEW(Xsql, Xerror)
                         If Xerror.Trim <> "" Then Throw New Exception(Xerror)
                         ' xds is replaced here and no longer holds the payment rows. The loop must
@@ -600,6 +604,7 @@ Partial Public Class PrisaTroTrans
                             If IsDBNull(xds.Tables(0).Rows(0).Item(0)) Then
                                 Xsql = "update FI_Delivery_Management set End_Delivery_DT='" & M_Proc_Get_Server_Date_Time() & "',End_Delivery_DeviceID='FromReceipt' where InvoiceID =" & SqlNumericLiteral(XDT_From_XML.Tables(0).Rows(0).Item("Invoice_ID"))
                                 ExecuteSQL_Current_Session_NEW(Xsql, Xerror)
+                                If Xerror.Trim <> "" Then Throw New Exception(Xerror)
                             End If
                         End If
 
