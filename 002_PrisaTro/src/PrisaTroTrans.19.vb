@@ -66,7 +66,7 @@ Partial Public Class PrisaTroTrans
                 pSQLQuery = pSQLQuery & ",Auth_Code"
                 pSQLQuery = pSQLQuery & ") values("
 
-                pSQLQuery = pSQLQuery & "'" & MyTbl.Tables(0).Rows(0).Item("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
+                pSQLQuery = pSQLQuery & "'" & X_Loc_code.Trim.Replace("'", "''") & "'"
                 pSQLQuery = pSQLQuery & "," & mCode
                 If M_MS_Access_Database = True Then
                     pSQLQuery = pSQLQuery & ",'" & MyTbl.Tables(0).Rows(0).Item("Driver_Name").ToString.Trim.Replace("'", "''") & "'"
@@ -127,7 +127,15 @@ Partial Public Class PrisaTroTrans
             X_Return_String = EX.Message
             Return False
         End Try
-        mOleDBTransaction.Commit()
+        Try
+            mOleDBTransaction.Commit()
+        Catch EX As Exception
+            mOleDBCommand.Dispose()
+            mOleDBCnn.Close()
+            mOleDBCnn.Dispose()
+            X_Return_String = EX.Message
+            Return False
+        End Try
         MyTbl.Dispose()
         mOleDBCommand.Dispose()
         mOleDBCnn.Close()
