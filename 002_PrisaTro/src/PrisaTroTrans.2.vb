@@ -507,17 +507,6 @@ Partial Public Class PrisaTroTrans
         ExecuteSQL(sSqlStr, sErrMsg)
 
 
-        sSqlStr = "update FI_Language_Master set Display_Desc=1 where Language_ID=1"
-        ExecuteSQL(sSqlStr, sErrMsg)
-
-
-        sSqlStr = "update FI_Language_Master set Display_Desc=2 where  Display_Desc is null"
-        ExecuteSQL(sSqlStr, sErrMsg)
-
-
-        sSqlStr = "update FI_Language_Master set  Active_Language_ID='Yes' where Language_ID in(1,2) "
-        ExecuteSQL(sSqlStr, sErrMsg)
-
         sSqlStr = "insert into FI_Language_Master(Language_ID,Language_Name) "
         sSqlStr += " values ("
         sSqlStr += "1,'English'"
@@ -552,6 +541,17 @@ Partial Public Class PrisaTroTrans
         sSqlStr += " values ("
         sSqlStr += "6,'Turkish'"
         sSqlStr += ")"
+        ExecuteSQL(sSqlStr, sErrMsg)
+
+        sSqlStr = "update FI_Language_Master set Display_Desc=1 where Language_ID=1"
+        ExecuteSQL(sSqlStr, sErrMsg)
+
+
+        sSqlStr = "update FI_Language_Master set Display_Desc=2 where  Display_Desc is null"
+        ExecuteSQL(sSqlStr, sErrMsg)
+
+
+        sSqlStr = "update FI_Language_Master set  Active_Language_ID='Yes' where Language_ID in(1,2) "
         ExecuteSQL(sSqlStr, sErrMsg)
 
         sSqlStr = "update FI_Language_Master set  Active_Language_ID='No' where Active_Language_ID is null "
@@ -1664,10 +1664,10 @@ Partial Public Class PrisaTroTrans
         sSqlStr = "UPDATE ITMMAST SET Loyalty_Points = 0 WHERE Loyalty_Points IS NULL"
         ExecuteSQL(sSqlStr, sErrMsg)
 
-        sSqlStr = "alter table GIISEAD ADD Loyalty_Points_H INT "
+        sSqlStr = "alter table GIISHEAD ADD Loyalty_Points_H INT "
         ExecuteSQL(sSqlStr, sErrMsg)
 
-        sSqlStr = "UPDATE GIISEAD SET Loyalty_Points_H = 0 WHERE Loyalty_Points_H IS NULL"
+        sSqlStr = "UPDATE GIISHEAD SET Loyalty_Points_H = 0 WHERE Loyalty_Points_H IS NULL"
         ExecuteSQL(sSqlStr, sErrMsg)
 
 
