@@ -272,7 +272,11 @@ Partial Public Class PrisaTroTrans
                 If Ds_XML_Values.Tables(0).Rows(0).Item("Notes").ToString.Trim = "" Then
                     SQLstr1 = SQLstr1 & ",' '"
                 Else
-                    SQLstr1 = SQLstr1 & ",'" & Ds_XML_Values.Tables(0).Rows(0).Item("Notes").ToString.Trim & "'"
+                    If M_MS_Access_Database = True Then
+                        SQLstr1 = SQLstr1 & ",'" & Ds_XML_Values.Tables(0).Rows(0).Item("Notes").ToString.Trim & "'"
+                    Else
+                        SQLstr1 = SQLstr1 & ",N'" & Ds_XML_Values.Tables(0).Rows(0).Item("Notes").ToString.Trim & "'"
+                    End If
                 End If
 
                 If Ds_XML_Values.Tables(0).Rows(0).Item("Birth_Day").ToString.Trim = "" Then
@@ -285,7 +289,7 @@ Partial Public Class PrisaTroTrans
                 SQLstr1 = SQLstr1 & ",'" & Ds_XML_Values.Tables(0).Rows(0).Item("TRN").ToString.Trim & "'"
                 SQLstr1 = SQLstr1 & "," & M_Numeric_SQL_Value(Ds_XML_Values.Tables(0).Rows(0).Item("ZONE_CD").ToString)
                 SQLstr1 = SQLstr1 & "," & M_Numeric_SQL_Value(Ds_XML_Values.Tables(0).Rows(0).Item("Fix_Per_Discount").ToString)
-                SQLstr1 = SQLstr1 & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm") & "'"
+                SQLstr1 = SQLstr1 & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm") & "'"
                 SQLstr1 = SQLstr1 & "," & M_Numeric_SQL_Value(Ds_XML_Values.Tables(0).Rows(0).Item("C_UserID").ToString)
                 SQLstr1 = SQLstr1 & ",'" & Ds_XML_Values.Tables(0).Rows(0).Item("C_UserName").ToString.Trim & "'"
                 SQLstr1 = _
@@ -485,7 +489,13 @@ Partial Public Class PrisaTroTrans
     Private Function M_Numeric_SQL_Value(ByVal X_Value As String) As String
         Dim X_Flag As Boolean
         If Boolean.TryParse(X_Value.Trim, X_Flag) Then
-            Return X_Flag.ToString()
+            If M_MS_Access_Database = True Then
+                Return X_Flag.ToString()
+            End If
+            Return If(X_Flag, "1", "0")
+        End If
+        If X_Value.Trim = "" Then
+            Return "Null"
         End If
         Return Decimal.Parse(X_Value.Trim, NumberStyles.Float, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
     End Function
