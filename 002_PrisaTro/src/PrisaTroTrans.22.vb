@@ -16,6 +16,7 @@ Partial Public Class PrisaTroTrans
 
         ' The action, the XML and the location are all checked before the connection is opened. An
         ' early exit here has nothing to roll back or close.
+        pAction = pAction.Trim.ToUpper
         If pAction.Trim.ToUpper = "ADD" Or pAction.Trim.ToUpper = "MODIFY" Or pAction.Trim.ToUpper = "DELETE" Then
         Else
             X_Return_String = "Action tag is wrong........!"
@@ -53,7 +54,7 @@ Partial Public Class PrisaTroTrans
                     Throw New Exception(mErrorMessage_1)
                 End If
                 If IsDBNull(mdataset_temp.Tables(0).Rows(0).Item(0)) Then
-                    mNextNumber = 1
+                    mNextNumber = 0
                 Else
                     ' The column maximum is narrowed to Short. A maximum above 32767 throws
                     ' OverflowException, as does the +1 on a maximum of exactly 32767. Both happen
@@ -109,9 +110,9 @@ Partial Public Class PrisaTroTrans
 
                 mSQLString = mSQLString & ",Comm_Per=" & M_Proc_SQL_Numeric(mDataSet_General_Parameter.Tables(0).Rows(0).Item("Comm_Per"))
 
-                ' Rows are matched on Service_Provider_ID alone, so loc_code can be changed by a
+                ' Rows are matched on Service_Provider_ID within X_Loc_code, so loc_code can be changed by a
                 ' modify.
-                mSQLString = mSQLString & " where Service_Provider_ID=" & M_Proc_SQL_Numeric(mDataSet_General_Parameter.Tables(0).Rows(0).Item("Service_Provider_ID"))
+                mSQLString = mSQLString & " where Service_Provider_ID=" & M_Proc_SQL_Numeric(mDataSet_General_Parameter.Tables(0).Rows(0).Item("Service_Provider_ID")) & " and loc_code='" & X_Loc_code.Trim.Replace("'", "''") & "'"
 
                 ExecuteSQL_Current_Session(mSQLString, mErrorMessage_1)
 
@@ -146,7 +147,7 @@ Partial Public Class PrisaTroTrans
                 If mdataset_temp.Tables(0).Rows.Count > 0 Then
                     Throw New Exception("Sorry as Transaction exits.... Please make in-active")
                 End If
-                mSQLString = "DELETE FROM FI_Service_Provider WHERE Service_Provider_ID=" & M_Proc_SQL_Numeric(mDataSet_General_Parameter.Tables(0).Rows(0).Item("Service_Provider_ID"))
+                mSQLString = "DELETE FROM FI_Service_Provider WHERE Service_Provider_ID=" & M_Proc_SQL_Numeric(mDataSet_General_Parameter.Tables(0).Rows(0).Item("Service_Provider_ID")) & " and loc_code='" & X_Loc_code.Trim.Replace("'", "''") & "'"
                 ExecuteSQL_Current_Session(mSQLString, mErrorMessage_1)
                 If mErrorMessage_1.Trim <> "" Then
                     Throw New Exception(mErrorMessage_1)
