@@ -1947,8 +1947,7 @@ Partial Public Class PrisaTroTrans
         ' the Arabic rows no longer need the inline form to carry it.
         Call SubQuery_Multi_Language_02(2, 10028, "الاسم الأول", "First Name")
         Call SubQuery_Multi_Language_02(2, 10029, "الاسم الوسطى", "Middle Name")
-        Call SubQuery_Multi_Language_02(2, 10030, "الاسم الوسطى", "Last Name")
-        Call SubQuery_Multi_Language_02(2, 10031, "الاسم الاخير", "Last Name")
+        Call SubQuery_Multi_Language_02(2, 10030, "الاسم الاخير", "Last Name")
         Call SubQuery_Multi_Language_02(2, 10031, "مسمى وظيفي", "Job Title")
 
         Call SubQuery_Multi_Language_02(2, 10032, "رقم المحمول", "Mobile No")
@@ -1996,7 +1995,7 @@ Partial Public Class PrisaTroTrans
         Call SubQuery_Multi_Language_02(2, 5, "طلبات المركبات", "Drive Though")
         Call SubQuery_Multi_Language_02(2, 6, "موظفيين", "Staff")
 
-        Call SubQuery_Multi_Language_02(2, 100, "موظفيين", "Settle")
+        Call SubQuery_Multi_Language_02(2, 100, "اعداد", "Settle")
 
         Call SubQuery_Multi_Language_02(2, 101, "أمين الصندوق في", "Cashier IN")
         Call SubQuery_Multi_Language_02(2, 102, "أمين الصندوق OUT", "Cashier OUT")
