@@ -62,6 +62,9 @@ Partial Public Class PrisaTroTrans
                 ' raises it.
                 tStrQry = "UPDATE FI_MONTHLY_OFFER_TRANS set Rec_Amount = Rec_Amount + " & CDbl(Val(X_DS.Tables(0).Rows(0).Item("Amount"))) & " where RecordID=" & X_Old_Bill_Ref_No
                 ExecuteSQL_Current_Session(tStrQry, tErrorString)
+                If tErrorString.Trim <> "" Then
+                    Throw New Exception(tErrorString)
+                End If
             End If
 
             'Find Max Record id 
@@ -114,7 +117,7 @@ Partial Public Class PrisaTroTrans
             ' 0 for text with no leading number, so a non-numeric amount here becomes 0 rather
             ' than an error.
             If X_DS.Tables(0).Rows(0).Item("MODE").ToString.Trim.ToUpper = "PAYMENT" Then
-                tStrQry = tStrQry & "," & Val(X_DS.Tables(0).Rows(0).Item("Amount").ToString.Trim) * -1
+                tStrQry = tStrQry & "," & (Val(X_DS.Tables(0).Rows(0).Item("Amount").ToString.Trim) * -1).ToString(System.Globalization.CultureInfo.InvariantCulture)
             Else
                 tStrQry = tStrQry & "," & M_Proc_SQL_Number(X_DS.Tables(0).Rows(0).Item("Amount"))
             End If
@@ -137,11 +140,11 @@ Partial Public Class PrisaTroTrans
             ' The VAT split follows the same sign as Amount. A payment of 105 split 100 + 5 is
             ' stored as -105, -100 and -5.
             If X_DS.Tables(0).Rows(0).Item("MODE").ToString.Trim.ToUpper = "PAYMENT" Then
-                tStrQry = tStrQry & "," & Val(X_DS.Tables(0).Rows(0).Item("Amount_WOVAT").ToString.Trim) * -1
-                tStrQry = tStrQry & "," & Val(X_DS.Tables(0).Rows(0).Item("VAT_Amount").ToString.Trim) * -1
+                tStrQry = tStrQry & "," & (Val(X_DS.Tables(0).Rows(0).Item("Amount_WOVAT").ToString.Trim) * -1).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                tStrQry = tStrQry & "," & (Val(X_DS.Tables(0).Rows(0).Item("VAT_Amount").ToString.Trim) * -1).ToString(System.Globalization.CultureInfo.InvariantCulture)
             Else
-                tStrQry = tStrQry & "," & Val(X_DS.Tables(0).Rows(0).Item("Amount_WOVAT").ToString.Trim)
-                tStrQry = tStrQry & "," & Val(X_DS.Tables(0).Rows(0).Item("VAT_Amount").ToString.Trim)
+                tStrQry = tStrQry & "," & Val(X_DS.Tables(0).Rows(0).Item("Amount_WOVAT").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                tStrQry = tStrQry & "," & Val(X_DS.Tables(0).Rows(0).Item("VAT_Amount").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
             tStrQry = tStrQry & ",'" & X_DS.Tables(0).Rows(0).Item("TRN").ToString.Trim.Replace("'", "''") & "'"
             tStrQry = tStrQry & ")"
