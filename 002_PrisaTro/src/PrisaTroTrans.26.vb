@@ -227,7 +227,7 @@ Partial Public Class PrisaTroTrans
                     X_SQL = X_SQL & ",'" & Quote_SQL_Text(X_DS.Tables(0).Rows(ix_Po)("UserName").ToString.Trim) & "'"
                     X_SQL = X_SQL & "," & Check_SQL_Number(X_DS.Tables(0).Rows(ix_Po)("StationID"))
                     X_SQL = X_SQL & ",'" & Quote_SQL_Text(X_DS.Tables(0).Rows(ix_Po)("StationName").ToString.Trim) & "'"
-                    X_SQL = X_SQL & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm") & "'"
+                    X_SQL = X_SQL & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm tt") & "'"
                     If X_DS.Tables(0).Rows(ix_Po)("Notes").ToString.Trim = "" Then
                         ' Empty notes are stored as a single space.
                         X_SQL = X_SQL & ",' '"
