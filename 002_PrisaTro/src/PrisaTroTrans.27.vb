@@ -551,7 +551,14 @@ Partial Public Class PrisaTroTrans
 
             ' The counter is read, incremented and written back inside this transaction. For
             ' example, a stored 41 gives this check-in TransID 42 and leaves 42 stored. A blank
-            ' value reads as 0 through Val, so the next number is 1.
+            ' value reads as 0 through Val, so the next number is 1. The first update locks the
+            ' counter rows until commit, so another check-in waits before reading them.
+            X_Sql_Command = "update FI_LAST_REF_NO_CHECK_IN set LAST_REF_NO = LAST_REF_NO"
+            ExecuteSQL_Current_Session(X_Sql_Command, xErrorString)
+            If xErrorString.Trim <> "" Then
+                Throw New Exception(xErrorString.Trim)
+            End If
+
             X_Sql_Command = "select LAST_REF_NO from FI_LAST_REF_NO_CHECK_IN"
             x_Data_Set1 = GetDataSet_FROM_CURRENT_SESSION(X_Sql_Command, xErrorString)
 
@@ -740,6 +747,12 @@ Partial Public Class PrisaTroTrans
 
             ' Same read, increment and write scheme as check-in, but on its own counter table.
             ' Check-in and check-out numbers advance independently.
+            X_Sql_Command = "update FI_LAST_REF_NO_CHECK_OUT set LAST_REF_NO = LAST_REF_NO"
+            ExecuteSQL_Current_Session(X_Sql_Command, xErrorString)
+            If xErrorString.Trim <> "" Then
+                Throw New Exception(xErrorString.Trim)
+            End If
+
             X_Sql_Command = "select LAST_REF_NO from FI_LAST_REF_NO_CHECK_OUT"
             x_Data_Set1 = GetDataSet_FROM_CURRENT_SESSION(X_Sql_Command, xErrorString)
 
