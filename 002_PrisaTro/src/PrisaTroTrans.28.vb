@@ -163,7 +163,7 @@ Partial Public Class PrisaTroTrans
                     pSQLString = pSQLString & "," & M_SQL_Numeric_Literal(dsData.Tables(0).Rows(i)("ComboID"))
                     ' ComboName is optional in the XML. When it is absent, a single space is
                     ' stored.
-                    If dsData.Tables(0).Columns.IndexOf("ComboName") > 0 Then
+                    If dsData.Tables(0).Columns.IndexOf("ComboName") >= 0 Then
                         pSQLString = pSQLString & ",'" & dsData.Tables(0).Rows(i)("ComboName").ToString.Trim.Replace("'", "''") & "'"
                     Else
                         pSQLString = pSQLString & ",' '"
@@ -236,6 +236,7 @@ Partial Public Class PrisaTroTrans
         ' back.
         Dim X_Ref_no As Short = 0
         ' Any other action is refused before the XML is read.
+        pAction = pAction.Trim.ToUpper
         If pAction.Trim.ToUpper = "ADD" Or pAction.Trim.ToUpper = "MODIFY" Or pAction.Trim.ToUpper = "DELETE" Then
         Else
             X_Return_String = "Action tag is wrong........!"
@@ -285,9 +286,9 @@ Partial Public Class PrisaTroTrans
                 pSQLString = pSQLString & ",Amount"
                 pSQLString = pSQLString & ",Active_InActive"
                 pSQLString = pSQLString & ") values("
-                ' The stored LOC_CODE comes from the XML row, while the number above was counted
-                ' under X_Loc_code.
-                pSQLString = pSQLString & "'" & dsData.Tables(0).Rows(0)("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
+                ' The stored LOC_CODE is X_Loc_code, the same location the number above was counted
+                ' under.
+                pSQLString = pSQLString & "'" & X_Loc_code.Trim.Replace("'", "''") & "'"
                 pSQLString = pSQLString & "," & X_Ref_no
                 pSQLString = pSQLString & ",'" & dsData.Tables(0).Rows(0)("Food_Name").ToString.Trim.Replace("'", "''") & "'"
                 pSQLString = pSQLString & "," & M_SQL_Numeric_Literal(dsData.Tables(0).Rows(0)("Amount"))
