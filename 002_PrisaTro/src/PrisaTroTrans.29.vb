@@ -49,6 +49,8 @@ Partial Public Class PrisaTroTrans
             Return False
         End If
 
+        pAction = pAction.Trim.ToUpper
+
         ' Empty XML is refused before the connection is opened.
         If pXML.Trim = "" Then
             X_Return_String = "Please pass XML Data ...........!"
@@ -69,13 +71,12 @@ Partial Public Class PrisaTroTrans
             ' This check applies to every action, including DELETE and SHIFT_TO_HISTORY. Only the
             ' first row of the first table is read.
             If mDataSet.Tables(0).Rows(0).Item("Food_Name").ToString.Trim = "" Then
-                X_Return_String = "Please enter Food Type/Name........!"
-                Return False
+                Throw New Exception("Please enter Food Type/Name........!")
             End If
 
 
-            ' From here on, ADD, MODIFY and DELETE are matched only as exact upper-case tags.
-            ' SHIFT_TO_HISTORY is trimmed and upper-cased first.
+            ' The action was trimmed and upper-cased above, so the upper-case tags below match
+            ' whatever case the caller used.
             If pAction = "ADD" Or pAction = "MODIFY" Then
                 ' Equal From and To dates are allowed, which gives a one-day offer.
                 If CDate(mDataSet.Tables(0).Rows(0).Item("From_Dt")) > CDate(mDataSet.Tables(0).Rows(0).Item("To_Dt")) Then
@@ -96,11 +97,12 @@ Partial Public Class PrisaTroTrans
                     Dim mXFromDate As Date = Format(mDataSet1.Tables(0).Rows(0).Item("From_Dt"), "dd-MMM-yyyy")
                     Dim mXToDate As Date = Format(mDataSet1.Tables(0).Rows(0).Item("To_Dt"), "dd-MMM-yyyy")
                     Dim mXSelectedFromDate As Date = Format(CDate(mDataSet.Tables(0).Rows(0).Item("From_Dt")), "dd-MMM-yyyy")
-                    ' A new From date is refused only when it falls after the latest offer's From
-                    ' date and on or before its To date. For example, with a latest offer of
-                    ' 01-Mar to 31-Mar, a From date of 15-Mar is refused, while 01-Mar itself and
-                    ' 01-Apr both pass.
-                    If mXSelectedFromDate > mXFromDate And mXSelectedFromDate <= mXToDate Then
+                    ' A new From date is refused only when it falls on or after the latest offer's
+                    ' From date and on or before its To date. For example, with a latest offer of
+                    ' 01-Mar to 31-Mar, From dates of 01-Mar and 15-Mar are refused, while
+                    ' 01-Apr passes. On MODIFY the latest offer may be the edited offer itself, so
+                    ' its own From date still passes there.
+                    If (mXSelectedFromDate > mXFromDate Or (pAction = "ADD" And mXSelectedFromDate = mXFromDate)) And mXSelectedFromDate <= mXToDate Then
                         mErrStr = "From Dt " & Format(CDate(mDataSet1.Tables(0).Rows(0).Item("From_Dt")), "dd-MMM-yyyy") & "To Date : " & Format(CDate(mDataSet1.Tables(0).Rows(0).Item("To_Dt")), "dd-MMM-yyyy") & " Already Define Earlier"
                         Throw New Exception(mErrStr)
                     End If
@@ -150,7 +152,7 @@ Partial Public Class PrisaTroTrans
 
                 mSQLStr = mSQLStr & "'" & mDataSet.Tables(0).Rows(0).Item("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
                 ' The entry date comes from the server clock, not the caller's machine.
-                mSQLStr = mSQLStr & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss") & "'"
+                mSQLStr = mSQLStr & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm:ss") & "'"
                 mSQLStr = mSQLStr & "," & X_Created_Row_ID
                 mSQLStr = mSQLStr & "," & M_Proc_To_SQL_Number(mDataSet.Tables(0).Rows(0).Item("Food_Ref_no"))
                 mSQLStr = mSQLStr & ",'" & mDataSet.Tables(0).Rows(0).Item("Food_Name").ToString.Trim.Replace("'", "''") & "'"
@@ -215,6 +217,7 @@ Partial Public Class PrisaTroTrans
                 mSQLStr = mSQLStr & ",Remarks"
                 mSQLStr = mSQLStr & " from FI_MONTHLY_OFFER_TRANS"
                 mSQLStr = mSQLStr & " WHERE RecordID =" & M_Proc_To_SQL_Number(mDataSet.Tables(0).Rows(0).Item("RecordID"))
+                mSQLStr = mSQLStr & " and loc_Code ='" & X_Loc_code.Trim.Replace("'", "''") & "'"
 
                 ExecuteSQL_Current_Session(mSQLStr, mErrStr)
                 If mErrStr.Trim <> "" Then
@@ -295,6 +298,7 @@ Partial Public Class PrisaTroTrans
                 mSQLStr = mSQLStr & ",Remarks"
                 mSQLStr = mSQLStr & " from FI_MONTHLY_OFFER_TRANS"
                 mSQLStr = mSQLStr & " WHERE RecordID =" & M_Proc_To_SQL_Number(mDataSet.Tables(0).Rows(0).Item("RecordID"))
+                mSQLStr = mSQLStr & " and loc_Code ='" & X_Loc_code.Trim.Replace("'", "''") & "'"
 
                 ExecuteSQL_Current_Session(mSQLStr, mErrStr)
                 If mErrStr.Trim <> "" Then
