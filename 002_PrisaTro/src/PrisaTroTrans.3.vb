@@ -109,6 +109,8 @@ Partial Public Class PrisaTroTrans
                 SQLstring += " FROM FI_Payment_SETTLED"
                 SQLstring += " WHERE FI_Cashier_IN_OUT_Log.RECORD_ID = FI_Payment_SETTLED.Record_ID_FI_Cashier_IN_OUT_Log "
                 ExecuteSQL(SQLstring, tmpSQLstring)
+                SQLstring = "UPDATE FI_Cashier_IN_OUT_Log SET LOC_CODE='" & Tmp_LOC_Code.Trim & "' WHERE LOC_CODE IS NULL"
+                ExecuteSQL(SQLstring, tmpSQLstring)
             End If
 
             ' A column must be NOT NULL before it can be part of a primary key. Any row still NULL
@@ -407,6 +409,7 @@ Partial Public Class PrisaTroTrans
         SQLstring += ",Remarks varchar(200)"
         SQLstring += ",Constraint PK_FI_TRANS_RECORDS_Recd primary key(Record_ID) "
         SQLstring += ")"
+        ExecuteSQL(SQLstring, tmpSQLstring)
 
         SQLstring = "Create table User_Check_IN("
         SQLstring += " loc_code varchar(40)"
@@ -1107,7 +1110,7 @@ Partial Public Class PrisaTroTrans
                         SQLstring = "select ref_no_with_ps,ref_no from fi_giishead_settled where ref_no_with_ps not like '%" & Tmp_FIX.Trim & "%' "
                         RsTemp = GetDataSet(SQLstring, tmpSQLstring, "")
                         If RsTemp.Tables(0).Rows.Count > 0 Then
-                            Dim Tmp_pub_i As Int16
+                            Dim Tmp_pub_i As Integer
                             For Tmp_pub_i = 0 To RsTemp.Tables(0).Rows.Count - 1
                                 ' CLng needs ref_no to hold numeric text.
                                 Tmp_FIX_WITH_PS = Convert_Ref_No_to_Ref_No_PS(CLng(RsTemp.Tables(0).Rows(Tmp_pub_i).Item("ref_no").ToString.Trim), "Local")
@@ -1791,14 +1794,14 @@ Partial Public Class PrisaTroTrans
             '*****************************************************************************************************************
             SQLstring = "select * into POS_FI_PAY_REC_OTHERS FROM FI_PAY_REC_OTHERS where 1=-1"
             ExecuteSQL(SQLstring, tmpSQLstring)
-            SQLstring = "alter table FI_PAY_REC_OTHERS add loc_code varchar(70) not null "
+            SQLstring = "alter table POS_FI_PAY_REC_OTHERS add loc_code varchar(70) not null "
             ExecuteSQL(SQLstring, tmpSQLstring)
 
-            SQLstring = "alter table FI_PAY_REC_OTHERS alter column loc_code varchar(70) not null "
+            SQLstring = "alter table POS_FI_PAY_REC_OTHERS alter column loc_code varchar(70) not null "
             ExecuteSQL(SQLstring, tmpSQLstring)
-            SQLstring = "alter table FI_PAY_REC_OTHERS alter column Record_ID int not null "
+            SQLstring = "alter table POS_FI_PAY_REC_OTHERS alter column Record_ID int not null "
             ExecuteSQL(SQLstring, tmpSQLstring)
-            SQLstring = "alter table FI_PAY_REC_OTHERS add constraint PK_FI_PAY_REC_OTHERS primary key(loc_code,Record_ID)"
+            SQLstring = "alter table POS_FI_PAY_REC_OTHERS add constraint PK_POS_FI_PAY_REC_OTHERS primary key(loc_code,Record_ID)"
             ExecuteSQL(SQLstring, tmpSQLstring)
             '***********************************************************************************************************
         End If
@@ -2007,6 +2010,7 @@ Partial Public Class PrisaTroTrans
 
         '*****************************************************************************************************************
         SQLstring = "alter table Cust_Rec add Login_ID varchar(50),Login_PWD varchar(100)"
+        ExecuteSQL(SQLstring, tmpSQLstring)
         SQLstring = "alter table Fi_StationMaster add Table_Group_Selection varchar(50) "
         ExecuteSQL(SQLstring, tmpSQLstring)
         SQLstring = "update Fi_StationMaster set Table_Group_Selection = ' ' where Table_Group_Selection is null"
