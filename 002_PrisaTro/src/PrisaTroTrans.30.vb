@@ -196,7 +196,7 @@ Partial Public Class PrisaTroTrans
 
 
             Z_SQL = "update Temp_Table set grp_Cd = '" & FI_HEAD_DataSet.Tables(0).Rows(0).Item(0).ToString.Trim & "'"
-            Z_SQL += " where grp_Cd='111111111111111'"
+            Z_SQL += " where grp_Cd='11111111111111111111111111111111111111111111111111111111111111111'"
             Z_SQL = Replace(Z_SQL, "Temp_Table", W_File_Name)
             ExecuteSQL(Z_SQL, X_Error)
             If X_Error.Trim <> "" Then Return Nothing
@@ -305,7 +305,7 @@ Partial Public Class PrisaTroTrans
         Return Ds_List
     End Function
 
-    Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER(ByVal X_Item_Group_Mast_File_Name As String, ByVal X_Error As String)
+    Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER(ByVal X_Item_Group_Mast_File_Name As String, ByRef X_Error As String)
         Dim Z_SQL As String
         Dim Cn_Temp As New ADODB.Connection
         Cn_Temp.ConnectionString = BuildSQLConnectionString()
@@ -316,6 +316,7 @@ Partial Public Class PrisaTroTrans
         Dim W_Grp_Cd As String = ""
         Dim W_For_Grp_Cd As String = ""
         Dim W_Item_CD As String = ""
+        Dim W_Last_Item_CD As String = Nothing
         Z_SQL = "alter table temp_table add taken varchar(1)"
         Z_SQL = Replace(Z_SQL, "temp_table", X_Item_Group_Mast_File_Name)
         ExecuteSQL(Z_SQL, X_Error)
@@ -346,6 +347,11 @@ Partial Public Class PrisaTroTrans
                 Rs_Temp.Open(Z_SQL, Cn_Temp)
                 If Rs_Temp.RecordCount > 0 Then
                     W_Item_CD = Rs_Temp.Fields("item_cd").OriginalValue.ToString.Trim
+                    If W_Last_Item_CD IsNot Nothing AndAlso W_Item_CD = W_Last_Item_CD Then
+                        X_Error = "Item code not found : " & W_Item_CD
+                        Exit Do
+                    End If
+                    W_Last_Item_CD = W_Item_CD
                     W_Sum_Qty = CDbl(Rs_Temp.Fields("total_sold_qty").OriginalValue.ToString.Trim)
                     W_Sum_Value = CDbl(Rs_Temp.Fields("Total_Sold_Amount").OriginalValue.ToString.Trim)
                     W_Grp_Cd = Rs_Temp.Fields("grp_cd").OriginalValue.ToString.Trim
@@ -359,9 +365,11 @@ Partial Public Class PrisaTroTrans
                 Z_SQL += " where grp_cd = '" & W_For_Grp_Cd.Trim & "'"
                 Z_SQL = Replace(Z_SQL, "temp_test01", X_Item_Group_Mast_File_Name)
                 ExecuteSQL(Z_SQL, X_Error)
+                If X_Error.Trim <> "" Then Exit Do
                 Z_SQL = "update  temp_test01 set taken ='D' where item_cd = '" & W_Item_CD.Trim & "'"
                 Z_SQL = Replace(Z_SQL, "temp_test01", X_Item_Group_Mast_File_Name)
                 ExecuteSQL(Z_SQL, X_Error)
+                If X_Error.Trim <> "" Then Exit Do
                 System.Threading.Thread.Sleep(40)
             Loop
         Catch Ex As Exception
