@@ -116,6 +116,7 @@ Partial Public Class PrisaTroTrans
         mbStatus_check = Pre_Proce_For_KOT_Printing(XX_KOT_No, mKOTPrint_UserTable, mReturnString)
         If mbStatus_check = False Then
             X_Return_String = mReturnString
+            M_Close_Print_Connection()
             Return False
         End If
         mKOTPrintTable = mKOTPrint_UserTable
@@ -123,6 +124,7 @@ Partial Public Class PrisaTroTrans
         mDataSet_KOT = GetDataSet_FROM_CURRENT_SESSION_NEW(mQry, mErrorMessage, False)
         If Trim(mErrorMessage) <> "" Then
             X_Return_String = mErrorMessage
+            M_Close_Print_Connection()
             Return False
         End If
         If mDataSet_KOT.Tables(0).Rows.Count = 0 Then
@@ -151,7 +153,7 @@ Partial Public Class PrisaTroTrans
         Dim mCounter As Int16
         For mCounter = 0 To mDataSet_KOT.Tables(0).Rows.Count - 1
             Try
-                Dim mUserName As String = ""
+                Dim mUserName As String = X_User_Name.Replace("'", "''")
                 Dim Mypersonaldocument1 As System.Drawing.Printing.PrintDocument
                 Mypersonaldocument1 = New System.Drawing.Printing.PrintDocument
                 AddHandler Mypersonaldocument1.PrintPage, AddressOf M_Proc_Print_KOT_01
@@ -187,6 +189,7 @@ Partial Public Class PrisaTroTrans
                 ExecuteSQL_Current_Session_NEW(mQry, mErrorMessage)
                 If Trim(mErrorMessage) <> "" Then
                     X_Return_String = mErrorMessage
+                    M_Close_Print_Connection()
                     Return False
                 End If
             Catch ex As Exception
@@ -213,15 +216,30 @@ Partial Public Class PrisaTroTrans
         ' This must run before the increment, because NULL + 1 stays NULL in SQL. A first print
         ' goes NULL, then 0, then 1; a reprint goes from 1 to 2.
         ExecuteSQL_Current_Session_NEW(mQry, mErrorMessage)
+        If Trim(mErrorMessage) <> "" Then
+            X_Return_String = mErrorMessage
+            M_Close_Print_Connection()
+            Return False
+        End If
         ' Every line of the KOT is incremented once per call, however many kitchen printers
         ' received it.
         mQry = "update FI_giisftr set KOT_Print_Seq_No = KOT_Print_Seq_No + 1 where"
         mQry = mQry & " kotno = " & Trim(XX_KOT_No)
         ExecuteSQL_Current_Session_NEW(mQry, mErrorMessage)
+        If Trim(mErrorMessage) <> "" Then
+            X_Return_String = mErrorMessage
+            M_Close_Print_Connection()
+            Return False
+        End If
         ' This summary row carries the printer name from the last loop pass.
         mQry = "INSERT INTO KOT_PUNCH_RECORDS(KOT_NO,BILL_NO,PRINTER_NAME,COMP_NAME,USER_NAME,DATE_AND_TIME,loc_code,unique_guid) VALUES("
         mQry = mQry & XX_KOT_No & "," & XXX_Invoice_No & ",'" & XXX_KOT_Printer_Name.Replace("'", "''") & "','" & My.Computer.Name.Trim & "','" & X_User_Name.Trim.Replace("'", "''") & "','" & Format(Now, "dd-MMM-yyyy hh:mm:ss tt") & "','" & M_Company_Data.LOC_CODE & "','" & Guid.NewGuid.ToString("N") & "')"
         ExecuteSQL(mQry, mErrorMessage)
+        If Trim(mErrorMessage) <> "" Then
+            X_Return_String = mErrorMessage
+            M_Close_Print_Connection()
+            Return False
+        End If
         Logevent_KOT_RECORDS("KOT NO : " & XX_KOT_No & vbTab & vbTab & " PC : " & My.Computer.Name & vbTab & vbTab & " USER : " & M_User_Name)
         Try
 
@@ -358,11 +376,11 @@ Partial Public Class PrisaTroTrans
         End If
 
 
-        ' Printer names with "!" are decoded. "!" becomes "//", then "@" becomes "/". For example,
-        ' "!SRV@BILL" becomes "//SRV/BILL". "@" is replaced only when "!" is present.
+        ' Printer names with "!" are decoded. "!" becomes "\\", then "@" becomes "\". For example,
+        ' "!SRV@BILL" becomes "\\SRV\BILL". "@" is replaced only when "!" is present.
         If X_PrinterName.Contains("!") Then
-            X_PrinterName = X_PrinterName.Replace("!", "//")
-            X_PrinterName = X_PrinterName.Replace("@", "/")
+            X_PrinterName = X_PrinterName.Replace("!", "\\")
+            X_PrinterName = X_PrinterName.Replace("@", "\")
 
         End If
 
@@ -371,6 +389,11 @@ Partial Public Class PrisaTroTrans
         ' WEB switches the shared database flags to SQL Server, and they stay set after this call.
         ' For WEB, the printer stays the default unless X_PrinterName is non-blank.
         If P_Request_From_FP.Trim.ToUpper = "WEB" Then
+            If M_MS_Access_Database = True Then
+                mOleDBCommand.Dispose()
+                mOleDBCnn.Close()
+                mOleDBCnn.Dispose()
+            End If
             M_MS_Access_Database = False
             M_MS_Sql_Database = True
             mQry = "select Bill_Printer_Name from Device_Reg_Mst where UniqueID='" & P_Request_From_FP.Trim & "'"
@@ -503,6 +526,21 @@ Partial Public Class PrisaTroTrans
 
 
     End Function
+
+    ''' <summary>
+    ''' Closes the connection opened for the current print call.
+    ''' </summary>
+    Private Sub M_Close_Print_Connection()
+        If M_MS_Access_Database = True Then
+            mOleDBCommand.Dispose()
+            mOleDBCnn.Close()
+            mOleDBCnn.Dispose()
+        Else
+            mSqlCommand.Dispose()
+            mSqlCnn.Close()
+            mSqlCnn.Dispose()
+        End If
+    End Sub
 
     ''' <summary>
     ''' Keeps only letters, digits and underscores so the result can be joined into a table name.
