@@ -110,6 +110,7 @@ Partial Public Class PrisaTroTrans
 
             If Msg_Failure_Trans_Save.Trim <> "" Then
                 X_Return_Message = Msg_Failure_Trans_Save
+                Call M_Close_Print_Connection()
                 Return False
             End If
 
@@ -117,6 +118,7 @@ Partial Public Class PrisaTroTrans
             ' saved.
             If DsStationNameHD.Tables(0).Rows.Count = 0 Then
                 X_Return_Message = "Please Save First Receipt Design Format..........!"
+                Call M_Close_Print_Connection()
                 Return False
             End If
 
@@ -136,6 +138,7 @@ Partial Public Class PrisaTroTrans
                 Dim PaperSize As New PaperSize("Legal_Custom", 80, 3280)
 
                 objPrinterSettings.DefaultPageSettings.PaperSize = PaperSize
+                prn_Image.DefaultPageSettings.PaperSize = PaperSize
 
                 If X_BillPrinter_Name <> "" Then
                     prn_Image.PrinterSettings.PrinterName = objPrinterSettings.PrinterName
@@ -172,6 +175,10 @@ Partial Public Class PrisaTroTrans
 
                 X_Return_Message = ex.Message.Trim
                 Return False
+            Finally
+                prn_Image.PrintController = New StandardPrintController
+                RemoveHandler prn_Image.PrintPage, New PrintPageEventHandler(AddressOf M_Proc_Print_Invoice_01)
+                RemoveHandler prn_Image.EndPrint, New PrintEventHandler(AddressOf BillToImage)
             End Try
 
             XXX_Invoice_No = XX_Ref_no.Trim
@@ -185,23 +192,26 @@ Partial Public Class PrisaTroTrans
 
             If Msg_Failure_Trans_Save.Trim <> "" Then
                 X_Return_Message = Msg_Failure_Trans_Save
+                Call M_Close_Print_Connection()
                 Return False
             End If
 
             If Ds_Head_Total Is Nothing Then
                 X_Return_Message = "Sorry Record not there........!"
+                Call M_Close_Print_Connection()
                 Return False
             End If
 
             If Ds_Head_Total.Tables(0).Rows.Count = 0 Then
                 X_Return_Message = "Sorry Invoice No : " & XXX_Invoice_No & " not available........!"
+                Call M_Close_Print_Connection()
                 Return False
             End If
 
             Ds_Head_Total.Dispose()
 
-            ' The handlers are added on every call, so they must be removed here or the next print
-            ' would raise each one again.
+            ' The handlers are added on every call, so they must be removed after printing or the
+            ' next print would raise each one again.
             RemoveHandler prn_Image.PrintPage, New PrintPageEventHandler(AddressOf M_Proc_Print_Invoice_01)
             RemoveHandler prn_Image.EndPrint, New PrintEventHandler(AddressOf BillToImage)
 
@@ -258,8 +268,11 @@ C_LBL:
             End If
 
 
-            ' Every page is saved to the same path, so only the last page stays in the file.
-            pages(intB).Image.Save(XXX_Invoice_Receipt_Created_Image_File)
+            ' The first page is saved to the returned path; each later page is saved beside it
+            ' with its page number added to the name.
+            Dim Page_Image_File As String = XXX_Invoice_Receipt_Created_Image_File
+            If intB > 0 Then Page_Image_File = Path.Combine(Path.GetDirectoryName(Page_Image_File), Path.GetFileNameWithoutExtension(Page_Image_File) & "_" & (intB + 1).ToString & Path.GetExtension(Page_Image_File))
+            pages(intB).Image.Save(Page_Image_File)
 
         Next
     End Sub
