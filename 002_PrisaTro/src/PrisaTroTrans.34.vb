@@ -110,13 +110,6 @@ Partial Public Class PrisaTroTrans
         If Trim(K_Varchar) <> "" Then
             Throw New Exception(K_Varchar)
         End If
-        If Val(DS_invoice_Data.Tables(0).Rows(0).Item("discount_amount")) <> 0 Then
-            ' Share of the gross left after the invoice discount. Example: discount 10 on gross
-            ' 200 gives 1 - 0.05 = 0.95. Both values go through Val as Double, so a zero gross
-            ' with a nonzero discount gives Infinity rather than an exception.
-            True_Form_Height = (Val(DS_invoice_Data.Tables(0).Rows(0).Item("discount_amount")) / Val(DS_invoice_Data.Tables(0).Rows(0).Item("Gross_Amount")))
-            True_Form_Height = 1 - True_Form_Height
-        End If
 
         If DS_invoice_Data Is Nothing Then
             Throw New Exception("Sorry Record not created")
@@ -125,6 +118,14 @@ Partial Public Class PrisaTroTrans
         ' An empty invoice result stops printing here, before any row-0 field is used for layout.
         If DS_invoice_Data.Tables(0).Rows.Count = 0 Then
             Throw New Exception("Sorry Record not available")
+        End If
+
+        If Val(DS_invoice_Data.Tables(0).Rows(0).Item("discount_amount")) <> 0 Then
+            ' Share of the gross left after the invoice discount. Example: discount 10 on gross
+            ' 200 gives 1 - 0.05 = 0.95. Both values go through Val as Double, so a zero gross
+            ' with a nonzero discount gives Infinity rather than an exception.
+            True_Form_Height = (Val(DS_invoice_Data.Tables(0).Rows(0).Item("discount_amount")) / Val(DS_invoice_Data.Tables(0).Rows(0).Item("Gross_Amount")))
+            True_Form_Height = 1 - True_Form_Height
         End If
 
 
@@ -215,6 +216,7 @@ Partial Public Class PrisaTroTrans
 
 
             args.Graphics.DrawImage(myImage, P_X, P_Y, P_WIDTH, P_HEIGHT)
+            myImage.Dispose()
         Else
             ' Without logo.jpg the logo takes no space. Every later offset that adds P_HEIGHT +
             ' P_Y then adds zero.
@@ -570,6 +572,7 @@ Partial Public Class PrisaTroTrans
             M_Proc_Print_Invoice_02(DS_Format_Design, "TXT_VALUE_TEXT", ff_Student_Font, fx1_Val, fx2_Val, SolidBrush, SF, "")
 
 
+            sss = Qty_Item_Tax_Value_Exclusive.ToString
             If Val(M_Company_Data.Rate_Decimal) > 0 Then sss = FormatNumber(Qty_Item_Tax_Value_Exclusive, M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
 
             args.Graphics.DrawString(sss, ff_Student_Font, SolidBrush, TXT_VALUE_TEXT_X_Pos, TXT_VALUE_TEXT_Y_Pos, SF)
@@ -657,10 +660,10 @@ Partial Public Class PrisaTroTrans
                 End If
             End If
             If M_Company_Data.Tag.Trim <> "AFRICANA" Then
-                If Val(DS_invoice_Data.Tables(0)(Row_Index).Item("Rate").ToString.Trim) <> Val(DS_invoice_Data.Tables(0)(Row_Index).Item("Org_Rate").ToString.Trim) Then
+                If Val(DS_invoice_Data.Tables(0)(Row_Index).Item("Rate").ToString.Trim) <> Val(DS_invoice_Data.Tables(0)(Row_Index).Item("Org_Rate").ToString.Trim) AndAlso Val(DS_invoice_Data.Tables(0)(Row_Index).Item("Org_Rate").ToString.Trim) <> 0 Then
                     ' Discount percent is 1 - Rate / Org_Rate, rounded to five places, times 100.
                     ' Example: rate 90 against 100 prints " Disc.10%". It shows only when the two
-                    ' rates differ.
+                    ' rates differ and the original rate is not zero.
                     sss = " Disc." & Math.Round((1 - (Val(DS_invoice_Data.Tables(0)(Row_Index).Item("Rate").ToString.Trim) / Val(DS_invoice_Data.Tables(0)(Row_Index).Item("Org_Rate").ToString.Trim))), 5) * 100 & "%"
                     sss = sss & " @ Rate : " & FormatNumber((DS_invoice_Data.Tables(0)(Row_Index).Item("Org_Rate").ToString.Trim), M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
                     SF.FormatFlags = 0
@@ -725,6 +728,7 @@ Partial Public Class PrisaTroTrans
 
         M_Proc_Print_Invoice_02(DS_Format_Design, "TXT_GROSSAMT_VALUE", ff_Student_Font, 00, fx2_Val, SolidBrush, SF, sss_card_value)
 
+        sss = Val_for_Gross_Total_Value.ToString
         If Val(M_Company_Data.Rate_Decimal) > 0 Then
 
             sss = FormatNumber(Val_for_Gross_Total_Value, M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
@@ -764,6 +768,7 @@ Partial Public Class PrisaTroTrans
             Size_For_Item = args.Graphics.MeasureString(sss, ff_Student_Font)
 
             M_Proc_Print_Invoice_02(DS_Format_Design, "TXT_DISCAMT_VALUE", ff_Student_Font, 00, fx2_Val, SolidBrush, SF, sss_card_value)
+            sss = Val(DS_invoice_Data.Tables(0).Rows(0).Item("Discount_Amount").ToString.Trim).ToString
             If Val(M_Company_Data.Rate_Decimal) > 0 Then
 
                 sss = FormatNumber(Val(DS_invoice_Data.Tables(0).Rows(0).Item("Discount_Amount").ToString.Trim), M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
@@ -899,9 +904,9 @@ Partial Public Class PrisaTroTrans
                 ' Start Tax BreakUp
                 If DS_Format_Design.Tables(0).Rows(0).Item("TAX_BreakUp_Requred").ToString.Trim = "Yes" Then
                     ff_Student_Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
-                    ' From here the shared StringFormat draws right to left. The flag stays set
-                    ' for every later draw that uses SF, including footer lines, notes and
-                    ' customer details.
+                    ' From here the shared StringFormat draws right to left. The flag is
+                    ' cleared again once the tax breakup block ends, before footer lines, notes
+                    ' and customer details.
                     SF.FormatFlags = StringFormatFlags.DirectionRightToLeft
                     DS_Taxable_Caption = Create_DataSet_FOR_TAX_BreakUp(XXX_Invoice_No, True)
                     If DS_Taxable_Caption.Tables(0).Rows.Count > 0 Then
@@ -1099,6 +1104,7 @@ Partial Public Class PrisaTroTrans
                 End If
 
             End If
+            SF.FormatFlags = 0
             DS_Taxable_Caption.Dispose()
             DS_Taxable_Caption = Nothing
         End If
@@ -1796,6 +1802,7 @@ Partial Public Class PrisaTroTrans
 
 
             args.Graphics.DrawImage(myFooter_Image, P_X, CInt(fx1_Val) + P_Y, P_WIDTH, P_HEIGHT)
+            myFooter_Image.Dispose()
             fx1_Val = fx1_Val + P_HEIGHT
         Else
             P_X = 0
