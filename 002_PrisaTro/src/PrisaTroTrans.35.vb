@@ -292,7 +292,7 @@ Partial Public Class PrisaTroTrans
                 SQLQuery = SQLQuery & " order by b.RecordNo asc"
             End If
         Else
-            SQLQuery = SQLQuery & " order by b.RecordNo"
+            SQLQuery = SQLQuery & " order by b.Record_No"
         End If
         ' The Replace calls are plain substring swaps, so each query gets them exactly once; a
         ' second pass would yield FI_GIISHEAD_SETTLED_SETTLED. A temp table name containing
@@ -552,7 +552,7 @@ Partial Public Class PrisaTroTrans
                 SQLQuery = SQLQuery & " order by b.RecordNo asc"
             End If
         Else
-            SQLQuery = SQLQuery & " order by b.RecordNo"
+            SQLQuery = SQLQuery & " order by b.Record_No"
         End If
         If X_Request_Mode = "Receipt" Then
             SQLQuery = SQLQuery.Replace("FI_GIISHEAD", "FI_GIISHEAD_SETTLED")
@@ -697,8 +697,13 @@ Partial Public Class PrisaTroTrans
             ' VB array bounds are inclusive, so this buffer holds 1025 bytes.
             Dim byteBuffer As Byte() = New Byte(bytesToRead) {}
             Dim encoding As New UTF8Encoding(True)
-            While (fstr.Read(byteBuffer, 0, byteBuffer.Length) > 0)
-                M_Bill_Notes = encoding.GetString(byteBuffer)
+            Dim textDecoder As Decoder = encoding.GetDecoder()
+            Dim charBuffer As Char() = New Char(encoding.GetMaxCharCount(byteBuffer.Length)) {}
+            Dim bytesRead As Integer = fstr.Read(byteBuffer, 0, byteBuffer.Length)
+            While (bytesRead > 0)
+                Dim charCount As Integer = textDecoder.GetChars(byteBuffer, 0, bytesRead, charBuffer, 0)
+                M_Bill_Notes = M_Bill_Notes & New String(charBuffer, 0, charCount)
+                bytesRead = fstr.Read(byteBuffer, 0, byteBuffer.Length)
             End While
             fstr.Close()
         End If
