@@ -290,14 +290,21 @@ Partial Public Class PrisaTroTrans
                 w_Printers = M_Proc_Get_Printers()
 
                 'Get Network Path
+                Dim w_Network_Found As Boolean = False
                 For i As Int16 = 0 To w_Printers.Count - 1
-                    ' The first installed printer whose name contains "\\" and also contains the
+                    ' An installed printer whose name contains "\\" and ends with "\" plus the
                     ' configured name is used. For example, "Kitchen1" becomes "\\srv\Kitchen1".
-                    ' With no match, the configured name is used as it is.
+                    ' Without such a match, the first one that merely contains the configured
+                    ' name is used. With no match, the configured name is used as it is.
                     If InStr(w_Printers(i).ToString.Trim, XXX_KOT_Printer_Name_01) > 0 And InStr(w_Printers(i).ToString.Trim, "\\") > 0 Then
 
-                        XXX_KOT_Printer_Name = w_Printers(i).ToString.Trim
-                        Exit For
+                        If w_Printers(i).ToString.Trim.EndsWith("\" & XXX_KOT_Printer_Name_01, StringComparison.Ordinal) Then
+                            XXX_KOT_Printer_Name = w_Printers(i).ToString.Trim
+                            Exit For
+                        ElseIf Not w_Network_Found Then
+                            XXX_KOT_Printer_Name = w_Printers(i).ToString.Trim
+                            w_Network_Found = True
+                        End If
                     End If
                 Next
 
