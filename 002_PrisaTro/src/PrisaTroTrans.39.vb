@@ -75,6 +75,7 @@ Partial Public Class PrisaTroTrans
            Tmp_ds = GetDataSet_FROM_CURRENT_SESSION(Tmp_Select, Tmp_return_error)
            If Tmp_return_error.Trim <> "" Then
                X_Return_Error = Tmp_return_error
+               Return False
            End If
            Dim I As Short
            For I = 0 To Tmp_ds.Tables(0).Rows.Count - 1
@@ -133,8 +134,12 @@ Partial Public Class PrisaTroTrans
                Tmp_Select = Tmp_Select & " and  record_no = " & Val(Tmp_ds.Tables(0).Rows(I1)("record_no").ToString.Trim)
                ' Each line is written separately, keyed by ref_no and record_no.
                ExecuteSQL_Current_Session(Tmp_Select, Tmp_return_error)
+               If Tmp_return_error.Trim <> "" Then
+                   X_Return_Error = Tmp_return_error
+                   Return False
+               End If
            Else
-               If Val(Tmp_ds.Tables(0).Rows(I1)("TAX1").ToString.Trim) Or Val(Tmp_ds.Tables(0).Rows(I1)("TAX2").ToString.Trim) > 0 Then
+               If Val(Tmp_ds.Tables(0).Rows(I1)("TAX1").ToString.Trim) > 0 Or Val(Tmp_ds.Tables(0).Rows(I1)("TAX2").ToString.Trim) > 0 Then
                    If Tmp_ds.Tables(0).Rows(I1)("TAX_Price_Mode").ToString.Trim = "Inclusive" Then
                        tmp_MC_Per = Val(Tmp_ds.Tables(0).Rows(I1)("MC_PER").ToString.Trim)
                        tmp_SC_Per = Val(Tmp_ds.Tables(0).Rows(I1)("SC_PER").ToString.Trim)
@@ -150,6 +155,8 @@ Partial Public Class PrisaTroTrans
                                tmp_TAX1_AMT = 0
                            End If
                        End If
+                       tmp_oh_Val = 0
+                       tmp_sch_Per = 0
                        If tmp_MC_Per > 0 Or tmp_SC_Per > 0 Then
 
                            tmp_rate = Val(Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim)
@@ -170,11 +177,11 @@ Partial Public Class PrisaTroTrans
                            ' 5.47718.
                            Tmp_TAX1_AMT = Math.Round(((tmp_rate / tmp_Int_Value) * (Tmp_TAX1 + (tmp_SC_Per * Tmp_TAX1 / 100)) / 100), Tmp_round_decimal)
 
-                           ' The divisor is 1 + MC_PER as stored, so rate 120 with MC_PER 5
-                           ' stores 20 as MC_AMT.
-                           tmp_oh_Val = Math.Round(Val(tmp_rate) / (1 + tmp_MC_Per), Tmp_round_decimal)
+                           ' The divisor is 1 + MC_PER / 100, so rate 120 with MC_PER 5
+                           ' stores 114.28571 as MC_AMT.
+                           tmp_oh_Val = Math.Round(Val(tmp_rate) / (1 + tmp_MC_Per / 100), Tmp_round_decimal)
 
-                           tmp_sch_Per = Math.Round(Val(tmp_rate) / (1 + tmp_SC_Per), Tmp_round_decimal)
+                           tmp_sch_Per = Math.Round(Val(tmp_rate) / (1 + tmp_SC_Per / 100), Tmp_round_decimal)
 
                        End If
                        ' The tax shrinks in step with the bill discount: 18 at ratio 0.1 becomes
@@ -238,19 +245,19 @@ Partial Public Class PrisaTroTrans
                            Tmp_TAX1 = Math.Round(tmp_TAX1_AMT / 2, tmp_round_decimal)
                            Tmp_TAX2 = Math.Round(tmp_TAX1_AMT / 2, tmp_round_decimal)
 
-                           ' These per-rate amounts are worked from the undiscounted Rate and are
-                           ' the values written. Rate 100 with TAX1 12 and TAX2 0 gives 12 and 0.
+                           ' These per-rate amounts share the discounted tax in proportion to each rate and
+                           ' are the values written. Rate 100 with TAX1 12 and TAX2 0 gives 12 and 0.
                            Dim tmp_Int_Value_TAX3 As Double
                            Dim tmp_Int_Value_TAX4 As Double
                            tmp_Int_Value_TAX3 = 1 + Val(Tmp_ds.Tables(0).Rows(I1)("TAX1").ToString.Trim) / 100
                            tmp_Int_Value_TAX4 = 1 + Val(Tmp_ds.Tables(0).Rows(I1)("TAX2").ToString.Trim) / 100
                            If tmp_Int_Value_TAX3 > 1 Then
-                               Tmp_TAX1 = Math.Round(Val(Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim) * tmp_Int_Value_TAX3 - Val(Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim), tmp_round_decimal)
+                               Tmp_TAX1 = Math.Round(tmp_TAX1_AMT * (tmp_Int_Value_TAX3 - 1) / (Tmp_Int_Value - 1), tmp_round_decimal)
                            Else
                                Tmp_TAX1 = 0
                            End If
                            If tmp_Int_Value_TAX4 > 1 Then
-                               Tmp_TAX2 = Math.Round(Val(Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim) * tmp_Int_Value_TAX4 - Val(Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim), tmp_round_decimal)
+                               Tmp_TAX2 = Math.Round(tmp_TAX1_AMT * (tmp_Int_Value_TAX4 - 1) / (Tmp_Int_Value - 1), tmp_round_decimal)
                            Else
                                Tmp_TAX2 = 0
                            End If
@@ -287,6 +294,10 @@ Partial Public Class PrisaTroTrans
                    Tmp_Select = Tmp_Select & " where ref_no = " & X_Ref_No
                    Tmp_Select = Tmp_Select & " and  record_no = " & Val(Tmp_ds.Tables(0).Rows(I1)("record_no").ToString.Trim)
                    ExecuteSQL_Current_Session(Tmp_Select, Tmp_return_error)
+                   If Tmp_return_error.Trim <> "" Then
+                       X_Return_Error = Tmp_return_error
+                       Return False
+                   End If
                Else
                    ' Untaxed line in a taxed bill: tax amounts are 0 and both rates equal the
                    ' discounted Rate.
@@ -314,13 +325,17 @@ Partial Public Class PrisaTroTrans
                    Tmp_Select = Tmp_Select & " where ref_no = " & X_Ref_No
                    Tmp_Select = Tmp_Select & " and  record_no = " & Val(Tmp_ds.Tables(0).Rows(I1)("record_no").ToString.Trim)
                    ExecuteSQL_Current_Session(Tmp_Select, Tmp_return_error)
+                   If Tmp_return_error.Trim <> "" Then
+                       X_Return_Error = Tmp_return_error
+                       Return False
+                   End If
                End If
            End If
        Next
        Return True
    End Function
    ''' <summary>
-   ''' Same recalculation as above. Here a bill discount ratio of 1 means no discount, and the
+   ''' Same recalculation as above. Here a bill discount ratio of 0 means no discount, and the
    ''' INDIA split always halves the tax.
    ''' </summary>
    Private Function Update_Tax_Module_Backup_19_Oct_19(ByVal X_Ref_No As Int64, ByRef X_Return_Error As String) As Boolean
@@ -366,9 +381,9 @@ Partial Public Class PrisaTroTrans
        End If
        Dim tmp_Gross_Amt_Bill_Wise As Double = 0
        Dim tmp_Disc_Amt_Bill_Wise As Double = 0
-       ' 1 marks no bill discount in this function, and every discount test below compares with
-       ' 1.
-       Dim tmp_Disc_Perc_Bill_Wise As Double = 1
+       ' 0 marks no bill discount in this function, and every discount test below compares with
+       ' 0.
+       Dim tmp_Disc_Perc_Bill_Wise As Double = 0
        Tmp_Select = "SELECT Discount_Amount FROM FI_GIISHEAD WHERE REF_NO=" & X_Ref_No
        Tmp_ds = GetDataSet_FROM_CURRENT_SESSION(Tmp_Select, Tmp_return_error)
        If Tmp_return_error.Trim <> "" Then
@@ -383,6 +398,7 @@ Partial Public Class PrisaTroTrans
            Tmp_ds = GetDataSet_FROM_CURRENT_SESSION(Tmp_Select, Tmp_return_error)
            If Tmp_return_error.Trim <> "" Then
                X_Return_Error = Tmp_return_error
+               Return False
            End If
            Dim I As Short
            For I = 0 To Tmp_ds.Tables(0).Rows.Count - 1
@@ -416,7 +432,7 @@ Partial Public Class PrisaTroTrans
        For I1 = 0 To Tmp_ds.Tables(0).Rows.Count - 1
            If tmp_Company_Country = "NA" Then
                Tmp_Select = "update fi_giisftr set"
-               If tmp_Disc_Perc_Bill_Wise <> 1 Then
+               If tmp_Disc_Perc_Bill_Wise <> 0 Then
                    Tmp_Select = Tmp_Select & " Rate_WOT = Rate * " & (1 - tmp_Disc_Perc_Bill_Wise)
                Else
                    Tmp_Select = Tmp_Select & " Rate_WOT = Rate "
@@ -426,7 +442,7 @@ Partial Public Class PrisaTroTrans
                Tmp_Select = Tmp_Select & ",TAX_Price_Mode='NA'"
                Tmp_Select = Tmp_Select & ",TAX1_RAmt = 0 "
                Tmp_Select = Tmp_Select & ",TAX2_RAmt = 0 "
-               If tmp_Disc_Perc_Bill_Wise <> 1 Then
+               If tmp_Disc_Perc_Bill_Wise <> 0 Then
                    Tmp_Select = Tmp_Select & ",Rate_WTT = Rate * " & (1 - tmp_Disc_Perc_Bill_Wise)
                Else
                    Tmp_Select = Tmp_Select & ",Rate_WTT = Rate "
@@ -434,8 +450,12 @@ Partial Public Class PrisaTroTrans
                Tmp_Select = Tmp_Select & " where ref_no = " & X_Ref_No
                Tmp_Select = Tmp_Select & " and  record_no = " & Val(Tmp_ds.Tables(0).Rows(I1)("record_no").ToString.Trim)
                ExecuteSQL_Current_Session(Tmp_Select, Tmp_return_error)
+               If Tmp_return_error.Trim <> "" Then
+                   X_Return_Error = Tmp_return_error
+                   Return False
+               End If
            Else
-               If Val(Tmp_ds.Tables(0).Rows(I1)("TAX1").ToString.Trim) Or Val(Tmp_ds.Tables(0).Rows(I1)("TAX2").ToString.Trim) > 0 Then
+               If Val(Tmp_ds.Tables(0).Rows(I1)("TAX1").ToString.Trim) > 0 Or Val(Tmp_ds.Tables(0).Rows(I1)("TAX2").ToString.Trim) > 0 Then
                    If Tmp_ds.Tables(0).Rows(I1)("TAX_Price_Mode").ToString.Trim = "Inclusive" Then
                        tmp_MC_Per = Val(Tmp_ds.Tables(0).Rows(I1)("MC_PER").ToString.Trim)
                        tmp_SC_Per = Val(Tmp_ds.Tables(0).Rows(I1)("SC_PER").ToString.Trim)
@@ -447,7 +467,9 @@ Partial Public Class PrisaTroTrans
                                tmp_TAX1_AMT = 0
                            End If
                        End If
-                       If tmp_MC_Per > 0 Or tmp_SC_Per Then
+                       tmp_oh_Val = 0
+                       tmp_sch_Per = 0
+                       If tmp_MC_Per > 0 Or tmp_SC_Per > 0 Then
 
                            tmp_rate = Val(Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim)
 
@@ -459,12 +481,12 @@ Partial Public Class PrisaTroTrans
 
                            Tmp_TAX1_AMT = Math.Round(((tmp_rate / tmp_Int_Value) * (Tmp_TAX1 + (tmp_SC_Per * Tmp_TAX1 / 100)) / 100), Tmp_round_decimal)
 
-                           tmp_oh_Val = Math.Round(Val(tmp_rate) / (1 + tmp_MC_Per), Tmp_round_decimal)
+                           tmp_oh_Val = Math.Round(Val(tmp_rate) / (1 + tmp_MC_Per / 100), Tmp_round_decimal)
 
-                           tmp_sch_Per = Math.Round(Val(tmp_rate) / (1 + tmp_SC_Per), Tmp_round_decimal)
+                           tmp_sch_Per = Math.Round(Val(tmp_rate) / (1 + tmp_SC_Per / 100), Tmp_round_decimal)
 
                        End If
-                       If tmp_Disc_Perc_Bill_Wise <> 1 Then
+                       If tmp_Disc_Perc_Bill_Wise <> 0 Then
                            tmp_TAX1_AMT = Math.Round(tmp_TAX1_AMT - (tmp_TAX1_AMT * tmp_Disc_Perc_Bill_Wise), tmp_round_decimal)
                        End If
                        ' INDIA always splits the tax amount into equal halves here, whichever
@@ -477,7 +499,7 @@ Partial Public Class PrisaTroTrans
                            Tmp_TAX1 = Math.Round(tmp_TAX1_AMT / 1, tmp_round_decimal)
                            Tmp_TAX2 = 0
                        End If
-                       If tmp_Disc_Perc_Bill_Wise <> 1 Then
+                       If tmp_Disc_Perc_Bill_Wise <> 0 Then
                            tmp_Rate_WOT = Val(Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim) * (1 - tmp_Disc_Perc_Bill_Wise) - Tmp_TAX1 - Tmp_TAX2
                            tmp_Rate_WTT = Val(Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim) * (1 - tmp_Disc_Perc_Bill_Wise)
                        Else
@@ -492,7 +514,7 @@ Partial Public Class PrisaTroTrans
                        If tmp_toggle_disc_Amt = True Then
                            tmp_TAX1_AMT = 0
                        End If
-                       If tmp_Disc_Perc_Bill_Wise <> 1 Then
+                       If tmp_Disc_Perc_Bill_Wise <> 0 Then
                            tmp_TAX1_AMT = Math.Round(tmp_TAX1_AMT - (tmp_TAX1_AMT * tmp_Disc_Perc_Bill_Wise), tmp_round_decimal)
                        End If
                        ' Exclusive INDIA tax is also halved. Tax 18 at ratio 0.1 is 16.2, giving
@@ -505,7 +527,7 @@ Partial Public Class PrisaTroTrans
                            Tmp_TAX1 = Math.Round(tmp_TAX1_AMT / 1, tmp_round_decimal)
                            Tmp_TAX2 = 0
                        End If
-                       If tmp_Disc_Perc_Bill_Wise <> 1 Then
+                       If tmp_Disc_Perc_Bill_Wise <> 0 Then
                            tmp_Rate_WOT = Math.Round((Tmp_ds.Tables(0).Rows(I1)("Rate").ToString.Trim) * (1 - tmp_Disc_Perc_Bill_Wise), tmp_round_decimal)
                            tmp_Rate_WTT = tmp_Rate_WOT + Tmp_TAX1 + Tmp_TAX2
                        Else
@@ -530,16 +552,20 @@ Partial Public Class PrisaTroTrans
                    Tmp_Select = Tmp_Select & " where ref_no = " & X_Ref_No
                    Tmp_Select = Tmp_Select & " and  record_no = " & Val(Tmp_ds.Tables(0).Rows(I1)("record_no").ToString.Trim)
                    ExecuteSQL_Current_Session(Tmp_Select, Tmp_return_error)
+                   If Tmp_return_error.Trim <> "" Then
+                       X_Return_Error = Tmp_return_error
+                       Return False
+                   End If
                Else
                    Tmp_Select = "update fi_giisftr set"
                    If Tmp_ds.Tables(0).Rows(I1)("Tax_Price_Mode").ToString.Trim = "Inclusive" Then
-                       If tmp_Disc_Perc_Bill_Wise <> 1 Then
+                       If tmp_Disc_Perc_Bill_Wise <> 0 Then
                            Tmp_Select = Tmp_Select & " Rate_WOT = Rate * " & (1 - tmp_Disc_Perc_Bill_Wise)
                        Else
                            Tmp_Select = Tmp_Select & " Rate_WOT = Rate "
                        End If
                    Else
-                       If tmp_Disc_Perc_Bill_Wise <> 1 Then
+                       If tmp_Disc_Perc_Bill_Wise <> 0 Then
                            Tmp_Select = Tmp_Select & " Rate_WOT = Rate * " & (1 - tmp_Disc_Perc_Bill_Wise)
                        Else
                            Tmp_Select = Tmp_Select & " Rate_WOT = Rate "
@@ -547,7 +573,7 @@ Partial Public Class PrisaTroTrans
                    End If
                    Tmp_Select = Tmp_Select & ",TAX1_RAmt = 0 "
                    Tmp_Select = Tmp_Select & ",TAX2_RAmt = 0 "
-                   If tmp_Disc_Perc_Bill_Wise <> 1 Then
+                   If tmp_Disc_Perc_Bill_Wise <> 0 Then
                        Tmp_Select = Tmp_Select & ",Rate_WTT = Rate * " & (1 - tmp_Disc_Perc_Bill_Wise)
                    Else
                        Tmp_Select = Tmp_Select & ",Rate_WTT = Rate  "
@@ -555,6 +581,10 @@ Partial Public Class PrisaTroTrans
                    Tmp_Select = Tmp_Select & " where ref_no = " & X_Ref_No
                    Tmp_Select = Tmp_Select & " and  record_no = " & Val(Tmp_ds.Tables(0).Rows(I1)("record_no").ToString.Trim)
                    ExecuteSQL_Current_Session(Tmp_Select, Tmp_return_error)
+                   If Tmp_return_error.Trim <> "" Then
+                       X_Return_Error = Tmp_return_error
+                       Return False
+                   End If
                End If
            End If
        Next
