@@ -187,10 +187,14 @@ Partial Public Class PrisaTroTrans
         ExecuteSQL(pSQL, pError)
         pSQL = "alter table FI_MONTHLY_OFFER_TRANS_HS add Remarks varchar(100)"
         ExecuteSQL(pSQL, pError)
+        pSQL = "alter table FI_MONTHLY_OFFER_TRANS_HS alter column Remarks nvarchar(250)"
+        ExecuteSQL(pSQL, pError)
 
         pSQL = "alter table FI_MONTHLY_OFFER_TRANS_DELETED add Rec_Amount decimal(18,3)"
         ExecuteSQL(pSQL, pError)
         pSQL = "alter table FI_MONTHLY_OFFER_TRANS_DELETED add Remarks varchar(100)"
+        ExecuteSQL(pSQL, pError)
+        pSQL = "alter table FI_MONTHLY_OFFER_TRANS_DELETED alter column Remarks nvarchar(250)"
         ExecuteSQL(pSQL, pError)
 
         pSQL = "alter table FI_PAY_REC_OTHERS add MONTHLY_OFFER_TRANS_Record_ID int"
@@ -216,6 +220,14 @@ Partial Public Class PrisaTroTrans
         pSQL = "update FI_MONTHLY_OFFER_TRANS set Bill_Amt_Without_Disc = Amount where Bill_Amt_Without_Disc is null "
         ExecuteSQL(pSQL, pError)
         pSQL = "update FI_MONTHLY_OFFER_TRANS set Disc_Amt = 0 where Disc_Amt is null "
+        ExecuteSQL(pSQL, pError)
+        pSQL = "alter table FI_MONTHLY_OFFER_TRANS_HS add Bill_Amt_Without_Disc decimal(18,3) "
+        ExecuteSQL(pSQL, pError)
+        pSQL = "alter table FI_MONTHLY_OFFER_TRANS_HS add Disc_Amt decimal(18,3) "
+        ExecuteSQL(pSQL, pError)
+        pSQL = "alter table FI_MONTHLY_OFFER_TRANS_DELETED add Bill_Amt_Without_Disc decimal(18,3) "
+        ExecuteSQL(pSQL, pError)
+        pSQL = "alter table FI_MONTHLY_OFFER_TRANS_DELETED add Disc_Amt decimal(18,3) "
         ExecuteSQL(pSQL, pError)
 
         pSQL = "alter table FI_PAY_REC_OTHERS add Amount_WOVAT float"
@@ -301,7 +313,11 @@ Partial Public Class PrisaTroTrans
         pSQL += ",GROUP_YN	VARCHAR(1)"
         pSQL += ",FOR_GRP_CD VARCHAR(5)"
         pSQL += ",LEVEL_TEXT VARCHAR(200)"
-        pSQL += ",Auto_Number AUTOINCREMENT"
+        If M_MS_Access_Database = True Then
+            pSQL += ",Auto_Number AUTOINCREMENT"
+        Else
+            pSQL += ",Auto_Number INT IDENTITY"
+        End If
         pSQL += ",Auto_Date datetime "
         pSQL += ")"
         ExecuteSQL(pSQL, pError)
@@ -360,7 +376,11 @@ Partial Public Class PrisaTroTrans
         pSQL += ",PHONE_NO VARCHAR(40) "
         pSQL += ",FAX_NO VARCHAR(40) "
         pSQL += ",Auto_Date datetime "
-        pSQL += ",[No] AUTOINCREMENT "
+        If M_MS_Access_Database = True Then
+            pSQL += ",[No] AUTOINCREMENT "
+        Else
+            pSQL += ",[No] INT IDENTITY "
+        End If
         pSQL += ",Constraint PK_FI_LOC_MASTER Primary key(LOC_CODE)"
         pSQL += ")"
         ExecuteSQL(pSQL, pError)
@@ -556,8 +576,8 @@ Partial Public Class PrisaTroTrans
             If M_SQL_Password = "POLICY002" Then
             End If
             ' ExecuteSQL opens an OleDbConnection, so the SQL Server string names the SQLOLEDB
-            ' provider. Connect Timeout is in seconds.
-            sb.ConnectionString = "Provider=SQLOLEDB;Server=" + M_IXBEVO_SQL_SERVER_NAME + "; Database=" + M_IXBEVO_SQL_DB_NAME + "; User ID=" + M_SQL_User + ";Password=" + M_SQL_Password + ";Connect Timeout=6000;Min Pool size=50;Packet Size=32767"
+            ' provider. The connect timeout is left at the provider default.
+            sb.ConnectionString = "Provider=SQLOLEDB;Server=" + M_IXBEVO_SQL_SERVER_NAME + "; Database=" + M_IXBEVO_SQL_DB_NAME + "; User ID=" + M_SQL_User + ";Password=" + M_SQL_Password + ";Min Pool size=50;Packet Size=32767"
             Return sb.ConnectionString
         Else
             Dim sb = New OleDbConnectionStringBuilder()
