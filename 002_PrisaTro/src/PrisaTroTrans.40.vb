@@ -11,7 +11,7 @@ Partial Public Class PrisaTroTrans
 
         ' Recomputes the invoice header totals from its lines in two passes: first the tax and
         ' with/without-tax totals, then gross and net. It returns False with X_Return_Error only
-        ' when the line read or the first header update fails.
+        ' when the line read, the first header update or the gross/net line read fails.
         Dim l_DS As New DataSet
         Dim mQry As String = ""
         Dim mError As String = ""
@@ -118,6 +118,10 @@ Partial Public Class PrisaTroTrans
         mQry = mQry & " and a.ref_no = " & X_Ref_No
 
         mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mQry, mError, True)
+        If mError.Trim <> "" Then
+            X_Return_Error = mError
+            Return False
+        End If
 
         For mRowCtr As Short = 0 To mDataSet.Tables(0).Rows.Count - 1
             mTemp_INV_Amount = mTemp_INV_Amount + Val(Val(mDataSet.Tables(0).Rows(mRowCtr).Item("Qty").ToString.Trim) * Val(mDataSet.Tables(0).Rows(mRowCtr).Item("Rate").ToString.Trim))
@@ -129,7 +133,9 @@ Partial Public Class PrisaTroTrans
         ' The discount is taken once, from the first row only, and is not summed per line. Net is
         ' worked out from the unrounded gross, so gross 220.004 less discount 20 gives 200.004.
         ' Both values are then rounded separately.
-        mTemp_Rate_Decimal = mTemp_INV_Amount - Val(mDataSet.Tables(0).Rows(0).Item("Discount_Amount").ToString.Trim)
+        If mDataSet.Tables(0).Rows.Count > 0 Then
+            mTemp_Rate_Decimal = mTemp_INV_Amount - Val(mDataSet.Tables(0).Rows(0).Item("Discount_Amount").ToString.Trim)
+        End If
 
         mTemp_INV_Amount = System.Math.Round(mTemp_INV_Amount, mRateDecimal)
         mTemp_Rate_Decimal = System.Math.Round(mTemp_Rate_Decimal, mRateDecimal)
@@ -315,7 +321,7 @@ Partial Public Class PrisaTroTrans
         End If
 
         If pDs.Tables(0).Rows.Count = 0 Then
-            mRef_No_PS = Right("0000000" & x_Ref_no.ToString.Trim, Val(pDs.Tables(0).Rows(0).Item("invoice_length").ToString.Trim))
+            Return x_Ref_no.ToString.Trim
         End If
 
         ' Zeros are added on the left and the rightmost invoice_length characters are kept. For
@@ -470,13 +476,13 @@ Partial Public Class PrisaTroTrans
         Dim pQry As String = "" : Dim mError As String = ""
         Dim mRowCtr As Short = 0
 
-        ' This check ignores case, but the branches below compare exactly, so only the upper-case
-        ' actions change data or set a success message.
+        ' This check ignores case, and the action is then upper-cased for the branches below.
         If pAction.Trim.ToUpper = "ADD" Or pAction.Trim.ToUpper = "MODIFY" Or pAction.Trim.ToUpper = "DELETE" Then
         Else
             X_Return_String = "Action tag is wrong........!"
             Return False
         End If
+        pAction = pAction.Trim.ToUpper
         If pXML.Trim = "" Then
             X_Return_String = "Please pass XML Data ...........!"
             Return False
@@ -498,6 +504,7 @@ Partial Public Class PrisaTroTrans
                 pQry = "select Cname from FI_Additional_Category where Cname='" & mDsParsed.Tables(0).Rows(0).Item("Cname").ToString.Trim.Replace("'", "''") & "'"
                 pDs = GetDataSet_FROM_CURRENT_SESSION(pQry, mError)
                 If mError.Trim <> "" Then Throw New Exception(mError)
+                If pDs.Tables(0).Rows.Count > 0 Then Throw New Exception("Category already exists.........!")
 
                 pQry = "insert into FI_Additional_Category(Cname"
                 pQry = pQry & ") values("
