@@ -14,20 +14,21 @@ Partial Public Class PrisaTroTrans
         ds = GetDataSet(sSQL, sReturnString, "")
 
         If sReturnString = "" Then
-            ' The cart tables are dropped only when the select succeeds and returns at least one
-            ' row. When it is empty or missing, the tables are left as they are.
-            If ds.Tables(0).Rows.Count > 0 Then
+            ' The cart tables are dropped only when the select succeeds and returns no rows, and
+            ' each of the other tables only when it is empty too. When the pending table holds
+            ' rows or is missing, the tables are left as they are.
+            If ds.Tables(0).Rows.Count = 0 Then
                 sSQL = "drop table FI_Sale_Invoice_Pend_From_Cart_End "
                 ExecuteSQL(sSQL, sReturnString)
 
-                sSQL = "drop table FI_Sale_Invoice_Pend_From_Cart_End_DONE "
+                sSQL = "if not exists (select * from FI_Sale_Invoice_Pend_From_Cart_End_DONE) drop table FI_Sale_Invoice_Pend_From_Cart_End_DONE "
                 ExecuteSQL(sSQL, sReturnString)
 
 
-                sSQL = "drop table FI_Sale_Invoice_Pend_From_Cart_Start"
+                sSQL = "if not exists (select * from FI_Sale_Invoice_Pend_From_Cart_Start) drop table FI_Sale_Invoice_Pend_From_Cart_Start"
                 ExecuteSQL(sSQL, sReturnString)
 
-                sSQL = "drop table FI_Sale_Invoice_Pend_From_Cart_Start_DONE"
+                sSQL = "if not exists (select * from FI_Sale_Invoice_Pend_From_Cart_Start_DONE) drop table FI_Sale_Invoice_Pend_From_Cart_Start_DONE"
                 ExecuteSQL(sSQL, sReturnString)
             End If
         End If
@@ -520,7 +521,7 @@ Partial Public Class PrisaTroTrans
                     Throw New System.Exception(sReturnString)
                 End If
 
-                sSQL = "update fi_itmmast set Modifier_Exist='Y' where ItemID =" & pComboID
+                sSQL = "update fi_itmmast set Modifier_Exist='N' where ItemID =" & pComboID
                 ExecuteSQL_Current_Session(sSQL, sReturnString)
                 If sReturnString.Trim <> "" Then
                     Throw New System.Exception(sReturnString)
