@@ -146,7 +146,7 @@ Partial Public Class PrisaTroTrans
                 W_Sql_Quary = W_Sql_Quary & ",'" & DS.Tables(0).Rows(0).Item("Exp_Date").ToString().Trim() & "'"
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Member_Code").ToString().Trim()
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Status_0_1").ToString().Trim()
-                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss") & "'"
+                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm:ss") & "'"
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Member_Code").ToString().Trim()
                 W_Sql_Quary = W_Sql_Quary & ")"
                 ExecuteSQL_Current_Session_NEW(W_Sql_Quary, W_Return_String)
@@ -189,9 +189,9 @@ Partial Public Class PrisaTroTrans
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Status_0_1").ToString().Trim()
                 ' Each Format call reads the server clock again, so Entry_date and Action_date in
                 ' one save can differ slightly.
-                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss") & "'"
+                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm:ss") & "'"
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Member_Code").ToString().Trim()
-                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss") & "'"
+                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm:ss") & "'"
                 W_Sql_Quary = W_Sql_Quary & ",'" & pAction & "'"
                 W_Sql_Quary = W_Sql_Quary & ")"
                 ExecuteSQL_Current_Session_NEW(W_Sql_Quary, W_Return_String)
@@ -232,8 +232,8 @@ Partial Public Class PrisaTroTrans
                 W_Sql_Quary = W_Sql_Quary & ",'" & DS.Tables(0).Rows(0).Item("Exp_Date").ToString().Trim() & "'"
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Member_Code").ToString().Trim()
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Status_0_1").ToString().Trim()
-                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss") & "'"
-                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss") & "'"
+                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm:ss") & "'"
+                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm:ss") & "'"
                 W_Sql_Quary = W_Sql_Quary & ",'" & pAction & "'"
                 W_Sql_Quary = W_Sql_Quary & ")"
                 ExecuteSQL_Current_Session_NEW(W_Sql_Quary, W_Return_String)
@@ -291,8 +291,8 @@ Partial Public Class PrisaTroTrans
                 W_Sql_Quary = W_Sql_Quary & ",'" & DS.Tables(0).Rows(0).Item("Exp_Date").ToString().Trim() & "'"
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Member_Code").ToString().Trim()
                 W_Sql_Quary = W_Sql_Quary & "," & DS.Tables(0).Rows(0).Item("Status_0_1").ToString().Trim()
-                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss") & "'"
-                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy hh:mm:ss") & "'"
+                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm:ss") & "'"
+                W_Sql_Quary = W_Sql_Quary & ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm:ss") & "'"
                 W_Sql_Quary = W_Sql_Quary & ",'" & pAction & "'"
                 W_Sql_Quary = W_Sql_Quary & ")"
                 ExecuteSQL_Current_Session_NEW(W_Sql_Quary, W_Return_String)
