@@ -35,7 +35,7 @@ Partial Public Class PrisaTroTrans
   
         ' The action tag is checked first, so a bad tag costs no XML parsing and no connection.
         If pAction.Trim.ToUpper = "ADD" Or pAction.Trim.ToUpper = "MODIFY" Or pAction.Trim.ToUpper = "DELETE" Then
-
+            pAction = pAction.Trim.ToUpper
         Else
             X_Return_String = "Action tag is wrong........!"
             Return False
@@ -277,6 +277,7 @@ Partial Public Class PrisaTroTrans
 
         Try
             Ds = M_Proc_XML_TO_DataSet(pXML)
+            pAction = pAction.Trim.ToUpper
 
 
             ' DELETE needs only Code, so the field checks are skipped for it.
@@ -537,6 +538,7 @@ Partial Public Class PrisaTroTrans
 
         Try
             Ds = M_Proc_XML_TO_DataSet(pXML)
+            pAction = pAction.Trim.ToUpper
 
 
             ' Only Staff_Name is required, and the check applies to DELETE as well.
