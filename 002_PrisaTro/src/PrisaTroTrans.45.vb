@@ -144,7 +144,7 @@ Partial Public Class PrisaTroTrans
 
         X_SQLS = X_SQLS + "   IF (@action='DELETED') "
         X_SQLS = X_SQLS + "   BEGIN "
-        X_SQLS = X_SQLS + "      If exists(SELECT top 1 Tras_Y_N from deleted a where Tras_Y_N='Yes' and a.REF_NO=@ref_no)   "
+        X_SQLS = X_SQLS + "      If exists(SELECT top 1 Tras_Y_N from deleted a where Tras_Y_N='Yes')   "
         X_SQLS = X_SQLS + "      BEGIN "
         ' ROLLBACK inside a trigger ends the caller's whole transaction, not just this statement,
         ' and RAISERROR then reports the reason.
@@ -155,9 +155,9 @@ Partial Public Class PrisaTroTrans
 
         X_SQLS = X_SQLS + "   IF (@action='UPDATE') "
         X_SQLS = X_SQLS + "   BEGIN "
-        X_SQLS = X_SQLS + "      If exists(SELECT top 1 Tras_Y_N from inserted a where Tras_Y_N='Yes' and a.REF_NO=@ref_no)   "
+        X_SQLS = X_SQLS + "      If exists(SELECT top 1 Tras_Y_N from inserted a where Tras_Y_N='Yes')   "
         X_SQLS = X_SQLS + "      begin    "
-        X_SQLS = X_SQLS + "        if (rtrim(ltrim(@Trans_Before)) = 'Yes') "
+        X_SQLS = X_SQLS + "        if exists(SELECT top 1 Tras_Y_N from deleted b where rtrim(ltrim(b.Tras_Y_N)) = 'Yes') "
         X_SQLS = X_SQLS + "           BEGIN "
         ' UPDATE(Tras_Y_N) is true when the column is in the SET list, so a statement that changes
         ' the flag itself is let through even on a row already marked 'Yes'. Any other update to
@@ -439,6 +439,8 @@ Partial Public Class PrisaTroTrans
 
         End If
 
+        mOleDBTransaction = Nothing
+        mSqlBeginTrans = Nothing
         Try
             If PrisaTro_General_Variables.M_MS_Access_Database = True Then
                 mOleDBCnn.ConnectionString = BuildSQLConnectionString()
@@ -618,9 +620,13 @@ Partial Public Class PrisaTroTrans
                 End If
             Else
                 If PrisaTro_General_Variables.M_MS_Access_Database = True Then
-                    mOleDBTransaction.Rollback()
+                    If mOleDBTransaction IsNot Nothing Then
+                        mOleDBTransaction.Rollback()
+                    End If
                 Else
-                    mSqlBeginTrans.Rollback()
+                    If mSqlBeginTrans IsNot Nothing Then
+                        mSqlBeginTrans.Rollback()
+                    End If
                 End If
             End If
 
