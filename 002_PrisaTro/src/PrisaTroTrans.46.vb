@@ -36,10 +36,10 @@ Partial Public Class PrisaTroTrans
         Dim X_VAT_GST_Decimal As Short = TWO
         Dim X_VAT_GST_ItmValue As Double = ZERO
         Dim X_Payment_DateF As String
-        Dim X_Cashier_log_IDF As Short
-        Dim X_Currency_ConversionF As Short
+        Dim X_Cashier_log_IDF As Long
+        Dim X_Currency_ConversionF As Decimal
         Dim X_Entry_DateF As String
-        Dim X_Record_ID_FI_Cashier_IN_OUT_LogF As Short
+        Dim X_Record_ID_FI_Cashier_IN_OUT_LogF As Long
         Dim X_Old_AmountPaid As Double = ZERO
 
 
@@ -65,17 +65,17 @@ Partial Public Class PrisaTroTrans
         End If
 
 
-        X_SQLStr = "Select Rate_Decimal from FI_Company_MASTER"
-        X_DataSet_Sales_Details = GetDataSet_FROM_CURRENT_SESSION_NEW(X_SQLStr, X_ErrPos, True)
-        If X_ErrPos.Trim <> "" Then
-            Throw New System.Exception(X_ErrPos)
-        End If
-        If X_DataSet_Sales_Details.Tables(0).Rows.Count = 0 Then
-            Throw New System.Exception("Sorry Record Not found at Company_MASTER")
-        End If
-        X_VAT_GST_Decimal = X_DataSet_Sales_Details.Tables(0).Rows(0).Item(0).ToString.Trim()
-
         Try
+
+            X_SQLStr = "Select Rate_Decimal from FI_Company_MASTER"
+            X_DataSet_Sales_Details = GetDataSet_FROM_CURRENT_SESSION_NEW(X_SQLStr, X_ErrPos, True)
+            If X_ErrPos.Trim <> "" Then
+                Throw New System.Exception(X_ErrPos)
+            End If
+            If X_DataSet_Sales_Details.Tables(0).Rows.Count = 0 Then
+                Throw New System.Exception("Sorry Record Not found at Company_MASTER")
+            End If
+            X_VAT_GST_Decimal = X_DataSet_Sales_Details.Tables(0).Rows(0).Item(0).ToString.Trim()
 
             ' The old total paid is read before anything is deleted, because once the rows are
             ' gone it cannot be recovered.
@@ -113,10 +113,10 @@ Partial Public Class PrisaTroTrans
                 Throw New System.Exception("Sorry record not found..!")
             End If
 
-            X_Payment_DateF = X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Payment_Date")
+            X_Payment_DateF = If(M_MS_Access_Database, CStr(X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Payment_Date")), CDate(X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Payment_Date")).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", CultureInfo.InvariantCulture))
             X_Cashier_log_IDF = X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Cashier_log_ID")
             X_Currency_ConversionF = X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Currency_Conversion")
-            X_Entry_DateF = X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Entry_Date")
+            X_Entry_DateF = If(M_MS_Access_Database, CStr(X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Entry_Date")), CDate(X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Entry_Date")).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", CultureInfo.InvariantCulture))
             X_Record_ID_FI_Cashier_IN_OUT_LogF = X_DataSet_Sales_Details.Tables(0).Rows(0).Item("Record_ID_FI_Cashier_IN_OUT_Log")
 
             ' The old rows are deleted only after their header values have been read, because
@@ -172,7 +172,7 @@ Partial Public Class PrisaTroTrans
                 ' and BC_AmountPaid alike. The conversion rate is carried over from the old row.
                 X_SQLStr = X_SQLStr & "," & M_Proc_SQL_Numeric_Literal(X_DataSet_Of_XML_Data.Tables(0).Rows(I).Item("BC_AmountPaid"))
 
-                X_SQLStr = X_SQLStr & "," & X_Currency_ConversionF
+                X_SQLStr = X_SQLStr & "," & M_Proc_SQL_Numeric_Literal(X_Currency_ConversionF)
 
                 X_SQLStr = X_SQLStr & "," & M_Proc_SQL_Numeric_Literal(X_DataSet_Of_XML_Data.Tables(0).Rows(I).Item("BC_AmountPaid"))
                 X_SQLStr = X_SQLStr & "," & M_Proc_SQL_Numeric_Literal(X_DataSet_Of_XML_Data.Tables(0).Rows(I).Item("BC_AmountPaid"))
@@ -187,8 +187,14 @@ Partial Public Class PrisaTroTrans
                     Throw New System.Exception(X_ErrPos)
                 End If
 
+                X_SQLStr = "update FI_PAYMENT_LAST_NO set LAST_NO=" & X_Payment_ID
+                ExecuteSQL_Current_Session_NEW(X_SQLStr, X_ErrPos)
+                If X_ErrPos.Trim <> "" Then
+                    Throw New System.Exception(X_ErrPos)
+                End If
 
-                X_Sub_Total = Math.Round(X_DataSet_Sales_Details.Tables(0).Rows(0).Item("BC_Amount"), X_VAT_GST_Decimal)
+
+                X_Sub_Total = Math.Round(X_Sub_Total + Math.Round(Convert.ToDouble(X_DataSet_Of_XML_Data.Tables(0).Rows(I).Item("BC_AmountPaid"), CultureInfo.InvariantCulture), X_VAT_GST_Decimal), X_VAT_GST_Decimal)
 
             Next
 
@@ -333,7 +339,7 @@ Partial Public Class PrisaTroTrans
         Dim X_ErrorPos As String = ""
         Dim X_DataSet As New DataSet
 
-        Dim X_IDENTITY As Short
+        Dim X_IDENTITY As Integer
 
         xSqlStr = "alter table " & X_Table_Name & " add temp_Identity int  Identity(1, 1)"
         ExecuteSQL(xSqlStr, X_ErrorPos)
@@ -348,8 +354,7 @@ Partial Public Class PrisaTroTrans
             If X_DataSet.Tables(0).Rows.Count > 0 Then
                 For I As Integer = 0 To X_DataSet.Tables(0).Rows.Count - 1
 
-                    ' X_IDENTITY is a Short, so a temp_Identity above 32767 overflows on this
-                    ' assignment.
+                    ' X_IDENTITY is an Integer, matching the int temp_Identity column.
                     X_IDENTITY = X_DataSet.Tables(0).Rows(I).Item("temp_Identity")
 
                     ' The "N" format gives 32 hex digits with no hyphens, which fits in
@@ -492,6 +497,7 @@ Partial Public Class PrisaTroTrans
 
 
                     X_SQLStr = "select item_cd from FI_Itmmast_location where item_cd='" & xfoodItemCode & "' and loc_code='" & Replace(_obj_model.Rest_Loc_code, "'", "''") & "'"
+                    X_DataSet_Sales_Details = GetDataSet_FROM_CURRENT_SESSION_NEW(X_SQLStr, X_ErrPos, True)
 
                     If X_ErrPos.Trim <> "" Then
                         Throw New System.Exception(X_ErrPos)
@@ -647,6 +653,9 @@ Partial Public Class PrisaTroTrans
                 X.Dispose()
 
                 objDataAdapterOleDb.Dispose()
+                objDataAdapterSQL.Dispose()
+                objSQLCommand.Dispose()
+                Cnn_WHR.Close()
                 Return Nothing
             Finally
 
