@@ -354,7 +354,7 @@ Partial Public Class PrisaTroTrans
                 ' Only DBNull skips the column. An empty string passes this test and Val turns it
                 ' into 0.
                 If IsDBNull(mDataSet.Tables(0).Rows(0).Item("Fix_Discount_Per")) = False Then
-                    mSQLCmd += ",Fix_Discount_Per=" & Val(mDataSet.Tables(0).Rows(0).Item("Fix_Discount_Per").ToString.Trim)
+                    mSQLCmd += ",Fix_Discount_Per=" & Val(mDataSet.Tables(0).Rows(0).Item("Fix_Discount_Per").ToString.Trim).ToString(Globalization.CultureInfo.InvariantCulture)
                 End If
             End If
             '----------------------------------------------------
@@ -386,12 +386,14 @@ Partial Public Class PrisaTroTrans
                             If Ds2.Tables(0).Rows(Cnt).Item("TAX_NAME").ToString.Trim = "" Then
                                 mSQLCmd = "UPDATE FI_TAX_NAME SET TAX_NAME='SGST' WHERE TAX_TEXT='TAX1'"
                                 ExecuteSQL_Current_Session(mSQLCmd, mRetStr)
+                                If mRetStr.Trim <> "" Then Throw New Exception(mRetStr)
                             End If
                         End If
                         If Ds2.Tables(0).Rows(Cnt).Item("TAX_TEXT").ToString.Trim = "TAX2" Then
                             If Ds2.Tables(0).Rows(Cnt).Item("TAX_NAME").ToString.Trim = "" Then
                                 mSQLCmd = "UPDATE FI_TAX_NAME SET TAX_NAME='CGST' WHERE TAX_TEXT='TAX2'"
                                 ExecuteSQL_Current_Session(mSQLCmd, mRetStr)
+                                If mRetStr.Trim <> "" Then Throw New Exception(mRetStr)
                             End If
                         End If
                     Next
@@ -399,8 +401,10 @@ Partial Public Class PrisaTroTrans
 
                     mSQLCmd = "INSERT INTO FI_TAX_NAME(TAX_TEXT,TAX_NAME) VALUES('TAX1','SGST')"
                     ExecuteSQL_Current_Session(mSQLCmd, mRetStr)
+                    If mRetStr.Trim <> "" Then Throw New Exception(mRetStr)
                     mSQLCmd = "INSERT INTO FI_TAX_NAME(TAX_TEXT,TAX_NAME) VALUES('TAX2','CGST')"
                     ExecuteSQL_Current_Session(mSQLCmd, mRetStr)
+                    If mRetStr.Trim <> "" Then Throw New Exception(mRetStr)
                 End If
 
             End If
@@ -418,11 +422,15 @@ Partial Public Class PrisaTroTrans
                             If Ds2.Tables(0).Rows(Cnt).Item("TAX_NAME").ToString.Trim = "" Then
                                 mSQLCmd = "UPDATE FI_TAX_NAME SET TAX_NAME='VAT' WHERE TAX_TEXT='TAX1'"
                                 ExecuteSQL_Current_Session(mSQLCmd, mRetStr)
+                                If mRetStr.Trim <> "" Then Throw New Exception(mRetStr)
                             End If
                         End If
                         If Ds2.Tables(0).Rows(Cnt).Item("TAX_TEXT").ToString.Trim = "TAX2" Then
-                            mSQLCmd = "UPDATE FI_TAX_NAME SET TAX_NAME='CGST' WHERE TAX_TEXT='TAX2'"
-                            ExecuteSQL_Current_Session(mSQLCmd, mRetStr)
+                            If Ds2.Tables(0).Rows(Cnt).Item("TAX_NAME").ToString.Trim = "" Then
+                                mSQLCmd = "UPDATE FI_TAX_NAME SET TAX_NAME='CGST' WHERE TAX_TEXT='TAX2'"
+                                ExecuteSQL_Current_Session(mSQLCmd, mRetStr)
+                                If mRetStr.Trim <> "" Then Throw New Exception(mRetStr)
+                            End If
                         End If
                     Next
                 End If
