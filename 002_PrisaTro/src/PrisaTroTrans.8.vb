@@ -183,6 +183,8 @@ Partial Public Class PrisaTroTrans
 
         End If
 
+        Try
+
         ' Shift times come from the database clock, except for the TALROVIK company tag, which takes
         ' the local clock instead.
         Dim mvarDateTime As Date = M_Proc_Get_Server_Date_Time_Current_Session()
@@ -194,8 +196,6 @@ Partial Public Class PrisaTroTrans
 
         End If
 
-
-        Try
 
             ' Only the first open row for the station is used. Record_ID stays 0 when there is
             ' none, and the IN and OUT branches treat 0 as "no open shift".
@@ -215,7 +215,7 @@ Partial Public Class PrisaTroTrans
 
             ' IN rules: the station must have no open shift, and the user must have no open shift
             ' on any station.
-            If pAction = "IN" Then
+            If pAction.Trim.ToUpper = "IN" Then
 
                 If mvarRecord_ID > 0 Then
                     X_Return_String = "Sorry Already Cashier Log IN for station : " & X_StationID
@@ -241,6 +241,7 @@ Partial Public Class PrisaTroTrans
                 ' Genrating Record_ID
 
                 mvarINSERT_SQL = "select max(Record_ID) from FI_Cashier_IN_OUT_Log "
+                If M_MS_Access_Database = False Then mvarINSERT_SQL = mvarINSERT_SQL & "with (updlock, holdlock) "
                 ' The next Record_ID is the current max plus 1, and an empty table or a null max
                 ' gives 1. For example, a max of 41 gives 42.
                 mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mvarINSERT_SQL, mvarReturn_String, True)
@@ -290,7 +291,7 @@ Partial Public Class PrisaTroTrans
             End If
 
 
-            If pAction = "OUT" Then
+            If pAction.Trim.ToUpper = "OUT" Then
 
                 ' OUT needs an open shift at the station, found by the query above.
                 If mvarRecord_ID = 0 Then
