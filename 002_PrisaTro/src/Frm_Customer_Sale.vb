@@ -26,7 +26,7 @@ Public Class Frm_Customer_Sale
         XX_POS_Local = x_pos_local
         XX_Loc_Code = X_Loc_Code
         XX_IXBEVO_User_Name = X_IXBEVO_User_Name
-        X_IXBEVO_User_Password = X_IXBEVO_User_Password
+        XX_IXBEVO_User_Password = X_IXBEVO_User_Password
         XX_Db_Type = X_Db_Type
         XX_DB_Name = X_DB_Name
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
