@@ -466,7 +466,7 @@ Namespace SqlServer
                 Case TK.Op : Return t.Text = "-" OrElse t.Text = "+" OrElse t.Text = "~" OrElse t.Text = "*"
                 Case TK.Word
                     If t.IsWord("CASE", "NULL", "CURRENT_TIMESTAMP") Then Return True
-                    If i + 1 < Ts.Count AndAlso Ts(i + 1).Kind = TK.LP AndAlso Not t.IsWord("IN", "EXISTS", "VALUES", "AS", "OVER", "KEY", "CHECK", "UNIQUE", "INTO", "ON", "AND", "OR", "NOT", "WHERE", "WHEN", "THEN", "ELSE", "FROM", "JOIN", "SELECT", "BY", "HAVING", "SET", "PERCENT", "TOP", "UNION", "ALL", "IS", "LIKE") Then Return True
+                    If i + 1 < Ts.Count AndAlso Ts(i + 1).Kind = TK.LP AndAlso Not t.IsWord("IN", "WITH", "EXISTS", "VALUES", "AS", "OVER", "KEY", "CHECK", "UNIQUE", "INTO", "ON", "AND", "OR", "NOT", "WHERE", "WHEN", "THEN", "ELSE", "FROM", "JOIN", "SELECT", "BY", "HAVING", "SET", "PERCENT", "TOP", "UNION", "ALL", "IS", "LIKE") Then Return True
                     Return Not Keywords.Contains(t.U)
             End Select
             Return False
