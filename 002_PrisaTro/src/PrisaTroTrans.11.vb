@@ -134,9 +134,9 @@ Partial Public Class PrisaTroTrans
                 M_sql_Stmt_Value = "N'" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim & "'"
             End If
             If M_MS_Access_Database = True Then
-                M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim & "'"
+                M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim.Replace("'", "''") & "'"
             Else
-                M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim & "'"
+                M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim.Replace("'", "''") & "'"
             End If
             M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("UNIT").ToString.Trim & "'"
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("SALE_PRICE")
@@ -216,9 +216,9 @@ Partial Public Class PrisaTroTrans
         If pAction = "MODIFY" Then
             M_sql_Stmt = "UPDATE fi_itmmast SET "
             If M_MS_Access_Database = True Then
-                M_sql_Stmt += " ITEM_DESC ='" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim & "'"
+                M_sql_Stmt += " ITEM_DESC ='" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim.Replace("'", "''") & "'"
             Else
-                M_sql_Stmt += " ITEM_DESC =N'" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim & "'"
+                M_sql_Stmt += " ITEM_DESC =N'" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim.Replace("'", "''") & "'"
             End If
             If X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim <> "" Then
                 If M_MS_Access_Database = True Then
