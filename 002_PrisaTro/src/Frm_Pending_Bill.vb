@@ -81,6 +81,7 @@ Public Class Frm_Pending_Bill
             XX_frm_Sel.ShowDialog()
             xx_Location_lost = XX_frm_Sel.xx_ReturnString
             XX_frm_Sel.Dispose()
+            If xx_Location_lost Is Nothing Then xx_Location_lost = ""
             ' Only a non-blank choice replaces the remembered selection that presets the dialog
             ' next time.
             If xx_Location_lost.Trim <> "" Then
