@@ -140,6 +140,7 @@ Public Class Frm_Sale_Item_Analysis
             Frm_FI_LOV_List.ShowDialog()
             X_Location_String = Frm_FI_LOV_List.xx_ReturnString
             Frm_FI_LOV_List.Dispose()
+            If X_Location_String Is Nothing Then X_Location_String = ""
 
             ' An empty return keeps the earlier selection, so once locations are chosen they
             ' cannot be cleared back to none from this screen.
