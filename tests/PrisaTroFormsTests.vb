@@ -178,6 +178,24 @@ Public Class PrisaTroFormsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MenuItem_NameWithApostrophe_Saved_AndModified()
+        Dim db = StoreDatabase()
+        Using answers As New Answerer, form = ItemForm(db)
+            ClickTool(form, "TL_ADD")
+            TypeItem(form, "T002", "Chef's Tea", 5D)
+            ClickPanel(form, "SAVE")
+            Assert.Equal("Chef's Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T002")).Trim())
+
+            ClickTool(form, "TL_MODIFY")
+            answers.Pick = "T002"
+            Find(Of Button)(form, "Cmd_MB_Call_Item_Help").PerformClick()
+            Find(Of TextBox)(form, "TXT_ITEM_DESC").Text = "Chef's Ginger Tea"
+            ClickPanel(form, "SAVE")
+            Assert.Equal("Chef's Ginger Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T002")).Trim())
+        End Using
+    End Sub
+
 #End Region
 
 #Region "Frm_Location_Information"
