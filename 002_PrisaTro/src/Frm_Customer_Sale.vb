@@ -73,6 +73,7 @@ Public Class Frm_Customer_Sale
             x_location.ShowDialog()
             X_Location_Code = x_location.xx_ReturnString
             x_location.Dispose()
+            If X_Location_Code Is Nothing Then X_Location_Code = ""
             ' A blank return still reaches the report as blank for this run, but it keeps the
             ' earlier selection to preset the picker next time.
             If X_Location_Code.Trim <> "" Then
