@@ -154,4 +154,45 @@ Public Class PrisaTroRulesTests
         Assert.Equal({"7|Salma|150.00|230.00", "9|Salma||"}, shown.Skip(1).Select(cells))
     End Sub
 
+    <Fact>
+    Public Sub PaymentChange_IntoTwoPayments_SavesEachWithItsOwnIDAndTheOldRate()
+        Dim db = StartedDatabase.Create()
+        Dim paid = New DateTime(2026, 3, 5, 14, 30, 0)
+        db.Execute("insert into FI_Payment_SETTLED (Payment_ID, Payment_Date, Entry_Date, Invoice_ID, Cashier_log_ID, Record_ID_FI_Cashier_IN_OUT_Log, Payment_Code, FC_Amount_Tendered, Currency_Conversion, BC_Amount_Tendered, BC_AmountPaid, LOC_CODE) " &
+                   "values (41, @p0, @p0, 5, 40000, 40000, 1, 100, 3.6725, 100, 100, '00002')", paid)
+        db.Execute("delete from FI_PAYMENT_LAST_NO")
+        db.Execute("insert into FI_PAYMENT_LAST_NO (LAST_NO) values (41)")
+        Dim payments As New DataTable("Payment")
+        payments.Columns.Add("Payment_Code", GetType(String))
+        payments.Columns.Add("BC_AmountPaid", GetType(String))
+        payments.Rows.Add("1", "60")
+        payments.Rows.Add("2", "40")
+        Dim xml As New DataSet("PAYMENT")
+        xml.Tables.Add(payments)
+        Dim message = ""
+        Using New ModalAnswerer
+            Assert.True(Trans(db).M_Proc_Save_FI_Payment_CHANGE_AGAINST_INVOICE_ID("00002", 5, xml.GetXml(), message), message)
+        End Using
+        Dim rows = db.Query("select Payment_ID, Payment_Code, BC_AmountPaid, Currency_Conversion, Cashier_log_ID, Payment_Date from FI_Payment_SETTLED where Invoice_ID = 5 order by Payment_ID")
+        Assert.Equal({"42|1|60|3.6725|40000", "43|2|40|3.6725|40000"},
+                     rows.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", CInt(r(0)), CInt(r(1)), CDbl(r(2)), CDbl(r(3)).ToString(Globalization.CultureInfo.InvariantCulture), CInt(r(4)))))
+        Assert.All(rows.Rows.Cast(Of DataRow)(), Sub(r) Assert.Equal(paid, CDate(r("Payment_Date"))))
+        Assert.Equal(43, CInt(db.Scalar("select LAST_NO from FI_PAYMENT_LAST_NO")))
+    End Sub
+
+    <Fact>
+    Public Sub NextStartUpdate_WithAnOpenCartOrder_KeepsTheCartTablesAndTheirRows()
+        Dim db = TestDatabase.CreateFirstStarted()
+        db.Execute("insert into FI_Sale_Invoice_Pend_From_Cart_End (Session_ID, Old_ref_no, Table_No) values ('S1', 0, 'T5')")
+        db.Execute("insert into FI_Sale_Invoice_Pend_From_Cart_Start (Session_ID, item_id, Qty) values ('S1', 'T001', 2)")
+        db.Execute("insert into FI_Sale_Invoice_Pend_From_Cart_End_DONE (Session_ID, Old_ref_no, Table_No) values ('S0', 7, 'T2')")
+        Using New ModalAnswerer
+            Dim p As New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "")
+            p.CommonUpdate_IXBEVO_AND_TMATSHOSP(True)
+        End Using
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_Sale_Invoice_Pend_From_Cart_End where Session_ID = 'S1'")))
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_Sale_Invoice_Pend_From_Cart_Start where Session_ID = 'S1'")))
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_Sale_Invoice_Pend_From_Cart_End_DONE where Session_ID = 'S0'")))
+    End Sub
+
 End Class
