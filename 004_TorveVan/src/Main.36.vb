@@ -262,8 +262,8 @@ Partial Module Main
         SqlStr = "select temp_Identity from " & X_Table_Name & " where unique_guid is null "
         X_ds_table_buffer = GetDataSet(SqlStr, X_Error)
         If X_ds_table_buffer.Tables(0).Rows.Count > 0 Then
-            Dim X_Temp_Identity As Short
-            For X As Short = 0 To X_ds_table_buffer.Tables(0).Rows.Count - 1
+            Dim X_Temp_Identity As Integer
+            For X As Integer = 0 To X_ds_table_buffer.Tables(0).Rows.Count - 1
                 X_Temp_Identity = X_ds_table_buffer.Tables(0).Rows(X)("temp_Identity")
                 ' The "N" format gives 32 hex digits with no hyphens.
                 SqlStr = "update " & X_Table_Name & " set unique_guid='" & Guid.NewGuid.ToString("N") & "' where temp_Identity =" & X_Temp_Identity
