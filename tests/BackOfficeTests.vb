@@ -443,6 +443,35 @@ Public Class BackOfficeTests
         Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_POS_LOC_TO_IXBEVO_LOC_LINK")))
     End Sub
 
+    ''' <summary>
+    ''' Issue Monthly Coupon as its grid saves a row (M_Proc_Save_FI_MONTHLY_OFFER_TRANS with the
+    ''' row's XML and the location): the action in any case is saved; a second offer for the
+    ''' customer from the day his last one starts is refused; that last offer itself still modifies.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthlyCoupon_SecondOfferFromTheSameStartDay_IsRefused_AndTheFirstStillModifies()
+        Dim db = BackOfficeDatabase()
+        db.Execute("insert into FI_Caller_Master (CallerIDNumber, CallerID, FName) values (7, @p0, @p1)", "0501112223", "Rania")
+        Dim save = Function(action As String, recordId As String, ByRef message As String) As Boolean
+                       Dim row As New DataTable("FI_MONTHLY_OFFER_TRANS")
+                       For Each column In {"RecordID", "CustomerID", "Food_Ref_no", "Food_Name", "Ref_Code", "From_Dt", "To_Dt", "Amount", "Rec_Amount", "Disc_Amt", "Bill_Amt_Without_Disc", "Remarks", "Cashier_Process_ID", "LOC_CODE"}
+                           row.Columns.Add(column, GetType(String))
+                       Next
+                       row.Rows.Add(recordId, "7", "1", "Lunch", "", "01-Mar-2026", "31-Mar-2026", "500", "0", "0", "500", "", "0", "00002")
+                       Dim xml As New DataSet("DS")
+                       xml.Tables.Add(row)
+                       Dim p As New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "")
+                       Return p.M_Proc_Save_FI_MONTHLY_OFFER_TRANS(action, "00002", xml.GetXml(), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, 0)
+                   End Function
+        Dim said = ""
+        Assert.True(save("Add", "0", said), said)
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_MONTHLY_OFFER_TRANS where CustomerID = 7")))
+        Assert.False(save("ADD", "0", said))
+        Assert.Contains("Already Define Earlier", said)
+        Assert.True(save("MODIFY", "1", said), said)
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_MONTHLY_OFFER_TRANS where CustomerID = 7")))
+    End Sub
+
 #End Region
 
 End Class
