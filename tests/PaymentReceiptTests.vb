@@ -58,4 +58,38 @@ Partial Public Class BillingTests
                     End Sub)
     End Sub
 
+    ''' <summary>A payment of 20.50 (20 + 0.50 tax) saved on a machine whose culture writes a
+    ''' decimal comma is stored as -20.50, -20 and -0.50.</summary>
+    <Fact>
+    Public Sub PaymentReceipt_FractionalPayment_OnADecimalCommaMachine_SavesItsAmounts()
+        WithProgram(Sub(db, answers, mainScreen)
+                        Dim values As New Dictionary(Of String, String) From {
+                            {"MODE", "PAYMENT"}, {"Cashier_ID", "1"}, {"Record_ID_FI_Cashier_ID", "1"}, {"Cashier_Name", "ADMIN"},
+                            {"Cashier_Process_date", "17-Dec-2026"}, {"Server_DateTime", "17-Dec-2026 10:00 AM"}, {"Amount", "20.5"},
+                            {"Pay_To", "Taxi"}, {"Pay_Notes", ""}, {"Loc_code", "00002"}, {"Station_ID", "1"}, {"Station_Name", "STATION1"},
+                            {"MONTHLY_OFFER_TRANS_Record_ID", "0"}, {"CustomerID", "0"}, {"Payment_Code", "1"}, {"Ref_Code", ""},
+                            {"Amount_WOVAT", "20"}, {"VAT_Amount", "0.5"}, {"TRN", ""}}
+                        Dim xml As New DataSet("DS")
+                        Dim table = xml.Tables.Add("FI_PAY_REC_OTHERS")
+                        For Each column In values.Keys
+                            table.Columns.Add(column)
+                        Next
+                        table.Rows.Add(values.Values.ToArray())
+                        Dim p As New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "")
+                        Dim message = ""
+                        Dim recordId As Long = 0
+                        Dim saved As Boolean
+                        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                        Try
+                            saved = p.M_Proc_Save_FI_PAY_REC_OTHERS(xml.GetXml(), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, recordId, 0)
+                        Finally
+                            Threading.Thread.CurrentThread.CurrentCulture = culture
+                        End Try
+                        Assert.True(saved, message)
+                        Dim row = db.Query("select Amount,Amount_WOVAT,VAT_Amount from FI_PAY_REC_OTHERS").Rows(0)
+                        Assert.Equal({-20.5, -20.0, -0.5}, {CDbl(row(0)), CDbl(row(1)), CDbl(row(2))})
+                    End Sub)
+    End Sub
+
 End Class
