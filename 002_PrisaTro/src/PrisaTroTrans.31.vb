@@ -22,7 +22,7 @@ Partial Public Class PrisaTroTrans
     ''' Rolls each row's total_sold_qty and Total_Sold_Amount into its parent row (grp_cd =
     ''' For_Grp_cd), one row per pass, until every row is marked 'D'.
     ''' </summary>
-    Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER_Second(ByVal X_Item_Group_Mast_File_Name As String, ByVal X_Error As String)
+    Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER_Second(ByVal X_Item_Group_Mast_File_Name As String, ByRef X_Error As String)
         Dim mSQLStr As String
         Dim mRsTemp As New DataSet
         Dim mTotal_Sold_Qty As Double
@@ -31,6 +31,7 @@ Partial Public Class PrisaTroTrans
         Dim mGrp_cd As String = ""
         Dim mFor_Grp_cd As String = ""
         Dim mItem_cd As String = ""
+        Dim mLast_Item_cd As String = Nothing
 
 
         ' The taken column marks rows already rolled up; the loop below keys on it.
@@ -68,6 +69,11 @@ Partial Public Class PrisaTroTrans
 
                 If mRsTemp.Tables(0).Rows.Count > 0 Then
                     mItem_cd = mRsTemp.Tables(0).Rows(0)("item_cd").ToString.Trim
+                    If mLast_Item_cd IsNot Nothing AndAlso mItem_cd = mLast_Item_cd Then
+                        X_Error = "Item code not found : " & mItem_cd
+                        Exit Do
+                    End If
+                    mLast_Item_cd = mItem_cd
                     ' An empty or null total_sold_qty fails conversion to Double and ends the loop
                     ' through the Catch. A null amount counts as 0.
                     mTotal_Sold_Qty = mRsTemp.Tables(0).Rows(0)("total_sold_qty").ToString.Trim
@@ -87,12 +93,14 @@ Partial Public Class PrisaTroTrans
                 mSQLStr = mSQLStr & " where grp_cd = '" & Replace(mFor_Grp_cd.Trim, "'", "''") & "'"
                 mSQLStr = Replace(mSQLStr, "temp_test01", X_Item_Group_Mast_File_Name)
                 ExecuteSQL(mSQLStr, X_Error)
+                If X_Error.Trim <> "" Then Exit Do
 
                 ' Marks every row sharing this item_cd, so only the first of such rows is added to
                 ' its parent.
                 mSQLStr = "update  temp_test01 set taken ='D' where item_cd = '" & Replace(mItem_cd.Trim, "'", "''") & "'"
                 mSQLStr = Replace(mSQLStr, "temp_test01", X_Item_Group_Mast_File_Name)
                 ExecuteSQL(mSQLStr, X_Error)
+                If X_Error.Trim <> "" Then Exit Do
 
             Loop
 
