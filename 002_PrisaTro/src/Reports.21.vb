@@ -484,7 +484,7 @@ Partial Public Class Reports
 
         Next
     End Sub
-    Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER_Second(ByVal X_Item_Group_Mast_File_Name As String, ByVal X_Error As String)
+    Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER_Second(ByVal X_Item_Group_Mast_File_Name As String, ByRef X_Error As String)
         Dim X_Sql As String
         Dim X_Ds_rec As New DataSet
         Dim X_Qty As Double
@@ -492,6 +492,7 @@ Partial Public Class Reports
         Dim X_From_Grp_Cd As String = ""
         Dim X_For_Grp_Cd As String = ""
         Dim X_From_Item_ID As String = ""
+        Dim X_Last_Item_ID As String = Nothing
 
         X_Sql = "alter table temp_table add taken varchar(1)"
         X_Sql = Replace(X_Sql, "temp_table", X_Item_Group_Mast_File_Name)
@@ -529,6 +530,11 @@ Partial Public Class Reports
                 X_Ds_rec = GetDataSet_FROM_CURRENT_SESSION(X_Sql, X_Error, True)
                 If X_Ds_rec.Tables(0).Rows.Count > 0 Then
                     X_From_Item_ID = X_Ds_rec.Tables(0).Rows(0).Item("item_cd").ToString.Trim
+                    If X_Last_Item_ID IsNot Nothing AndAlso X_From_Item_ID = X_Last_Item_ID Then
+                        X_Error = "Item code not found : " & X_From_Item_ID
+                        Exit Do
+                    End If
+                    X_Last_Item_ID = X_From_Item_ID
                     X_Qty = X_Ds_rec.Tables(0).Rows(0).Item("total_sold_qty").ToString.Trim
                     X_Value = IIf(IsDBNull(X_Ds_rec.Tables(0).Rows(0).Item("Total_Sold_Amount")), 0, Val(X_Ds_rec.Tables(0).Rows(0).Item("Total_Sold_Amount").ToString.Trim))
                     X_From_Grp_Cd = X_Ds_rec.Tables(0).Rows(0).Item("grp_cd").ToString.Trim
@@ -544,11 +550,13 @@ Partial Public Class Reports
                 X_Sql += " where grp_cd = '" & Sql_Literal_Text(X_For_Grp_Cd.Trim) & "'"
                 X_Sql = Replace(X_Sql, "temp_test01", X_Item_Group_Mast_File_Name)
                 ExecuteSQL_Current_Session(X_Sql, X_Error)
+                If X_Error.Trim <> "" Then Exit Do
 
 
                 X_Sql = "update  temp_test01 set taken ='D' where item_cd = '" & Sql_Literal_Text(X_From_Item_ID.Trim) & "'"
                 X_Sql = Replace(X_Sql, "temp_test01", X_Item_Group_Mast_File_Name)
                 ExecuteSQL_Current_Session(X_Sql, X_Error)
+                If X_Error.Trim <> "" Then Exit Do
 
 
             Loop
