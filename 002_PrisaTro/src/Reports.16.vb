@@ -256,7 +256,7 @@ Partial Public Class Reports
         X_Ds = GetDataSet(X_Str, X_Error, "", True)
         Return X_Ds
     End Function
-    Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER(ByVal X_Item_Group_Mast_File_Name As String, X_Error As String)
+    Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER(ByVal X_Item_Group_Mast_File_Name As String, ByRef X_Error As String)
         Dim X_Str As String
 
         Dim xCN As New ADODB.Connection
@@ -271,6 +271,7 @@ Partial Public Class Reports
         Dim x_Grp_Cd = ""
         Dim xFor_Grp_Cd = ""
         Dim xitem_cd = ""
+        Dim xLast_item_cd As String = Nothing
 
         X_Str = "alter table temp_table add taken varchar(1)"
         X_Str = Replace(X_Str, "temp_table", X_Item_Group_Mast_File_Name)
@@ -308,6 +309,11 @@ Partial Public Class Reports
                 If xRS1.RecordCount > 0 Then
 
                     xitem_cd = xRS1.Fields("item_cd").OriginalValue.ToString().Trim()
+                    If xLast_item_cd IsNot Nothing AndAlso xitem_cd = xLast_item_cd Then
+                        X_Error = "Item code not found : " & xitem_cd
+                        Exit Do
+                    End If
+                    xLast_item_cd = xitem_cd
                     x_Total_Sold_QTY = xRS1.Fields("total_sold_qty").OriginalValue.ToString().Trim()
                     x_Total_Sold_Amount = xRS1.Fields("Total_Sold_Amount").OriginalValue.ToString().Trim()
                     x_Grp_Cd = xRS1.Fields("grp_cd").OriginalValue.ToString().Trim()
