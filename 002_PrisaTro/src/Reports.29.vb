@@ -244,6 +244,7 @@ Partial Public Class Reports
             myImage = System.Drawing.Image.FromFile(myImagePath)
             args.Graphics.DrawImage(myImage, Margin_x, Margin_y, Width_y,
                                  Height_y)
+            myImage.Dispose()
         Else
             ' Zero height means the shared advance after the If adds nothing when text was printed
             ' instead of a logo.
