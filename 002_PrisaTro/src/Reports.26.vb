@@ -121,6 +121,7 @@ Partial Public Class Reports
             Dim filepath As String = My.Application.Info.DirectoryPath + "/logo_KOT.jpg"
             Dim img As Image = Image.FromFile(filepath)
             args.Graphics.DrawImage(img, LOGO_LEFT, LOGO_TOP, LOGO_WIDTH, LOGO_HEIGHT)
+            img.Dispose()
         Else
             ' A height of 0 keeps the header text from being pushed down by the logo offset below.
             LOGO_HEIGHT = 0
