@@ -143,6 +143,7 @@ Partial Module Main
             Dim tmpImage As System.Drawing.Image
             tmpImage = System.Drawing.Image.FromFile(tmpfilename)
             args.Graphics.DrawImage(tmpImage, M_Logo_Left, M_Logo_Top, M_Logo_Width, M_Logo_Height)
+            tmpImage.Dispose()
         Else
             M_Logo_Left = 0
             M_Logo_Top = 0
