@@ -143,6 +143,7 @@ Partial Module Main
             Dim XX_Path_Str As String = My.Application.Info.DirectoryPath & "/logo.jpg"
             Dim XX_Picture_Part As Image = Image.FromFile(XX_Path_Str)
             args.Graphics.DrawImage(XX_Picture_Part, X_Logo, Y_Logo, W_Logo, H_Logo)
+            XX_Picture_Part.Dispose()
 
         Else
             X_Logo = 0 : Y_Logo = 0 : H_Logo = 0 : W_Logo = 0
@@ -1429,6 +1430,7 @@ aga:
             Dim XX_Path_Str As String = My.Application.Info.DirectoryPath + "/logoFooter.jpg"
             Dim XX_Picture_Part As Image = Image.FromFile(XX_Path_Str)
             args.Graphics.DrawImage(XX_Picture_Part, X_Logo, CInt(XXX_Footer_Top) + Y_Logo, W_Logo, H_Logo)
+            XX_Picture_Part.Dispose()
 
         Else
             X_Logo = 0 : Y_Logo = 0 : H_Logo = 0 : W_Logo = 0
