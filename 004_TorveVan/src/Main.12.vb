@@ -127,6 +127,7 @@ Partial Module Main
             Dim loadimage As Image = Image.FromFile(xxstring)
 
             args.Graphics.DrawImage(loadimage, logo_x, logo_y, logo_widht, logo_height)
+            loadimage.Dispose()
         Else
             ' With no logo, its height and top are set to 0 so they add nothing to any Y position
             ' below.
