@@ -212,6 +212,7 @@ Partial Module Main
             Dim newImage As Image = Image.FromFile(fileName)
 
             args.Graphics.DrawImage(newImage, X_pos_0, Y_pos_0, W_Pos_0, H_Pos_0)
+            newImage.Dispose()
         Else
             H_Pos_0 = 0
             Y_pos_0 = 0
