@@ -318,6 +318,7 @@ Partial Public Class PrisaTroTrans
         ' On failure X_File_Name carries the message.
         If mCheck = False Then
             X_Return_String = X_File_Name
+            M_Close_Print_Connection()
             Return False
         End If
 
@@ -340,6 +341,7 @@ Partial Public Class PrisaTroTrans
 
         If mErrorStr.Trim <> "" Then
             X_Return_String = mErrorStr
+            M_Close_Print_Connection()
             Return False
         End If
 
@@ -377,7 +379,7 @@ Partial Public Class PrisaTroTrans
             Try
                 Dim mRsPrinter As New DataSet
 
-                Dim mUser_Name01 As String = ""
+                Dim mUser_Name01 As String = X_User_Name
                 Dim mPrintDocument As New PrintDocument
 
                 AddHandler mPrintDocument.PrintPage, AddressOf M_Proc_Print_KOT_01
@@ -417,6 +419,7 @@ Partial Public Class PrisaTroTrans
                 ExecuteSQL_Current_Session_NEW(mSqlStr, mErrorStr)
                 If mErrorStr.Trim <> "" Then
                     X_Return_String = mErrorStr
+                    M_Close_Print_Connection()
                     Return False
                 End If
 
@@ -448,16 +451,31 @@ Partial Public Class PrisaTroTrans
         mSqlStr = mSqlStr & " and KOT_Print_Seq_No is null "
 
         ExecuteSQL_Current_Session_NEW(mSqlStr, mErrorStr)
+        If mErrorStr.Trim <> "" Then
+            X_Return_String = mErrorStr
+            M_Close_Print_Connection()
+            Return False
+        End If
 
         mSqlStr = "update FI_giisftr set KOT_Print_Seq_No = KOT_Print_Seq_No + 1 where"
         mSqlStr = mSqlStr & " kotno = " & Trim(XX_KOT_No)
 
         ExecuteSQL_Current_Session_NEW(mSqlStr, mErrorStr)
+        If mErrorStr.Trim <> "" Then
+            X_Return_String = mErrorStr
+            M_Close_Print_Connection()
+            Return False
+        End If
 
         ' Summary log row, holding the last printer printed and X_User_Name.
         mSqlStr = "INSERT INTO KOT_PUNCH_RECORDS(KOT_NO,BILL_NO,PRINTER_NAME,COMP_NAME,USER_NAME,DATE_AND_TIME,loc_code,unique_guid) VALUES("
         mSqlStr = mSqlStr & XX_KOT_No & "," & XXX_Invoice_No & ",'" & Replace(XXX_KOT_Printer_Name, "'", "''") & "','" & Replace(My.Computer.Name.Trim, "'", "''") & "','" & Replace(X_User_Name.Trim, "'", "''") & "','" & Format(Now, "dd-MMM-yyyy hh:mm:ss tt") & "','" & Replace(X_Loc_code, "'", "''") & "','" & Guid.NewGuid.ToString("N") & "')"
         ExecuteSQL(mSqlStr, mErrorStr)
+        If mErrorStr.Trim <> "" Then
+            X_Return_String = mErrorStr
+            M_Close_Print_Connection()
+            Return False
+        End If
 
         Logevent_KOT_RECORDS("KOT NO : " & XX_KOT_No & vbTab & vbTab & " PC : " & My.Computer.Name & vbTab & vbTab & " USER : " & M_User_Name)
 
