@@ -195,4 +195,32 @@ Public Class PrisaTroRulesTests
         Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_Sale_Invoice_Pend_From_Cart_End_DONE where Session_ID = 'S0'")))
     End Sub
 
+    <Fact>
+    Public Sub DayProfitSummaryForAllLocations_ShowsOneRowADay_WithTheSalesOfEveryLocation()
+        Dim db = StartedDatabase.Create()
+        Dim today = DateTime.Today.AddHours(10)
+        ' Two settled lines at two locations on the same day: 2 x 5.00 at 00002 and 1 x 8.00 at 00003.
+        For Each line In {({1, "00002", 2D, 5D}), ({2, "00003", 1D, 8D})}
+            db.Execute("insert into FI_giisftr_SETTLED (REF_NO, Record_No, ITEM_CD, FTR_REF_DATE, QTY, Rate, Rate_WOT, Avg_Cost, LOC_CODE) values (@p0, 1, 'T001', @p1, @p2, @p3, @p3, 1, @p4)", line(0), today, line(2), line(3), line(1))
+        Next
+        Trans(db)
+        PrisaTro.PrisaTro_General_Variables.M_Company_Data.MCB = "LOCAL"
+        Dim shown As List(Of String()) = Nothing
+        Using answers As New ModalAnswerer, form As New PrisaTro.Frm_Consumption_Details(True, "ADMIN", "", "MSSQL", db.Name, db.Server, "00002")
+            answers.Answer = Function(f)
+                                 If TypeOf f IsNot PrisaTro.Frm_Report_Viewer Then Return False
+                                 shown = ModalAnswerer.Shown(ModalAnswerer.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "fg1"))
+                                 f.Close()
+                                 Return True
+                             End Function
+            form.Show()
+            Application.DoEvents()
+            ModalAnswerer.Find(Of Button)(form, "Cmd_Day_Summary_All_Locations").PerformClick()
+            Assert.DoesNotContain(answers.Told, Function(t) t.Contains("not found") OrElse t.Contains("rror"))
+        End Using
+        Assert.NotNull(shown)
+        Dim head = shown(0).ToList()
+        Assert.Equal({"18.00"}, shown.Skip(1).Where(Function(r) r(head.IndexOf("SaleValueWithoutVAT")) <> "").Select(Function(r) r(head.IndexOf("SaleValueWithoutVAT"))))
+    End Sub
+
 End Class
