@@ -240,6 +240,31 @@ Public Class PrisaTroFormsTests
 
 #End Region
 
+#Region "Frm_Payment_Method_Master"
+
+    <Fact>
+    Public Sub PaymentMethod_Added_WithATickedLocation_KeepsThatLocationUnderItsOwnCode()
+        Dim db = StoreDatabase()
+        db.Execute("update FI_Company_MASTER set MCB = @p0", "SERVER")
+        db.Execute("insert into FI_LOC_MASTER (LOC_CODE, LOC_SNAME, LOC_NAME, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) values (@p0, @p1, @p1, 'N', '00001', @p1)", "00009", "Marina")
+        Using answers As New Answerer, form As New PrisaTro.Frm_Payment_Method_Master(True, User, "", "MSSQL", db.Name, db.Server, "00002")
+            form.Show()
+            Application.DoEvents()
+            Find(Of Button)(form, "Cmd_Add").PerformClick()
+            Find(Of TextBox)(form, "Txt_Name").Text = "Talabat"
+            Find(Of TextBox)(form, "Txt_Name_Of_Country").Text = "UAE"
+            Dim locations = Find(Of CheckedListBox)(form, "Lst_Locations")
+            locations.SetItemChecked(locations.Items.IndexOf("Marina"), True)
+            Find(Of Button)(form, "Cmd_Save").PerformClick()
+            Application.DoEvents()
+        End Using
+        Dim code = db.Scalar("select Code from FI_Payment_Method_Master where Name = @p0", "Talabat")
+        Assert.NotNull(code)
+        Assert.Equal({"Marina"}, db.Query("select Loc_Code from fi_driver_master_location where Driver_ID = @p0", code).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)).Trim()))
+    End Sub
+
+#End Region
+
 #Region "Frm_Purchase and Frm_Purchase_Return"
 
     Private Const Password As String = "secret"
