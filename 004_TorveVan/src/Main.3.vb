@@ -17,15 +17,15 @@ Partial Module Main
         ' False selects SQL Server through SQLOLEDB. True selects the Jet Access file at
         ' M_IXBEVO_DB_Path_For_access.
         If M_MS_Access_Database = False Then
-            ' Server, database, user and password are joined without quoting, so none of them may
-            ' contain a semicolon. The builder parses this text, and the string returned is its
-            ' parsed form.
+            ' Server and database are joined without quoting, so neither may contain a semicolon.
+            ' The user and password are added through the builder, which quotes them where needed.
+            ' The string returned is the builder's parsed form.
             lOleDBConn.ConnectionString = "Provider=SQLOLEDB" & _
                                           ";Server=" & M_IXBEVO_SQL_SERVER_NAME & _
                                           "; Database=" & M_IXBEVO_SQL_DB_NAME & _
-                                          "; User ID=" & M_SQL_User & _
-                                          "; Password=" & M_SQL_Password & _
                                           ";Extended Properties=Connect Timeout=" & M_Connection_Time_Out
+            lOleDBConn.Add("User ID", M_SQL_User)
+            lOleDBConn.Add("Password", M_SQL_Password)
 
             Return lOleDBConn.ConnectionString
         Else
@@ -55,9 +55,9 @@ Partial Module Main
             lOleDBConn.ConnectionString = "Provider=SQLOLEDB" & _
                                       ";Server=" & M_IXBEVO_SQL_SERVER_NAME & _
                                       "; Database=" & M_IXBEVO_SQL_DB_NAME & _
-                                      "; User ID=" & M_SQL_User & _
-                                      "; Password=" & M_SQL_Password & _
                                       ";Extended Properties=Connect Timeout=" & M_Connection_Time_Out
+            lOleDBConn.Add("User ID", M_SQL_User)
+            lOleDBConn.Add("Password", M_SQL_Password)
 
             Return lOleDBConn.ConnectionString
         Else
@@ -82,9 +82,9 @@ Partial Module Main
             M_SQL_Password = PrisaTroTrans.PassWord_Against_Policy(M_IXBEVO_SQL_PASSWORD)
         End If
         lOleDBConn.ConnectionString = "Data Source=" & M_IXBEVO_SQL_SERVER_NAME & _
-                                      ";Initial Catalog=" & M_IXBEVO_SQL_DB_NAME & _
-                                      ";User ID=" & M_SQL_User & _
-                                      ";Password=" & M_SQL_Password
+                                      ";Initial Catalog=" & M_IXBEVO_SQL_DB_NAME
+        lOleDBConn.Add("User ID", M_SQL_User)
+        lOleDBConn.Add("Password", M_SQL_Password)
         Return lOleDBConn.ConnectionString
     End Function
 
@@ -101,7 +101,8 @@ Partial Module Main
             End If
             ' The login is always sa; only the password comes from company data. The server name
             ' is trimmed but the database name is not.
-            lOleDBConn.ConnectionString = "Provider=SQLOLEDB" & ";Server=" & M_Company_Data.RServer_Name.Trim & "; Database=" & M_Company_Data.RSDB_Name & "; User ID=sa; Password=" & M_Company_Data.RServer_PWD & ";Extended Properties=Connect Timeout=" & M_Connection_Time_Out
+            lOleDBConn.ConnectionString = "Provider=SQLOLEDB" & ";Server=" & M_Company_Data.RServer_Name.Trim & "; Database=" & M_Company_Data.RSDB_Name & "; User ID=sa;Extended Properties=Connect Timeout=" & M_Connection_Time_Out
+            lOleDBConn.Add("Password", M_Company_Data.RServer_PWD)
 
             Return lOleDBConn.ConnectionString
         Else
