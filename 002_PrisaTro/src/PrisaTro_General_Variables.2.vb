@@ -187,8 +187,9 @@ Partial Module PrisaTro_General_Variables
             If M_SQL_Password = "POLICY002" Then
                 M_SQL_Password = "YOUR_SQL_PASSWORD"
             End If
-            m_strCon_Builder.ConnectionString = "Data Source=" + M_IXBEVO_SQL_SERVER_NAME + ";Initial Catalog=" + M_IXBEVO_SQL_DB_NAME + ";" _
-                                                + "User ID=" + M_SQL_User + ";Password=" + M_SQL_Password
+            m_strCon_Builder.ConnectionString = "Data Source=" + M_IXBEVO_SQL_SERVER_NAME + ";Initial Catalog=" + M_IXBEVO_SQL_DB_NAME
+            m_strCon_Builder.Add("User ID", M_SQL_User)
+            m_strCon_Builder.Add("Password", M_SQL_Password)
             Return m_strCon_Builder.ConnectionString
         End If
 
