@@ -93,7 +93,9 @@ Partial Public Class Transactions
     ' seconds, and 32767 is the largest packet size allowed.
     If M_MS_Access_Database = False Then
       Dim objOleConnSB As OleDbConnectionStringBuilder = New OleDbConnectionStringBuilder()
-      objOleConnSB.ConnectionString = "Provider=SQLOLEDB;" + "Server=" + M_IXBEVO_SQL_SERVER_NAME + "; Database=" + M_IXBEVO_SQL_DB_NAME + "; User ID=" + M_SQL_User + ";Password=" + M_SQL_Password + ";Connect Timeout=6000;Min Pool size=50;Packet Size=32767"
+      objOleConnSB.ConnectionString = "Provider=SQLOLEDB;" + "Server=" + M_IXBEVO_SQL_SERVER_NAME + "; Database=" + M_IXBEVO_SQL_DB_NAME + ";Connect Timeout=6000;Min Pool size=50;Packet Size=32767"
+      objOleConnSB.Add("User ID", M_SQL_User)
+      objOleConnSB.Add("Password", M_SQL_Password)
       Return objOleConnSB.ConnectionString
     Else
       Dim objOleConnSB As OleDbConnectionStringBuilder = New OleDbConnectionStringBuilder()
@@ -109,7 +111,9 @@ Partial Public Class Transactions
     If M_MS_Access_Database = False Then
       Dim objOleConnSB As OleDbConnectionStringBuilder = New OleDbConnectionStringBuilder()
       ' The database name is always IXBEVO_MAIN here, whatever M_IXBEVO_SQL_DB_NAME holds.
-      objOleConnSB.ConnectionString = "Provider=SQLOLEDB;" + "Server=" + M_IXBEVO_SQL_SERVER_NAME + "; Database=" + lvar_SQL_DB_Name + "; User ID=" + M_SQL_User + ";Password=" + M_SQL_Password + ";Connect Timeout=6000;Min Pool size=50;Packet Size=32767"
+      objOleConnSB.ConnectionString = "Provider=SQLOLEDB;" + "Server=" + M_IXBEVO_SQL_SERVER_NAME + "; Database=" + lvar_SQL_DB_Name + ";Connect Timeout=6000;Min Pool size=50;Packet Size=32767"
+      objOleConnSB.Add("User ID", M_SQL_User)
+      objOleConnSB.Add("Password", M_SQL_Password)
       Return objOleConnSB.ConnectionString
     Else
       Dim objOleConnSB As OleDbConnectionStringBuilder = New OleDbConnectionStringBuilder()
