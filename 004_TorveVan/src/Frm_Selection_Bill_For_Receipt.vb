@@ -259,7 +259,7 @@ Public Class Frm_Selection_Bill_For_Receipt
     Private Sub fg1_AfterRowColChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles fg1.AfterRowColChange
         If fg1.Row > 0 Then
             Try
-                Dim X_Selected_Invoice_No As Long = CLng(fg1(fg1.Row, fg1.Cols.IndexOf("Invoice No").ToString.Trim).ToString.Trim)
+                Dim X_Selected_Invoice_No As Long = CLng(fg1(fg1.Row, fg1.Cols.IndexOf("Invoice No")).ToString.Trim)
                 M_Proc_LoadInvoice(X_Selected_Invoice_No, Fg_Item_Detail, LBL_Temp, LBL_Temp, LBL_Temp, LBL_Temp, LBL_Temp, LBL_Temp, LBL_Temp, LBL_Temp, LBL_Temp, Nothing, Nothing, LBL_Temp, True, lbl_bill_note, XX_Disc_Per, LBL_Temp, Nothing, Txt_Disc_Remark_H, "")
             Catch
             End Try
@@ -298,15 +298,15 @@ Public Class Frm_Selection_Bill_For_Receipt
             MsgBoxThinkSoft1.Dispose()
             Exit Sub
         End If
-        X_Selected_Invoice_No = CLng(fg1(fg1.Row, fg1.Cols.IndexOf("Invoice No").ToString.Trim).ToString.Trim)
-        X_Selected_Invoice_Type = fg1(fg1.Row, fg1.Cols.IndexOf("Type").ToString.Trim).ToString.Trim
-        X_Selected_Invoice_GrossAmount = fg1(fg1.Row, fg1.Cols.IndexOf("Gross Amount").ToString.Trim).ToString.Trim
-        X_Selected_Invoice_DiscAmount = fg1(fg1.Row, fg1.Cols.IndexOf("DiscAmt").ToString.Trim).ToString.Trim
-        X_Selected_Invoice_NetAmount = fg1(fg1.Row, fg1.Cols.IndexOf("Net Amount").ToString.Trim).ToString.Trim
-        X_Selected_Invoice_ModeRef = fg1(fg1.Row, fg1.Cols.IndexOf("ModeRef").ToString.Trim).ToString.Trim
-        X_Selected_Invoice_TaxAmount = fg1(fg1.Row, fg1.Cols.IndexOf("Tax_Amount").ToString.Trim).ToString.Trim
+        X_Selected_Invoice_No = CLng(fg1(fg1.Row, fg1.Cols.IndexOf("Invoice No")).ToString.Trim)
+        X_Selected_Invoice_Type = fg1(fg1.Row, fg1.Cols.IndexOf("Type")).ToString.Trim
+        X_Selected_Invoice_GrossAmount = fg1(fg1.Row, fg1.Cols.IndexOf("Gross Amount")).ToString.Trim
+        X_Selected_Invoice_DiscAmount = fg1(fg1.Row, fg1.Cols.IndexOf("DiscAmt")).ToString.Trim
+        X_Selected_Invoice_NetAmount = fg1(fg1.Row, fg1.Cols.IndexOf("Net Amount")).ToString.Trim
+        X_Selected_Invoice_ModeRef = fg1(fg1.Row, fg1.Cols.IndexOf("ModeRef")).ToString.Trim
+        X_Selected_Invoice_TaxAmount = fg1(fg1.Row, fg1.Cols.IndexOf("Tax_Amount")).ToString.Trim
         ' A null DateTime cell cannot convert to Date.
-        X_Selected_Invoice_Date = fg1(fg1.Row, fg1.Cols.IndexOf("DateTime").ToString.Trim)
+        X_Selected_Invoice_Date = fg1(fg1.Row, fg1.Cols.IndexOf("DateTime"))
 
         Dim Frm As New Frm_Receipt_Settlement(X_Selected_Invoice_No, X_Selected_Invoice_Type, X_Selected_Invoice_ModeRef, X_Selected_Invoice_Date, X_Selected_Invoice_GrossAmount, X_Selected_Invoice_DiscAmount, X_Selected_Invoice_NetAmount, X_Selected_Invoice_TaxAmount)
         Frm.ShowDialog()
@@ -348,7 +348,7 @@ Public Class Frm_Selection_Bill_For_Receipt
         lbl_Mode_No_Text.Text = ""
         Dim X_Corp_Name As String = ""
         Try
-            X_OrderType = CShort(fg1(fg1.Row, fg1.Cols.IndexOf("OrderType").ToString.Trim))
+            X_OrderType = CShort(fg1(fg1.Row, fg1.Cols.IndexOf("OrderType")))
         Catch ex As Exception
             ' Without an OrderType value, all four summary labels stay blank.
             Exit Sub
@@ -371,12 +371,12 @@ Public Class Frm_Selection_Bill_For_Receipt
         End If
 
         Try
-            X_DCP_REF_NO = CStr(fg1(fg1.Row, fg1.Cols.IndexOf("ModeRef").ToString.Trim))
+            X_DCP_REF_NO = CStr(fg1(fg1.Row, fg1.Cols.IndexOf("ModeRef")))
             If X_OrderType = "4" Then
-                X_DCP_REF_NO = CStr(fg1(fg1.Row, fg1.Cols.IndexOf("ContactNo").ToString.Trim))
+                X_DCP_REF_NO = CStr(fg1(fg1.Row, fg1.Cols.IndexOf("ContactNo")))
                 ' Corporate rows use the caller's phone (ContactNo) for the lookup and the
                 ' customer name for the caption.
-                X_Corp_Name = CStr(fg1(fg1.Row, fg1.Cols.IndexOf("Cname").ToString.Trim))
+                X_Corp_Name = CStr(fg1(fg1.Row, fg1.Cols.IndexOf("Cname")))
 
             End If
         Catch ex As Exception
@@ -748,8 +748,8 @@ Public Class Frm_Selection_Bill_For_Receipt
             For X = 1 To Frm.fg1.Rows.Count - 1
                 ' A ticked box reads as either "True" or "1", and both count.
                 If Frm.fg1(X, 1).ToString.Trim = "True" Or Frm.fg1(X, 1).ToString.Trim = "1" Then
-                    Dim X_Invoice_NO As Long = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Invoice No").ToString.Trim)
-                    Dim X_Invoice_Amount As Double = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount").ToString.Trim)
+                    Dim X_Invoice_NO As Long = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Invoice No"))
+                    Dim X_Invoice_Amount As Double = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount"))
                     ' A failed bill shows its message and is left out of the slip and the total.
                     ' The other bills still go ahead.
                     X_Return_Value = Process_Receipt(X_Invoice_NO, X_Return_String)
@@ -760,21 +760,21 @@ Public Class Frm_Selection_Bill_For_Receipt
                     Else
 
                         XXX_Invoice_No = X_Invoice_NO
-                        X_Driver_Code = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Driver").ToString.Trim)
+                        X_Driver_Code = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Driver"))
                         If Not IsDBNull(Frm.fg1(X, Frm.fg1.Cols.IndexOf("CName"))) Then
-                            X_Driver_Name = Frm.fg1(X, Frm.fg1.Cols.IndexOf("CName").ToString.Trim)
+                            X_Driver_Name = Frm.fg1(X, Frm.fg1.Cols.IndexOf("CName"))
                         Else
                             ' A missing name becomes a single space, so the "Customer :" line is
                             ' still printed.
                             X_Driver_Name = " "
                         End If
                         If Not IsDBNull(Frm.fg1(X, Frm.fg1.Cols.IndexOf("Addl1"))) Then
-                            X_Driver_Addl1 = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Addl1").ToString.Trim)
+                            X_Driver_Addl1 = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Addl1"))
                         Else
                             X_Driver_Addl1 = ""
                         End If
                         If Not IsDBNull(Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount"))) Then
-                            XX_Selected_Amount = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount").ToString.Trim)
+                            XX_Selected_Amount = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount"))
                         Else
                             XX_Selected_Amount = 0
                         End If
@@ -960,8 +960,8 @@ Public Class Frm_Selection_Bill_For_Receipt
         If Frm.XX_To_Be_Processed = True Then
             For X = 1 To Frm.fg1.Rows.Count - 1
                 If Frm.fg1(X, 1).ToString.Trim = "True" Or Frm.fg1(X, 1).ToString.Trim = "1" Then
-                    Dim X_Invoice_NO As Long = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Invoice No").ToString.Trim)
-                    Dim X_Invoice_Amount As Double = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount").ToString.Trim)
+                    Dim X_Invoice_NO As Long = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Invoice No"))
+                    Dim X_Invoice_Amount As Double = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount"))
                     X_Return_Value = Process_Receipt(X_Invoice_NO, X_Return_String)
                     If X_Return_Value = False Then
                         Dim MsgBoxThinkSoft As New MsgBoxThinkSoft(M_MsgBox_Title, X_Return_String, "", True, 0, True)
@@ -969,10 +969,10 @@ Public Class Frm_Selection_Bill_For_Receipt
                         MsgBoxThinkSoft.Dispose()
                     Else
                         XXX_Invoice_No = X_Invoice_NO
-                        X_Driver_Code = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Driver").ToString.Trim)
-                        X_Driver_Name = Frm.fg1(X, Frm.fg1.Cols.IndexOf("CName").ToString.Trim)
-                        X_Driver_Addl1 = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Addl1").ToString.Trim)
-                        XX_Selected_Amount = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount").ToString.Trim)
+                        X_Driver_Code = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Driver"))
+                        X_Driver_Name = Frm.fg1(X, Frm.fg1.Cols.IndexOf("CName"))
+                        X_Driver_Addl1 = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Addl1"))
+                        XX_Selected_Amount = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount"))
                         X_Invoice_Date = Format(Frm.fg1(X, Frm.fg1.Cols.IndexOf("Date")), "dd/MM/yyyy")
                         X_Total_Amt += XX_Selected_Amount
                         X_Printing_String += "Driver : " & X_Driver_Code & vbNewLine
