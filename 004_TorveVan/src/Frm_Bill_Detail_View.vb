@@ -14,11 +14,11 @@ Public Class Frm_Bill_Detail_View
 
         ' Widths are looked up by column name, so these names must match the headers defined
         ' above.
-        fg1.Cols(fg1.Cols.IndexOf("Name").ToString.Trim).Width = 300
-        fg1.Cols(fg1.Cols.IndexOf("Qty").ToString.Trim).Width = 75
-        fg1.Cols(fg1.Cols.IndexOf("Rate").ToString.Trim).Width = 75
-        fg1.Cols(fg1.Cols.IndexOf("Amount").ToString.Trim).Width = 75
-        fg1.Cols(fg1.Cols.IndexOf("Punch D.Time").ToString.Trim).Width = 125
+        fg1.Cols(fg1.Cols.IndexOf("Name")).Width = 300
+        fg1.Cols(fg1.Cols.IndexOf("Qty")).Width = 75
+        fg1.Cols(fg1.Cols.IndexOf("Rate")).Width = 75
+        fg1.Cols(fg1.Cols.IndexOf("Amount")).Width = 75
+        fg1.Cols(fg1.Cols.IndexOf("Punch D.Time")).Width = 125
     End Sub
     Private Sub Frm_Bill_Detail_View_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call Resize_Form(Me)
