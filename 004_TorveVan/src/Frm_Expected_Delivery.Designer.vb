@@ -59,7 +59,7 @@ Partial Class Frm_Expected_Delivery
         '
         'Dt_DeliveryDateTime
         '
-        Me.Dt_DeliveryDateTime.CustomFormat = "dd/MMMM/yyyy hh:mm"
+        Me.Dt_DeliveryDateTime.CustomFormat = "dd/MMMM/yyyy HH:mm"
         Me.Dt_DeliveryDateTime.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Dt_DeliveryDateTime.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Dt_DeliveryDateTime.Location = New System.Drawing.Point(15, 48)
