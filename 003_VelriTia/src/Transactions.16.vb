@@ -79,6 +79,8 @@ Partial Public Class Transactions
             Else
                 X_Action_No_History = 1
             End If
+        Else
+            X_Action_No_History = X_Action_No
         End If
         X_Column_Names_str = "HS_Action_No,HS_Action_Mode,HS_Computer_Name,HS_Computer_IP," & _
                             "HS_Computer_MAC_ID,HS_Window_User_Name,HS_IXBEVO_User_Name,HS_TRANS_CLIENTPC_DATE"
