@@ -128,6 +128,8 @@ Partial Public Class Transactions
             Else
                 mActionNo = 1
             End If
+        Else
+            mActionNo = X_Action_No
         End If
         mSql_Select_One = "HS_Action_No,HS_Action_Mode,HS_Computer_Name,HS_Computer_IP,HS_Computer_MAC_ID,HS_Window_User_Name,HS_IXBEVO_User_Name,HS_TRANS_CLIENTPC_DATE"
         ' The order of these values must match the column order in mSql_Select_One. The client
