@@ -42,6 +42,7 @@ Partial Public Class Transactions
         End If
 
 
+        Try
         mSqlQuery = "select * from FI_ITMMAST_LINK_IXBEVO_ITMMAST where item_cd='" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
         mIXBEVO_DataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mCompany_Code)
         If mIXBEVO_DataSet.Tables(0).Rows.Count > 0 Then
@@ -64,16 +65,17 @@ Partial Public Class Transactions
                         mSqlInsert = mSqlInsert & "'" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
                         ' Val turns a blank or non-numeric conversion factor into 0, which records
                         ' a zero quantity.
-                        mSqlInsert = mSqlInsert & "," & Val(mIXBEVO_DataSet.Tables(0).Rows(I)("CONVERSION_FACTOR").ToString.Trim) * Val(X_Menu_Qty)
+                        mSqlInsert = mSqlInsert & "," & SqlNumber(Val(mIXBEVO_DataSet.Tables(0).Rows(I)("CONVERSION_FACTOR").ToString.Trim) * Val(X_Menu_Qty))
                         mSqlInsert = mSqlInsert & ",'" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
                         mSqlInsert = mSqlInsert & ",'" & Replace(X_Ref_no, "'", "''") & "'"
-                        mSqlInsert = mSqlInsert & "," & X_Menu_Qty
+                        mSqlInsert = mSqlInsert & "," & SqlNumber(X_Menu_Qty)
                         mSqlInsert = mSqlInsert & "," & X_Record_No
                         mSqlInsert = mSqlInsert & ",'" & Replace(X_Date_ddMMMyyyy, "'", "''") & "'"
                         mSqlInsert = mSqlInsert & ",'" & Replace(X_Main_Menu_Item.Trim, "'", "''") & "'"
                         mSqlInsert = mSqlInsert & "," & X_Food_Dept_Code
                         mSqlInsert = mSqlInsert & ")"
                         ExecuteSQL_Current_Session_NEW(mSqlInsert, mCompany_Code) ' Need to change to Revenue
+                        If mCompany_Code.Trim <> "" Then Throw New Exception(mCompany_Code)
 
                     End If
                 Else
@@ -108,16 +110,17 @@ Partial Public Class Transactions
                     mSqlInsert = "insert into " & X_Table_Name & "(item_cd,Qty,For_Item_Cd,Ref_no,Menu_Qty,Record_No,Ref_date,Main_Menu_Item,Food_Dept_Code)"
                     mSqlInsert = mSqlInsert & " values("
                     mSqlInsert = mSqlInsert & "'" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
-                    mSqlInsert = mSqlInsert & "," & X_Qty
+                    mSqlInsert = mSqlInsert & "," & SqlNumber(X_Qty)
                     mSqlInsert = mSqlInsert & ",'" & Replace(X_SubAssy_Code.Trim, "'", "''") & "'"
                     mSqlInsert = mSqlInsert & ",'" & Replace(X_Ref_no, "'", "''") & "'"
-                    mSqlInsert = mSqlInsert & "," & X_Menu_Qty
+                    mSqlInsert = mSqlInsert & "," & SqlNumber(X_Menu_Qty)
                     mSqlInsert = mSqlInsert & "," & X_Record_No
                     mSqlInsert = mSqlInsert & ",'" & Replace(X_Date_ddMMMyyyy, "'", "''") & "'"
                     mSqlInsert = mSqlInsert & ",'" & Replace(X_Main_Menu_Item.Trim, "'", "''") & "'"
                     mSqlInsert = mSqlInsert & "," & X_Food_Dept_Code
                     mSqlInsert = mSqlInsert & ")"
                     ExecuteSQL_Current_Session_NEW(mSqlInsert, mCompany_Code) ' Need to change to Revenue
+                    If mCompany_Code.Trim <> "" Then Throw New Exception(mCompany_Code)
                 End If
 
             End If
@@ -126,6 +129,7 @@ Partial Public Class Transactions
         End If
 
 
+        Finally
         ' This close pairs with the open above and runs only for the call that opened it.
         If X_Start_Connection_Required = True Then
             If M_MS_Access_Database = True Then
@@ -140,6 +144,7 @@ Partial Public Class Transactions
             End If
 
         End If
+        End Try
 
     End Sub
 
@@ -169,7 +174,7 @@ Partial Public Class Transactions
         If mSqlDataSet.Tables(0).Rows.Count > 0 Then
 
             For I As Int16 = 0 To mSqlDataSet.Tables(0).Rows.Count - 1
-                Check_BOM(mSqlDataSet.Tables(0).Rows(I)("item_cd").ToString.Trim, mSqlDataSet.Tables(0).Rows(I)("for_item").ToString.Trim, X_Ref_no, X_Table_Name, mSqlDataSet.Tables(0).Rows(I)("qty"), X_Menu_Qty, X_Record_No, X_Ref_Date_ddMMMyyyy, X_Main_Menu_Item)
+                Check_BOM(mSqlDataSet.Tables(0).Rows(I)("item_cd").ToString.Trim, mSqlDataSet.Tables(0).Rows(I)("for_item").ToString.Trim, X_Ref_no, X_Table_Name, mSqlDataSet.Tables(0).Rows(I)("qty") * X_Qty, X_Menu_Qty, X_Record_No, X_Ref_Date_ddMMMyyyy, X_Main_Menu_Item)
             Next
 
         Else
@@ -179,13 +184,12 @@ Partial Public Class Transactions
                 mDataSet_BOM = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mCompany_Code)
                 ' mCompany_Code is set to "" above, so whenever an std_qty row exists the quantity
                 ' is divided by it, e.g. qty 2 with std_qty 4 records 0.5. Only the first matching
-                ' row is used. Because X_Qty is a Double, an std_qty of 0 gives Infinity (or NaN
-                ' when X_Qty is 0) rather than an error.
+                ' row is used. An std_qty of 0 leaves the quantity as it is.
                 If mCompany_Code.Trim = "" Then
                     If mDataSet_BOM.Tables.Count > 0 Then
                         If mDataSet_BOM.Tables(0).Rows.Count > 0 Then
                             mStd_Qty = Val(mDataSet_BOM.Tables(0).Rows(0).Item(0).ToString)
-                            X_Qty = X_Qty / mStd_Qty
+                            If mStd_Qty <> 0 Then X_Qty = X_Qty / mStd_Qty
                         End If
                     End If
                 End If
@@ -194,15 +198,16 @@ Partial Public Class Transactions
                 mSqlQuery = "insert into " & X_Table_Name & "(item_cd,Qty,For_Item_Cd,Ref_no,Menu_Qty,Record_No,ref_date,Main_Menu_Item)"
                 mSqlQuery = mSqlQuery & " values("
                 mSqlQuery = mSqlQuery & "'" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
-                mSqlQuery = mSqlQuery & "," & X_Qty & ""
+                mSqlQuery = mSqlQuery & "," & SqlNumber(X_Qty)
                 mSqlQuery = mSqlQuery & ",'" & Replace(X_SubAssy_Code.Trim, "'", "''") & "'"
                 mSqlQuery = mSqlQuery & ",'" & Replace(X_Ref_no, "'", "''") & "'"
-                mSqlQuery = mSqlQuery & "," & X_Menu_Qty
+                mSqlQuery = mSqlQuery & "," & SqlNumber(X_Menu_Qty)
                 mSqlQuery = mSqlQuery & "," & X_Record_No
                 mSqlQuery = mSqlQuery & ",'" & Replace(X_Ref_Date_ddMMMyyyy, "'", "''") & "'"
                 mSqlQuery = mSqlQuery & ",'" & Replace(X_Main_Menu_Item, "'", "''") & "'"
                 mSqlQuery = mSqlQuery & ")"
                 ExecuteSQL_Current_Session_NEW(mSqlQuery, mCompany_Code) ' Need to change to Revenue
+                If mCompany_Code.Trim <> "" Then Throw New Exception(mCompany_Code)
             End If
 
         End If
