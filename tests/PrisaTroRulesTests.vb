@@ -223,4 +223,43 @@ Public Class PrisaTroRulesTests
         Assert.Equal({"18.00"}, shown.Skip(1).Where(Function(r) r(head.IndexOf("SaleValueWithoutVAT")) <> "").Select(Function(r) r(head.IndexOf("SaleValueWithoutVAT"))))
     End Sub
 
+    <Fact>
+    Public Sub CombineInvoice_MovedLine_KeepsItsUserAndStation()
+        Dim db = StartedDatabase.Create()
+        db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2", "U.A.E.")
+        Item(db, "T001", "Masala Tea", 1, "Exclusive")
+        Item(db, "C001", "Cold Coffee", 2, "Exclusive")
+        Dim message = ""
+        Dim invoice As Long = 0
+        Using answers As New ModalAnswerer
+            Assert.True(Trans(db).M_Proc_Save_INVOICE(0, "00002", Bill("0", {"T001", "Masala Tea", "1", "100"}), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, invoice), message)
+            Assert.True(Trans(db).M_Proc_Save_INVOICE(0, "00002", Bill("0", {"C001", "Cold Coffee", "1", "50"}), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, invoice), message)
+            ' The tea was taken by user 7 at station 3.
+            db.Execute("update FI_GIISFTR set userID = 7, StationID = 3 where REF_NO = 1")
+            Assert.True(Trans(db).M_Proc_Save_Combine_INVOICE("T5", 1, 2, "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", 1, "STATION1", 1, "ADMIN", "", message), message)
+        End Using
+        Dim moved = db.Query("select userID, StationID from FI_GIISFTR where REF_NO = 2 and ITEM_CD = 'T001'")
+        Assert.Equal(1, moved.Rows.Count)
+        Assert.Equal(7, CInt(moved.Rows(0)("userID")))
+        Assert.Equal(3, CInt(moved.Rows(0)("StationID")))
+    End Sub
+
+    <Fact>
+    Public Sub ServiceProvider_FirstOfItsLocation_GetsNumberOne()
+        Dim db = StartedDatabase.Create()
+        db.Execute("delete from FI_Service_Provider")
+        Dim row As New DataTable("FI_Service_Provider")
+        For Each column In {"First_name", "Middle_name", "Last_name", "Mobile_No", "loc_code", "Active_InActive", "Comm_Per"}
+            row.Columns.Add(column, GetType(String))
+        Next
+        row.Rows.Add("Asha", "", "", "0501112222", "00002", "Active", "0")
+        Dim ds As New DataSet("DS")
+        ds.Tables.Add(row)
+        Dim message = ""
+        Using answers As New ModalAnswerer
+            Assert.True(Trans(db).M_Proc_Save_FI_Service_Provider("ADD", "00002", ds.GetXml(), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message), message)
+        End Using
+        Assert.Equal(1, CInt(db.Scalar("select Service_Provider_ID from FI_Service_Provider where First_name = 'Asha'")))
+    End Sub
+
 End Class
