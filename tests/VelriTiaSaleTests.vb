@@ -167,4 +167,26 @@ Public Class VelriTiaSaleTests
         Assert.Equal(before, Snapshot(db))
     End Sub
 
+    ''' <summary>A menu item linked to a stock item whose bill of materials has a sub-assembly: the
+    ''' base ingredient's consumption is its quantity in the sub-assembly times the sub-assembly's
+    ''' quantity in the stock item.</summary>
+    <Fact>
+    Public Sub Consumption_OfATwoLevelBillOfMaterials_MultipliesThroughTheLevels()
+        Dim db = SaleDatabase()
+        db.Execute("alter table Bommast add qty decimal(18,5)")
+        db.Execute("alter table FI_ITMMAST add food_dept_code int")
+        db.Execute("insert into FI_ITMMAST_LINK_IXBEVO_ITMMAST (ITEM_CD, IXBEVO_ITEM_CD, CONVERSION_FACTOR, Deduct_BOM_Y_N) values ('M1', 'R1', 1, 'Y')")
+        ' R1 takes 2 of the sub-assembly S1; S1 takes 3 of the ingredient L1.
+        db.Execute("insert into Bommast (for_item, item_cd, qty, std_qty) values ('R1', 'S1', 2, 1)")
+        db.Execute("insert into Bommast (for_item, item_cd, qty, std_qty) values ('S1', 'L1', 3, 1)")
+        db.Execute("insert into FI_GIISFTR (REF_NO, Record_No, ITEM_CD, ItemID, QTY, UNIT, Rate, FTR_REF_DATE, KOTNO, loc_code) values (1, 1, 'M1', 0, 1, 'Pcs', 10, @p0, 1, '00003')", DateTime.Today)
+        Dim s = Session(db)
+        Assert.True(s.CompanyMast_Into_Memory())
+        Dim result As DataSet = Nothing
+        Dim message = ""
+        Dim tables() As String = Nothing
+        Assert.True(s.FI_FoodItems_Consumption_Process_Calculation("00003", Nothing, result, message, "", False, 1, tables, False), message)
+        Assert.Equal(6D, Convert.ToDecimal(db.Scalar("select Qty from " & tables(3) & " where item_cd = 'L1'")))
+    End Sub
+
 End Class
