@@ -89,7 +89,7 @@ Partial Public Class Transactions
         X_Common_Values_Str = X_Action_No_History & ",'" & Replace(X_Action_Mode, "'", "''") & "','" & Replace(Trim(M_CLIENT_ComputerName), "'", "''") _
                             & "','" & Replace(M_CLIENT_Computer_IP, "'", "''") & "','" & Replace(M_CLIENT_MAC_ADDRESS, "'", "''") & "','" _
                             & Replace(M_CLIENT_Computer_User_Name, "'", "''") & "','" & Replace(M_User_Name, "'", "''") _
-                            & "','" & Format(Now, "dd-MMM-yyyy hh:mm:ss") & "'"
+                            & "','" & Format(Now, "dd-MMM-yyyy HH:mm:ss") & "'"
 
         ' The 1=-1 condition returns no rows but still returns the full column schema of the
         ' history table.
