@@ -30,6 +30,7 @@ Partial Public Class PrisaTroTrans
             X_Return_String = "Action tag is wrong........!"
             Return False
         End If
+        pAction = pAction.Trim.ToUpper
 
         ' Whitespace-only XML is treated as missing.
         If pXML.Trim = "" Then
