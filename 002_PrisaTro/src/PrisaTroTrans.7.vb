@@ -332,6 +332,7 @@ Partial Public Class PrisaTroTrans
             X_Return_String = "Action tag is wrong........!"
             Return False
         End If
+        pAction = pAction.Trim.ToUpper
 
 
         If pXML.Trim = "" Then
