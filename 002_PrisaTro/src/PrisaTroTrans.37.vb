@@ -5,8 +5,8 @@ Partial Public Class PrisaTroTrans
 
     ''' <summary>
     ''' Saves, modifies or deletes one food department from the first row of the XML. The check
-    ''' below accepts any case and padding, but the branches compare pAction exactly. Only "ADD",
-    ''' "MODIFY" and "DELETE" in upper case without spaces run a statement.
+    ''' below accepts any case and padding, and pAction is then trimmed and upper-cased for the
+    ''' branches below.
     ''' </summary>
     Public Function M_Proc_Save_FI_Food_Dept_MASTER(ByVal pAction As String, _
                                                 pXML As String, _
@@ -38,6 +38,7 @@ Partial Public Class PrisaTroTrans
             X_Return_String = "Action tag is wrong........!"
             Return False
         End If
+        pAction = pAction.Trim.ToUpper
 
         If pXML.Trim = "" Then
             X_Return_String = "Please pass XML Data ...........!"
