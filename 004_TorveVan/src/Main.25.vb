@@ -218,7 +218,7 @@ Partial Module Main
                 SQL = SQL & " order by b.RecordNo asc"
             End If
         Else
-            SQL = SQL & " order by b.RecordNo"
+            SQL = SQL & " order by b.Record_No"
         End If
         If X_Request_Mode = "Receipt" Then
             SQL = SQL.Replace("FI_GIISHEAD", "FI_GIISHEAD_SETTLED")
