@@ -5,7 +5,7 @@ Partial Public Class PrisaTroTrans
     ''' <summary>
     ''' Recalculates and writes the tax, charges and net and gross rates of every line of bill
     ''' X_Ref_No. It returns False with X_Return_Error set when the price modes are mixed or a read
-    ''' reports an error.
+    ''' or a line update reports an error.
     ''' </summary>
     Public Function Update_Tax_Module(ByVal X_Ref_No As Long, ByRef X_Return_Error As String, Optional ByVal X_Sale_Or_Receipt As String = "", Optional ByVal X_Connection_Required As Boolean = False) As Boolean
         Dim mDataSet As New DataSet()
@@ -107,6 +107,7 @@ Partial Public Class PrisaTroTrans
             mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSQLStr, mErrorStr, True)
             If mErrorStr.Trim <> "" Then
                 X_Return_Error = mErrorStr
+                Return False
             End If
 
 
@@ -184,9 +185,13 @@ Partial Public Class PrisaTroTrans
                 mSQLStr = mSQLStr & " and  record_no = " & Val(mDataSet.Tables(0).Rows(mRow).Item("record_no").ToString.Trim)
 
                 ExecuteSQL_Current_Session_NEW(mSQLStr, mErrorStr)
+                If mErrorStr.Trim <> "" Then
+                    X_Return_Error = mErrorStr
+                    Return False
+                End If
 
             Else
-                If Val(mDataSet.Tables(0).Rows(mRow).Item("TAX1").ToString.Trim) Or Val(mDataSet.Tables(0).Rows(mRow).Item("TAX2").ToString.Trim) > 0 Then
+                If Val(mDataSet.Tables(0).Rows(mRow).Item("TAX1").ToString.Trim) > 0 Or Val(mDataSet.Tables(0).Rows(mRow).Item("TAX2").ToString.Trim) > 0 Then
 
                     If mDataSet.Tables(0).Rows(mRow).Item("TAX_Price_Mode").ToString.Trim = "Inclusive" Then
 
@@ -380,6 +385,10 @@ Partial Public Class PrisaTroTrans
 
 
                     ExecuteSQL_Current_Session_NEW(mSQLStr, mErrorStr)
+                    If mErrorStr.Trim <> "" Then
+                        X_Return_Error = mErrorStr
+                        Return False
+                    End If
                 Else
 
 
@@ -421,6 +430,10 @@ Partial Public Class PrisaTroTrans
                     End If
 
                     ExecuteSQL_Current_Session_NEW(mSQLStr, mErrorStr)
+                    If mErrorStr.Trim <> "" Then
+                        X_Return_Error = mErrorStr
+                        Return False
+                    End If
                 End If
             End If
         Next
