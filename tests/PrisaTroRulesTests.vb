@@ -101,6 +101,49 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub Invoice_WithATaxRateBelowOne_TaxesTheLine()
+        Dim db = StartedDatabase.Create()
+        db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2", "U.A.E.")
+        db.Execute("insert into FI_ITMMAST (ITEM_CD, ITEM_DESC, ItemID, TAX1, TAX2, TAX_Price_Mode, MC_PER, SC_PER) values ('W001', 'Water', 1, 0.5, 0, 'Exclusive', 0, 0)")
+        Dim message = ""
+        Dim invoice As Long = 0
+        Using answers As New ModalAnswerer
+            Assert.True(Trans(db).M_Proc_Save_INVOICE(0, "00002", Bill("0", {"W001", "Water", "1", "100"}), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, invoice), message)
+        End Using
+        ' Half a percent on top of 100.
+        Assert.Equal(0.5D, Convert.ToDecimal(db.Scalar("select TAX1_RAmt from FI_GIISFTR where REF_NO = @p0", invoice)))
+        Dim head = db.Query("select TAX_AMOUNT, Net_Amount from FI_GIISHEAD where REF_NO = @p0", invoice).Rows(0)
+        Assert.Equal(0.5D, Convert.ToDecimal(head("TAX_AMOUNT")))
+        Assert.Equal(100.5D, Convert.ToDecimal(head("Net_Amount")))
+    End Sub
+
+    <Fact>
+    Public Sub BillPrintQuery_InTheRecordNoStyle_ReadsTheLinesInEntryOrder()
+        Dim db = StartedDatabase.Create()
+        db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2, Bill_Receipt_Print_Style = @p1", "U.A.E.", "RecordNo")
+        Item(db, "T001", "Masala Tea", 1, "Exclusive")
+        Item(db, "C001", "Cold Coffee", 2, "Exclusive")
+        Dim message = ""
+        Dim invoice As Long = 0
+        Dim trans = PrisaTroRulesTests.Trans(db)
+        Using answers As New ModalAnswerer
+            Assert.True(trans.M_Proc_Save_INVOICE(0, "00002", Bill("0", {"T001", "Masala Tea", "1", "100"}, {"C001", "Cold Coffee", "1", "50"}), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, invoice), message)
+        End Using
+        ' The bill print (M_Proc_Print_Invoice_01) builds the query on 002's open session.
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim session = CType(GetType(PrisaTro.PrisaTroTrans).GetField("mSqlCnn", flags).GetValue(trans), SqlClient.SqlConnection)
+        session.ConnectionString = CStr(GetType(PrisaTro.PrisaTroTrans).GetMethod("BuildSQLConnectionString_NEW", flags).Invoke(trans, Nothing))
+        session.Open()
+        CType(GetType(PrisaTro.PrisaTroTrans).GetField("mSqlCommand", flags).GetValue(trans), SqlClient.SqlCommand).Connection = session
+        Try
+            Dim lines = db.Query(trans.M_Proc_Make_Invoice_String("Temp_Rnd_BILL_PRINT_Test", "", invoice))
+            Assert.Equal({"T001", "C001"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ITEM_CD")).Trim()))
+        Finally
+            session.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NewRefNo_FollowsTheLastNumber_KeepingItsWidthPrefixAndSuffix()
         Dim db = StartedDatabase.Create()
         db.Execute("delete from RefNoRecord")
