@@ -144,6 +144,25 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub MonthlyOffer_WithARemarkOverAHundredCharacters_ShiftsToHistoryWithIt()
+        Dim db = StartedDatabase.Create()
+        Dim remark = String.Join(" ", Enumerable.Repeat("Lunch on weekdays", 8))
+        db.Execute("insert into FI_MONTHLY_OFFER_TRANS (RecordID, Loc_code, Food_Ref_No, FOOD_NAME, Ref_Code, CustomerID, From_Dt, To_Dt, Amount, Rec_Amount, Remarks) values (1, '00002', 1, 'Lunch', 'R1', 0, @p0, @p1, 50, 0, @p2)", DateTime.Today, DateTime.Today.AddDays(30), remark)
+        Dim offer As New DataTable("FI_MONTHLY_OFFER_TRANS")
+        offer.Columns.Add("RecordID", GetType(String))
+        offer.Columns.Add("Food_Name", GetType(String))
+        offer.Rows.Add("1", "Lunch")
+        Dim ds As New DataSet("OFFER")
+        ds.Tables.Add(offer)
+        Dim message = ""
+        Using answers As New ModalAnswerer
+            Assert.True(Trans(db).M_Proc_Save_FI_MONTHLY_OFFER_TRANS("SHIFT_TO_HISTORY", "00002", ds.GetXml(), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, 0), message)
+        End Using
+        Assert.Equal(remark, CStr(db.Scalar("select Remarks from FI_MONTHLY_OFFER_TRANS_HS where RecordID = 1")))
+        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_MONTHLY_OFFER_TRANS")))
+    End Sub
+
+    <Fact>
     Public Sub NewRefNo_FollowsTheLastNumber_KeepingItsWidthPrefixAndSuffix()
         Dim db = StartedDatabase.Create()
         db.Execute("delete from RefNoRecord")
