@@ -36,6 +36,7 @@ Public Class BillingTests
         Public Counter As String = "1CR01"
         Private ReadOnly m_Answered As New HashSet(Of Form)
         Private ReadOnly m_Timer As New Timer With {.Interval = 100}
+        Private Shared ReadOnly Closing As FieldInfo = GetType(Form).GetField("closing", BindingFlags.NonPublic Or BindingFlags.Instance)
 
         Public Sub New()
             AddHandler m_Timer.Tick, AddressOf Answer
@@ -43,7 +44,8 @@ Public Class BillingTests
         End Sub
 
         Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-            Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+            ' A window that set its DialogResult (Mono's closing) is ending its dialog, and isn't answered.
+            Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not CBool(Closing.GetValue(x)))
             If top Is Nothing OrElse Not m_Answered.Add(top) Then Exit Sub
             Dim message = top.Controls.Find("lbl_Message", True)
             ' Mono's MessageBox (MsgBox) draws its text, which it keeps in msgbox_text.
