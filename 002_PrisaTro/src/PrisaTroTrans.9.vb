@@ -83,11 +83,20 @@ Partial Public Class PrisaTroTrans
 
             X_Sql_Stmt = "select item_cd from fi_itmmast where BarCode ='" & X_Item_Cd_Sql & "'"
             X_Return_Data = GetDataSet(X_Sql_Stmt, X_Msg_Error, "")
+            If X_Msg_Error.Trim <> "" Then
+                X_Return_Message = X_Msg_Error
+                M_Proc_FI_Itmmast_GETDATA = False
+                Exit Function
+            End If
 
             If X_Return_Data.Tables(0).Rows.Count > 0 Then
                 ' Re-entering with the resolved item_cd fills X_Return_Ds exactly as a direct
                 ' item-code lookup would.
-                M_Proc_FI_Itmmast_GETDATA(X_Return_Data.Tables(0).Rows(0).Item(0).ToString.Trim, X_Return_Message, X_Return_Ds, X_POS_Local)
+                If Not M_Proc_FI_Itmmast_GETDATA(X_Return_Data.Tables(0).Rows(0).Item(0).ToString.Trim, X_Return_Message, X_Return_Ds, X_POS_Local) Then
+                    X_Return_Data.Dispose()
+                    M_Proc_FI_Itmmast_GETDATA = False
+                    Exit Function
+                End If
                 ' After a barcode hit, the message holds the resolved item code, not an empty
                 ' string, so callers can tell which item the barcode mapped to.
                 X_Return_Message = X_Return_Data.Tables(0).Rows(0).Item(0).ToString.Trim
@@ -194,10 +203,19 @@ Partial Public Class PrisaTroTrans
             X_Sql_Stmt = X_Sql_Stmt & " where GROUP_YN='N'"
             X_Sql_Stmt = X_Sql_Stmt & " order by loc_sname "
             X_Item = GetDataSet(X_Sql_Stmt, X_Msg_Error, "")
+            If X_Msg_Error.Trim <> "" Then
+                X_Return_Message = X_Msg_Error
+                M_Proc_FI_Itmmast_GETDATA = False
+                Exit Function
+            End If
 
-            ' Every Check value other than "0" becomes "1". For example, a SQL Server loc_code of
-            ' 12 becomes "1", giving a plain 0/1 flag.
+            ' A NULL Check value becomes "0", and every other value than "0" becomes "1". For
+            ' example, a SQL Server loc_code of 12 becomes "1", giving a plain 0/1 flag.
             For X_LOOP_1 As Int16 = 0 To X_Item.Tables(0).Rows.Count - 1
+                If IsDBNull(X_Item.Tables(0).Rows(X_LOOP_1).Item(0)) Then
+                    X_Item.Tables(0).Rows(X_LOOP_1).Item(0) = "0"
+                    Continue For
+                End If
                 If X_Item.Tables(0).Rows(X_LOOP_1).Item(0).ToString.Trim = "0" Then
                     Continue For
                 End If
@@ -221,6 +239,11 @@ Partial Public Class PrisaTroTrans
             X_Sql_Stmt = X_Sql_Stmt & " from  FI_ITMMAST_LINK_IXBEVO_ITMMAST A"
             X_Sql_Stmt = X_Sql_Stmt & " where ITEM_CD = '" & X_Item_Cd_Sql & "'"
             X_Item = GetDataSet(X_Sql_Stmt, X_Msg_Error, "")
+            If X_Msg_Error.Trim <> "" Then
+                X_Return_Message = X_Msg_Error
+                M_Proc_FI_Itmmast_GETDATA = False
+                Exit Function
+            End If
             X_Return_Data.Tables.Add(X_Item.Tables(0).Copy)
             X_Return_Data.Tables(2).Namespace = "FI_ITMMAST_LINK_IXBEVO_ITMMAST"
             X_Return_Data.Tables(2).TableName = "FI_ITMMAST_LINK_IXBEVO_ITMMAST"
