@@ -21,7 +21,7 @@ Partial Module PrisaTro_General_Variables
         End If
         Dim ds As New DataSet(X_NameSpace)
 
-        Dim strCon As String = BuildSQLConnectionString()
+        Dim strCon As String = BuildSQLConnectionString_OLEDB()
 
 
         Dim da As New OleDb.OleDbDataAdapter(m_FinalSQLcommand, strCon)
@@ -36,7 +36,7 @@ Partial Module PrisaTro_General_Variables
                 Dim mf1 As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True)
                 mf1.ShowDialog()
                 mf1.Dispose()
-                MsgBox(strCon + ";" + pSQLCommand)
+                Debug.WriteLine(pSQLCommand)
 
                 ' A failed fill returns Nothing rather than an empty DataSet, with the message in
                 ' X_Error_Message.
