@@ -266,14 +266,14 @@ Partial Module PrisaTro_General_Variables
         ' The last grid row is never read, and the first blank code in column 1 ends the scan.
         ' Example: rows 1 and 2 filled, row 3 blank, row 4 filled gives a table of 2 rows.
         For T_I As Int16 = 1 To fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST.Rows.Count - 2
-            If fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 1).ToString.Trim <> "" Then
+            If Convert.ToString(fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 1)).Trim <> "" Then
                 Dim T_row As DataRow = T_Table.NewRow
                 T_row("ITEM_CD") = X_ItemCd.Trim
-                T_row("IXBEVO_ITEM_CD") = fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 1).ToString.Trim
+                T_row("IXBEVO_ITEM_CD") = Convert.ToString(fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 1)).Trim
                 ' The text is stored into a Double column, so the DataRow converts it and
                 ' non-numeric text throws.
-                T_row("CONVERSION_FACTOR") = fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 3).ToString.Trim
-                T_row("Deduct_BOM_Y_N") = fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 5).ToString.Trim
+                T_row("CONVERSION_FACTOR") = If(fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 3) Is Nothing, CObj(DBNull.Value), fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 3).ToString.Trim)
+                T_row("Deduct_BOM_Y_N") = Convert.ToString(fg_FI_ITMMAST_LINK_IXBEVO_ITMMAST(T_I, 5)).Trim
                 T_Table.Rows.Add(T_row)
             Else
                 Exit For
