@@ -358,7 +358,7 @@ NEXT_END_OF_LOOPING:
         ' The title block is written only when the title is not blank. X_Report_Title must not be
         ' Nothing.
         If X_Report_Title.Trim <> "" Then
-            writer.Append("<table border='1px' cellpadding='5' cellspacing='0' bold='true' ")
+            writer.Append("<table border='1px' cellpadding='5' cellspacing='0' bold='true'>")
             writer.Append("<tr align='center' valign='top'>")
             writer.Append("<td align='left' valign='top' style='border: solid 1px blue;'>")
             writer.Append(X_Report_Title)
@@ -474,9 +474,9 @@ NEXT_END_OF_LOOPING:
         End If
 
         If X_Active_InActive_All.Trim = "Active" Then
-            Z_Query = Z_Query + " and c." + "ACTIVE_INACTIVE='1'"
+            Z_Query = Z_Query + " and (select ACTIVE_INACTIVE from FI_Itmmast_location where item_cd = a.item_cd and loc_code='" + X_Loc_code + "')='1'"
         ElseIf X_Active_InActive_All.Trim = "InActive" Then
-            Z_Query = Z_Query + " and c." + "ACTIVE_INACTIVE='0'"
+            Z_Query = Z_Query + " and (select ACTIVE_INACTIVE from FI_Itmmast_location where item_cd = a.item_cd and loc_code='" + X_Loc_code + "')='0'"
         Else
         End If
 
