@@ -81,9 +81,13 @@ Partial Module PrisaTro_General_Variables
                 X_SQL &= " AND   LOC_CODE = '" & Dteds.Tables(0).Rows(n)("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL(X_SQL, X_Err_Str)
             End If
+            If X_Err_Str.Trim <> "" Then
+                X_Result = X_Err_Str
+                Return False
+            End If
         Next
 
-        ' This is reached once every row has been sent, and it always reports success.
+        ' This is reached once every row has been saved without an error.
         X_Result = "SuccessFully Updated...........!"
         Return True
 
@@ -251,13 +255,13 @@ Partial Module PrisaTro_General_Variables
         End If
 
 
-        Dim SMTPMail As System.Net.Mail.SmtpClient
+        Dim SMTPMail As System.Net.Mail.SmtpClient = Nothing
 
         Try
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             SMTPMail = New System.Net.Mail.SmtpClient(SMTPServer)
-            ' CInt throws InvalidCastException on a non-numeric port, and the SmtpException
-            ' handler does not catch that.
+            ' CInt throws InvalidCastException on a non-numeric port, which the general handler
+            ' reports through X_Result.
             SMTPMail.Port = CInt(X_Port)
             SMTPMail.EnableSsl = X_SSL
             SMTPMail.Credentials = New System.Net.NetworkCredential(strFrom, strSMTPPWD)
@@ -272,6 +276,13 @@ Partial Module PrisaTro_General_Variables
             M_Proc_Email_CHECK_SMPT_ADDRESS = False
             X_Result = ex.Message
             Return False
+        Catch ex As Exception
+            X_Result = ex.Message
+            Return False
+        Finally
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            If SMTPMail IsNot Nothing Then SMTPMail.Dispose()
+            objMessage.Dispose()
         End Try
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -331,7 +342,7 @@ Partial Module PrisaTro_General_Variables
     Public Function M_Proc_Remove_Non_Numeric_Charactor(ByVal X_Input_String As String) As String
         Dim X_String As String = ""
 
-        For n As Integer = 1 To X_Input_String.Trim.Length
+        For n As Integer = 1 To X_Input_String.Length
             ' Each character is tested on its own, so "12.5" becomes "125".
             If IsNumeric(Mid(X_Input_String, n, 1)) = True Then
                 X_String &= Mid(X_Input_String, n, 1)
@@ -343,7 +354,7 @@ Partial Module PrisaTro_General_Variables
     Public Function M_Proc_Remove_Special_Charactor(ByVal X_Input_String As String) As String
         Dim X_String As String = ""
 
-        For n As Integer = 1 To X_Input_String.Trim.Length
+        For n As Integer = 1 To X_Input_String.Length
             ' Char.IsLetterOrDigit also keeps non-Latin letters and digits.
             If Char.IsLetterOrDigit(CChar(Mid(X_Input_String, n, 1))) = True Then
                 X_String &= Mid(X_Input_String, n, 1)
