@@ -9,8 +9,8 @@ Partial Module PrisaTro_General_Variables
 
     ''' <summary>
     ''' Fills M_Company_Data and the format globals from the first row of FI_Company_MASTER. Returns
-    ''' False only when the query fails, no dataset comes back, or the table has no rows. Any
-    ''' further rows are ignored.
+    ''' False when the query fails, no dataset comes back, the table has no rows, or reading the
+    ''' row throws. Any further rows are ignored.
     ''' </summary>
     Public Function Set_Variables_from_FI_Company_MASTER(ByRef X_Error As String) As Boolean
         Dim pSQL As String = ""
@@ -291,7 +291,8 @@ Partial Module PrisaTro_General_Variables
                     End If
                     pDataset.Dispose()
                 Catch ex As Exception
-
+                    X_Error = ex.Message.Trim
+                    Return False
                 End Try
                 Return True
             End If
@@ -564,7 +565,8 @@ Partial Module PrisaTro_General_Variables
                     End If
                     pDataset.Dispose()
                 Catch ex As Exception
-
+                    X_Error = ex.Message.Trim
+                    Return False
                 End Try
                 Return True
             End If
