@@ -207,7 +207,7 @@ Partial Module PrisaTro_General_Variables
             DsTemp = GetDataSet(MainStr, ErrorFound, "", True)
             If DsTemp.Tables(0).Rows.Count > 0 Then
                 For I = 0 To DsTemp.Tables(0).Rows.Count - 1
-                    Is_Location_To_Show = Is_Location_To_Show & DsTemp.Tables(0).Rows(0)("LOC_SNAME_ST_TO").ToString.Trim
+                    Is_Location_To_Show = Is_Location_To_Show & DsTemp.Tables(0).Rows(I)("LOC_SNAME_ST_TO").ToString.Trim
                 Next
             End If
         End If
