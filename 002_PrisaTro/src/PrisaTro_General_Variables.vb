@@ -61,7 +61,7 @@ Public Partial Module PrisaTro_General_Variables
     Public M_CLIENT_ComputerName As String
     Private Declare Function GetKeyboardState Lib "user32" (ByVal pbKeyState As Byte) As Long
     Private Declare Function SetKeyboardState Lib "user32" (ByVal lppbKeyState As Byte) As Long
-    Public Declare Function keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long) As Long
+    Public Declare Function keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer) As Long
     Public x_Price_Seperator As String = ":"
     Public M_MsgBox_Heading As String = "LorreTor"
     Public M_VAT_Decimal_Calculation As Int16 = 8
