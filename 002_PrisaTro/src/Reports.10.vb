@@ -25,6 +25,9 @@ Partial Public Class Reports
         X_Str &= " WHERE  Payment_Date  >=#" & X_From & "#"
         X_Str &= " and Payment_Date  <=#" & X_To & "#"
         X_Str &= ")"
+        If M_MS_Sql_Database Then
+            X_Str = X_Str.Replace("#", "'")
+        End If
         ExecuteSQL(X_Str, X_Error)
         X_Str = "update FI_giishead_SETTLED set Discount_Factor = 0 "
         X_Str &= " where Discount_Amount = 0 "
@@ -33,6 +36,9 @@ Partial Public Class Reports
         X_Str &= " WHERE  Payment_Date  >=#" & X_From & "#"
         X_Str &= " and Payment_Date  <=#" & X_To & "#"
         X_Str &= ")"
+        If M_MS_Sql_Database Then
+            X_Str = X_Str.Replace("#", "'")
+        End If
         ExecuteSQL(X_Str, X_Error)
         If M_MS_Access_Database Then      'MS Access
             X_Str = "update FI_GIISFTR_SETTLED,FI_giishead_SETTLED set FI_GIISFTR_SETTLED.Discount_Factor=FI_giishead_SETTLED.Discount_Factor where FI_GIISFTR_SETTLED.ref_no =FI_giishead_SETTLED.ref_no and  FI_GIISFTR_SETTLED.loc_code =FI_giishead_SETTLED.loc_code"
@@ -120,7 +126,7 @@ Partial Public Class Reports
             X_Str = "select sum(TotalValue) from " & X_File_Name_Pro_Name
             DS_Main = GetDataSet(X_Str, X_Error, "", True)
             X_Str = "insert into " & X_File_Name_Cashier_Name & "(ServiceProvidedName,Item_Name,Total_Qty,Total_Value)"
-            X_Str = X_Str & " values('Total',' ',0," & DS_Main.Tables(0).Rows(0).Item(0) & ")"
+            X_Str = X_Str & " values('Total',' ',0," & If(DS_Main Is Nothing OrElse IsDBNull(DS_Main.Tables(0).Rows(0).Item(0)), "0", DS_Main.Tables(0).Rows(0).Item(0).ToString) & ")"
             Call ExecuteSQL(X_Str, X_Error)
 
             X_Str = "select ServiceProvidedName,TotalQty,TotalValue from " & X_File_Name_Pro_Name
@@ -152,7 +158,7 @@ Partial Public Class Reports
 
 
             X_Str = "insert into " & X_File_Name_Cashier_Name & "(ServiceProvidedName,Total_Value)"
-            X_Str = X_Str & " values('Total'," & DS_Main.Tables(0).Rows(0).Item(0) & ")"
+            X_Str = X_Str & " values('Total'," & If(DS_Main Is Nothing OrElse IsDBNull(DS_Main.Tables(0).Rows(0).Item(0)), "0", DS_Main.Tables(0).Rows(0).Item(0).ToString) & ")"
             Call ExecuteSQL(X_Str, X_Error)
 
             X_Str = "insert into " & X_File_Name_Cashier_Name & "(ServiceProvidedName,Total_Value)"
