@@ -435,8 +435,8 @@ Partial Public Class Reports
         ' Counter, Delivery, Dine-in, Drive-through. Each amount is followed by its count
         ' column.
         If XCorprate_Sale_Amt <> 0 Then
-            X_Str = X_Str & ",Corporate_Sale_Amt"
-            X_Str_1 = X_Str_1 & "," & XCorprate_Sale_Amt
+            X_Str = X_Str & ",Corporate_Sale_Amt,Corporate_TotalTrans"
+            X_Str_1 = X_Str_1 & "," & XCorprate_Sale_Amt & ",0"
             X_Arr.Add("Corporate_Sale_Amt")
             X_Arr.Add("Corporate_TotalTrans")
         End If
@@ -469,7 +469,14 @@ Partial Public Class Reports
         X_Str = X_Str & X_Str_1 & ")"
         Me.ExecuteSQL_Current_Session(X_Str, X_Error)
         ' No order type had sales, so there is nothing to return.
-        If X_Arr.Count = 0 Then Return Nothing
+        If X_Arr.Count = 0 Then
+            X_Str = "drop table " & X_Temp_Tbl_Main
+            Me.ExecuteSQL_Current_Session(X_Str, X_Error)
+            X_Str = "drop table " & X_Temp_Tbl_Temp
+            Me.ExecuteSQL_Current_Session(X_Str, X_Error)
+            CloseTrans(X_Result_Str)
+            Return Nothing
+        End If
 
         ' Only columns listed in X_Arr are selected. Amount columns with a zero or NULL sum
         ' were dropped above and cannot be named here.
@@ -490,7 +497,7 @@ Partial Public Class Reports
         ' them afterwards.
         X_ds_Return = Me.GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
 
-        X_Str = "drop table " & X_Temp_Tbl_Temp & " order by Record_ID desc"
+        X_Str = "delete from " & X_Temp_Tbl_Temp
         Me.ExecuteSQL_Current_Session(X_Str, X_Error)
 
         ' Both temp tables are dropped inside the same transaction, before CloseTrans.
@@ -581,7 +588,7 @@ Partial Public Class Reports
             XTime12F = "10 PM -11 PM"
             XTime24F = "22-23"
         ElseIf t = 23 Then
-            XTime12F = "11 PM -12 PM"
+            XTime12F = "11 PM -12 AM"
             XTime24F = "23-24"
         End If
     End Sub
