@@ -151,39 +151,39 @@ Partial Public Class Reports
 
         Dim X_Tmp_DataSet As New DataSet
 
-        X_Str = " Select LOC_CODE"
-        X_Str = X_Str + ",REF_NO as [POSInvoiceNo]"
-        X_Str = X_Str + ",item_cd As [MenuCode]"
-        X_Str = X_Str + ",ftr_ref_date as [POSInvoiceDate]"
-        X_Str = X_Str + ",item_desc As [MenuName]"
-        X_Str = X_Str + ",QTY As [MenuQty] "
-        X_Str = X_Str + ",(SELECT ITEM_CD FROM FI_GIISFTR_RM_CONSUMPTION WHERE pos_LOC_CODE=a.loc_code And pos_ref_no=a.ref_no And pos_record_no=a.record_no) as [RawCode]"
-        X_Str = X_Str + ",(SELECT y.ITEM_desc FROM FI_GIISFTR_RM_CONSUMPTION x , ITMMAST y WHERE x.item_cd=y.item_cd And  pos_LOC_CODE=a.loc_code And pos_ref_no=a.ref_no And pos_record_no=a.record_no) as [RawItemName]"
-        X_Str = X_Str + ",(SELECT qty FROM FI_GIISFTR_RM_CONSUMPTION WHERE pos_LOC_CODE=a.loc_code And pos_ref_no=a.ref_no And pos_record_no=a.record_no) as [RAWQTY]"
-        X_Str = X_Str + ",(SELECT IXBEVO_REF_NO FROM FI_GIISFTR_RM_CONSUMPTION WHERE pos_LOC_CODE=a.loc_code And pos_ref_no=a.ref_no And pos_record_no=a.record_no) as [DONO]"
-        X_Str = X_Str + ",record_no"
-        X_Str = X_Str + " From fi_giisftr_settled a  "
+        X_Str = " Select a.LOC_CODE"
+        X_Str = X_Str + ",a.REF_NO as [POSInvoiceNo]"
+        X_Str = X_Str + ",a.item_cd As [MenuCode]"
+        X_Str = X_Str + ",a.ftr_ref_date as [POSInvoiceDate]"
+        X_Str = X_Str + ",a.item_desc As [MenuName]"
+        X_Str = X_Str + ",a.QTY As [MenuQty] "
+        X_Str = X_Str + ",c.ITEM_CD as [RawCode]"
+        X_Str = X_Str + ",(SELECT y.ITEM_desc FROM ITMMAST y WHERE y.item_cd=c.item_cd) as [RawItemName]"
+        X_Str = X_Str + ",c.qty as [RAWQTY]"
+        X_Str = X_Str + ",c.IXBEVO_REF_NO as [DONO]"
+        X_Str = X_Str + ",a.record_no"
+        X_Str = X_Str + " From fi_giisftr_settled a LEFT JOIN FI_GIISFTR_RM_CONSUMPTION c ON c.pos_LOC_CODE=a.loc_code And c.pos_ref_no=a.ref_no And c.pos_record_no=a.record_no "
 
-        X_Str = X_Str + " where ftr_ref_date >=#" & X_From_dd_MMM_yyyy & "#"
-        X_Str = X_Str + " And   ftr_ref_date <=#" & X_To_dd_MMM_yyyy & "#"
+        X_Str = X_Str + " where a.ftr_ref_date >=#" & X_From_dd_MMM_yyyy & "#"
+        X_Str = X_Str + " And   a.ftr_ref_date <=#" & X_To_dd_MMM_yyyy & "#"
 
         X_Str = X_Str + " union all"
 
-        X_Str = X_Str + " Select LOC_CODE"
-        X_Str = X_Str + ",REF_NO as [POSInvoiceNo]"
-        X_Str = X_Str + ",item_cd As [MenuCode]"
-        X_Str = X_Str + ",ftr_ref_date as [POSInvoiceDate]"
-        X_Str = X_Str + ",item_desc As [MenuName]"
-        X_Str = X_Str + ",QTY As [MenuQty]"
-        X_Str = X_Str + ",(SELECT ITEM_CD FROM FI_GIISFTR_RM_CONSUMPTION WHERE pos_LOC_CODE=a.loc_code And pos_ref_no=a.ref_no And pos_record_no=a.record_no) as [RawCode]"
-        X_Str = X_Str + ",(SELECT y.ITEM_desc FROM FI_GIISFTR_RM_CONSUMPTION x , ITMMAST y WHERE x.item_cd=y.item_cd And  pos_LOC_CODE=a.loc_code And pos_ref_no=a.ref_no And pos_record_no=a.record_no) as [RawItemName]"
-        X_Str = X_Str + ",(SELECT qty FROM FI_GIISFTR_RM_CONSUMPTION WHERE pos_LOC_CODE=a.loc_code And pos_ref_no=a.ref_no And pos_record_no=a.record_no) as [RAWQTY]"
-        X_Str = X_Str + ",(SELECT IXBEVO_REF_NO FROM FI_GIISFTR_RM_CONSUMPTION WHERE pos_LOC_CODE=a.loc_code And pos_ref_no=a.ref_no And pos_record_no=a.record_no) as [DONO]"
-        X_Str = X_Str + ",record_no"
-        X_Str = X_Str + " From fi_giisftr a  "
+        X_Str = X_Str + " Select a.LOC_CODE"
+        X_Str = X_Str + ",a.REF_NO as [POSInvoiceNo]"
+        X_Str = X_Str + ",a.item_cd As [MenuCode]"
+        X_Str = X_Str + ",a.ftr_ref_date as [POSInvoiceDate]"
+        X_Str = X_Str + ",a.item_desc As [MenuName]"
+        X_Str = X_Str + ",a.QTY As [MenuQty]"
+        X_Str = X_Str + ",c.ITEM_CD as [RawCode]"
+        X_Str = X_Str + ",(SELECT y.ITEM_desc FROM ITMMAST y WHERE y.item_cd=c.item_cd) as [RawItemName]"
+        X_Str = X_Str + ",c.qty as [RAWQTY]"
+        X_Str = X_Str + ",c.IXBEVO_REF_NO as [DONO]"
+        X_Str = X_Str + ",a.record_no"
+        X_Str = X_Str + " From fi_giisftr a LEFT JOIN FI_GIISFTR_RM_CONSUMPTION c ON c.pos_LOC_CODE=a.loc_code And c.pos_ref_no=a.ref_no And c.pos_record_no=a.record_no "
 
-        X_Str = X_Str + " where ftr_ref_date >=#" & X_From_dd_MMM_yyyy & "#"
-        X_Str = X_Str + " And   ftr_ref_date <=#" & X_To_dd_MMM_yyyy & "#"
+        X_Str = X_Str + " where a.ftr_ref_date >=#" & X_From_dd_MMM_yyyy & "#"
+        X_Str = X_Str + " And   a.ftr_ref_date <=#" & X_To_dd_MMM_yyyy & "#"
 
         X_Str = X_Str + " ORDER by a.LOC_CODE, a.REF_NO, a.RECORD_NO"
 
@@ -465,19 +465,27 @@ Partial Public Class Reports
 
         X_Tmp_DataSet = GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
 
+        Dim X_Drop_Error As String = ""
+
         If Not X_Error.Trim = "" Then
             MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            ExecuteSQL_Current_Session("drop table " & X_Tmp_TableName, X_Drop_Error)
+            CloseTrans(X_Drop_Error)
             Return Nothing
         End If
 
         If X_Tmp_DataSet Is Nothing Then
             X_Error = "Report not created.....!"
+            ExecuteSQL_Current_Session("drop table " & X_Tmp_TableName, X_Drop_Error)
+            CloseTrans(X_Drop_Error)
             Return Nothing
 
         End If
 
         If X_Tmp_DataSet.Tables(0).Rows.Count = 0 Then
             X_Error = "Record not found.....!"
+            ExecuteSQL_Current_Session("drop table " & X_Tmp_TableName, X_Drop_Error)
+            CloseTrans(X_Drop_Error)
             Return Nothing
         End If
 
