@@ -241,10 +241,10 @@ Partial Public Class Reports
                 X_Amount = rsTemp2.Tables(0).Rows(0).Item(0).ToString.Trim
                 X_SaleAmount = Math.Round(X_Amount / 1.2, 2)
                 X_Municipality = Math.Round(X_SaleAmount * 10 / 100, 3)
-                X_Municipality = X_Municipality.ToString.TrimEnd(CType(X_Municipality.ToString.Substring(X_Municipality.ToString.Length - 1, 1), Char))
+                X_Municipality = Math.Round(X_Municipality, 2)
 
                 X_ServiceCharges = X_SaleAmount * 10 / 100
-                X_ServiceCharges = X_ServiceCharges.ToString.TrimEnd(CType(X_ServiceCharges.ToString.Substring(X_ServiceCharges.ToString.Length - 1, 1), Char))
+                X_ServiceCharges = Math.Round(X_ServiceCharges, 2)
 
                 X_Str = "update " & X_T_File & " set Amount =" & X_SaleAmount & " where Type='Sale Amount'"
                 ExecuteSQL_Current_Session(X_Str, X_Error)
@@ -302,7 +302,7 @@ Partial Public Class Reports
         If BeginTrans(X_Result_Str) = False Then Return Nothing
 
         If PrisaTro_General_Variables.M_MS_Sql_Database = True Then
-            X_Str = "Create table tempX(Ref_No varchar(50),Ref_Date datetime,Bill_Net_Amount decimal(8,2),Municipality_Tax decimal(8,2),Service_Tax decimal(8,2),Bill_Gross_Amount decimal(8,4),Temp_Calc decimal(8,4)) "
+            X_Str = "Create table tempX(Ref_No varchar(50),Ref_Date datetime,Bill_Net_Amount decimal(18,2),Municipality_Tax decimal(18,2),Service_Tax decimal(18,2),Bill_Gross_Amount decimal(18,4),Temp_Calc decimal(18,4)) "
         Else
             X_Str = "Create table tempX(Ref_No varchar(50),Ref_Date datetime,Bill_Net_Amount float,Municipality_Tax double,Service_Tax float,Bill_Gross_Amount double,Temp_Calc double ) "
         End If
@@ -356,7 +356,7 @@ Partial Public Class Reports
                 X_Str = "select * from " & X_T_File & " order by REF_NO"
                 rsTemp2 = GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
 
-                For Z As Short = 0 To rsTemp2.Tables(0).Rows.Count - 1
+                For Z As Integer = 0 To rsTemp2.Tables(0).Rows.Count - 1
                     X_Str = "update " & X_T_File & " set Bill_Net_Amount =  " & Math.Round(CDbl(rsTemp2.Tables(0).Rows(Z).Item("Bill_Gross_Amount").ToString.Trim) - (Val(rsTemp2.Tables(0).Rows(Z).Item("Municipality_Tax").ToString.Trim) + Val(rsTemp2.Tables(0).Rows(Z).Item("Service_Tax").ToString.Trim)), 3) & " WHERE REF_NO = " & rsTemp2.Tables(0).Rows(Z).Item("REF_NO").ToString.Trim
                     ExecuteSQL_Current_Session(X_Str, X_Error)
                 Next
