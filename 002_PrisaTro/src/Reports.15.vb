@@ -293,9 +293,13 @@ Partial Public Class Reports
                     Else
                         X_Return_File_Name = Y_Temp_File
                     End If
-
+                Else
+                    X_Str = "drop table " + Y_Temp_File
+                    ExecuteSQL(X_Str, X_Error)
                 End If
-
+            Else
+                X_Str = "drop table " + Y_Temp_File
+                ExecuteSQL(X_Str, X_Error)
             End If
 
         End If
@@ -324,6 +328,7 @@ Partial Public Class Reports
         End If
 
         If X_CustomerID_String.Trim = "" Then
+            CloseTrans(X_Result_Str)
             Return Nothing
         End If
 
@@ -374,7 +379,7 @@ Partial Public Class Reports
             X_Str += " 0  "
             X_Str += " ,sum(Net_Amount) "
             X_Str += " ,'**Total**' "
-            X_Str += "," & CInt(L_Cntr)
+            X_Str += "," & CInt(L_Cntr + 1)
             X_Str += " from FI_giishead a "
             X_Str = X_Str & " WHERE  ref_Date  >=#" & X_From & "#"
             X_Str = X_Str & " and ref_Date  <=#" & X_To & "#"
