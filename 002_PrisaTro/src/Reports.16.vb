@@ -300,6 +300,7 @@ Partial Public Class Reports
 
                 X_Error = ""
                 X_Str = Replace(X_Str, "temp_test01", X_Item_Group_Mast_File_Name)
+                If xRS1.State = ADODB.ObjectStateEnum.adStateOpen Then xRS1.Close()
                 xRS1 = New ADODB.Recordset
                 xRS1.CursorLocation = ADODB.CursorLocationEnum.adUseClient
                 xRS1.CursorType = ADODB.CursorTypeEnum.adOpenStatic
@@ -344,8 +345,10 @@ Partial Public Class Reports
         Catch ex As Exception
             X_Error = ex.Message
         End Try
+        If xRS1.State = ADODB.ObjectStateEnum.adStateOpen Then xRS1.Close()
         xRS1 = Nothing
-        xRS1 = Nothing
+        If xRS2.State = ADODB.ObjectStateEnum.adStateOpen Then xRS2.Close()
+        xRS2 = Nothing
         xCN.Close()
     End Sub
 

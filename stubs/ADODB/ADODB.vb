@@ -30,6 +30,11 @@ Namespace ADODB
         adLockBatchOptimistic = 4
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     Public Class Connection
         Public Property ConnectionString As String = ""
         Public Property ConnectionTimeout As Integer = 15
@@ -181,6 +186,13 @@ Namespace ADODB
         Public ReadOnly Property Fields As Fields
             Get
                 Return New Fields(Me)
+            End Get
+        End Property
+
+        ''' <summary>adStateOpen while it holds rows, else adStateClosed (as after a statement that returns none).</summary>
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(Table Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
             End Get
         End Property
 
