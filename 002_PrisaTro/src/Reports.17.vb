@@ -482,14 +482,17 @@ Partial Public Class Reports
             myDataSet_PARTY_CODE = GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
 
             If myDataSet_PARTY_CODE Is Nothing Then
+                CloseTrans(X_Result_Str)
                 X_Result_Str = "Error while create Record ......!"
                 Return Nothing
             End If
             If myDataSet_PARTY_CODE.Tables(0).Rows.Count = 0 Then
+                CloseTrans(X_Result_Str)
                 X_Result_Str = "Record not found......!"
                 Return Nothing
             End If
             If IsDBNull(myDataSet_PARTY_CODE.Tables(0).Rows(0).Item(0)) Then
+                CloseTrans(X_Result_Str)
                 X_Result_Str = "Party Code not found......!"
                 Return Nothing
             End If
@@ -544,7 +547,7 @@ Partial Public Class Reports
             X_Str = X_Str & " and debit_credit='C'"
             X_Str = X_Str & " and ACC_CODE='00043'"
             X_Str = X_Str & ") as [BackOfficeInvoiceDate]"
-            X_Str = X_Str & ",(select amount from account_transactions  where ref_no=a.IXBEVO_REF_NO_SI_NO"
+            X_Str = X_Str & ",(select sum(amount) from account_transactions  where ref_no=a.IXBEVO_REF_NO_SI_NO"
             X_Str = X_Str & " and debit_credit='D'"
             X_Str = X_Str & " and ACC_CODE='" & X_IXBEVO_Party_Code & "'"
             X_Str = X_Str & ") as [BackOfficeInvoiceAmountWithTAX]"
@@ -569,6 +572,11 @@ Partial Public Class Reports
                 X_Str = X_Str.Replace("#", "'")
             End If
             ExecuteSQL_Current_Session(X_Str, X_Error)
+            If X_Error.Trim <> "" Then
+                CloseTrans(X_Result_Str)
+                X_Result_Str = X_Error
+                Return Nothing
+            End If
 
             X_Str = "update " & X_TABLE_NAME_TEMPBK & " set BackOfficeTAXAmount = 0 where BackOfficeTAXAmount is null"
             ExecuteSQL_Current_Session(X_Str, X_Error)
