@@ -63,6 +63,8 @@ Partial Public Class Reports
             X_SqlStr += " and z.Payment_Date >=#" & X_From & "#"
             X_SqlStr += " and z.Payment_Date <=#" & X_To & "#"
         Else
+            X_SqlStr += " and x.Settle_DT >=#" & X_From & "#"
+            X_SqlStr += " and x.Settle_DT <=#" & X_To & "#"
 
         End If
 
@@ -134,6 +136,8 @@ Partial Public Class Reports
             X_SqlStr += " and z.Payment_Date >=#" & X_From & "#"
             X_SqlStr += " and z.Payment_Date <=#" & X_To & "#"
         Else
+            X_SqlStr += " and x.Settle_DT >=#" & X_From & "#"
+            X_SqlStr += " and x.Settle_DT <=#" & X_To & "#"
 
         End If
 
@@ -164,8 +168,10 @@ Partial Public Class Reports
             Dim P_b(1024) As Byte
             Dim P_Temp As UTF8Encoding = New UTF8Encoding(True)
 
-            While P_fs.Read(P_b, 0, P_b.Length) > 0
-                P_All_Str += P_Temp.GetString(P_b)
+            Dim P_Read As Integer = P_fs.Read(P_b, 0, P_b.Length)
+            While P_Read > 0
+                P_All_Str += P_Temp.GetString(P_b, 0, P_Read)
+                P_Read = P_fs.Read(P_b, 0, P_b.Length)
             End While
             P_fs.Close()
             P_Arr = Split(P_All_Str, vbCrLf, , CompareMethod.Binary)
@@ -408,6 +414,7 @@ Partial Public Class Reports
         End If
 
         If X_CustomerID_String.Trim = "" Then
+            CloseTrans(X_Result_Str)
             Return Nothing
         End If
 
