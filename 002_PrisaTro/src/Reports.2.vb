@@ -616,17 +616,11 @@ Partial Public Class Reports
             X_Str += " SELECT (select MODE_NAME from "
             X_Str += " MODE_MASTER  where MODE_Code=a.orderType)"
             If M_MS_Access_Database Then
-                X_Str += "&' (Bill @ ' & (select count(*) from FI_giishead_SETTLED x where  x.OrderType = a.OrderType"
-                X_Str += " and cashier_settled_date  >=" & "#" & X_From & "#"
-                X_Str += " and cashier_settled_date  <=" & "#" & X_To & "#"
-                X_Str += " group by OrderType)"
+                X_Str += "&' (Bill @ ' & count(*)"
                 X_Str += "&')'"
             Else
                 X_Str += "+' (Bill @ '"
-                X_Str += "+convert(varchar(10),(select count(*) from FI_giishead_SETTLED x where  x.OrderType = a.OrderType"
-                X_Str += " and cashier_settled_date  >=" & "#" & X_From & "#"
-                X_Str += " and cashier_settled_date  <=" & "#" & X_To & "#"
-                X_Str += " group by OrderType) )"
+                X_Str += "+convert(varchar(10),count(*))"
                 X_Str += "+')'"
             End If
 
@@ -702,7 +696,7 @@ Partial Public Class Reports
                 X_Str += " where ref_date >=" & "#" & Format(Now(), "dd-MMM-yyyy") & "#  "
                 X_Str += " and ref_date <=" & "#" & Format(Now(), "dd-MMM-yyyy") & " 23:59#"
             Else
-                If X_To Is Nothing Then X_To = Format(Now, "dd-MMM-yyyy hh:mm")
+                If X_To Is Nothing Then X_To = Format(Now, "dd-MMM-yyyy HH:mm")
                 X_Str += " where ref_date <=" & "#" & X_To & "#"
             End If
             X_Str += " group by orderType "
@@ -782,8 +776,8 @@ Partial Public Class Reports
                     X_Str += ",sum(Net_Amount)"
                     X_Str += " from fi_giishead a where ordertype=4"
 
-                    X_Str += " and ref_date >=" & "#" & Format(Now.Date, "dd-MMM-yyyy hh:mm") & "#"
-                    X_Str += " AND   ref_date <=" & "#" & Format(DateAdd(DateInterval.Day, 1, Now), "dd-MMM-yyyy hh:mm") & "#"
+                    X_Str += " and ref_date >=" & "#" & Format(Now.Date, "dd-MMM-yyyy HH:mm") & "#"
+                    X_Str += " AND   ref_date <=" & "#" & Format(DateAdd(DateInterval.Day, 1, Now), "dd-MMM-yyyy HH:mm") & "#"
                     X_Str += " group by CustomerID "
 
                     If M_MS_Sql_Database Then X_Str = X_Str.Replace("#", "'")
@@ -1376,7 +1370,11 @@ Partial Public Class Reports
                 X_Str += " where Record_ID_FI_Cashier_IN_OUT_Log  =" & X_Record_ID_FI_Cashier_IN_OUT_Log
                 If X_Loc_Code_String.Trim <> "" Then X_Str += " and b.loc_code in (" & X_Loc_Code_String & ")"
             End If
-            X_Str += " and convert(varchar,ref_date,111) = convert(varchar,Cashier_Settled_Date,111) "
+            If M_MS_Access_Database Then
+                X_Str += " and DateValue(ref_date) = DateValue(Cashier_Settled_Date) "
+            Else
+                X_Str += " and convert(varchar,ref_date,111) = convert(varchar,Cashier_Settled_Date,111) "
+            End If
             X_Str += " union all "
             X_Str += " SELECT "
             X_Str += "'Previous Bill Settled -B' "
@@ -1397,7 +1395,11 @@ Partial Public Class Reports
                 X_Str += " where Record_ID_FI_Cashier_IN_OUT_Log  =" & X_Record_ID_FI_Cashier_IN_OUT_Log
                 If X_Loc_Code_String.Trim <> "" Then X_Str += " and b.loc_code in (" & X_Loc_Code_String & ")"
             End If
-            X_Str += " and convert(datetime,convert(varchar,ref_date,111)) < convert(datetime,convert(varchar,Cashier_Settled_Date,111)) "
+            If M_MS_Access_Database Then
+                X_Str += " and DateValue(ref_date) < DateValue(Cashier_Settled_Date) "
+            Else
+                X_Str += " and convert(datetime,convert(varchar,ref_date,111)) < convert(datetime,convert(varchar,Cashier_Settled_Date,111)) "
+            End If
             X_Str += " union all "
             X_Str += " SELECT "
             X_Str += "'Later Bill Settled -C' "
@@ -1418,7 +1420,11 @@ Partial Public Class Reports
                 X_Str += " where Record_ID_FI_Cashier_IN_OUT_Log  =" & X_Record_ID_FI_Cashier_IN_OUT_Log
                 If X_Loc_Code_String.Trim <> "" Then X_Str += " and b.loc_code in (" & X_Loc_Code_String & ")"
             End If
-            X_Str += " and convert(datetime,convert(varchar,ref_date,111)) > convert(datetime,convert(varchar,Cashier_Settled_Date,111)) "
+            If M_MS_Access_Database Then
+                X_Str += " and DateValue(ref_date) > DateValue(Cashier_Settled_Date) "
+            Else
+                X_Str += " and convert(datetime,convert(varchar,ref_date,111)) > convert(datetime,convert(varchar,Cashier_Settled_Date,111)) "
+            End If
             X_Str += " union all "
             X_Str += " SELECT "
             X_Str += "'Pending Bills -D' "
@@ -1468,6 +1474,7 @@ Partial Public Class Reports
                     X_Str += ",0)"
                 Else
                     X_Str += "," & XDS_PAYMENT_SETTLED.Tables(0).Rows(3).Item(1) & ")"
+                    X_Gross_Sale_Amt_Curr_Selc_Day = X_Sale_Amt_Curr_Selc_Day + Val(XDS_PAYMENT_SETTLED.Tables(0).Rows(3).Item(1))
                 End If
                 ExecuteSQL_Current_Session(X_Str, X_Error)
 
