@@ -177,6 +177,8 @@ Partial Public Class Reports
             Return Nothing
         End If
 
+        Dim M_Temp_Dropped As Boolean = False
+        Try
         M_Str_Sql = "alter table Temp_Table alter column item_desc nvarchar(254) "
         M_Str_Sql = Replace(M_Str_Sql, "Temp_Table", M_Temp_Table_Name_FI_Proc_Group_Wise_Stock_Summary_X)
         ExecuteSQL_Current_Session(M_Str_Sql, X_Error)
@@ -411,11 +413,13 @@ Partial Public Class Reports
                         M_Str_Sql = M_Str_Sql & " and OrderType > 0"
                         ExecuteSQL_Current_Session(M_Str_Sql, X_Error)
                     End If
+                    If X_Error.Trim <> "" Then Return Nothing
                 Next
             End If
 
             M_Str_Sql = "select * from " & M_Temp_Table_Name_FI_Proc_Group_Wise_Stock_Summary_Mode_X
             M_DataSet_ForGrp = GetDataSet_FROM_CURRENT_SESSION(M_Str_Sql, X_Error, True)
+            M_Temp_Dropped = True
 
             M_Str_Sql = "drop table " & M_Temp_Table_Name_FI_Proc_Group_Wise_Stock_Summary_X
             ExecuteSQL_Current_Session(M_Str_Sql, X_Error)
@@ -458,11 +462,20 @@ Partial Public Class Reports
 
         End If
 
+        M_Temp_Dropped = True
         M_Str_Sql = "drop table " & M_Temp_Table_Name_FI_Proc_Group_Wise_Stock_Summary_X
         ExecuteSQL_Current_Session(M_Str_Sql, X_Error)
 
 
         Return M_DataSet
+        Finally
+            If Not M_Temp_Dropped Then
+                Dim M_Saved_Error As String = X_Error
+                ExecuteSQL_Current_Session("drop table " & M_Temp_Table_Name_FI_Proc_Group_Wise_Stock_Summary_X, X_Error)
+                If ModeGrpRequired Then ExecuteSQL_Current_Session("drop table " & M_Temp_Table_Name_FI_Proc_Group_Wise_Stock_Summary_Mode_X, X_Error)
+                X_Error = M_Saved_Error
+            End If
+        End Try
 
 
     End Function
