@@ -13,7 +13,7 @@ Partial Public Class Reports
 
         If BeginTrans(X_Result_Str) = True Then
             Dim FI_GIISHEAD_SETTLED_Have_Tips_Fields As Boolean = False
-            X_Str = "select top 1 card_tip from fi_giishead "
+            X_Str = "select top 1 card_tip from fi_giishead_settled "
             X_FTR_SQL_SUB = GetDataSet(X_Str, X_Error, "", False)
             If X_Error = "" Then
                 FI_GIISHEAD_SETTLED_Have_Tips_Fields = True
@@ -255,7 +255,7 @@ Partial Public Class Reports
                 End If
                 X_Str = X_Str + ",BillAmtWTTax  as [TotalAmtWTTAX] "
                 X_Str = X_Str + " from " + X2_Table
-                X_Str = X_Str + " WHERE MODE is null"
+                X_Str = X_Str + " WHERE MODE is null and SrNo = 1"
                 X_DataSet = GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
             End If
             X_Str = "drop table " + X2_Table
@@ -318,7 +318,7 @@ Partial Public Class Reports
 
             End If
             X_Str = X_Str + " ,D_C_P_REF_NO as [Reference]"
-            X_Str = X_Str + " ,(select Fname from FI_Caller_Master where CallerIDNumber=a.CustomerID) as  [CustName]"
+            X_Str = X_Str + " ,(select cust_name from FI_CUSTOMERS  where  CUST_ID =a.CustomerID) as  [CustName]"
             X_Str = X_Str + " ,(select PH_NO from FI_CUSTOMERS  where  CUST_ID =a.CustomerID) as [MobileNo]"
             X_Str = X_Str + " ,Bill_Note"
             X_Str = X_Str + " ,INV_Amount_WO_TAX as [BillAmtWOTax]"
@@ -516,8 +516,8 @@ Partial Public Class Reports
                     X_Str = X_Str + ",sum(TAX1_AMOUNT) as [TotalTAXAmt]"
                 End If
                 X_Str = X_Str + ",sum(BillAmtWTTax)  as [TotalAmtWTTAX] "
-                X_Str = X_Str + " from " + X2_Table
-                X_Str = X_Str + " WHERE MODE <> ''"
+                X_Str = X_Str + " from (select distinct mode, ref_no, loc_code, BillAmtWOTax, TAX1_AMOUNT, TAX2_AMOUNT, BillAmtWTTax from " + X2_Table
+                X_Str = X_Str + " WHERE MODE <> '') t"
                 X_Str = X_Str + " group by mode"
                 X_DataSet = GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
 
