@@ -25,6 +25,7 @@ Partial Public Class Reports
         Dim X_Tax_Country As String = ""
 
         If BeginTrans(X_Result_Str) = False Then Return Nothing
+        Try
 
         X_Str = "select TAX_Country from FI_Company_MASTER"
         X_DS = GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
@@ -180,17 +181,11 @@ Partial Public Class Reports
         X_Str = X_Str & " SELECT (select MODE_NAME from "
         X_Str = X_Str & " MODE_MASTER  where MODE_Code=a.orderType)"
         If M_MS_Access_Database = True Then
-            X_Str = X_Str & "&' (Bill @ ' & (select count(*) from FI_giishead_SETTLED x where  x.OrderType = a.OrderType"
-            X_Str = X_Str & " and cashier_settled_date  >=#" & X_From & "#"
-            X_Str = X_Str & " and cashier_settled_date  <=#" & X_To & "#"
-            X_Str = X_Str & " group by OrderType)"
+            X_Str = X_Str & "&' (Bill @ ' & count(*)"
             X_Str = X_Str & "&')'"
         Else
             X_Str = X_Str & "+' (Bill @ '"
-            X_Str = X_Str & "+convert(varchar(10),(select count(*) from FI_giishead_SETTLED x where  x.OrderType = a.OrderType"
-            X_Str = X_Str & " and cashier_settled_date  >=#" & X_From & "#"
-            X_Str = X_Str & " and cashier_settled_date  <=#" & X_To & "#"
-            X_Str = X_Str & " group by OrderType) )"
+            X_Str = X_Str & "+convert(varchar(10),count(*))"
             X_Str = X_Str & "+')'"
         End If
         X_Str = X_Str & ",SUM(Net_Amount)   "
@@ -262,6 +257,9 @@ Partial Public Class Reports
             CloseTrans(X_Result_Str)
             Return X_Return_DS
         End If
+        Finally
+            CloseTrans(X_Result_Str)
+        End Try
 
     End Function
 
@@ -340,8 +338,8 @@ Partial Public Class Reports
             MDs = GetDataSet(X_Str, x_Error, "", False)
             CurDateTime = Format(MDs.Tables(0).Rows(0).Item(0), "dd-MMM-yyyy")
             X_Str = "select sum(INV_Amount_WT_TAX) from fi_giishead_settled"
-            X_Str = X_Str + " where Cashier_Settled_DAte >'" & Format(CurDateTime, "dd-MMM-yyyy") & "'"
-            X_Str = X_Str + "  and  Cashier_Settled_DAte <='" & Format(CurDateTime, "dd-MMM-yyyy") & " 23:59'"
+            X_Str = X_Str + " where Cashier_Settled_DAte >='" & Format(CurDateTime, "dd-MMM-yyyy") & "'"
+            X_Str = X_Str + "  and  Cashier_Settled_DAte <'" & Format(CurDateTime.AddDays(1), "dd-MMM-yyyy") & "'"
             MDs = GetDataSet(X_Str, x_Error, "", False)
             If x_Error.Trim <> "" Then Throw New Exception(x_Error)
             If MDs Is Nothing Then
@@ -375,7 +373,7 @@ Partial Public Class Reports
         X_Final_Temp_Table = M_Proc_Generate_Temp_File_Name(M_User_Name, True, " Combo_Item_Sale_Final_Table")
 
         If M_MS_Access_Database = True Then
-            X_Str = "Create table tempX(Type varchar(249),Qty float,Amount float) "
+            X_Str = "Create table tempX(Type varchar(249),Qty float,Amount float,loc_code varchar(50)) "
         Else '  YYYY-MM-DD
             X_Str = "Create table tempX(Type nvarchar(249),Qty float,Amount float,loc_code varchar(50)) "
         End If
