@@ -125,8 +125,8 @@ Partial Public Class Reports
                 For i = 1 To X_Days
 
                     Sq1 = "select sum(INV_Amount_WT_TAX) from fi_giishead_settled"
-                    Sq1 = Sq1 & " where Cashier_Settled_DAte >'" & Format(x_StartDate, "dd-MMM-yyyy") & "'"
-                    Sq1 = Sq1 & "  and  Cashier_Settled_DAte <='" & Format(x_StartDate, "dd-MMM-yyyy") & " 23:59'"
+                    Sq1 = Sq1 & " where Cashier_Settled_DAte >='" & Format(x_StartDate, "dd-MMM-yyyy") & "'"
+                    Sq1 = Sq1 & "  and  Cashier_Settled_DAte <'" & Format(DateAdd(DateInterval.Day, 1, x_StartDate), "dd-MMM-yyyy") & "'"
                     XX = GetDataSet_FROM_CURRENT_SESSION_NEW(Sq1, x_Error, False)
                     If x_Error.Trim <> "" Then
                         Throw New Exception(x_Error)
@@ -187,7 +187,7 @@ Partial Public Class Reports
                 ' on the 15th of June the first row is May, and on the 30th of June it is June.
                 Dim x_EndDate As Date = x_Date.AddDays(1)
                 If x_Date.Month = x_EndDate.Month Then
-                    x_StartDate = CDate("1" & "-" & DateAdd(DateInterval.Month, -1, x_Date).Month & "-" & x_Date.Year)
+                    x_StartDate = CDate("1" & "-" & DateAdd(DateInterval.Month, -1, x_Date).Month & "-" & DateAdd(DateInterval.Month, -1, x_Date).Year)
                 Else
                     x_StartDate = CDate("1" & "-" & DateAdd(DateInterval.Month, 0, x_Date).Month & "-" & x_Date.Year)
                 End If
@@ -258,7 +258,7 @@ Partial Public Class Reports
 
                 Dim x_EndDate As Date = x_Date.AddDays(1)
                 If x_Date.Month = x_EndDate.Month Then
-                    x_StartDate = CDate("1" & "-" & DateAdd(DateInterval.Month, -1, x_Date).Month & "-" & x_Date.Year)
+                    x_StartDate = CDate("1" & "-" & DateAdd(DateInterval.Month, -1, x_Date).Month & "-" & DateAdd(DateInterval.Month, -1, x_Date).Year)
                 Else
                     x_StartDate = CDate("1" & "-" & DateAdd(DateInterval.Month, 0, x_Date).Month & "-" & x_Date.Year)
                 End If
@@ -318,11 +318,11 @@ Partial Public Class Reports
                         MyTotRow(x_CurrYear) = x_Amount
 
                         Sq1 = "select sum(INV_Amount_WT_TAX) from fi_giishead_settled"
-                        ' The prior-year window shifts both ends back one year. AddYears turns the
-                        ' 29th of February into the 28th, so the earlier February still ends on
-                        ' its last day.
+                        ' The prior-year window starts one year earlier and ends on the last day of
+                        ' that earlier month, so the earlier February ends on the 28th or 29th as
+                        ' that year requires.
                         Sq1 = Sq1 & " where Cashier_Settled_DAte >='" & Format(y_Day.AddYears(-1), "dd-MMM-yyyy") & "'"
-                        Sq1 = Sq1 & "  and  Cashier_Settled_DAte <='" & Format(x_SerchDate.AddYears(-1), "dd-MMM-yyyy") & " 23:59'"
+                        Sq1 = Sq1 & "  and  Cashier_Settled_DAte <='" & Format(y_Day.AddYears(-1).AddMonths(1).AddDays(-1), "dd-MMM-yyyy") & " 23:59'"
                         XX = GetDataSet_FROM_CURRENT_SESSION_NEW(Sq1, x_Error, False)
                         If x_Error.Trim <> "" Then
                             Throw New Exception(x_Error)
