@@ -106,8 +106,8 @@ Partial Public Class Reports
 
                 For I1 As Int16 = 1 To X_Days
                     X_Str = "select sum(INV_Amount_WT_TAX) from fi_giishead_settled"
-                    X_Str = X_Str & " where Cashier_Settled_DAte >'" & Format(M_DateTo, "dd-MMM-yyyy") & "'"
-                    X_Str = X_Str & "  and  Cashier_Settled_DAte <='" & Format(M_DateTo, "dd-MMM-yyyy") & " 23:59'"
+                    X_Str = X_Str & " where Cashier_Settled_DAte >='" & Format(M_DateTo, "dd-MMM-yyyy") & "'"
+                    X_Str = X_Str & "  and  Cashier_Settled_DAte <'" & Format(DateAdd(DateInterval.Day, 1, M_DateTo), "dd-MMM-yyyy") & "'"
 
                     X_DS = GetDataSet_FROM_CURRENT_SESSION_NEW(X_Str, x_Error, False)
                     If x_Error.Trim <> "" Then
@@ -157,7 +157,7 @@ Partial Public Class Reports
                 Dim M_DateTo As String
                 Dim M_1 As Date = CDate(M_DateFrom).AddDays(1)
                 If CDate(M_DateFrom).Month = M_1.Month Then
-                    M_DateTo = "1" & "-" & MonthName(DateAdd(DateInterval.Month, -1, CDate(M_DateFrom)).Month, False) & "-" & CDate(M_DateFrom).Year
+                    M_DateTo = "1" & "-" & MonthName(DateAdd(DateInterval.Month, -1, CDate(M_DateFrom)).Month, False) & "-" & DateAdd(DateInterval.Month, -1, CDate(M_DateFrom)).Year
                 Else
                     M_DateTo = "1" & "-" & MonthName(DateAdd(DateInterval.Month, 0, CDate(M_DateFrom)).Month, False) & "-" & CDate(M_DateFrom).Year
                 End If
@@ -218,7 +218,7 @@ Partial Public Class Reports
                 Dim M_DateTo As Date
 
                 If M_DateFrom.Month = M_Temp1.Month Then
-                    M_DateTo = "1" & "-" & DateAdd(DateInterval.Month, -1, M_DateFrom).Month & "-" & M_DateFrom.Year
+                    M_DateTo = "1" & "-" & DateAdd(DateInterval.Month, -1, M_DateFrom).Month & "-" & DateAdd(DateInterval.Month, -1, M_DateFrom).Year
                 Else
                     M_DateTo = "1" & "-" & DateAdd(DateInterval.Month, 0, M_DateFrom).Month & "-" & M_DateFrom.Year
                 End If
@@ -344,6 +344,8 @@ Partial Public Class Reports
         Dim X_DataSet As New DataSet
         Dim M_Total_Bill_OutStanding As Double = 0
         Dim M_Total_Bill_Paid As Double = 0
+        X_From = X_From.Replace("#", "").Replace("'", "''")
+        X_To = X_To.Replace("#", "").Replace("'", "''")
 
         'Bill OutStanding
         X_Str = "select ref_no as [BillNoX]"
@@ -471,7 +473,13 @@ Partial Public Class Reports
         End If
 
         If M_MS_Sql_Database Then X_Str = X_Str.Replace("#", "'")
+        X_Error = ""
         ExecuteSQL_Current_Session(X_Str, X_Error)
+        If X_Error <> "" Then
+            CloseTrans(X_Result_Str)
+            X_Result_Str = X_Error
+            Return Nothing
+        End If
 
         If X_Summary_Only_Required Then
             X_Str = "select TAX_Country from FI_Company_MASTER"
