@@ -62,6 +62,14 @@ Partial Public Class Reports
             X_Str = X_Str.Replace("tempX", X_Group_Temp)
             X_Str = X_Str.Replace("X_Temp_Table", X_Temp_Table)
             Call ExecuteSQL_Current_Session(X_Str, X_Error)
+            If X_Error.Trim <> "" Then
+                X_Result_Str = X_Error
+                Dim X_E As String = ""
+                X_Str = "drop table " & X_Group_Temp
+                Call ExecuteSQL_Current_Session(X_Str, X_E)
+                Call CloseTrans(X_E)
+                Return Nothing
+            End If
         End If
 
         Dim X_Item_Count As Short = 0
@@ -201,15 +209,15 @@ Ret01:
             Return DS_Orders
         End If
 
-        Dim CountX As Short = (DS_Orders.Tables(0).Rows.Count - 1)
+        Dim CountX As Integer = (DS_Orders.Tables(0).Rows.Count - 1)
 
         Dim X_OItemType As String = ""
-        For i01 As Integer = 0 To CountX - 1
+        For i01 As Integer = 0 To CountX
             If i01 > 0 Then
                 If i01 <= CountX Then
                     X_OItemType = ""
-                    For SI01 As Short = i01 To i01 + 4
-                        If SI01 >= CountX Then
+                    For SI01 As Integer = i01 To CountX
+                        If SI01 > CountX Then
                             Exit For
                         End If
                         If IsDBNull(DS_Orders.Tables(0).Rows(SI01)("ItemType")) <> True Then
@@ -220,12 +228,17 @@ Ret01:
                                 If X_OItemType <> "" Then
                                     X_OItemType = X_OItemType.Substring(0, X_OItemType.Length - 1)
                                     DS_Orders.Tables(0).Rows(i01 - 1)("ItemRemark") = X_OItemType
+                                    X_OItemType = ""
                                 End If
                                 i01 = SI01
                                 Exit For
                             End If
                         End If
                     Next
+                    If X_OItemType <> "" Then
+                        X_OItemType = X_OItemType.Substring(0, X_OItemType.Length - 1)
+                        DS_Orders.Tables(0).Rows(i01 - 1)("ItemRemark") = X_OItemType
+                    End If
                 End If
             End If
         Next
@@ -259,7 +272,7 @@ Ret01:
         Dim X_Line As String = "============="
 
         Dim X_PM_List As ArrayList = New ArrayList
-        For i01 = 2 To 50
+        For i01 = 0 To 50
             X_PM_List.Add(" ")
         Next i01
 
@@ -286,6 +299,12 @@ Ret01:
             X_Str = X_Str.Replace("#", "'")
         End If
         Call ExecuteSQL_Current_Session(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            X_Result_Str = X_Error
+            Dim X_E As String = ""
+            Call CloseTrans(X_E)
+            Return Nothing
+        End If
 
         X_Str = "create index IDX_" & X_Temp_Table_PM.Trim & " ON " & X_Temp_Table_PM & "(Invoice_Id,loc_code,Payment_Code)"
         Call ExecuteSQL_Current_Session(X_Str, X_Error)
@@ -328,6 +347,14 @@ Ret01:
             X_Str = X_Str.Replace("#", "'")
         End If
         Call ExecuteSQL_Current_Session(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            X_Result_Str = X_Error
+            Dim X_E As String = ""
+            X_Str = "drop table " & X_Temp_Table_PM
+            Call ExecuteSQL_Current_Session(X_Str, X_E)
+            Call CloseTrans(X_E)
+            Return Nothing
+        End If
 
         X_Str = "update " & X_Temp_Table_Main & " set Gross_Amount =0 where Gross_Amount is null "
         ExecuteSQL_Current_Session(X_Str, X_Error)
