@@ -557,6 +557,8 @@ Partial Public Class Reports
 
             X_Str = X_Str & " where a.ref_no = b.ref_no  "
             X_Str = X_Str & " And a.loc_code = b.loc_code "
+            X_Str = X_Str & " And ref_date >=#" & X_From & "#"
+            X_Str = X_Str & " And   ref_date <=#" & X_To & "#"
 
 
             X_Str = X_Str & " And a.REF_NO Not In (Select REF_NO From FI_GIISFTR_SETTLED"
