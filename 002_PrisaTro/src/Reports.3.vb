@@ -19,6 +19,7 @@ Partial Public Class Reports
         X_Str = "Create table tempX(type varchar(50),Amount float) "
         X_Str = X_Str.Replace("tempX", Sq)
         ExecuteSQL_Current_Session(X_Str, X_Error)
+        Try
 
 
         X_Str = "insert into " & Sq & "(Type) values('Payment Summary')"
@@ -324,6 +325,9 @@ Partial Public Class Reports
                 X_Str = X_Str & ")"
             Else
                 X_Str = X_Str & " WHERE  Record_ID_FI_Cashier_IN_OUT_Log  =" & X_Record_ID_FI_Cashier_IN_OUT_Log
+                If X_Loc_Code_String.Trim <> "" Then
+                    X_Str = X_Str & " and loc_code in (" & X_Loc_Code_String & ")"
+                End If
             End If
             X_Str = X_Str & " and rate <> 0"
             X_Str = X_Str & " and qty < 0"
@@ -461,7 +465,7 @@ Partial Public Class Reports
                         ExecuteSQL_Current_Session(X_Str, X_Error)
                         X_Str = "insert into " & Sq & "(Type,Amount) values( "
                         X_Str = X_Str & "'Amount'"
-                        X_Str = X_Str & ",'" & FormatNumber(DS_Rec.Tables(0).Rows(I).Item("Amount").ToString.Trim, 2, TriState.True) & "'"
+                        X_Str = X_Str & ",'" & FormatNumber(DS_Rec.Tables(0).Rows(I).Item("Amount").ToString.Trim, 2, TriState.True, TriState.False, TriState.False) & "'"
 
                         X_Str = X_Str & ")"
                         ExecuteSQL_Current_Session(X_Str, X_Error)
@@ -602,11 +606,13 @@ Partial Public Class Reports
         X_Str = "select * from " & Sq
         DS_Rec = GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
 
+        Finally
         X_Str = "drop table " & Sq1
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "drop table " & Sq
         ExecuteSQL_Current_Session(X_Str, X_Error)
+        End Try
 
 
         CloseTrans(X_Result_Str)
