@@ -144,12 +144,12 @@ Partial Public Class Reports
         X_Str = X_Str & ",Discount_Amount "
         ' Payment_Code 1 counts as cash and any code above 1 as card.
         X_Str = X_Str & ",(select sum(BC_AmountPaid) from FI_Payment_SETTLED where Payment_Code = 1 and "
-        X_Str = X_Str & " invoice_id = y.ref_no and Y.loc_code = Y.LOC_CODE) "
+        X_Str = X_Str & " invoice_id = y.ref_no and FI_Payment_SETTLED.loc_code = Y.LOC_CODE) "
         X_Str = X_Str & ",(select sum(BC_AmountPaid) from FI_Payment_SETTLED where Payment_Code > 1 and "
-        X_Str = X_Str & " invoice_id = y.ref_no and Y.loc_code = Y.LOC_CODE) "
+        X_Str = X_Str & " invoice_id = y.ref_no and FI_Payment_SETTLED.loc_code = Y.LOC_CODE) "
         ' TOP 1 keeps a single card name even when a bill was paid with several cards.
         X_Str = X_Str & ",(select top 1 name from FI_Payment_Method_Master a ,FI_Payment_SETTLED b where a.code =b.Payment_Code and  Payment_Code > 1 and "
-        X_Str = X_Str & " invoice_id = y.ref_no and Y.loc_code = Y.LOC_CODE) "
+        X_Str = X_Str & " invoice_id = y.ref_no and b.loc_code = Y.LOC_CODE) "
 
         X_Str = X_Str & " FROM FI_GIISHEAD_SETTLED Y"
 
@@ -285,6 +285,9 @@ Partial Public Class Reports
         If ToDayCashierINOutDetails(X_ToDayCashierINOutDetails) = False Then
             X_Error = X_ToDayCashierINOutDetails.Trim
         End If
+        If Trim(X_Error) <> "" Then
+            Return False
+        End If
         X_Error = ""
         X_ToDayRunningSaleAmount = ToDayRunningSaleAmount(X_Error)
 
@@ -345,6 +348,8 @@ Partial Public Class Reports
         If Trim(X_Error) <> "" Then
             Return False
         End If
+
+        Return True
 
 
     End Function
