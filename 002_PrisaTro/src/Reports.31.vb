@@ -36,10 +36,10 @@ Partial Public Class Reports
             X_SQL_USER_NAME = "sa"
         End If
 
-        ' An empty or missing password falls back to the built-in default before the connection
-        ' string is built.
+        ' An empty or missing password stops the report before a connection is opened.
         If X_SQL_PWD = "" Then
-            X_SQL_PWD = "<sql-password>"
+            X_Result_String = "SQL password not supplied"
+            Return False
         End If
 
         M_SQL_User = X_SQL_USER_NAME
@@ -118,11 +118,10 @@ Partial Public Class Reports
             M_Current_Date = Format(mDataSet.Tables(0).Rows(0).Item(0), "dd-MMM-yyyy")
 
             mCmdTxt = "select sum(INV_Amount_WT_TAX) from fi_giishead_settled"
-            ' The window is after midnight of day D, exclusive, up to D 23:59:00. A row stamped
-            ' exactly at 00:00:00 or after 23:59:00 is not counted. The same window is reused by
-            ' every daily query below.
-            mCmdTxt = mCmdTxt & " where Cashier_Settled_DAte >'" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
-            mCmdTxt = mCmdTxt & "  and  Cashier_Settled_DAte <='" & Format(M_Current_Date, "dd-MMM-yyyy") & " 23:59'"
+            ' The window is from midnight of day D, inclusive, up to midnight of D+1, exclusive.
+            ' The same window is reused by every daily query below.
+            mCmdTxt = mCmdTxt & " where Cashier_Settled_DAte >='" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
+            mCmdTxt = mCmdTxt & "  and  Cashier_Settled_DAte <'" & Format(M_Current_Date.AddDays(1), "dd-MMM-yyyy") & "'"
 
             Dim TtlEarning As Double = 0
 
@@ -156,8 +155,8 @@ Partial Public Class Reports
             ' Running amounts come from the unsettled header table; earnings above come from the
             ' settled one.
             mCmdTxt = "select sum(INV_Amount_WT_TAX) from fi_giishead"
-            mCmdTxt = mCmdTxt & " where ref_date >'" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
-            mCmdTxt = mCmdTxt & "  and  ref_date <='" & Format(M_Current_Date, "dd-MMM-yyyy") & " 23:59'"
+            mCmdTxt = mCmdTxt & " where ref_date >='" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
+            mCmdTxt = mCmdTxt & "  and  ref_date <'" & Format(M_Current_Date.AddDays(1), "dd-MMM-yyyy") & "'"
 
             mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mCmdTxt, X_Result_String, False)
             If Not X_Result_String.Trim = "" Then
@@ -184,8 +183,8 @@ Partial Public Class Reports
             ' GROUP BY gives one row per OrderType, so each bucket is assigned once, not
             ' accumulated.
             mCmdTxt = "select OrderType as [Mode],sum(INV_Amount_WT_TAX) as [ModeAmount] from fi_giishead"
-            mCmdTxt = mCmdTxt & " where ref_date >'" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
-            mCmdTxt = mCmdTxt & "  and  ref_date <='" & Format(M_Current_Date, "dd-MMM-yyyy") & " 23:59'"
+            mCmdTxt = mCmdTxt & " where ref_date >='" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
+            mCmdTxt = mCmdTxt & "  and  ref_date <'" & Format(M_Current_Date.AddDays(1), "dd-MMM-yyyy") & "'"
             mCmdTxt = mCmdTxt & " group by OrderType"
 
             mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mCmdTxt, X_Result_String, False)
@@ -264,8 +263,8 @@ Partial Public Class Reports
 
             Dim mTotalExpense As Double = 0
             mCmdTxt = "select sum(Amount) from FI_PAY_REC_OTHERS"
-            mCmdTxt = mCmdTxt & " where Cashier_Process_date >'" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
-            mCmdTxt = mCmdTxt & "  and  Cashier_Process_date <='" & Format(M_Current_Date, "dd-MMM-yyyy") & " 23:59'"
+            mCmdTxt = mCmdTxt & " where Cashier_Process_date >='" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
+            mCmdTxt = mCmdTxt & "  and  Cashier_Process_date <'" & Format(M_Current_Date.AddDays(1), "dd-MMM-yyyy") & "'"
             ' Expenses are stored as non-positive amounts. For example, rows of -200 and -50 sum
             ' to -250, which is reported as 250 after Math.Abs.
             mCmdTxt = mCmdTxt & "  and  Amount < = 0"
@@ -294,8 +293,8 @@ Partial Public Class Reports
             ' whole report returns False.
             Dim mTotalOrders As Int16 = 0
             mCmdTxt = "select Count(*) from fi_giishead_settled"
-            mCmdTxt = mCmdTxt & " where Cashier_Settled_Date >'" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
-            mCmdTxt = mCmdTxt & "  and  Cashier_Settled_Date <='" & Format(M_Current_Date, "dd-MMM-yyyy") & " 23:59'"
+            mCmdTxt = mCmdTxt & " where Cashier_Settled_Date >='" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
+            mCmdTxt = mCmdTxt & "  and  Cashier_Settled_Date <'" & Format(M_Current_Date.AddDays(1), "dd-MMM-yyyy") & "'"
 
             mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mCmdTxt, X_Result_String, False)
             If Not X_Result_String.Trim = "" Then
@@ -326,8 +325,8 @@ Partial Public Class Reports
             mCmdTxt = mCmdTxt & " and a.ref_no = b.ref_no"
             mCmdTxt = mCmdTxt & " and b.qty < =0 "
 
-            mCmdTxt = mCmdTxt & " and ref_Date >'" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
-            mCmdTxt = mCmdTxt & " and  ref_Date <='" & Format(M_Current_Date, "dd-MMM-yyyy") & " 23:59'"
+            mCmdTxt = mCmdTxt & " and ref_Date >='" & Format(M_Current_Date, "dd-MMM-yyyy") & "'"
+            mCmdTxt = mCmdTxt & " and  ref_Date <'" & Format(M_Current_Date.AddDays(1), "dd-MMM-yyyy") & "'"
             mCmdTxt = mCmdTxt & " group by itemID"
 
             mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mCmdTxt, X_Result_String, False)
@@ -338,9 +337,11 @@ Partial Public Class Reports
                 mTotalVoidItems = 0
             Else
                 If mDataSet.Tables(0).Rows.Count > 0 Then
-                    If Not IsDBNull(mDataSet.Tables(0).Rows(0).Item(0)) Then
-                        mTotalVoidItems = mDataSet.Tables(0).Rows(0).Item(0).ToString.Trim
-                    End If
+                    For Each mVoidRow As DataRow In mDataSet.Tables(0).Rows
+                        If Not IsDBNull(mVoidRow.Item(0)) Then
+                            mTotalVoidItems += Val(mVoidRow.Item(0).ToString.Trim)
+                        End If
+                    Next
                 Else
                 End If
             End If
@@ -407,7 +408,7 @@ Partial Public Class Reports
                     ' ref_no is converted through its string form to Long, so a non-numeric value
                     ' throws and fails the report.
                     mLast_Inv_No_old = mDataSet.Tables(0).Rows(0).Item("ref_no").ToString.Trim
-                    mLast_Inv_ExpDate_old = Format(mDataSet.Tables(0).Rows(0).Item("ref_date"), "dd-MMM-yyyy hh:mm")
+                    mLast_Inv_ExpDate_old = Format(mDataSet.Tables(0).Rows(0).Item("ref_date"), "dd-MMM-yyyy HH:mm")
                 End If
             End If
 
@@ -421,7 +422,7 @@ Partial Public Class Reports
             If Not mDataSet Is Nothing Then
                 If mDataSet.Tables(0).Rows.Count > 0 Then
                     mLast_Inv_No_new = mDataSet.Tables(0).Rows(0).Item("ref_no").ToString.Trim
-                    mLast_Inv_ExpDate_new = Format(mDataSet.Tables(0).Rows(0).Item("ref_date"), "dd-MMM-yyyy hh:mm")
+                    mLast_Inv_ExpDate_new = Format(mDataSet.Tables(0).Rows(0).Item("ref_date"), "dd-MMM-yyyy HH:mm")
                 End If
             End If
 
@@ -452,7 +453,7 @@ Partial Public Class Reports
                 If Not mDataSet Is Nothing Then
                     If mDataSet.Tables(0).Rows.Count > 0 Then
                         If Not IsDBNull(mDataSet.Tables(0).Rows(0).Item(0)) Then
-                            M_Last_Sync = Format(mDataSet.Tables(0).Rows(0).Item(0), "dd-MMM-yyyy hh:mm:ss")
+                            M_Last_Sync = Format(mDataSet.Tables(0).Rows(0).Item(0), "dd-MMM-yyyy HH:mm:ss")
                         End If
                     End If
                 End If
