@@ -14,7 +14,7 @@ Partial Public Class Reports
         Dim X_EQUAL_Line As String = "============="
 
         Dim XPaymentArray As New ArrayList : Dim X As Integer
-        For X = 2 To 50 : XPaymentArray.Add(" ") : Next X
+        For X = 0 To 50 : XPaymentArray.Add(" ") : Next X
         If Not BeginTrans(X_Result_Str) Then Return Nothing
         XWithPaymentNameDetail = True
         If XWithPaymentNameDetail = True Then
@@ -67,7 +67,7 @@ Partial Public Class Reports
         For K = 1 To 48
             If XPaymentArray(K).ToString.Trim = "" Then
             Else
-                X_Str = X_Str & ",(select  sum(BC_AmountPaid) from  FI_Payment_SETTLED where Invoice_ID=a.ref_no and Payment_Code=" & K & ") as [" & XPaymentArray(K).ToString.Trim & "]"
+                X_Str = X_Str & ",(select  sum(BC_AmountPaid) from  FI_Payment_SETTLED where Invoice_ID=a.ref_no and loc_code=a.loc_code and Payment_Code=" & K & ") as [" & XPaymentArray(K).ToString.Trim & "]"
             End If
         Next
         X_Str += ",(select top 1 TAX_Price_Mode from FI_GIISFTR_SETTLED where ref_no=a.ref_no and loc_code =a.loc_code) as [TaxMethod]"
@@ -256,7 +256,7 @@ Partial Public Class Reports
         X_Str = "update " & X_Doc_Summary_TEMP_SORT & " set LineDiscount_Rate=(DefaultRate-RateWithoutTAX) where TAX_Price_Mode='Exclusive' "
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
-        X_Str = "update " & X_Doc_Summary_TEMP_SORT & " set LineDiscount_RatePercentage=(LineDiscount_Rate/DefaultRate)*100 where LineDiscount_Rate <> 0 "
+        X_Str = "update " & X_Doc_Summary_TEMP_SORT & " set LineDiscount_RatePercentage=(LineDiscount_Rate/DefaultRate)*100 where LineDiscount_Rate <> 0 and DefaultRate <> 0 "
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "SELECT * FROM " & X_Doc_Summary_TEMP_SORT
@@ -308,10 +308,11 @@ Partial Public Class Reports
     End Function
     Private Function AddSpace(X_Str As String, ByVal X_Space As Int16) As String
         If X_Str.Trim.Length < X_Space Then
-            For I As Int16 = X_Str.Trim.Length To X_Space
+            X_Str = X_Str.TrimEnd
+            For I As Int16 = X_Str.Length To X_Space - 1S
                 X_Str = X_Str & " "
             Next
-            Return X_Str
+            Return Left(X_Str, X_Space)
         Else
             Return Left(X_Str, X_Space)
         End If
@@ -354,6 +355,8 @@ Partial Public Class Reports
             Y += 10
             X = 0
         Next
+        X_Font.Dispose()
+        ReceiptFont.Dispose()
     End Sub
 #End Region
 
