@@ -43,6 +43,7 @@ Partial Public Class Reports
         Dim Total_Items As String = ""
 
         If BeginTrans(X_Result_Str) = False Then Return Nothing
+        Try
 
         '===> Filling Arraylist of Pay Modes
         X_Str = "select code,name from FI_Payment_Method_Master where code > 0 order by code"
@@ -585,7 +586,7 @@ Partial Public Class Reports
 
             Dim Expr_Inv As Long = 0
             Dim loc_code As String = ""
-            For l1 As Short = 0 To DtSet.Tables(0).Rows.Count - 1
+            For l1 As Integer = 0 To DtSet.Tables(0).Rows.Count - 1
                 If l1 = 0 Then
                     Expr_Inv = Val(DtSet.Tables(0).Rows(l1)("InvoiceNo").ToString.Trim())
                     loc_code = DtSet.Tables(0).Rows(l1)("loc_code").ToString.Trim()
@@ -622,7 +623,7 @@ Partial Public Class Reports
                     DtSet.Tables(0).Rows(DtSet.Tables(0).Rows.Count - 1)("GrossAmount") = Total_Amount
                 End If
 
-                If Not IsDBNull(DtSet.Tables(0).Compute("sum([AvgCostValue])", String.Empty)) Then
+                If DtSet.Tables(0).Columns.Contains("AvgCostValue") AndAlso Not IsDBNull(DtSet.Tables(0).Compute("sum([AvgCostValue])", String.Empty)) Then
                     Total_Amount = DtSet.Tables(0).Compute("sum([AvgCostValue])", String.Empty)
                     DtSet.Tables(0).Rows(DtSet.Tables(0).Rows.Count - 1)("AvgCostValue") = Total_Amount
                 End If
@@ -630,7 +631,7 @@ Partial Public Class Reports
                     Total_Amount = DtSet.Tables(0).Compute("sum([RateWOVatValue])", String.Empty)
                     DtSet.Tables(0).Rows(DtSet.Tables(0).Rows.Count - 1)("RateWOVatValue") = Total_Amount
                 End If
-                If Not IsDBNull(DtSet.Tables(0).Compute("sum([ProfitValue])", String.Empty)) Then
+                If DtSet.Tables(0).Columns.Contains("ProfitValue") AndAlso Not IsDBNull(DtSet.Tables(0).Compute("sum([ProfitValue])", String.Empty)) Then
                     Total_Amount = DtSet.Tables(0).Compute("sum([ProfitValue])", String.Empty)
                     DtSet.Tables(0).Rows(DtSet.Tables(0).Rows.Count - 1)("ProfitValue") = Total_Amount
                 End If
@@ -650,7 +651,7 @@ Partial Public Class Reports
 
             End If
 
-            Dim Total_Row_Count As Short = DtSet.Tables(0).Rows.Count - 1
+            Dim Total_Row_Count As Integer = DtSet.Tables(0).Rows.Count - 1
 
             Dim Tot_Desc As String = ""
 
@@ -659,14 +660,15 @@ Partial Public Class Reports
                 If I > 0 Then
                     If I <= Total_Row_Count Then
                         Tot_Desc = ""
-                        For ln As Short = CShort(I) To CShort(I) + 4
+                        For ln As Integer = I To I + 4
                             If ln < Total_Row_Count Then
 
 
                                 If Not IsDBNull(DtSet.Tables(0).Rows(ln)("ItemType")) Then
-                                    If DtSet.Tables(0).Rows(ln)("ItemType") = "N" And DtSet.Tables(0).Rows(I)("RateWOVat") = 0 Then
+                                    If DtSet.Tables(0).Rows(ln)("ItemType") = "N" And DtSet.Tables(0).Rows(ln)("RateWOVat") = 0 Then
                                         Tot_Desc += DtSet.Tables(0).Rows(ln)("item_desc").ToString.Trim + ","
                                         DtSet.Tables(0).Rows(ln)("ItemType") = "X"
+                                        DtSet.Tables(0).Rows(I - 1)("ItemRemark") = Tot_Desc.Substring(0, Tot_Desc.Length - 1)
                                     Else
                                         If Tot_Desc <> "" Then
                                             Tot_Desc = Tot_Desc.Substring(0, Tot_Desc.Length - 1)
@@ -698,6 +700,9 @@ Partial Public Class Reports
             DtSet.Tables(0).AcceptChanges()
 
             DtSet.Tables(0).Columns.Remove("ItemType")
+
+            X_Str = "drop table " + Temp_Table_name_loc_code
+            ExecuteSQL_Current_Session(X_Str, X_Error)
         End If
 
         If X_Bill_OR_ItemWie = "CheckSaleHeader" Then
@@ -732,10 +737,10 @@ Partial Public Class Reports
                 DtSet1 = GetDataSet_FROM_CURRENT_SESSION(X_Str, X_Error, True)
 
                 If X_Error.Trim() = "" Then
-                    If DtSet1.Tables(0).Rows.Count > 0 Then
+                    If DtSet1.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(DtSet1.Tables(0).Rows(0)(0)) Then
                         DtSet_Tmp.Tables(0).Rows(I)("Footer_Amount") = Math.Round(DtSet1.Tables(0).Rows(0)(0), 2)
                     End If
-                    If DtSet1.Tables(0).Rows.Count = 0 Then
+                    If DtSet1.Tables(0).Rows.Count = 0 OrElse IsDBNull(DtSet1.Tables(0).Rows(0)(0)) Then
                         X_Str = "insert into " + Temp_Table
                         X_Str += " values("
                         X_Str += DtSet_Tmp.Tables(0).Rows(I)("ref_no").ToString.Trim
@@ -773,6 +778,8 @@ Partial Public Class Reports
             X_Str = "drop table " + Temp_Table
             ExecuteSQL_Current_Session(X_Str, X_Error)
 
+            X_Str = "drop table " + Temp_Table_name_loc_code
+            ExecuteSQL_Current_Session(X_Str, X_Error)
 
         End If
 
@@ -859,12 +866,14 @@ Partial Public Class Reports
                         DtSet.Tables(0).Rows(l1)("FixRate") = DBNull.Value
                         DtSet.Tables(0).Rows(l1)("qty") = DBNull.Value
                         DtSet.Tables(0).Rows(l1)("RateWOVatValue") = DBNull.Value
-                        DtSet.Tables(0).Rows(l1)("AvgCost") = DBNull.Value
-                        DtSet.Tables(0).Rows(l1)("AvgCostValue") = DBNull.Value
-                        DtSet.Tables(0).Rows(l1)("ProfitValue") = DBNull.Value
-                        DtSet.Tables(0).Rows(l1)("SettledDateTime") = DBNull.Value
-                        DtSet.Tables(0).Rows(l1)("item_desc") = DBNull.Value
-                        DtSet.Tables(0).Rows(l1)("ProfitValue") = DBNull.Value
+                        If DtSet.Tables(0).Columns.Contains("AvgCost") Then
+                            DtSet.Tables(0).Rows(l1)("AvgCost") = DBNull.Value
+                            DtSet.Tables(0).Rows(l1)("AvgCostValue") = DBNull.Value
+                            DtSet.Tables(0).Rows(l1)("ProfitValue") = DBNull.Value
+                            DtSet.Tables(0).Rows(l1)("SettledDateTime") = DBNull.Value
+                            DtSet.Tables(0).Rows(l1)("item_desc") = DBNull.Value
+                            DtSet.Tables(0).Rows(l1)("ProfitValue") = DBNull.Value
+                        End If
                         DtSet.Tables(0).Rows(l1)("SettledDateTime") = DBNull.Value
                     Else
                         Inv_no = Val(DtSet.Tables(0).Rows(l1)("InvoiceNo").ToString.Trim())
@@ -883,15 +892,19 @@ Partial Public Class Reports
                 Total_Amount = DtSet.Tables(0).Compute("sum([RateWOVatValue])", String.Empty)
                 DtSet.Tables(0).Rows(DtSet.Tables(0).Rows.Count - 1)("RateWOVatValue") = Total_Amount
             End If
-            If Not IsDBNull(DtSet.Tables(0).Compute("sum([ProfitValue])", String.Empty)) Then
+            If DtSet.Tables(0).Columns.Contains("ProfitValue") AndAlso Not IsDBNull(DtSet.Tables(0).Compute("sum([ProfitValue])", String.Empty)) Then
                 Total_Amount = DtSet.Tables(0).Compute("sum([ProfitValue])", String.Empty)
                 DtSet.Tables(0).Rows(DtSet.Tables(0).Rows.Count - 1)("ProfitValue") = Total_Amount
             End If
 
+            X_Str = "drop table " + Temp_Table_name_loc_code
+            ExecuteSQL_Current_Session(X_Str, X_Error)
         End If
 
 
-        CloseTrans(X_Result_Str)
+        Finally
+            CloseTrans(X_Result_Str)
+        End Try
 
         Return DtSet
     End Function
