@@ -115,7 +115,7 @@ Partial Public Class Reports
         If X_Value_Summary_Also Then
             X_Str = X_Str + " group by a.loc_code,item_cd,item_Desc"
             If X_Item_ByRate Then
-                X_Str = X_Str + ",a.Rate_WTT"
+                X_Str = X_Str + ",a.Rate_WTT,a.MC_AMT"
             End If
             X_Str = X_Str + " having sum(a.Rate_WTT*a.Qty) <> 0  "
         End If
@@ -140,7 +140,7 @@ Partial Public Class Reports
                 X_Str = X_Str & " and a.loc_code = b.loc_code "
                 X_Str = X_Str + " group by a.loc_code,item_cd,item_Desc"
                 If X_Item_ByRate Then
-                    X_Str = X_Str + ",a.Rate_WTT"
+                    X_Str = X_Str + ",a.Rate_WTT,a.MC_AMT"
                 End If
                 X_Str = X_Str + " having sum(a.Rate_WTT*a.Qty) <> 0  "
             Else
@@ -290,8 +290,8 @@ Partial Public Class Reports
             If X_Filt_Date = "Cashier Date" Or X_Filt_Date = "Settled Date" Then
                 X_Str = X_Str + " where ref_no in (select Ref_No  "
                 X_Str = X_Str + " from FI_GIISHEAD_SETTLED"
-                X_Str = X_Str + " WHERE Cashier_Settled_Date  >=#" + X_From + "#"
-                X_Str = X_Str + " and Cashier_Settled_Date  <=#" + X_To + "#"
+                X_Str = X_Str + " WHERE " + If(X_Filt_Date = "Settled Date", "Settle_DT", "Cashier_Settled_Date") + "  >=#" + X_From + "#"
+                X_Str = X_Str + " and " + If(X_Filt_Date = "Settled Date", "Settle_DT", "Cashier_Settled_Date") + "  <=#" + X_To + "#"
                 If X_Loc_Code_String.Trim <> "" Then
                     X_Str = X_Str + " and loc_code in (" + X_Loc_Code_String + ")"
                 End If
@@ -404,7 +404,6 @@ Partial Public Class Reports
             End If
         Else
             X_Str = X_Str + " and b.Record_ID_FI_Cashier_IN_OUT_Log =" & X_Record_ID_FI_Cashier_IN_OUT_Log
-            X_Str = X_Str + " group by item_Desc,Rate"
 
         End If
 
@@ -517,12 +516,17 @@ Partial Public Class Reports
         X_Str = X_Str + ",sum(a.Qty) as [Total_Qty] "
         If X_Value_Summary_Also = True Then
             X_Str = X_Str + ",sum(a.Qty*(a.Rate_WTT+a.MC_AMT)) as [Total_Value] "
+        ElseIf M_MS_Sql_Database Then
+            X_Str = X_Str + ",cast(0 as float) as [Total_Value] "
+        Else
+            X_Str = X_Str + ",CDbl(0) as [Total_Value] "
         End If
 
 
         X_Str = X_Str + " into " + X_Temp_File_Name_Right_Join
         X_Str = X_Str + "  from FI_GIISFTR_SETTLED a ,FI_GIISHEAD_SETTLED b "
         X_Str = X_Str + " where a.ref_no = b.ref_no"
+        X_Str = X_Str + " and a.loc_code = b.loc_code"
         X_Str = X_Str + " and b.Cashier_Settled_Date  >=#" + X_From + "#"
         X_Str = X_Str + " and b.Cashier_Settled_Date  <=#" + X_To + "#"
 
@@ -556,6 +560,9 @@ Partial Public Class Reports
         X_Str = X_Str + " From  FI_giishead_SETTLED "
         X_Str = X_Str + " WHERE Cashier_Settled_Date  >=#" + X_From + "#"
         X_Str = X_Str + " and   Cashier_Settled_Date  <=#" + X_To + "#"
+        If x_loc_Code_String.Trim <> "" Then
+            X_Str = X_Str + " and loc_code in (" + x_loc_Code_String + ")"
+        End If
         If M_MS_Sql_Database Then
             X_Str = X_Str + " group by convert(varchar(15),Cashier_Settled_Date,106)"
         Else
@@ -568,7 +575,11 @@ Partial Public Class Reports
 
         ExecuteSQL(X_Str, X_Error)
 
-        X_Str = "select distinct [date] from " + X_Temp_File_Name_Right_Join + " order by [Date]"
+        If M_MS_Sql_Database Then
+            X_Str = "select [date] from " + X_Temp_File_Name_Right_Join + " group by [date] order by convert(datetime,[Date],106)"
+        Else
+            X_Str = "select distinct [date] from " + X_Temp_File_Name_Right_Join + " order by [Date]"
+        End If
         X_Sub_Report_Set = GetDataSet(X_Str, X_Error, "", True)
 
         If X_Error.Trim = "" Then
