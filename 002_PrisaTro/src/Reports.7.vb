@@ -334,7 +334,7 @@ Partial Public Class Reports
             X_Str = "select sum(TotalValue) from " & X_Temp_Serv_Profile_Summary
             DS_Temp = GetDataSet(X_Str, X_Error, "", True)
             X_Str = "insert into " & X_Temp_Class & "(User_Name,Item_Name,Total_Qty,Total_Value)"
-            X_Str = X_Str & " values('Total',' ',0," & DS_Temp.Tables(0).Rows(0)(0) & ")"
+            X_Str = X_Str & " values('Total',' ',0," & Val(DS_Temp.Tables(0).Rows(0)(0).ToString) & ")"
             ExecuteSQL(X_Str, X_Error)
 
             X_Str = "select UserName,TotalQty,TotalValue from " & X_Temp_Serv_Profile_Summary
@@ -353,7 +353,7 @@ Partial Public Class Reports
                 X_Str = "insert into " & X_Temp_Class & "(User_Name,Item_Name,Total_Qty,Total_Value)"
                 X_Str = X_Str & " select " & "' '" & ",ItemName,Total_Qty,Total_Value"
                 X_Str = X_Str & " from " & X_Temp_Serv_Profile
-                X_Str = X_Str & " where UserName='" & DS_Temp.Tables(0).Rows(I)("UserName").ToString.Trim.Replace("'", "''") & "'"
+                X_Str = X_Str & " where UserName=N'" & DS_Temp.Tables(0).Rows(I)("UserName").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL(X_Str, X_Error)
             Next
 
@@ -367,7 +367,7 @@ Partial Public Class Reports
             X_Str = "select sum(TotalValue) from " & X_Temp_Serv_Profile_Summary
             DS_Temp = GetDataSet(X_Str, X_Error, "", True)
             X_Str = "insert into " & X_Temp_Class & "(User_Name,Total_Value)"
-            X_Str = X_Str & " values('Total'," & DS_Temp.Tables(0).Rows(0)(0) & ")"
+            X_Str = X_Str & " values('Total'," & Val(DS_Temp.Tables(0).Rows(0)(0).ToString) & ")"
             ExecuteSQL(X_Str, X_Error)
 
             X_Str = "insert into " & X_Temp_Class & "(User_Name,Total_Value)"
@@ -412,7 +412,7 @@ Partial Public Class Reports
         X_Str = X_Str & ",sum(a.Qty) as [Total Qty] "
 
         If X_Value_Summary_Also = True Then
-            X_Str = X_Str & ",sum(RATE_WOT+TAX1_RAMT+TAX2_RAMT+MC_AMT) as [Total_Value]"
+            X_Str = X_Str & ",sum((a.RATE_WOT+a.MC_AMT)*a.Qty) as [Total_Value]"
             X_Str = X_Str & ",sum((a.TAX1_RAmt+a.TAX2_RAmt)*a.Qty) as [Total_Tax_Amt]"
             X_Str = X_Str & ",sum(a.Qty*a.Rate_WTT) as [Total_Value_With_TAX] "
         End If
@@ -454,10 +454,13 @@ Partial Public Class Reports
             ExecuteSQL(X_Str, X_Error)
 
 
+            Dim X_Disc_Date_Col As String = "ref_date"
+            If X_Filt_Date = "Cashier Date" Then X_Disc_Date_Col = "Cashier_Settled_Date"
+            If X_Filt_Date = "Settled Date" Then X_Disc_Date_Col = "Settle_DT"
             X_Str = "select sum(Discount_Amount) "
             X_Str = X_Str & " from FI_giishead_SETTLED"
-            X_Str = X_Str & " WHERE  Cashier_Settled_Date  >=#" & X_From & "#"
-            X_Str = X_Str & " and Cashier_Settled_Date  <=#" & X_To & "#"
+            X_Str = X_Str & " WHERE  " & X_Disc_Date_Col & "  >=#" & X_From & "#"
+            X_Str = X_Str & " and " & X_Disc_Date_Col & "  <=#" & X_To & "#"
             If M_MS_Sql_Database = True Then
                 X_Str = X_Str.Replace("#", "'")
             End If
