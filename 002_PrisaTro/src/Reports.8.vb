@@ -5,14 +5,14 @@ Partial Public Class Reports
 
     ''' <summary>
     ''' Accepts the text if it parses as a date in the current culture or, failing that, in the
-    ''' invariant culture. The original text is returned unchanged, so the format the caller passed
-    ''' is what ends up in the SQL.
+    ''' invariant culture. The parsed date is returned written month-first, which is how the
+    ''' date literal in the SQL is read.
     ''' </summary>
     Private Shared Function Date_Filter_Value(ByVal X_Value As String) As String
         Dim X_Parsed As Date
         If Date.TryParse(X_Value, Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, X_Parsed) _
             OrElse Date.TryParse(X_Value, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, X_Parsed) Then
-            Return X_Value
+            Return X_Parsed.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
         End If
         ' Thrown before any temp table is created, so a bad date leaves nothing behind.
         Throw New ArgumentException("Invalid date value.", "X_Value")
@@ -40,6 +40,7 @@ Partial Public Class Reports
 
         Dim L_Line = "============="
         'create file for total 
+        Try
         X_Str = "create table " & XTempTE & "("
         ' REF_NO is numeric so the total row can use 0 and be found with ref_no=0. REF_NO_C is
         ' text so that row can show 'Total' instead.
@@ -132,12 +133,12 @@ Partial Public Class Reports
         X_Str = X_Str & ",Discount_Amount "
         ' Payment_Code 1 is summed into Cash_Amt and every code above 1 into Card_Amt.
         X_Str = X_Str & ",(select sum(BC_AmountPaid) from FI_Payment_SETTLED where Payment_Code = 1 and "
-        X_Str = X_Str & " invoice_id = y.ref_no and Y.loc_code = Y.LOC_CODE) "
+        X_Str = X_Str & " invoice_id = y.ref_no and FI_Payment_SETTLED.loc_code = Y.LOC_CODE) "
         X_Str = X_Str & ",(select sum(BC_AmountPaid) from FI_Payment_SETTLED where Payment_Code > 1 and "
-        X_Str = X_Str & " invoice_id = y.ref_no and Y.loc_code = Y.LOC_CODE) "
+        X_Str = X_Str & " invoice_id = y.ref_no and FI_Payment_SETTLED.loc_code = Y.LOC_CODE) "
         ' TOP 1 keeps one card name even when a bill was paid with several codes above 1.
         X_Str = X_Str & ",(select top 1 name from FI_Payment_Method_Master a ,FI_Payment_SETTLED b where a.code =b.Payment_Code and  Payment_Code > 1 and "
-        X_Str = X_Str & " invoice_id = y.ref_no and Y.loc_code = Y.LOC_CODE) "
+        X_Str = X_Str & " invoice_id = y.ref_no and b.loc_code = Y.LOC_CODE) "
         ' This reads the bill heads without joining item rows, so a bill in range with no items
         ' still gets a row, with all categories 0.
         X_Str = X_Str & " FROM FI_GIISHEAD_SETTLED Y"
@@ -224,14 +225,15 @@ Partial Public Class Reports
         ' number.
         X_Str = X_Str & " order by ref_no "
         DSData = GetDataSet(X_Str, X_Error, "", True)
-        ' The drops run only when every step above returns normally. An exception in between
-        ' leaves the tables in place under the same names.
+        Finally
+        ' The drops run in Finally, so they also run when a step above throws.
         X_Str = "drop table " & XTempTE
         ExecuteSQL(X_Str, X_Error)
         X_Str = "drop table " & XTempFileO
         ExecuteSQL(X_Str, X_Error)
         X_Str = "drop table " & XTempFile
         ExecuteSQL(X_Str, X_Error)
+        End Try
 
         Item_Category_Bill_Wise = DSData
         Exit Function
@@ -367,7 +369,7 @@ Partial Public Class Reports
             X_Str = X_Str & " and   y.ref_date  >=#" & X_From & "#"
             X_Str = X_Str & " and   y.ref_date  <=#" & X_To & "#"
         End If
-        X_Str = X_Str & " GROUP BY Z.ITEM_DESC,Z.LOC_CODE"
+        X_Str = X_Str & " GROUP BY Z.ITEM_DESC"
         If M_MS_Sql_Database = True Then
             X_Str = X_Str.Replace("#", "'")
         End If
