@@ -86,6 +86,7 @@ Partial Public Class Reports
         X_Str = X_Str & ",sum(Qty*Rate) as [Gross_Value] "
         X_Str = X_Str & ",sum(Qty*Rate*Discount_Factor) AS [Discount_Value]"
         X_Str = X_Str & ", (sum(Qty*Rate)-sum(Qty*Rate*Discount_Factor)) AS [Net_Value]"
+        X_Str = X_Str & ", (sum(Qty*Rate_WOT)-sum(Qty*Rate_WOT*Discount_Factor)) AS [Net_Value_WOT]"
         X_Str = X_Str & ",(select Comm_Per from FI_Service_Provider where Service_Provider_ID =a.Service_Provider_ID) as [Comm_Per]"
         X_Str = X_Str & ", ((sum(Qty*Rate_WOT)-sum(Qty*Rate*Discount_Factor))*Comm_Per)/100 AS [Comm_Value]"
         X_Str = X_Str & " into " & X_Result_Table
@@ -101,7 +102,7 @@ Partial Public Class Reports
         ExecuteSQL(X_Str, X_Error)
         X_Str = "update " & X_Result_Table & " set Comm_Value = 0  "
         ExecuteSQL(X_Str, X_Error)
-        X_Str = "update " & X_Result_Table & " set Comm_Value = (net_value*(comm_per/100)) where comm_per > 0  and net_value <> 0 "
+        X_Str = "update " & X_Result_Table & " set Comm_Value = (Net_Value_WOT*(comm_per/100)) where comm_per > 0  and Net_Value_WOT <> 0 "
         ExecuteSQL(X_Str, X_Error)
         X_Str = "update " & X_Result_Table & " set ServiceProvidedName='Not Selected' where  Service_Provider_ID = 0"
         ExecuteSQL(X_Str, X_Error)
@@ -131,10 +132,10 @@ Partial Public Class Reports
             X_Str = X_Str & " values('Total'"
             X_Str = X_Str & ",' '"
             X_Str = X_Str & ",0"
-            X_Str = X_Str & "," & XDs.Tables(0).Rows(0).Item(0)
-            X_Str = X_Str & "," & XDs.Tables(0).Rows(0).Item(1)
-            X_Str = X_Str & "," & XDs.Tables(0).Rows(0).Item(2)
-            X_Str = X_Str & "," & XDs.Tables(0).Rows(0).Item(3)
+            X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(0)), 0, XDs.Tables(0).Rows(0).Item(0))
+            X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(1)), 0, XDs.Tables(0).Rows(0).Item(1))
+            X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(2)), 0, XDs.Tables(0).Rows(0).Item(2))
+            X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(3)), 0, XDs.Tables(0).Rows(0).Item(3))
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
             X_Str = "select ServiceProvidedName,TotalQty,GrossValue,DiscountValue,NetValue,CommValue from " & X_Result_Table02
@@ -205,7 +206,16 @@ Partial Public Class Reports
         Dim X_Tax_Price_Mode As String = ""
         Dim X_Temp_Table As String = M_Proc_Generate_Temp_File_Name(M_User_Name, True, "")
         Dim X_Item_Name As String = "============="
+        Dim X_InclusiveExclusive As String = "Inclusive"
+        X_Str = "select distinct top 1  Tax_Price_Mode from fi_giisftr_settled  "
+        X_Str = X_Str & " WHERE  FTR_Ref_Date  >=#" & X_From & "#"
+        X_Str = X_Str & " and Ftr_Ref_Date  <=#" & X_To & "#"
+        If M_MS_Sql_Database = True Then X_Str = Replace(X_Str, "#", "'")
+        XDs = GetDataSet(X_Str, X_Error, "", True)
+        If XDs.Tables(0).Rows.Count > 0 Then X_InclusiveExclusive = XDs.Tables(0).Rows(0).Item(0).ToString.Trim
+        XDs.Dispose()
         X_Str = "update FI_giishead_SETTLED set Discount_Factor=(Discount_Amount/Gross_Amount)"
+        If X_InclusiveExclusive <> "Inclusive" And X_InclusiveExclusive <> "NA" Then X_Str = "update FI_giishead_SETTLED set Discount_Factor=(Discount_Amount/(Gross_Amount-Tax_Amount))"
         X_Str = X_Str + " where Discount_Amount > 0 "
         X_Str = X_Str + " and ref_no in (select Invoice_ID  "
         X_Str = X_Str + " from FI_Payment_SETTLED"
@@ -305,7 +315,7 @@ Partial Public Class Reports
         X_Str = X_Str & ",(case Rate_WOT when 0 then org_rate*qty else Rate_WOT*qty end) as [Item_Value_WithoutVAT] "
         X_Str = X_Str & ",(case Rate_WTT when 0 then org_Rate*Qty else Rate_WTT*qty end) as [Item_Value_WithVAT] "
         X_Str = X_Str & ",(case Rate  when 0 then (Qty*Org_Rate*Discount_Factor) else (Qty*Rate*Discount_Factor) end ) AS [Discount_Value]"
-        X_Str = X_Str & ", (case Rate when 0 then (Qty*Org_Rate)-(Qty*Rate*Discount_Factor) else    (Qty*Rate)-(Qty*Rate*Discount_Factor) end) AS [ItemNet_Value]"
+        X_Str = X_Str & ", (case Rate when 0 then (Qty*Org_Rate)-(Qty*Org_Rate*Discount_Factor) else    (Qty*Rate)-(Qty*Rate*Discount_Factor) end) AS [ItemNet_Value]"
         X_Str = X_Str & ",[Comm_Per] as [CommissionPercentage]"
         X_Str = X_Str & ", (case Rate_WOT when 0 then ((Qty*Org_Rate)-(Qty*Org_Rate*Discount_Factor))*Comm_Per/100 else   ((Qty*Rate_WOT)-(Qty*Rate_WOT*Discount_Factor))*Comm_Per/100 end) AS [CommissionValue]"
         X_Str = X_Str & ",Package_ID "
