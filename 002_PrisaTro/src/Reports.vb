@@ -171,6 +171,7 @@ Partial Public Class Reports
         Dim M_TempTable As String
         Dim M_V1 As String
         Dim M_From As Date = CDate(X_From)
+        X_Result_Str = ""
         ' The "Te" suffix gives a second temp name for the same user, so the two work tables do
         ' not collide.
         M_TempTable = M_Proc_Generate_Temp_File_Name(M_User_Name, True, "")
@@ -179,7 +180,7 @@ Partial Public Class Reports
 
         X_Str = "Create table tempX(type varchar(50),Amount float) "
         X_Str = X_Str.Replace("tempX", M_TempTable)
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         ' Rows are grouped by payment code, so two codes that share a name give two rows with the
         ' same label.
@@ -188,29 +189,29 @@ Partial Public Class Reports
         X_Str = X_Str & ",sum(BC_AmountPaid) "
         X_Str = X_Str & " from FI_Payment_SETTLED a  "
         ' Both ends of the date range are inclusive.
-        X_Str = X_Str & " WHERE  Payment_Date  >=#" & M_From & "#"
-        X_Str = X_Str & " and Payment_Date  <=#" & X_To & "#"
+        X_Str = X_Str & " WHERE  Payment_Date  >=" & Sale_Summary_Date(M_From)
+        X_Str = X_Str & " and Payment_Date  <=" & Sale_Summary_Date(X_To)
         X_Str = X_Str & " group by Payment_Code"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "insert into " & M_TempTable & "(Type,Amount)" & " select"
         X_Str = X_Str & " 'Total' "
         X_Str = X_Str & ",sum(BC_AmountPaid) "
         X_Str = X_Str & " from FI_Payment_SETTLED a  "
-        X_Str = X_Str & " WHERE  Payment_Date  >=#" & M_From & "#"
-        X_Str = X_Str & " and Payment_Date  <=#" & X_To & "#"
+        X_Str = X_Str & " WHERE  Payment_Date  >=" & Sale_Summary_Date(M_From)
+        X_Str = X_Str & " and Payment_Date  <=" & Sale_Summary_Date(X_To)
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         ' Rows with a null Amount act as spacers between sections in the output.
         X_Str = "insert into " & M_TempTable & "(Type) values('   ')"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "insert into " & M_TempTable & "(Type) values('   ')"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "insert into " & M_TempTable & "(Type,Amount) "
         X_Str = X_Str & " SELECT (select MODE_NAME from "
@@ -221,20 +222,20 @@ Partial Public Class Reports
         ' Net_Amount.
         X_Str = X_Str & " where ref_no in (select Invoice_ID  "
         X_Str = X_Str & " from FI_Payment_SETTLED"
-        X_Str = X_Str & " WHERE  Payment_Date  >=#" & M_From & "#"
-        X_Str = X_Str & " and Payment_Date  <=#" & X_To & "#"
+        X_Str = X_Str & " WHERE  Payment_Date  >=" & Sale_Summary_Date(M_From)
+        X_Str = X_Str & " and Payment_Date  <=" & Sale_Summary_Date(X_To)
         X_Str = X_Str & ")"
         X_Str = X_Str & " group by OrderType"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "insert into " & M_TempTable & "(Type) values('')"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "insert into " & M_TempTable & "(Type) values('')"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "select "
         ' Each line is valued at qty*rate. The group name is null when the item or its group has
@@ -246,40 +247,57 @@ Partial Public Class Reports
         X_Str = X_Str & " " & " from FI_GIISFTR_SETTLED a "
         X_Str = X_Str & " where ref_no in (select Invoice_ID  "
         X_Str = X_Str & " from FI_Payment_SETTLED"
-        X_Str = X_Str & " WHERE  Payment_Date  >=#" & M_From & "#"
-        X_Str = X_Str & " and Payment_Date  <=#" & X_To & "#"
+        X_Str = X_Str & " WHERE  Payment_Date  >=" & Sale_Summary_Date(M_From)
+        X_Str = X_Str & " and Payment_Date  <=" & Sale_Summary_Date(X_To)
         X_Str = X_Str & ")"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         ' Without this, unmatched items would group under a null name instead of one visible
         ' label.
         X_Str = "update " & M_V1 & " set GrpName='Not Available' where GrpName is null"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "insert into " & M_TempTable & "(Type,Amount) "
         X_Str = X_Str & "select GrpName,sum(Amount) from " & M_V1
         X_Str = X_Str & " group by GrpName"
         X_Str = X_Str & " Order by GrpName"
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "select * from " & M_TempTable
 
         ' The result is read before the drops below, which remove both work tables.
         M_DsX = GetDataSet(X_Str, X_Error, "", True)
+        If X_Result_Str = "" AndAlso X_Error IsNot Nothing AndAlso X_Error.Trim <> "" Then
+            X_Result_Str = X_Error
+        End If
 
         X_Str = "drop table " & M_V1
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         X_Str = "drop table " & M_TempTable
 
-        ExecuteSQL(X_Str, X_Error)
+        Sale_Summary_Exec(X_Str, X_Result_Str)
 
         Return M_DsX
 
+    End Function
+
+    Private Sub Sale_Summary_Exec(ByVal X_Sql As String, ByRef X_Result_Str As String)
+        ExecuteSQL(X_Sql, X_Error)
+        If X_Result_Str = "" AndAlso X_Error IsNot Nothing AndAlso X_Error.Trim <> "" Then
+            X_Result_Str = X_Error
+        End If
+    End Sub
+
+    Private Function Sale_Summary_Date(ByVal X_Date As Date) As String
+        If M_MS_Access_Database = True Then
+            Return "#" & X_Date.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
+        End If
+        Return "'" & X_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
     End Function
 
 End Class
