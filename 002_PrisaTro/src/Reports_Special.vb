@@ -55,8 +55,8 @@ Partial Public Class Reports
             ' that day.
             X_Date = (Format(X_DS.Tables(0).Rows(0)(0), "dd-MMM-yyyy"))
             X_Str = "select sum(INV_Amount_WT_TAX) from fi_giishead"
-            X_Str = X_Str & " where ref_date >'" & Format(X_Date, "dd-MMM-yyyy") & "'"
-            X_Str = X_Str & "  and  ref_date <='" & Format(X_Date, "dd-MMM-yyyy") & " 23:59'"
+            X_Str = X_Str & " where ref_date >='" & Format(X_Date, "dd-MMM-yyyy") & "'"
+            X_Str = X_Str & "  and  ref_date <'" & Format(X_Date.AddDays(1), "dd-MMM-yyyy") & "'"
             X_DS = GetDataSet(X_Str, x_Error, "", False)
             If x_Error.Trim <> "" Then Throw New Exception(x_Error)
             If X_DS Is Nothing Then
@@ -266,14 +266,14 @@ Partial Public Class Reports
         X_Str = "select getdate()"
         X_DS = GetDataSet(X_Str, x_Error, "", False)
         X_Date = (Format(X_DS.Tables(0).Rows(0)(0), "dd-MMM-yyyy"))
-        X_Str = "select Count(*) from "
+        X_Str = "select sum(cnt) from (select Count(*) as cnt from "
         X_Str = X_Str & " fi_giishead_settled a, fi_giisftr_settled b"
         X_Str = X_Str & " where a.loc_code = b.loc_code"
         X_Str = X_Str & " and a.ref_no = b.ref_no"
         X_Str = X_Str & " and b.qty < =0 "
         X_Str = X_Str & " and ref_Date >'" & Format(X_Date, "dd-MMM-yyyy") & "'"
         X_Str = X_Str & " and  ref_Date <='" & Format(X_Date, "dd-MMM-yyyy") & " 23:59'"
-        X_Str = X_Str & " group by itemID"
+        X_Str = X_Str & " group by itemID) t"
         X_DS = GetDataSet(X_Str, x_Error, "", True)
         If X_DS Is Nothing Then
             X_Amount = 0
