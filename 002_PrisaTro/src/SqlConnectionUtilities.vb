@@ -30,7 +30,7 @@ Public MustInherit Class SqlConnectionUtilities
         Try
             CONN.Open()
             Dim DAL = New SqlClient.SqlCommand(pSQl, CONN)
-            DAL.ExecuteNonQuery()
+            XResult = DAL.ExecuteNonQuery()
             DAL.Dispose()
         Catch ex As Exception
             X_Error = ex.Message
