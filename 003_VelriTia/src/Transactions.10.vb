@@ -656,9 +656,8 @@ Partial Public Class Transactions
         xsql += ",Branch_Code"
         xsql += ") values("
         xsql += "'" & X_Ixbevo_Receipt_No.Replace("'", "''") & "'"
-        ' The date literal is built from the Date value's default string form under the current
-        ' culture, not the dd-MMM-yyyy form used for ledger rows.
-        xsql += ",'" & CDate(x_ds.Tables(0).Rows(0)("Doc_date")).Date & "'"
+        ' The date literal uses the same dd-MMM-yyyy form as the ledger rows.
+        xsql += ",'" & Format(CDate(x_ds.Tables(0).Rows(0)("Doc_date")), "dd-MMM-yyyy") & "'"
         xsql += ",'" & x_ds.Tables(0).Rows(0)("party_cd").ToString.Trim.Replace("'", "''") & "'"
         xsql += "," & Val(x_ds.Tables(0).Rows(0)("Total_Amount").ToString.Trim)
         xsql += ",'" & x_ds.Tables(0).Rows(0)("Doc_no").ToString.Trim.Replace("'", "''") & "'"
@@ -666,7 +665,7 @@ Partial Public Class Transactions
         xsql += "," & 0
         xsql += ",'" & "Y" & "'"
         ' Posted_Date is the machine's current date and does not include a time part.
-        xsql += ",'" & Now.Date & "'"
+        xsql += ",'" & Format(Now.Date, "dd-MMM-yyyy") & "'"
         xsql += ",'" & x_Ttype_cd.Replace("'", "''") & "'"
         xsql += ",'" & x_Branch_code.Replace("'", "''") & "'"
         xsql += ")"
