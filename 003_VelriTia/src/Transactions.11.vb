@@ -46,10 +46,10 @@ Partial Public Class Transactions
         X_Sql_command = X_Sql_command + ",'" & X_Ref_No.Trim.Replace("'", "''") & "'"
 
         X_Sql_Command_Field = X_Sql_Command_Field + ",ref_date"
-        X_Sql_command = X_Sql_command + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_DATE")) & "'"
+        X_Sql_command = X_Sql_command + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_DATE")).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
 
         X_Sql_Command_Field = X_Sql_Command_Field + ",CHEQUE_DATE"
-        X_Sql_command = X_Sql_command + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_DATE")) & "'"
+        X_Sql_command = X_Sql_command + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_DATE")).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
 
         X_Sql_Command_Field = X_Sql_Command_Field + ",acc_code"
         X_Sql_command = X_Sql_command + ",'" & m_Party_cd.Replace("'", "''") & "'"
@@ -219,7 +219,7 @@ Partial Public Class Transactions
                 ' REF_DATE are used. The method above uses header values instead.
                 X_Query = X_Query + "'" & X_DataSet.Tables(0).Rows(X_Count).Item("TTYPE_CD").ToString.Trim.Replace("'", "''") & "','"
                 X_Query = X_Query + X_DataSet.Tables(0).Rows(X_Count).Item("ACC_CODE").ToString.Trim.Replace("'", "''") & "'"
-                X_Query = X_Query + "," & X_DataSet.Tables(0).Rows(X_Count).Item("Amount").ToString
+                X_Query = X_Query + "," & Convert.ToString(X_DataSet.Tables(0).Rows(X_Count).Item("Amount"), System.Globalization.CultureInfo.InvariantCulture)
                 X_Query = X_Query + "," & 0 & ""
                 X_Query = X_Query + ",'" & X_DataSet.Tables(0).Rows(X_Count).Item("DEBIT_CREDIT").ToString.Trim().Replace("'", "''") & "'"
                 X_Query = X_Query + ",'" & X_DataSet.Tables(0).Rows(X_Count).Item("Type").ToString.Trim().Replace("'", "''") & "'"
@@ -275,7 +275,7 @@ Partial Public Class Transactions
 
         '+++OK+++
         m_Pay_Cash_Bank_Code = "None"
-        If X_Ds.Tables("SALE_HEADER")(0).Item("PAY_CASH_BANK").ToString.Trim <> "None" Then
+        If X_Ds.Tables("SALE_HEADER")(0).Item("PAY_CASH_BANK").ToString.Trim <> "None" AndAlso X_Ds.Tables("SALE_HEADER")(0).Item("PAY_CASH_BANK").ToString.Trim <> "" Then
             X_SQL_Command = "select PARTY_CD from PTMAST where PARTY_NM = '" & X_Ds.Tables("SALE_HEADER")(0).Item("PAY_CASH_BANK").ToString.Trim.Replace("'", "''") & "'"
             X_DataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(X_SQL_Command, X_Result_string)
             If X_DataSet.Tables(0).Rows.Count = 0 Then
