@@ -53,7 +53,7 @@ Partial Public Class Transactions
             M_Company_Data.Help_To_Dt = CDate(Format(X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("HELP_TO_DT"), "dd-MMM-yyyy"))
             M_Company_Data.Code_Year = X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("COMP_CODE").ToString.Trim & X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("Accounting_Yr").ToString.Trim
 
-            If X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("COMP_ADD1").ToString.Trim = "" Then
+            If X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("COMP_POBOX_NO").ToString.Trim = "" Then
                 M_Company_Data.Heading_String1 = X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("COMP_ADD1").ToString.Trim & "," & X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("COMP_ADD2").ToString.Trim & "," & X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("comp_country").ToString.Trim
             Else
                 M_Company_Data.Heading_String1 = X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("COMP_POBOX_NO").ToString.Trim & "," & X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("COMP_ADD1").ToString.Trim & "," & X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("COMP_ADD2").ToString.Trim & "," & X_Data_Set.Tables(0).AsEnumerable.ElementAtOrDefault(0).Item("comp_country").ToString.Trim
