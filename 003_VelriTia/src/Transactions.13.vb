@@ -179,6 +179,10 @@ Partial Public Class Transactions
             If X_Error.Trim <> "" Then
                 Return False
             End If
+            If X_Sql_Ds.Tables(0).Rows.Count = 0 Then
+                X_Error = "Item Code : " & X_Item_Cd.Trim & " not found........!"
+                Return False
+            End If
             If X_Unit.Trim <> X_Sql_Ds.Tables(0).Rows(0).Item(0).ToString.Trim Then
                 X_Error = "Wrong Unit : " & X_Unit.Trim & "  Supplied for item code : " & X_Item_Cd.Trim
                 Return False
@@ -213,15 +217,17 @@ Partial Public Class Transactions
             ' Revd_Qty always starts at 0 on the live row.
             X_Sql_str = "insert into GIISFTR  (TTYPE_CD,REF_NO,ITEM_CD,Record_No,Loc_Code,ENTERED_QTY,UNIT_CONV_FAC,QTY,UNIT,CURRENCY_RATE,ENTERED_RATE,RATE,AVG_COST,Packing_Qty,LOCATION,RETURNED_QTY,OP_DATE,TYPE,RET_REF_BILL_NO,KOT_NO,LANDED_COST,OVERHEAD_COST_FACTOR,item_desc,Remark_Memo_Giisftr,Ret_Record_No,QUOTATION_REF_NO,Bar_code_no,Bar_code_Sale_price,Bar_code_Unit,Bar_code_Unit_Factor,Billed_Qty,Branch_code,FTR_REF_DATE,PARTY_CD,Billed_Ref_Ag_DO,DO_ITEM_SRNO,OPTICAL_REGULAR,Total_Ctn_Qty,Total_Loose_Qty,Ret_ttype_cd,Revd_Qty,Disc_Per,Disc_Amt,Batch_No,Mfg_Date,Exp_Date,SALE_PRICE_WITHOUT_VAT,VAT_PERCENTAGE,VAT_RATE,TAX02_PER,TAX02_AMT,SP_INCLUSIVE_VAT) "
             X_Sql_str = X_Sql_str & "select TTYPE_CD,REF_NO,ITEM_CD,Record_No,Loc_Code,ENTERED_QTY,UNIT_CONV_FAC,QTY,UNIT,CURRENCY_RATE,ENTERED_RATE,RATE,AVG_COST,Packing_Qty,LOCATION,RETURNED_QTY,OP_DATE,TYPE,RET_REF_BILL_NO,KOT_NO,LANDED_COST,OVERHEAD_COST_FACTOR,item_desc,Remark_Memo_Giisftr,Ret_Record_No,QUOTATION_REF_NO,Bar_code_no,Bar_code_Sale_price,Bar_code_Unit,Bar_code_Unit_Factor,Billed_Qty,Branch_code,FTR_REF_DATE,PARTY_CD,Billed_Ref_Ag_DO,DO_ITEM_SRNO,OPTICAL_REGULAR,Total_Ctn_Qty,Total_Loose_Qty,Ret_ttype_cd,0,Disc_Per,Disc_Amt,Batch_No,Mfg_Date,Exp_Date,SALE_PRICE_WITHOUT_VAT,VAT_PERCENTAGE,VAT_RATE,TAX02_PER,TAX02_AMT,SP_INCLUSIVE_VAT  from D_GIISFTR where REF_NO='" & Replace(Trim(X_RefNo.Trim), "'", "''") & "' AND TTYPE_CD='" & Replace(Trim(X_TTYPE_CD.Trim), "'", "''") & "'"
-            ' Failures from these statements come back only through X_Error. The Try catches
-            ' exceptions alone, so the function can return True with X_Error filled in, and
-            ' callers should check both.
+            ' Failures from these statements come back through X_Error. The first failure stops
+            ' the remaining statements and the function returns False.
+            X_Error = ""
             ExecuteSQL_Current_Session_NEW(X_Sql_str, X_Error)
+            If X_Error.Trim <> "" Then Return False
             ' Resets tr_qty on every live line with this reference and type, including lines
             ' posted earlier under the same keys. It must run after the insert so the new rows are
             ' covered too.
             X_Sql_str = "update giisftr set tr_qty = 0 where REF_NO='" & Replace(Trim(X_RefNo.Trim), "'", "''") & "' AND TTYPE_CD='" & Replace(Trim(X_TTYPE_CD.Trim), "'", "''") & "'"
             ExecuteSQL_Current_Session_NEW(X_Sql_str, X_Error)
+            If X_Error.Trim <> "" Then Return False
             ' The server time is stamped only on Access databases, on both the head and its lines.
             If M_MS_Access_Database = True Then
                 X_Sql_str = "UPDATE GIISHEAD SET current_date_time ='" & X_Current_Date & "'"
@@ -229,11 +235,13 @@ Partial Public Class Transactions
                 X_Sql_str = X_Sql_str & " and   type='" & Replace(X_Type.Trim, "'", "''") & "'"
                 X_Sql_str = X_Sql_str & " and   ref_no='" & Replace(X_RefNo.Trim, "'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(X_Sql_str, X_Error)
+                If X_Error.Trim <> "" Then Return False
                 X_Sql_str = "UPDATE GIIsftr SET current_date_time ='" & X_Current_Date & "'"
                 X_Sql_str = X_Sql_str & " where TTYPE_CD='" & Replace(X_TTYPE_CD.Trim, "'", "''") & "'"
                 X_Sql_str = X_Sql_str & " and   type='" & Replace(X_Type.Trim, "'", "''") & "'"
                 X_Sql_str = X_Sql_str & " and   ref_no='" & Replace(X_RefNo.Trim, "'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(X_Sql_str, X_Error)
+                If X_Error.Trim <> "" Then Return False
             End If
         Catch ex As Exception
             X_Error = ex.Message.Trim
