@@ -201,12 +201,12 @@ Partial Public Class Transactions
                         If M_MS_Access_Database Then
                             mSql = "select sum(Phy_Avl_Qty) from Stock_Adjustment" _
                                    & " where item_Cd='" & SqlText(M_Item_Cd.Trim) _
-                                   & "' and doc_DATE=#" & mDSStk_Adjust.Tables(0)(0)("Doc_date") _
+                                   & "' and doc_DATE=#" & Format(mDSStk_Adjust.Tables(0)(0)("Doc_date"), "dd-MMM-yyyy HH:mm:ss") _
                                    & "# and Loc_Code ='" & SqlText(M_Loc_Code.Trim) & "'"
                         Else
                             mSql = "select sum(Phy_Avl_Qty) from Stock_Adjustment" _
                                    & " where item_Cd='" & SqlText(M_Item_Cd.Trim) _
-                                   & "' and doc_DATE='" & mDSStk_Adjust.Tables(0)(0)("Doc_date") _
+                                   & "' and doc_DATE='" & Format(mDSStk_Adjust.Tables(0)(0)("Doc_date"), "dd-MMM-yyyy HH:mm:ss") _
                                    & "' and Loc_Code ='" & SqlText(M_Loc_Code.Trim) & "'"
                         End If
                         mdsPhyQuantityAfterStkAdj = GetDataSet_FROM_CURRENT_SESSION_NEW(mSql, M_Error)
@@ -216,6 +216,11 @@ Partial Public Class Transactions
                             ' The time 23:59 includes every movement of the adjustment day in the
                             ' stock worked out for that day.
                             M_2nd_Stock = Multi_CalculateStock(Format(mDSStk_Adjust.Tables(0)(0)("doc_Date"), "dd-MMM-yyyy 23:59"), M_Item_Cd, "", M_Loc_Code.Trim, M_Error)
+                            If M_Error.Trim <> "" Then
+                                To_Check_Later_Stk_Adjustment_Found_Y_N = True
+                                X_Error_Msg = M_Error
+                                Exit Function
+                            End If
                             ' Both values are rounded to 4 decimals before comparing, so 10.00004
                             ' and 10.00001 both give 10.0000 and count as equal.
                             If FormatNumber(M_2nd_Stock, 4, TriState.False, TriState.False, TriState.False) <> FormatNumber(M_Physical_Qty, 4, TriState.False, TriState.False, TriState.False) Then
@@ -286,9 +291,9 @@ Partial Public Class Transactions
             End If
             mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mSql, mFnErrstr)
             If mFnErrstr.Trim <> "" Then Err.Raise(999, 999, mFnErrstr)
-            ' Because of the grouping, no matching lines means no row at all. Reading row 0 then
-            ' throws, which ends in the 0 return below.
-            In_Stock = Val(mDs.Tables(0).Rows(0).Item(0).ToString)
+            ' Because of the grouping, no matching lines means no row at all, and the debit
+            ' quantity then stays 0.
+            If mDs.Tables(0).Rows.Count > 0 Then In_Stock = Val(mDs.Tables(0).Rows(0).Item("SUMQTY").ToString)
 
             If M_MS_Access_Database Then
                 mSql = "SELECT ITEM_CD, IIF(ISNULL(SUM(QTY)),0,SUM(QTY)) AS SUMQTY "
@@ -309,13 +314,13 @@ Partial Public Class Transactions
             End If
             mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mSql, mFnErrstr)
             If mFnErrstr.Trim <> "" Then Err.Raise(999, 999, mFnErrstr)
-            V_Out_Stock = Val(mDs.Tables(0).Rows(0).Item(0).ToString)
+            If mDs.Tables(0).Rows.Count > 0 Then V_Out_Stock = Val(mDs.Tables(0).Rows(0).Item("SUMQTY").ToString)
             V_Total_Stock = F_In_Stock + In_Stock - V_Out_Stock
             Multi_CalculateStock = V_Total_Stock
         Catch ex As Exception
             X_Result_Error_String = ex.Message
-            ' The caller in the modification check does not read this error text, so a failed
-            ' calculation yields 0, which is then compared with the physical quantity.
+            ' The caller in the modification check reads this error text and reports it, so the
+            ' 0 returned here is not compared with the physical quantity.
             Multi_CalculateStock = 0
             Exit Function
         End Try
