@@ -374,7 +374,7 @@ Partial Public Class Transactions
 
 EndExit:
 
-        mDataSet_TRANS.Dispose()
+        If mDataSet_TRANS IsNot Nothing Then mDataSet_TRANS.Dispose()
 
 
         mOleDBCommand.Dispose()
