@@ -115,7 +115,7 @@ Partial Public Class Transactions
             End If
             ' Items with no food department get 0. The subquery must return at most one row per
             ' itemid.
-            M_SqlStr = M_SqlStr & ",isnull((select food_dept_code from fi_itmmast where itemid=a.itemid),0) as [Food_Dept_Code]"
+            M_SqlStr = M_SqlStr & If(M_MS_Sql_Database, ",isnull((select food_dept_code from fi_itmmast where itemid=a.itemid),0)", ",iif(isnull((select food_dept_code from fi_itmmast where itemid=a.itemid)),0,(select food_dept_code from fi_itmmast where itemid=a.itemid))") & " as [Food_Dept_Code]"
 
             ' SELECT INTO creates the table, so a table of that name must not exist yet. The name
             ' generator drops it first.
@@ -128,16 +128,17 @@ Partial Public Class Transactions
 
             ' Quotes are doubled so the location code stays inside the string literal.
             M_SqlStr = M_SqlStr & " WHERE loc_code='" & Replace(X_Loc_Code, "'", "''") & "'"
+            Dim mLocEnd As Integer = M_SqlStr.Length
             '============================================================================================================================================
             If X_Ref_no = 0 Then
-                M_SqlStr = M_SqlStr & " and ftr_ref_date >=#" & mDateText & "#"
-                ' This tests the whole statement, not just mDateText. A passed time containing
-                ' 23:59 is used as the upper bound as given. Otherwise the date has no time, and
-                ' 23:59:59 is appended so the whole day is covered.
-                If M_SqlStr.Contains("23:59") Then
+                M_SqlStr = M_SqlStr & " and ftr_ref_date >=#" & Left(mDateText, 11) & "#"
+                ' This tests mDateText only. A passed time containing 23:59 is used as the upper
+                ' bound as given. Otherwise 23:59:59 is appended to the date part so the whole
+                ' day is covered.
+                If mDateText.Contains("23:59") Then
                     M_SqlStr = M_SqlStr & " and ftr_ref_date <=#" & mDateText & "#"
                 Else
-                    M_SqlStr = M_SqlStr & " and ftr_ref_date <=#" & mDateText & " 23:59:59#"
+                    M_SqlStr = M_SqlStr & " and ftr_ref_date <=#" & Left(mDateText, 11) & " 23:59:59#"
                 End If
                 ' Only lines with no IXBEVO reference are taken, so lines that already carry one
                 ' are left out.
@@ -152,9 +153,9 @@ Partial Public Class Transactions
             '-----------------
             If M_MS_Sql_Database Then
                 ' Access date literals are wrapped in #, but SQL Server needs quotes, so every #
-                ' in the statement is turned into a quote. Temp names never contain # (see the
+                ' after the location clause is turned into a quote. Temp names never contain # (see the
                 ' generator), so table names are left alone.
-                M_SqlStr = M_SqlStr.Replace("#", "'")
+                M_SqlStr = M_SqlStr.Substring(0, mLocEnd) & M_SqlStr.Substring(mLocEnd).Replace("#", "'")
             End If
             '---------------------
             ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
@@ -179,6 +180,7 @@ Partial Public Class Transactions
                     M_SqlStr = "select * into " & X_Result_Consumption_Table_Name
                     M_SqlStr = M_SqlStr & " from " & XRAwMaterialItemsTmpTable & " where 1=-1"
                     ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
+                    If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
                 End If
             End If
             ' The expected probe error has to be cleared here, or the next error check would raise
@@ -190,7 +192,7 @@ Partial Public Class Transactions
             If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
             '================================================
             If mDsTmp1.Tables(0).Rows.Count > 0 Then
-                For I As Int16 = 0 To mDsTmp1.Tables(0).Rows.Count - 1
+                For I As Integer = 0 To mDsTmp1.Tables(0).Rows.Count - 1
                     ' Val returns 0 for a quantity that is not numeric, so such a line is passed
                     ' with quantity 0.
                     Check_BOM_Restaurant(mDsTmp1.Tables(0).Rows(I).Item("item_Cd").ToString.Trim, "", mDsTmp1.Tables(0).Rows(I).Item("ref_no").ToString.Trim, XRAwMaterialItemsTmpTable, 0, Val(mDsTmp1.Tables(0).Rows(I).Item("qty").ToString), mDsTmp1.Tables(0).Rows(I).Item("Record_No").ToString, mDsTmp1.Tables(0).Rows(I).Item("Ref_Date").ToString, False, mDsTmp1.Tables(0).Rows(I).Item("item_Cd").ToString.Trim, mDsTmp1.Tables(0).Rows(I).Item("Food_Dept_Code").ToString.Trim)
@@ -201,6 +203,7 @@ Partial Public Class Transactions
                 M_SqlStr = "insert into " & X_Result_Consumption_Table_Name
                 M_SqlStr = M_SqlStr & " select * from " & XRAwMaterialItemsTmpTable
                 ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
+                If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
             End If
 
         Catch ex As Exception
@@ -319,11 +322,13 @@ Partial Public Class Transactions
             M_SqlStr = "update " & X_Result_Table & " set Qty = Qty*Menu_Qty "
             '-----------
             ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
+            If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
             ' The update above multiplies Qty in place, so it must run only once per result table.
             ' For example, Qty 2 with Menu_Qty 3 becomes 6, and a second call would make it 18.
             M_SqlStr = "delete from " & X_Result_Table & "  where For_Item_Cd='' or For_Item_Cd is null"
             '-----------
             ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
+            If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
             '================================================================================
             '                   CREATE DO_DETAIL
             '            and Add a localtion and ref no to Dataset
