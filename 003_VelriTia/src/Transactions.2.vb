@@ -293,7 +293,7 @@ vExitFunction:
         vDs_code = GetDataSet(strsql, X_Error)
 
         If vDs_code.Tables(0).Rows.Count = 0 Or vDs_code.Tables(0).Rows(0).Item(0).ToString.Trim() = "" Then
-            Return Left("000000001", pLengthCode)
+            Return Right("000000001", pLengthCode)
         End If
         '========================================================
         Return Right("0000000000" & (Val(vDs_code.Tables(0).Rows(0).Item(0) + 1)).ToString.Trim(), pLengthCode)
