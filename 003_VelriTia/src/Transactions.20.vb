@@ -74,7 +74,7 @@ Partial Public Class Transactions
             X_Return_String = X_Return_String & "Valid Mode Of Action: " & "ADD  OR  MODIFY   OR  DELETE" & vbCrLf
             GoTo lblERR2
         Else
-            GalriNexVariables.M_Action_Tranactions = pAction
+            GalriNexVariables.M_Action_Tranactions = pAction.Trim
         End If
 
         If (GalriNexVariables.M_Action_Tranactions = "ADD" Or GalriNexVariables.M_Action_Tranactions = "MODIFY" Or GalriNexVariables.M_Action_Tranactions = "DELETE") = False Then
@@ -125,8 +125,12 @@ Partial Public Class Transactions
         ' Requests from POSRESTAURANT skip the accounting period check.
         If X_Request_From = "POSRESTAURANT" Then
         Else
-            ' CDate parses REF_DATE with the current culture, and an unparsable date throws before
+            ' CDate parses REF_DATE with the current culture; an unparsable date is rejected before
             ' any connection is opened.
+            If IsDate(mDs.Tables("DO_HEADER")(0)("REF_DATE").ToString) = False Then
+                X_Return_String = "Invalid REF_DATE............!" & vbCrLf
+                GoTo lblERR2
+            End If
             If Check_Account_Period_Date(CDate(mDs.Tables("DO_HEADER")(0)("REF_DATE").ToString), "", X_Return_String) = False Then
                 GoTo lblERR2
             End If
@@ -426,7 +430,7 @@ Partial Public Class Transactions
 ' The jumps here come only from validation before any connection or transaction is opened, so
 ' nothing needs a rollback.
 lblERR2:
-        mDs.Dispose()
+        If mDs IsNot Nothing Then mDs.Dispose()
         mOleDBCommand.Dispose()
         mOleDBCnn.Close()
         mOleDBCnn.Dispose()
