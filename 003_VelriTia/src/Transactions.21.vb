@@ -53,7 +53,7 @@ Partial Public Class Transactions
         ElseIf pAction.Trim() <> "ADD" And pAction.Trim <> "MODIFY" And pAction.Trim <> "DELETE" Then
             X_Return_String = "Your supplied Mode of Action : " & pAction.Trim() & " is invalid " & vbNewLine & "Valid Mode Of Action: ADD  OR  MODIFY   OR  DELETE" & vbNewLine : GoTo PROC_CLOSE
         Else
-            M_Action_Tranactions = pAction
+            M_Action_Tranactions = pAction.Trim()
         End If
         If M_Action_Tranactions <> "ADD" And M_Action_Tranactions <> "MODIFY" And M_Action_Tranactions <> "DELETE" Then
             X_Return_String = "XML String not provided............!"
@@ -226,10 +226,10 @@ Partial Public Class Transactions
                         ' with the same REF_NO and LOC_CODE.
                         mQry = "UPDATE FI_GIISHEAD SET IXBEVO_REF_NO='" & mDOC_Number.Replace("'", "''") & "' WHERE REF_NO=" & mFi_RefNo & " AND LOC_CODE ='" & mDs_XML.Tables("FI_GIISHEAD").Rows(0)("LOCATION").ToString.Replace("'", "''") & "'"
                         ExecuteSQL_Current_Session(mQry, mErrorString)
-                        If mErrorString.Trim <> "" Then Err.Raise(999, "999", X_Return_String)
+                        If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString)
                         mQry = "UPDATE FI_GIISHEAD_SETTLED SET IXBEVO_REF_NO='" & mDOC_Number.Replace("'", "''") & "' WHERE REF_NO=" & mFi_RefNo & " AND LOC_CODE ='" & mDs_XML.Tables("FI_GIISHEAD").Rows(0)("LOCATION").ToString.Replace("'", "''") & "'"
                         ExecuteSQL_Current_Session(mQry, mErrorString)
-                        If mErrorString.Trim <> "" Then Err.Raise(999, "999", X_Return_String)
+                        If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString)
 
                     End If
                     If mDs_XML.Tables(Table_Index).TableName.ToUpper().Trim = "FI_GIISFTR_RM_CONSUMPTION" Then
