@@ -221,10 +221,10 @@ Partial Public Class Transactions
                 End If
 
                 l_SQL1 = l_SQL1 & ",total_value"
-                l_SQL2 = l_SQL2 & "," & CStr(M_Total_With_Other_Exp)
+                l_SQL2 = l_SQL2 & "," & Convert.ToString(M_Total_With_Other_Exp, System.Globalization.CultureInfo.InvariantCulture)
 
                 l_SQL1 = l_SQL1 & ",Total_Value_Basic_Currency"
-                l_SQL2 = l_SQL2 & "," & CStr(M_Total_Without_Other_Exp)
+                l_SQL2 = l_SQL2 & "," & Convert.ToString(M_Total_Without_Other_Exp, System.Globalization.CultureInfo.InvariantCulture)
 
                 l_SQL1 = l_SQL1 & ",cleared_amount"
                 ' A new header starts with nothing cleared against it.
