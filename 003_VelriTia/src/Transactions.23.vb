@@ -183,17 +183,17 @@ Partial Public Class Transactions
             SQL = SQL & ",item_cd"
             SQL1 = SQL1 & ",'" & Sql_Text(X_ITEM_CD.Trim) & "'"
             SQL = SQL & ",ENTERED_QTY"
-            SQL1 = SQL1 & "," & X_Entered_Qty
+            SQL1 = SQL1 & "," & X_Entered_Qty.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SQL = SQL & ",qty"
-            SQL1 = SQL1 & "," & X_qty
+            SQL1 = SQL1 & "," & X_qty.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SQL = SQL & ",ENTERED_RATE"
-            SQL1 = SQL1 & "," & x_Rate
+            SQL1 = SQL1 & "," & x_Rate.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SQL = SQL & ",currency_rate"
-            SQL1 = SQL1 & "," & X_CURR_CONV_FAC
+            SQL1 = SQL1 & "," & X_CURR_CONV_FAC.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SQL = SQL & ",rate"
             ' Both rate and LANDED_COST receive X_LANDED_COST, while ENTERED_RATE keeps the rate
             ' as entered.
-            SQL1 = SQL1 & "," & X_LANDED_COST
+            SQL1 = SQL1 & "," & X_LANDED_COST.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SQL = SQL & ",Record_no"
             SQL1 = SQL1 & "," & X_record_no
             SQL = SQL & ",location"
@@ -203,7 +203,7 @@ Partial Public Class Transactions
             SQL = SQL & ",unit"
             SQL1 = SQL1 & ",'" & Sql_Text(x_Entered_Item_Unit.Trim) & "'"
             SQL = SQL & ",UNIT_CONV_FAC"
-            SQL1 = SQL1 & "," & X_UNIT_CONV_FAC
+            SQL1 = SQL1 & "," & X_UNIT_CONV_FAC.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SQL = SQL & ",OVERHEAD_COST_FACTOR"
             ' OVERHEAD_COST_FACTOR is fixed at 1, QUOTATION_REF_NO at a single space, and
             ' Ret_Record_No at 0 for every line.
@@ -211,9 +211,9 @@ Partial Public Class Transactions
             SQL = SQL & ",ITEM_DESC"
             SQL1 = SQL1 & ",'" & Sql_Text(X_ITEM_DESC.Trim) & "'"
             SQL = SQL & ",LANDED_COST"
-            SQL1 = SQL1 & "," & X_LANDED_COST
+            SQL1 = SQL1 & "," & X_LANDED_COST.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SQL = SQL & ",AVG_COST"
-            SQL1 = SQL1 & "," & X_Avg_Cost
+            SQL1 = SQL1 & "," & X_Avg_Cost.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SQL = SQL & ",Loc_Code"
             SQL1 = SQL1 & ",'" & Sql_Text(X_Loc_Code.Trim) & "'"
             SQL = SQL & ",OPTICAL_REGULAR"
@@ -235,7 +235,7 @@ Partial Public Class Transactions
             SQL = SQL & ",Disc_Amt"
             ' The header's whole DISCOUNT_AMOUNT is written on every line, and Disc_Per is always
             ' 0.
-            SQL1 = SQL1 & "," & X_DISCOUNT_AMOUNT
+            SQL1 = SQL1 & "," & X_DISCOUNT_AMOUNT.ToString(System.Globalization.CultureInfo.InvariantCulture)
 
 
             SQL = SQL & ",Profit_Margin_Per"
