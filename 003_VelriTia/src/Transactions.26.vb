@@ -148,10 +148,10 @@ Partial Public Class Transactions
         ' Movement columns are zeroed first because the later updates only touch rows that
         ' match a temp row. Items or locations with no movement up to X_Date therefore end at
         ' 0 rather than keeping an old figure.
-        XStr = "update TBL_STKITEMS set GI_QTY_MM = 0 "
+        XStr = "update TBL_STKITEMS set GI_QTY_MM = 0, GI_VAL_MM = 0 "
         ExecuteSQL(XStr, ErrorFound)
 
-        XStr = "update TBL_STKITEMS set IS_QTY_MM = 0 "
+        XStr = "update TBL_STKITEMS set IS_QTY_MM = 0, IS_VAL_MM = 0 "
         ExecuteSQL(XStr, ErrorFound)
 
         XStr = "update itmmast set OP_STK = 0 where OP_STK is null"
@@ -160,10 +160,10 @@ Partial Public Class Transactions
         XStr = "update itmmast set OP_VAL = 0 where OP_VAL is null"
         ExecuteSQL(XStr, ErrorFound)
 
-        XStr = "update itmmast set GI_QTY_MM = 0 "
+        XStr = "update itmmast set GI_QTY_MM = 0, GI_VAL_MM = 0 "
         ExecuteSQL(XStr, ErrorFound)
 
-        XStr = "update itmmast set IS_QTY_MM = 0 "
+        XStr = "update itmmast set IS_QTY_MM = 0, IS_VAL_MM = 0 "
         ExecuteSQL(XStr, ErrorFound)
 
         XStr = "update itmmast set CL_STK = 0 where CL_STK is null"
