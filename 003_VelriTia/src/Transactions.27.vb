@@ -77,6 +77,14 @@ Partial Public Class Transactions
 
         Next
 
+        Dim mDS_ID_No As New DataSet
+        Dim mData_Set_Common As New DataSet
+        Dim mID_No_ConStr As String
+
+        mID_No_ConStr = BuildSQLConnectionString()
+
+        mOleDBCnn = New OleDb.OleDbConnection(mID_No_ConStr)
+
         mOleDBCnn.ConnectionString = BuildSQLConnectionString()
         mOleDBCnn.Open()
 
@@ -86,13 +94,6 @@ Partial Public Class Transactions
         mOleDBTransaction = mOleDBCnn.BeginTransaction()
         mOleDBCommand.Transaction = mOleDBTransaction
         mOleDBCommand.Connection = mOleDBCnn
-        Dim mDS_ID_No As New DataSet
-        Dim mData_Set_Common As New DataSet
-        Dim mID_No_ConStr As String
-
-        mID_No_ConStr = BuildSQLConnectionString()
-
-        mOleDBCnn = New OleDb.OleDbConnection(mID_No_ConStr)
 
         Try
 
@@ -119,7 +120,7 @@ Partial Public Class Transactions
                     Dim mReDT As String = ""
                     mData_Set_Common = Get_DataSet_From_Query(mSql, mReDT)
                     If mData_Set_Common.Tables(0).Rows.Count > 0 Then
-                        If mData_Set_Common.Tables(0).Rows(0).Item(0) Is Nothing Then
+                        If mData_Set_Common.Tables(0).Rows(0).Item(0) Is Nothing OrElse IsDBNull(mData_Set_Common.Tables(0).Rows(0).Item(0)) Then
                             mIT_CD = "Z000001"
                         Else
                             mIT_CD = GenerateNewRefNo(mData_Set_Common.Tables(0).Rows(0).Item(0).ToString.Trim)
@@ -511,7 +512,7 @@ Partial Public Class Transactions
             mQRY_Value = mQRY_Value & "," & "" & M_Proc_Numeric_Field_Value(X_Itmmast_Data_Row.Item("item_volume")) & ""
 
 
-            M_Proc_Transaction_Itmmast_SUB01 = mQRY_Field & mQRY_Value
+            M_Proc_Transaction_Itmmast_SUB01 = mQRY_Field & ") values(" & mQRY_Value.Substring(1) & ")"
 
         End If
 
@@ -532,10 +533,10 @@ Partial Public Class Transactions
     Private Function M_Proc_Numeric_Field_Value(ByVal pValue As Object) As String
         Dim mText As String = pValue.ToString.Trim
         Dim mNumber As Decimal
-        ' A DBNull field gives "" from ToString, so an absent number comes back as an empty
-        ' string and is not rejected.
+        ' A DBNull field gives "" from ToString, so an absent number comes back as NULL
+        ' and is not rejected.
         If mText = "" Then
-            Return mText
+            Return "NULL"
         End If
         ' Float style with the invariant culture accepts "12.50", "-3" and "1e3", and rejects
         ' "12,50" and "1,250" because group separators are not allowed. Values beyond the
