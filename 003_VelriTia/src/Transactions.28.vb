@@ -170,7 +170,10 @@ Partial Public Class Transactions
                 If IsDBNull(M_DataSet_Receipt.Tables(0).Rows(0).Item(0)) = False Then
                     If M_DataSet_Receipt.Tables(0).Rows(0).Item(0).ToString.Trim <> "" Then
                         X_Generated_IXBEVO_Receipt_No = M_DataSet_Receipt.Tables(0).Rows(0).Item(0).ToString.Trim
-                        Throw New Exception("Already Receipt : " & M_DataSet_Receipt.Tables(0).Rows(0).Item(0).ToString.Trim & " Done....")
+                        If pAction <> "DELETE" Then
+                            Throw New Exception("Already Receipt : " & M_DataSet_Receipt.Tables(0).Rows(0).Item(0).ToString.Trim & " Done....")
+                        End If
+                        M_Ref_No = X_Generated_IXBEVO_Receipt_No
                     End If
                 End If
             End If
@@ -194,6 +197,9 @@ Partial Public Class Transactions
 
             If pAction = "DELETE" Then
 
+                If M_Ref_No.Trim = "" Then
+                    Throw New Exception("Error : Receipt not found for deletion ")
+                End If
 
                 M_Sql_Command = "UPDATE Account_Transactions SET Allocated_Amount=0 where ref_no = '" & M_Ref_No & "' and ttype_cd= '" & m_Ttype_Cd & "' "
                 ExecuteSQL_Current_Session(M_Sql_Command, M_Error)
