@@ -59,6 +59,7 @@ Partial Public Class Transactions
         ' unchanged.
         If X_Result_String.Trim <> "" Then
             X_Result_XML = X_Result_String
+            Close_DO_Connection()
             Return False
         End If
 
@@ -66,6 +67,7 @@ Partial Public Class Transactions
         ' Party_Cd, curr_code and Conv_Fac.
         If X_Market_Code_DS.Tables(0).Rows.Count = 0 Then
             X_Result_XML = "For location Code : " & X_POS_Loc_Code.Trim & " Please check Trans. Template / Record not available at table POS_LOC_TO_IXBEVO_LOC_LINK For POS code: " & X_POS_Loc_Code
+            Close_DO_Connection()
             Return False
         End If
 
@@ -73,6 +75,7 @@ Partial Public Class Transactions
         ' name: DO_DETAIL, FI_GIISHEAD and FI_GIISFTR_RM_CONSUMPTION.
         If X_Table.Tables(0).Rows.Count = 0 Then
             X_Result_XML = "Record not available for Raw Material Items......!"
+            Close_DO_Connection()
             Return False
         End If
 
@@ -85,10 +88,12 @@ Partial Public Class Transactions
         End If
         If X_Result_String.Trim <> "" Then
             X_Result_XML = X_Result_String
+            Close_DO_Connection()
             Return False
         End If
         If x_ds.Tables(0).Rows.Count = 0 Then
             X_Result_XML = "Ixbevo Loc Code : " & X_Market_Code_DS.Tables(0).Rows(0)("Ixbevo_Loc_Code").ToString.Trim & " not available......!"
+            Close_DO_Connection()
             Return False
         End If
         ' This short name is stamped on every detail row.
@@ -232,8 +237,14 @@ Partial Public Class Transactions
         Else
             x_ds = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
         End If
+        If X_Result_String.Trim <> "" Then
+            X_Result_XML = X_Result_String
+            Close_DO_Connection()
+            Return False
+        End If
         If x_ds.Tables(0).Rows.Count = 0 Then
             X_Result_XML = "Party Code : " & X_Market_Code_DS.Tables(0).Rows(0)("Party_Cd").ToString.Trim & " not available......!"
+            Close_DO_Connection()
             Return False
         End If
         mParty_Desc = x_ds.Tables(0).Rows(0).Item(0).ToString.Trim
@@ -381,7 +392,7 @@ Partial Public Class Transactions
         W_DETAIL_DO.Columns.Add(W_Col)
         ' FI_GIISHEAD must have at least one row with a Location column. Its first row names the
         ' POS location on every detail line.
-        Dim mPOS_Location_Name As String = X_Table.Tables("FI_GIISHEAD")(0)("Location").ToString.Trim
+        Dim mPOS_Location_Name As String = X_Table.Tables("FI_GIISHEAD").Rows(0)("Location").ToString.Trim
 
         For Ctr As Integer = 0 To X_Table.Tables("DO_DETAIL").Rows.Count - 1
             Dim dr As DataRow = W_DETAIL_DO.NewRow()
@@ -402,10 +413,12 @@ Partial Public Class Transactions
             End If
             If X_Result_String.Trim <> "" Then
                 X_Result_XML = X_Result_String
+                Close_DO_Connection()
                 Return False
             End If
             If x_ds.Tables(0).Rows.Count = 0 Then
                 X_Result_XML = "Item Code : " & X_Table.Tables("DO_DETAIL").Rows(Ctr)("item_cd").ToString.Trim & " not available......!"
+                Close_DO_Connection()
                 Return False
             End If
 
@@ -479,6 +492,17 @@ Partial Public Class Transactions
         End If
         Return True
     End Function
+
+    Private Sub Close_DO_Connection()
+        ' Closing the connection also rolls back any pending transaction on it.
+        If M_MS_Access_Database = True Then
+            mOleDBCnn.Close()
+            mOleDBCnn.Dispose()
+        Else
+            mSqlCnn.Close()
+            mSqlCnn.Dispose()
+        End If
+    End Sub
 
     Public Function PassWord_Against_Policy(ByVal X_Policy As String) As String
         ' Matching is exact and case-sensitive on three names. Any other name, including Nothing,
