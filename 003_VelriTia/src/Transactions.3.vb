@@ -121,6 +121,7 @@ Partial Public Class Transactions
             End If
         End If
 
+        mI_Head_Pos = -1
         For mI_CNT = 0 To mDs_In.Tables.Count - 1
             If mDs_In.Tables(mI_CNT).TableName.Trim.ToUpper = "SALE_DETAIL" Then
                 mI_Head_Pos = mI_CNT
@@ -128,7 +129,7 @@ Partial Public Class Transactions
             End If
         Next
 
-        If mI_Head_Pos = -1 Then
+        If mI_Head_Pos = -1 And pAction <> "DELETE" Then
             X_Return_String = "SALE_DETAIL Table not found............!" & vbCrLf
             GoTo Exit_Failed
         End If
@@ -222,35 +223,35 @@ Partial Public Class Transactions
                 End If
 
                 X_Ixbevo_Invoice_No = mRef_No
-                mQry = "delete from d_giisftr where ref_no = '" & X_Ixbevo_Invoice_No & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim & "'"
+                mQry = "delete from d_giisftr where ref_no = '" & X_Ixbevo_Invoice_No.Replace("'", "''") & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
                 If mErrorString.Trim <> "" Then
                     Throw New Exception(mErrorString)
                 End If
-                mQry = "delete from d_giishead where ref_no = '" & X_Ixbevo_Invoice_No & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim & "'"
+                mQry = "delete from d_giishead where ref_no = '" & X_Ixbevo_Invoice_No.Replace("'", "''") & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
                 If mErrorString.Trim <> "" Then
                     Throw New Exception(mErrorString)
                 End If
-                mQry = "delete from giisftr where ref_no = '" & X_Ixbevo_Invoice_No & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim & "'"
+                mQry = "delete from giisftr where ref_no = '" & X_Ixbevo_Invoice_No.Replace("'", "''") & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
                 If mErrorString.Trim <> "" Then
                     Throw New Exception(mErrorString)
                 End If
-                mQry = "delete from giishead where ref_no = '" & X_Ixbevo_Invoice_No & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim & "'"
-                ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
-                If mErrorString.Trim <> "" Then
-                    Throw New Exception(mErrorString)
-                End If
-
-
-                mQry = "delete from ReceiptAllocation where ref_no = '" & X_Ixbevo_Invoice_No & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim & "'"
+                mQry = "delete from giishead where ref_no = '" & X_Ixbevo_Invoice_No.Replace("'", "''") & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
                 If mErrorString.Trim <> "" Then
                     Throw New Exception(mErrorString)
                 End If
 
-                mQry = "delete from Account_Transactions where ref_no = '" & X_Ixbevo_Invoice_No & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim & "'"
+
+                mQry = "delete from ReceiptAllocation where ref_no = '" & X_Ixbevo_Invoice_No.Replace("'", "''") & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim.Replace("'", "''") & "'"
+                ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
+                If mErrorString.Trim <> "" Then
+                    Throw New Exception(mErrorString)
+                End If
+
+                mQry = "delete from Account_Transactions where ref_no = '" & X_Ixbevo_Invoice_No.Replace("'", "''") & "' and ttype_cd= '" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
                 If mErrorString.Trim <> "" Then
                     Throw New Exception(mErrorString)
@@ -269,8 +270,14 @@ Partial Public Class Transactions
                 mTtype_Cd = mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim
                 mType_POS = mDs_In.Tables("SALE_HEADER").Rows(0).Item("TYPE").ToString.Trim
 
-                mQry = "select Number_Type,Transfers from RefNoRecord where Type='" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim & "'"
+                mQry = "select Number_Type,Transfers from RefNoRecord where Type='" & mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim.Replace("'", "''") & "'"
                 mDs_RefNoRecord = GetDataSet_FROM_CURRENT_SESSION_NEW(mQry, mErrorString)
+                If mErrorString.Trim <> "" Then
+                    Err.Raise(999, 999, mErrorString)
+                End If
+                If mDs_RefNoRecord.Tables.Count = 0 OrElse mDs_RefNoRecord.Tables(0).Rows.Count = 0 Then
+                    Err.Raise(999, "111", "Type : " & mTtype_Cd & " not found in RefNoRecord.............!")
+                End If
                 If mDs_RefNoRecord.Tables(0).Rows(0).Item(0).ToString.Trim = "Auto" Then
                     mIsAuto = True
                 Else
@@ -292,7 +299,7 @@ Partial Public Class Transactions
                         mRef_No = X_Ixbevo_Invoice_No
                     End If
                 Else
-                    If mDs_In.Tables(0).Columns.IndexOf("POS_SALE_TRANS_TYPE") > 0 Then
+                    If mDs_In.Tables(0).Columns.IndexOf("POS_SALE_TRANS_TYPE") >= 0 Then
                         mRef_No = mDs_In.Tables(0).Rows(0).Item("POS_SALE_INVOICE_NO").ToString.Trim
                     Else
                         If mDs_In.Tables("SALE_HEADER").Rows(0).Item("REF_NO").ToString.Trim = "" Then
@@ -309,9 +316,9 @@ Partial Public Class Transactions
                     mTtype_Cd = mDs_In.Tables("SALE_HEADER").Rows(0).Item("TTYPE_CD").ToString.Trim
                     mRef_No = mDs_In.Tables("SALE_HEADER").Rows(0).Item("REF_NO").ToString.Trim
 
-                    mQry = "select REF_NO,REF_DATE,TYPE,TTYPE_CD FROM D_GIISHEAD WHERE REF_NO='" & mRef_No & "' TTYPE_CD = '" & mTtype_Cd & "'"
+                    mQry = "select REF_NO,REF_DATE,TYPE,TTYPE_CD FROM D_GIISHEAD WHERE REF_NO='" & mRef_No & "' AND TTYPE_CD = '" & mTtype_Cd & "'"
                     mDs_SALEHEADER = GetDataSet_FROM_CURRENT_SESSION_NEW(mQry, mErrorString)
-                    mQry = "select REF_NO,TYPE,TTYPE_CD,ITEM_CD,RATE FROM D_GIISFTR WHERE REF_NO='" & mRef_No & "' TTYPE_CD = '" & mTtype_Cd & "'"
+                    mQry = "select REF_NO,TYPE,TTYPE_CD,ITEM_CD,RATE FROM D_GIISFTR WHERE REF_NO='" & mRef_No & "' AND TTYPE_CD = '" & mTtype_Cd & "'"
                     mDs_SALEDETAIL = GetDataSet_FROM_CURRENT_SESSION_NEW(mQry, mErrorString)
 
                 End If
@@ -434,8 +441,8 @@ Partial Public Class Transactions
                     mQry = mQry & ",IXBEVO_REF_NO"
                     mQry = mQry & ",C_DATE"
                     mQry = mQry & ") values("
-                    mQry = mQry & "'" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("loc_code").ToString.Trim & "'"
-                    mQry = mQry & "," & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("REF_NO").ToString.Trim
+                    mQry = mQry & "'" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("loc_code").ToString.Trim.Replace("'", "''") & "'"
+                    mQry = mQry & "," & Decimal.Parse(mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("REF_NO").ToString.Trim, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     mQry = mQry & ",'" & mRef_No.Trim & "'"
                     mQry = mQry & ",'" & M_Proc_Get_Server_Date_And_Time_Current_Session_NEW() & "'"
                     mQry = mQry & ")"
@@ -446,19 +453,19 @@ Partial Public Class Transactions
                 End If
                 If pAction.Trim.ToUpper = "DELETE" Then
                     mQry = "delete from FI_REST_POS_SALE_LINK_IXBEVO_SALE where"
-                    mQry = mQry & " loc_code ='" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("loc_code").ToString.Trim & "'"
-                    mQry = mQry & " and POS_REF_NO =" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("REF_NO").ToString.Trim
-                    mQry = mQry & " and IXBEVO_REF_NO='" & mRef_No & "'"
+                    mQry = mQry & " loc_code ='" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("loc_code").ToString.Trim.Replace("'", "''") & "'"
+                    mQry = mQry & " and POS_REF_NO =" & Decimal.Parse(mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("REF_NO").ToString.Trim, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                    mQry = mQry & " and IXBEVO_REF_NO='" & mRef_No.Replace("'", "''") & "'"
                     ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
                     If mErrorString.Trim <> "" Then
                         Err.Raise(999, 999, "Module Updating Last_no : " & mErrorString & vbCrLf & mErrorString)
                     End If
-                    mQry = "update FI_GIISHEAD SET ixbevo_ref_no_si_no='' WHERE LOC_CODE='" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("loc_code").ToString.Trim & "' AND REF_NO=" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("REF_NO").ToString.Trim
+                    mQry = "update FI_GIISHEAD SET ixbevo_ref_no_si_no='' WHERE LOC_CODE='" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("loc_code").ToString.Trim.Replace("'", "''") & "' AND REF_NO=" & Decimal.Parse(mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("REF_NO").ToString.Trim, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
                     If mErrorString.Trim <> "" Then
                         Err.Raise(999, 999, "Module Updating Last_no : " & mErrorString & vbCrLf & mErrorString)
                     End If
-                    mQry = "update FI_GIISHEAD_SETTLED SET ixbevo_ref_no_si_no='' WHERE LOC_CODE='" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("loc_code").ToString.Trim & "' AND REF_NO=" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("REF_NO").ToString.Trim
+                    mQry = "update FI_GIISHEAD_SETTLED SET ixbevo_ref_no_si_no='' WHERE LOC_CODE='" & mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("loc_code").ToString.Trim.Replace("'", "''") & "' AND REF_NO=" & Decimal.Parse(mDs_In.Tables("FI_GIISHEAD_SETTLED").Rows(0).Item("REF_NO").ToString.Trim, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     ExecuteSQL_Current_Session_NEW(mQry, mErrorString)
                     If mErrorString.Trim <> "" Then
                         Err.Raise(999, 999, "Module Updating Last_no : " & mErrorString & vbCrLf & mErrorString)
