@@ -148,6 +148,9 @@ Partial Public Class Transactions
                 ' The name is matched exactly as given, untrimmed. MODIFY checks the trimmed name.
                 xSqlStrCmd = "select party_nm from ptmast where party_nm='" & M_Sql_Quote_Text(model.party_nm) & "'"
                 dsTemp = GetDataSet_FROM_CURRENT_SESSION_NEW(xSqlStrCmd, M_ERR_STR)
+                If M_ERR_STR.Trim <> "" Then
+                    Err.Raise(999, 999, M_ERR_STR)
+                End If
                 If dsTemp.Tables(0).Rows.Count > 0 Then
                     'Duplicate not allowed
                     Err.Raise(999, 999, "Duplicate party name found")
@@ -517,8 +520,8 @@ Partial Public Class Transactions
             ' The database error message, or the check that failed, becomes the returned text
             ' after rollback.
             dsResult.Dispose()
-            dsTemp.Dispose()
-            dsDate.Dispose()
+            If dsTemp IsNot Nothing Then dsTemp.Dispose()
+            If dsDate IsNot Nothing Then dsDate.Dispose()
 
             If GalriNexVariables.M_MS_Access_Database = True Then
                 mOleDBTransaction.Rollback()
@@ -528,7 +531,7 @@ Partial Public Class Transactions
             Else
                 mSqlBeginTrans.Rollback()
                 dsResult.Dispose()
-                dsTemp.Dispose()
+                If dsTemp IsNot Nothing Then dsTemp.Dispose()
                 mSqlCommand.Dispose()
                 mSqlCnn.Close()
                 mSqlCnn.Dispose()
