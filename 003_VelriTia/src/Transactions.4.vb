@@ -191,7 +191,7 @@ Partial Public Class Transactions
 
 
                 mCommand_Str_SI_No = "select LOC_CODE "
-                mCommand_Str_SI_No = mCommand_Str_SI_No & " Payment_ID"
+                mCommand_Str_SI_No = mCommand_Str_SI_No & ",Payment_ID"
                 mCommand_Str_SI_No = mCommand_Str_SI_No & ",Payment_Date"
                 mCommand_Str_SI_No = mCommand_Str_SI_No & ",Cashier_log_ID"
                 mCommand_Str_SI_No = mCommand_Str_SI_No & ",Invoice_ID"
@@ -210,6 +210,9 @@ Partial Public Class Transactions
                 mCommand_Str_SI_No = mCommand_Str_SI_No & " and  Invoice_ID=" & pSaleInvoiceNo
 
                 mDataSet = GetDataSet_FROM_CURRENT_SESSION(mCommand_Str_SI_No, mErrorMessage)
+                If mErrorMessage.Trim <> "" Then
+                    Throw New Exception(mErrorMessage)
+                End If
                 '-- Call Proc for hold account Entries
                 Dim I As Int16
                 For I = 0 To mDataSet.Tables(0).Rows.Count - 1
@@ -484,7 +487,7 @@ function_Exit:
                 '-- Add The Transaction Line
 
                 mCommand_Str_SI_No = "select LOC_CODE "
-                mCommand_Str_SI_No = mCommand_Str_SI_No & " Payment_ID"
+                mCommand_Str_SI_No = mCommand_Str_SI_No & ",Payment_ID"
                 mCommand_Str_SI_No = mCommand_Str_SI_No & ",Payment_Date"
                 mCommand_Str_SI_No = mCommand_Str_SI_No & ",Cashier_log_ID"
                 mCommand_Str_SI_No = mCommand_Str_SI_No & ",Invoice_ID"
