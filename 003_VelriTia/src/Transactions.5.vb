@@ -429,8 +429,8 @@ Partial Public Class Transactions
                 StrCom = StrCom & ",ref_date"
                 ' Column lookups by name are case-insensitive, so "ref_date" finds the template's
                 ' REF_DATE column. With the template's 01 Jan 2015 this writes '01-Jan-2015',
-                ' using the current culture's month abbreviation.
-                StrVal = StrVal & ",'" & Format(CDate(X_Dt.Rows(IHead_Renamed)("ref_date")), "dd-MMM-yyyy") & "'"
+                ' using the invariant culture's month abbreviation.
+                StrVal = StrVal & ",'" & CDate(X_Dt.Rows(IHead_Renamed)("ref_date")).ToString("dd-MMM-yyyy", CultureInfo.InvariantCulture) & "'"
 
                 StrCom = StrCom & ",party_cd"
                 StrVal = StrVal & ",'" & SqlText(GalriNexVariables.m_Party_cd) & "'"
@@ -448,12 +448,12 @@ Partial Public Class Transactions
                 End If
 
                 StrCom = StrCom & ",total_value"
-                StrVal = StrVal & "," & X_Tot_Value
+                StrVal = StrVal & "," & X_Tot_Value.ToString(CultureInfo.InvariantCulture)
 
                 StrCom = StrCom & ",PAY_CASH_BANK_AMOUNT"
                 StrVal = StrVal & "," & SqlNumber(X_Dt.Rows(IHead_Renamed)("PAY_CASH_BANK_AMOUNT"))
                 StrCom = StrCom & ",Total_Value_Basic_Currency"
-                StrVal = StrVal & "," & x_total_value_basic_currency
+                StrVal = StrVal & "," & x_total_value_basic_currency.ToString(CultureInfo.InvariantCulture)
 
 
                 StrCom = StrCom & ",cleared_amount"
@@ -477,7 +477,7 @@ Partial Public Class Transactions
                 StrCom = StrCom & ",Due_Period_Days"
                 StrVal = StrVal & "," & SqlNumber(X_Dt.Rows(IHead_Renamed)("Due_Period_Days"))
                 StrCom = StrCom & ",Due_Date"
-                StrVal = StrVal & ",'" & Format(CDate(X_Dt.Rows(IHead_Renamed)("Due_Date")), "dd-MMM-yyyy") & "'"
+                StrVal = StrVal & ",'" & CDate(X_Dt.Rows(IHead_Renamed)("Due_Date")).ToString("dd-MMM-yyyy", CultureInfo.InvariantCulture) & "'"
                 StrCom = StrCom & ",Exporter_Ref"
                 StrVal = StrVal & ",'" & SqlText(X_Dt.Rows(IHead_Renamed)("Exporter_Ref").ToString.Trim) & "'"
                 StrCom = StrCom & ",BuyerPo_And_Date"
@@ -545,7 +545,8 @@ Partial Public Class Transactions
                 StrVal = StrVal & ",'N'"
 
                 StrCom = StrCom & ",Loyalty_Points_H"
-                StrVal = StrVal & "," & SqlNumber(X_Dt.Rows(IHead_Renamed)("Loyalty_Points_H"))
+                Dim loyaltyPoints As String = SqlNumber(X_Dt.Rows(IHead_Renamed)("Loyalty_Points_H"))
+                StrVal = StrVal & "," & If(loyaltyPoints = "", "0", loyaltyPoints)
 
                 ' Party_Ref_no is left out of the column list when blank, so the table's own
                 ' default or NULL applies to it.
