@@ -55,10 +55,10 @@ Partial Public Class Transactions
         '29-Aug-2015
         m_Curr_Conv_Fac = X_ds.Tables("SALE_HEADER").Rows(0).Item("CURR_CONV_FAC").ToString.Trim
 
-        If X_ds.Tables("SALE_HEADER").Columns.IndexOf("DISCOUNT_AMOUNT") > 0 Then
+        If X_ds.Tables("SALE_HEADER").Columns.IndexOf("DISCOUNT_AMOUNT") >= 0 Then
             X_DISCOUNT_AMOUNT = Val(X_ds.Tables("SALE_HEADER").Rows(0).Item("DISCOUNT_AMOUNT").ToString.Trim())
         Else
-            X_DISCOUNT_AMOUNT = X_ds.Tables("SALE_HEADER").Rows(0).Item("DISCOUNT_AMOUNT").ToString.Trim()
+            X_DISCOUNT_AMOUNT = 0
         End If
 
         ' CDate parses with the current culture and throws if the date text cannot be read. Output
