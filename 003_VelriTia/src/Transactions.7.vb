@@ -101,7 +101,9 @@ Partial Public Class Transactions
 
                 ' Any failure undoes every parameter written so far in this call, and the
                 ' exception message becomes the result.
-                X_Oledbtransaction.Rollback()
+                If X_Oledbtransaction IsNot Nothing Then
+                    X_Oledbtransaction.Rollback()
+                End If
                 X_Ole_Cmnd.Dispose()
                 X_Ole_Cnn.Dispose()
                 X_Return_String = Ex.Message
@@ -232,8 +234,8 @@ X_Common_Code:
             X_Sql = X_Sql & " ISNULL((select loc_code from FI_Itmmast_location where loc_code = a.loc_code"
             X_Sql = X_Sql & " and item_cd='" & x_Item_Cd.Trim().Replace("'", "''") & "'),0) as [Check]"
         Else
-            X_Sql = X_Sql & " (select IIF(ISNULL(loc_code),0,1) from FI_Itmmast_location where loc_code = a.loc_code"
-            X_Sql = X_Sql & " and item_cd='" & x_Item_Cd.Trim().Replace("'", "''") & "') as [Check]"
+            X_Sql = X_Sql & " IIF(ISNULL((select loc_code from FI_Itmmast_location where loc_code = a.loc_code"
+            X_Sql = X_Sql & " and item_cd='" & x_Item_Cd.Trim().Replace("'", "''") & "')),0,1) as [Check]"
         End If
         X_Sql = X_Sql & " ,loc_sname as [Location]"
 
@@ -260,6 +262,10 @@ X_Common_Code:
 
         X_Sql = X_Sql & " order by loc_sname "
         X_Ds_Loc_Master = GetDataSet(X_Sql, X_Err_Description)
+        If X_Err_Description.Trim() <> "" Then
+            X_Return_Message = X_Err_Description
+            Return False
+        End If
         ' On SQL Server, Check first holds the loc_code itself. Any value other than "0" becomes
         ' "1", so a location with code 7 ends up with Check = "1".
         For i As Int16 = 0 To X_Ds_Loc_Master.Tables(0).Rows.Count - 1
@@ -283,6 +289,10 @@ X_Common_Code:
         X_Sql = X_Sql & " where ITEM_CD = '" & x_Item_Cd.Trim().Replace("'", "''") & "'"
 
         X_Ds_Loc_Master = GetDataSet(X_Sql, X_Err_Description)
+        If X_Err_Description.Trim() <> "" Then
+            X_Return_Message = X_Err_Description
+            Return False
+        End If
 
         X_Ds_Itmmast.Tables.Add(X_Ds_Loc_Master.Tables(0).Copy)
         X_Ds_Itmmast.Tables(2).Namespace = "FI_ITMMAST_LINK_IXBEVO_ITMMAST"
@@ -362,6 +372,8 @@ X_Common_Code:
         Next
 
 
+        Dim x_connection_string As String = BuildSQLConnectionString()
+        mOleDBCnn = New OleDb.OleDbConnection(x_connection_string)
         mOleDBCnn.ConnectionString = BuildSQLConnectionString()
         mOleDBCnn.Open()
 
@@ -371,9 +383,6 @@ X_Common_Code:
 
         Dim X_Ds_Max_Item As New DataSet
         Dim X_Ds_Links As New DataSet
-
-        Dim x_connection_string As String = BuildSQLConnectionString()
-        mOleDBCnn = New OleDb.OleDbConnection(x_connection_string)
 
         Try
             ' On DELETE the location and link rows go first. The header statement built by SUB01
