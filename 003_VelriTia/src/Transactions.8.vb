@@ -19,9 +19,11 @@ Partial Public Class Transactions
         Catch ex As Exception
             V_SQLconnection.Dispose()
             Logevent("M_Proc_GetField", ex.Message)
+            Return Nothing
         End Try
 
         Dim V_SQLCommand As New OleDbCommand(V_SQLQuery, V_SQLconnection)
+        Try
         Dim V_SQLReader As OleDbDataReader = V_SQLCommand.ExecuteReader()
         If V_SQLReader.Read Then
             V_OutPut = V_SQLReader.Item(0).ToString.Trim
@@ -35,6 +37,10 @@ Partial Public Class Transactions
             V_SQLconnection.Dispose()
             Return Nothing
         End If
+        Finally
+            V_SQLCommand.Dispose()
+            V_SQLconnection.Dispose()
+        End Try
     End Function
 
     Private Function M_Proc_Check_Field_Data(ByVal X_DataSet As DataSet, ByVal X_Table_No As Integer, ByVal X_Field_Names_MUST_BE_IN_XML As String, ByVal X_Field_Names_MUST_HAVE_VALUE As String) As String
@@ -66,7 +72,7 @@ Partial Public Class Transactions
             For V_Counter02 = 0 To X_DataSet.Tables(X_Table_No).Columns.Count - 1
                 V_Flag_Field_Found = False
                 For V_Counter03 = 0 To UBound(V_Array_String)
-                    If X_DataSet.Tables(X_Table_No).Columns(V_Counter02).ColumnName.Trim.ToUpper = V_Array_String(V_Counter03).ToString.ToUpper Then
+                    If X_DataSet.Tables(X_Table_No).Columns(V_Counter02).ColumnName.Trim.ToUpper = V_Array_String(V_Counter03).ToString.Trim.ToUpper Then
                         If X_DataSet.Tables(X_Table_No).Columns(V_Counter02).DataType.ToString = "System.String" Or X_DataSet.Tables(X_Table_No).Columns(V_Counter02).DataType.ToString = "System.DateTime" Or X_DataSet.Tables(X_Table_No).Columns(V_Counter02).DataType.ToString = "System.Boolean" Then
                             If X_DataSet.Tables(X_Table_No).Rows(V_Counter01)(V_Counter02).ToString.Trim = "" Then
                                 Return X_DataSet.Tables(X_Table_No).Columns(V_Counter02).ColumnName.Trim.ToUpper & " Should not blank.....!"
@@ -320,7 +326,7 @@ Partial Public Class Transactions
         V_DBCommand = New ADODB.Recordset
         V_DBCommand.Open(V_SQLQuery, V_DBConnection)
 
-        On Error GoTo 0
+        On Error GoTo ErrPart
 
         V_SQLQuery = "select grp_cd,for_grp_cd,'       ' as temp_level_text,' ' as done into temp_level_text from fi_grp_master"
         V_DBCommand = New ADODB.Recordset
