@@ -52,12 +52,17 @@ Partial Public Class Transactions
                 mSqlStrCmd = mSqlStrCmd & ")"
 
 
+                mSqlStr = ""
                 ExecuteSQL(mSqlStrCmd, mSqlStr)
+                If mSqlStr.Trim <> "" Then
+                    X_Result = mSqlStr
+                    Return False
+                End If
 
             Else
 
                 mSqlStrCmd = " UPDATE FI_Itmmast_location SET "
-                mSqlStrCmd = mSqlStrCmd & " SALE_PRICE =" & Val(mDataset_From_XML.Tables(0).Rows(mRow_No).Item("SALE_PRICE"))
+                mSqlStrCmd = mSqlStrCmd & " SALE_PRICE =" & Val(mDataset_From_XML.Tables(0).Rows(mRow_No).Item("SALE_PRICE")).ToString(System.Globalization.CultureInfo.InvariantCulture)
 
                 If mDataset_From_XML.Tables(0).Rows(mRow_No).Item("ACTIVE_INACTIVE").ToString.Trim = "False" Then
                     mSqlStrCmd = mSqlStrCmd & ",ACTIVE_INACTIVE ='0'"
@@ -68,7 +73,12 @@ Partial Public Class Transactions
                 mSqlStrCmd = mSqlStrCmd & " WHERE ITEM_cD  = '" & Replace(mDataset_From_XML.Tables(0).Rows(mRow_No).Item("ITEM_CD").ToString.Trim, "'", "''") & "'"
                 mSqlStrCmd = mSqlStrCmd & " AND   LOC_CODE = '" & Replace(mDataset_From_XML.Tables(0).Rows(mRow_No).Item("LOC_CODE").ToString.Trim, "'", "''") & "'"
 
+                mSqlStr = ""
                 ExecuteSQL(mSqlStrCmd, mSqlStr)
+                If mSqlStr.Trim <> "" Then
+                    X_Result = mSqlStr
+                    Return False
+                End If
 
             End If
 
@@ -229,9 +239,7 @@ Partial Public Class Transactions
             mDataSet_Temp = GetDataSet(mSqlStr, mErrorString)
             If mErrorString.Trim <> "" Then
                 mSqlStr = "select 0 as Result,'" & Replace(mErrorString, "'", "''") & "' as Message"
-            End If
-
-            If mDataSet_Temp.Tables(0).Rows.Count = 0 Then
+            ElseIf mDataSet_Temp.Tables(0).Rows.Count = 0 Then
                 mSqlStr = "select 0 as Result,'User Not Available........' as Message"
             Else
                 If mDataSet_Temp.Tables(0).Rows(0).Item("PASS_WORD").ToString.Trim <> "" Then
@@ -394,6 +402,7 @@ Partial Public Class Transactions
                 Else
                     X_Result_DS = GetDataSet("select 0 as [Result] ,'" & Replace(mErrorString, "'", "''") & "' as [Message]", mErrorString)
                     X_Result_String = X_Result_DS.GetXml
+                    Return False
                 End If
 
                 Return True
