@@ -276,6 +276,7 @@ Partial Public Class Transactions
 
             lvar_int_pos1 = InStr(1, strline1, "DATA")
             lvar_int_pos2 = InStr(lvar_int_pos1, strline1, ";", vbBinaryCompare)
+            If lvar_int_pos2 = 0 Then lvar_int_pos2 = Len(strline1) + 1
             lvar_ixbevo_main_dp_path = Mid(strline1, lvar_int_pos1, lvar_int_pos2 - lvar_int_pos1)
             lvar_int_pos1 = InStr(1, lvar_ixbevo_main_dp_path, "=", vbBinaryCompare)
             lvar_ixbevo_main_dp_path = Mid(lvar_ixbevo_main_dp_path, lvar_int_pos1 + 1, Len(lvar_ixbevo_main_dp_path))
