@@ -48,6 +48,7 @@ Public Class FI_Web_App_Config
         Dim X_UniqueID As String
         ' Column 1 of the selected row is taken as the UniqueID for the update, so the grid layout
         ' must keep that key there.
+        If fg1.Row < fg1.Rows.Fixed Then Exit Sub
         X_UniqueID = fg1(fg1.Row, 1).ToString.Trim
         Dim msg As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, "Are you sure to Update Printer : " & Cbo_Bill_Printer.Text.Trim & " at Web Station : " & X_UniqueID.Trim & " .......?", "YesNo", False, 0, True)
         msg.ShowDialog()
