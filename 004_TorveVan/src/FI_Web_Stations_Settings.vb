@@ -102,7 +102,11 @@ Public Class FI_Web_Stations_Settings
 
         Main.ExecuteSQL(strsql, strMsg)
 
-        MsgBox("SuccessFully Deleted......!", MsgBoxStyle.Information, M_MsgBox_Title)
+        If Trim(strMsg) <> "" Then
+            MsgBox(strMsg, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+        Else
+            MsgBox("SuccessFully Deleted......!", MsgBoxStyle.Information, M_MsgBox_Title)
+        End If
 
 
         Fill_Data_IN_Grid()
@@ -120,21 +124,21 @@ Public Class FI_Web_Stations_Settings
         End If
 
         'Checking for DB(Database) name
-        If Me.Txt_DBName.Text = "" Then
+        If Me.Txt_DBName.Text.Trim = "" Then
             MsgBox("Please enter DB(Database) Name.........!", MsgBoxStyle.Information, M_MsgBox_Title)
             Me.Txt_DBName.Focus()
             Exit Sub
         End If
 
         'Checking for DB(Database) server name
-        If Me.Txt_DBserver.Text = "" Then
+        If Me.Txt_DBserver.Text.Trim = "" Then
             MsgBox("Please enter DB(Database) Server Name.........!", MsgBoxStyle.Information, M_MsgBox_Title)
             Me.Txt_DBserver.Focus()
             Exit Sub
         End If
 
         'Checking for DB(Database) username
-        If Me.Txt_DBuser.Text = "" Then
+        If Me.Txt_DBuser.Text.Trim = "" Then
             MsgBox("Please enter DB(Database) User Name.........!", MsgBoxStyle.Information, M_MsgBox_Title)
             Me.Txt_DBuser.Focus()
             Exit Sub
