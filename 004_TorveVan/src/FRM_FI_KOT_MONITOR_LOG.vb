@@ -92,17 +92,17 @@ Public Class FRM_FI_KOT_MONITOR_LOG
             X_Ds.Dispose()
         Catch ex As Exception
 
+            ' The timer waits while the message is up, so a lasting failure shows one box at a time.
+            Timer1.Stop()
             Dim pMsg As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             pMsg.ShowDialog()
             pMsg.Dispose()
+            Timer1.Start()
 
-            X_Str = "DROP TABLE FI_KOT_MONITOR_LOG"
-            Call ExecuteSQL(X_Str, X_Error)
-
-            End
+            Exit Sub
         End Try
-        ' This is reached only after a pass that did not fail, because the handler above ends the
-        ' program.
+        ' This is reached only after a pass that did not fail, because the handler above leaves
+        ' this method early.
         X_Start_Form = False
     End Sub
 
