@@ -24,8 +24,6 @@ Public Class Frm_Appointed_List_IN_GRID
     Private Sub Cmd_MD_Process_Click(sender As Object, e As EventArgs) Handles Cmd_MD_Process.Click
         'GET DATA FROM DATABASE
 
-        Dt_From.Value = Now()
-        Dt_To.Value = Now.AddMonths(1)
         X_Str = "select  "
         X_Str &= "App_ID"
         X_Str &= ",Status"
