@@ -16,11 +16,16 @@ Public Class Frm_Bill_Detail_View_Before_Save
 
 
             Ds = New DataSet
-            ' The copy goes through a file named "test" in the current directory, with fixed cells
+            ' The copy goes through a temporary file, with fixed cells
             ' included.
-            fg.SaveGrid("test", FileFormatEnum.Binary, FileFlags.IncludeFixedCells)
+            Dim Tmp_File As String = System.IO.Path.GetTempFileName()
+            Try
+                fg.SaveGrid(Tmp_File, FileFormatEnum.Binary, FileFlags.IncludeFixedCells)
 
-            fg1.LoadGrid("test", FileFormatEnum.Binary, FileFlags.IncludeFixedCells)
+                fg1.LoadGrid(Tmp_File, FileFormatEnum.Binary, FileFlags.IncludeFixedCells)
+            Finally
+                System.IO.File.Delete(Tmp_File)
+            End Try
 
             fg1.Cols(0).Width = 25
             fg1.Cols(1).Width = 400
