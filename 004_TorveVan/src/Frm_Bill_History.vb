@@ -98,10 +98,10 @@ Public Class Frm_Bill_History
         X_Str = X_Str & " from FI_GIISHEAD a where CustomerID=" & XX_CustomerID
         X_Str = X_Str & " union all"
         ' TOP 500 limits only the settled branch; unsettled invoices are always listed in full.
-        X_Str = X_Str & " select top 500 REF_NO,REF_DATE,NET_AMOUNT AS [Value]"
+        X_Str = X_Str & " select * from (select top 500 REF_NO,REF_DATE,NET_AMOUNT AS [Value]"
         X_Str = X_Str & ",(SELECT MODE_NAME FROM MODE_MASTER WHERE MODE_CODE=A.OrderType) AS [Mode]"
         X_Str = X_Str & ",'Settled' as [Status] "
-        X_Str = X_Str & " from FI_giishead_SETTLED a where CustomerID=" & XX_CustomerID
+        X_Str = X_Str & " from FI_giishead_SETTLED a where CustomerID=" & XX_CustomerID & " order by ref_no desc) S"
         ' This ORDER BY sorts the combined result, highest reference first.
         X_Str = X_Str & " order by ref_no desc"
         Return X_Str
@@ -119,6 +119,7 @@ Public Class Frm_Bill_History
             Dim X_Msg As New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry Record not found....!", "", True, 0, True)
             X_Msg.ShowDialog()
             X_Msg.Dispose()
+            Exit Sub
         End If
         Dim M_Reports_Class As New PrisaTro.Reports(True, "sa", M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, M_SQL_Password)
         Dim X_SUBTITE As String = "Invoice For Customer : " & XX_CustomerName
