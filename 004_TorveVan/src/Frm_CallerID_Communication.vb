@@ -330,10 +330,17 @@ Public Class Frm_CallerID_Communication
     End Sub
     Private Function Write_Log_Event(ByVal X_CallerId As String, ByVal X_LineId As Int16)
 
-        Dim X_CallerIDNumber As Int16 = 0
+        Dim X_CallerIDNumber As Long = 0
+        Dim X_Str As String = ""
+        Dim x_Error As String = ""
+        Dim X_Ds As DataSet
         ' Single quotes are doubled so that the number can sit inside the SQL string literal.
         X_Str = "select CallerIDNumber from FI_Caller_Master where CallerID ='" & X_CallerId.Trim.Replace("'", "''") & "'"
         X_Ds = GetDataSet(X_Str, x_Error, "", True)
+        If x_Error <> "" Then
+            Invoke(New DisplayStatus(AddressOf AddStatus), New Object() {x_Error})
+            Return False
+        End If
         If X_Ds.Tables(0).Rows.Count > 0 Then
             ' CallerIDNumber stays 0 when the number is not in FI_Caller_Master.
             X_CallerIDNumber = X_Ds.Tables(0).Rows.Item(0).Item(0)
@@ -348,7 +355,8 @@ Public Class Frm_CallerID_Communication
         X_Str = X_Str + "," & X_CallerIDNumber
         X_Str = X_Str + ")"
         ExecuteSQL(X_Str, x_Error)
-        Write_Log_Event = True
+        If x_Error <> "" Then Invoke(New DisplayStatus(AddressOf AddStatus), New Object() {x_Error})
+        Write_Log_Event = (x_Error = "")
     End Function
     ' OnIncommingCall 
     Private Sub RecordCall(ByVal pPhoneNumber As String, ByVal pLineID As Short)
@@ -377,9 +385,14 @@ Public Class Frm_CallerID_Communication
 
     Private Sub LoadUI(ByVal PhoneNumber As String, ByVal CallLogID As String)
         Dim X As Frm_Customer_Master
-        X = New Frm_Customer_Master(PhoneNumber, True, True, "Local", "Add", True, "Customer")
-        ' Shown modeless, so the next incoming call is not blocked by an open customer screen.
-        X.Show()
+        Try
+            X = New Frm_Customer_Master(PhoneNumber, True, True, "Local", "Add", True, "Customer")
+            ' Shown modeless, so the next incoming call is not blocked by an open customer screen.
+            X.Show()
+        Catch ex As Exception
+            AddStatus(ex.Message)
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        End Try
 
     End Sub
 
