@@ -4,6 +4,7 @@ Public Class Frm_Counter_Selection
     Dim X_ButtonTableGroup() As ThinkSoftLib001.ThinkSoftLib001
     Dim X_Color_Selected_Button As Color = Color.Tan
     Dim X_Color_NOT_Selected_Button As Color
+    Dim X_Billed_Font As Font = New Font("Arial", 14.0F, FontStyle.Bold)
     ''' <summary>
     ''' Stays empty until a counter button is clicked.
     ''' </summary>
@@ -152,7 +153,7 @@ Public Class Frm_Counter_Selection
 
         ' With no rows the current buttons stay on screen, since the panel is cleared only after
         ' this check.
-        If dstx.Tables(0).Rows.Count = 0 Then
+        If dstx Is Nothing OrElse dstx.Tables.Count = 0 OrElse dstx.Tables(0).Rows.Count = 0 Then
 
             Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry Record not found....!", "", True, 0, True)
             X.ShowDialog()
@@ -160,9 +161,14 @@ Public Class Frm_Counter_Selection
             Exit Sub
         End If
 
+        Dim X_Old_Controls(Pnl_Tables.Controls.Count - 1) As Control
+        Pnl_Tables.Controls.CopyTo(X_Old_Controls, 0)
         Pnl_Tables.Controls.Clear()
+        For Each X_Old_Control As Control In X_Old_Controls
+            X_Old_Control.Dispose()
+        Next
 
-        X_Button = New ThinkSoftLib001.ThinkSoftLib001(48) {}
+        X_Button = New ThinkSoftLib001.ThinkSoftLib001(Math.Max(48, dstx.Tables(0).Rows.Count)) {}
         Dim dsfill As DataSet = New DataSet
         Try
 
@@ -176,7 +182,7 @@ Public Class Frm_Counter_Selection
                 dsfill = GetDataSet(QRY, errmsg, "", True)
             End If
 
-            Dim X_Font As Font = New Font("Arial", 14.0F, FontStyle.Bold)
+            Dim X_Font As Font = X_Billed_Font
 
             ' One button per distinct counter code. The codes come from the same table as dsfill,
             ' so each button normally finds a match and turns green.
