@@ -126,6 +126,12 @@ Public Class Frm_Customer_Item_Sale_Detail
         X_str &= " order by item_desc asc,FTR_REF_DATE desc "
 
         X_DS = GetDataSet(X_str, X_Error, "", True)
+        If X_Error.Trim <> "" Then
+            Dim XMsg As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error, "", True, 0, True)
+            XMsg.ShowDialog()
+            XMsg.Dispose()
+            Exit Sub
+        End If
         ' Binding creates the columns, so it must come before the styling, read-only and width
         ' steps below.
         fg1.DataSource = X_DS.Tables(0)
