@@ -129,6 +129,7 @@ Last_Step:
         ' only the tabs that pass the check below are inserted again.
         X_Str = "delete from FI_Caller_Master_Additional_Add where CallerIDNumber=" & XX_Caller_ID
         ExecuteSQL(X_Str, X_Error)
+        Dim X_Save_Error As String = ""
         If Txt_Add1_01.Text <> "" Then
             X_Str = "insert into FI_Caller_Master_Additional_Add("
             X_Str += " CallerIDNumber"
@@ -149,9 +150,11 @@ Last_Step:
             X_Str += ",'" & X_Sql_Text(Txt_Add3_01.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add4_01.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add5_01.Text.Trim) & "'"
-            X_Str = X_Str & "," & Cbo_Zone_Master_01.SelectedValue
+            X_Str = X_Str & "," & X_Sql_Zone(Cbo_Zone_Master_01.SelectedValue)
             X_Str += ")"
+            X_Error = ""
             ExecuteSQL(X_Str, X_Error)
+            If X_Error <> "" Then X_Save_Error &= X_Error & vbCrLf
         End If
         If Txt_Add1_02.Text <> "" Then
             X_Str = "insert into FI_Caller_Master_Additional_Add("
@@ -171,9 +174,11 @@ Last_Step:
             X_Str += ",'" & X_Sql_Text(Txt_Add3_02.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add4_02.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add5_02.Text.Trim) & "'"
-            X_Str = X_Str & "," & Cbo_Zone_Master_02.SelectedValue
+            X_Str = X_Str & "," & X_Sql_Zone(Cbo_Zone_Master_02.SelectedValue)
             X_Str += ")"
+            X_Error = ""
             ExecuteSQL(X_Str, X_Error)
+            If X_Error <> "" Then X_Save_Error &= X_Error & vbCrLf
         End If
         If Txt_Add1_03.Text <> "" Then
             X_Str = "insert into FI_Caller_Master_Additional_Add("
@@ -193,9 +198,11 @@ Last_Step:
             X_Str += ",'" & X_Sql_Text(Txt_Add3_03.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add4_03.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add5_03.Text.Trim) & "'"
-            X_Str = X_Str & "," & Cbo_Zone_Master_03.SelectedValue
+            X_Str = X_Str & "," & X_Sql_Zone(Cbo_Zone_Master_03.SelectedValue)
             X_Str += ")"
+            X_Error = ""
             ExecuteSQL(X_Str, X_Error)
+            If X_Error <> "" Then X_Save_Error &= X_Error & vbCrLf
         End If
         If Txt_Add1_04.Text <> "" Then
             X_Str = "insert into FI_Caller_Master_Additional_Add("
@@ -215,9 +222,11 @@ Last_Step:
             X_Str += ",'" & X_Sql_Text(Txt_Add3_04.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add4_04.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add5_04.Text.Trim) & "'"
-            X_Str = X_Str & "," & Cbo_Zone_Master_04.SelectedValue
+            X_Str = X_Str & "," & X_Sql_Zone(Cbo_Zone_Master_04.SelectedValue)
             X_Str += ")"
+            X_Error = ""
             ExecuteSQL(X_Str, X_Error)
+            If X_Error <> "" Then X_Save_Error &= X_Error & vbCrLf
         End If
         If Txt_Add1_05.Text <> "" Then
             X_Str = "insert into FI_Caller_Master_Additional_Add("
@@ -237,12 +246,18 @@ Last_Step:
             X_Str += ",'" & X_Sql_Text(Txt_Add3_05.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add4_05.Text.Trim) & "'"
             X_Str += ",'" & X_Sql_Text(Txt_Add5_05.Text.Trim) & "'"
-            X_Str = X_Str & "," & Cbo_Zone_Master_05.SelectedValue
+            X_Str = X_Str & "," & X_Sql_Zone(Cbo_Zone_Master_05.SelectedValue)
             X_Str += ")"
+            X_Error = ""
             ExecuteSQL(X_Str, X_Error)
+            If X_Error <> "" Then X_Save_Error &= X_Error & vbCrLf
         End If
 
-        MsgBox("SuccessFully Saved....!", MsgBoxStyle.Information, M_MsgBox_Title)
+        If X_Save_Error <> "" Then
+            MsgBox(X_Save_Error, MsgBoxStyle.Critical, M_MsgBox_Title)
+        Else
+            MsgBox("SuccessFully Saved....!", MsgBoxStyle.Information, M_MsgBox_Title)
+        End If
     End Sub
     ''' <summary>
     ''' Loads each of the five slots with its own query. A missing slot or a Nothing dataset leaves
@@ -315,6 +330,11 @@ Last_Step:
     ''' </summary>
     Private Function X_Sql_Text(ByVal X_Value As String) As String
         Return X_Value.Replace("'", "''")
+    End Function
+
+    Private Function X_Sql_Zone(ByVal X_Value As Object) As String
+        If X_Value Is Nothing OrElse X_Value.ToString.Trim = "" Then Return "NULL"
+        Return X_Value.ToString
     End Function
 
 End Class
