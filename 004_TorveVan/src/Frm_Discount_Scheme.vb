@@ -139,6 +139,9 @@ Public Class Frm_Discount_Scheme
             fg1.Cols(fg1.Cols.IndexOf("Fri_Price")).Style.Format = "0.00"
             fg1.Cols(fg1.Cols.IndexOf("Sat_Price")).Style.Format = "0.00"
             fg1.Cols(fg1.Cols.IndexOf("Sun_Price")).Style.Format = "0.00"
+        Else
+            MsgBox(M_ErrMsg, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            Exit Sub
         End If
 
         ChageButton("NonStart")
