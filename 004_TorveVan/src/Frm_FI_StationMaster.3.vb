@@ -125,6 +125,7 @@ Partial Public Class Frm_FI_StationMaster
         ' ends up with no row at all.
         X_Str = "delete from FI_CallerID_Settings where StationID=" & General_Variables.M_FI_StationMaster.StationID
         ExecuteSQL(X_Str, X_Error)
+        If Not X_Error.Trim = "" Then MsgBox(X_Error, MsgBoxStyle.Exclamation, General_Variables.M_MsgBox_Title) : Exit Sub
 
         If Not Com_Port_No_LINE1.Text = "NA" Then
             X_Str = "insert into FI_CallerID_Settings("
@@ -143,6 +144,7 @@ Partial Public Class Frm_FI_StationMaster
             X_Str = X_Str + ",1"
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
+            If Not X_Error.Trim = "" Then MsgBox(X_Error, MsgBoxStyle.Exclamation, General_Variables.M_MsgBox_Title) : Exit Sub
         End If
 
         If Not Com_Port_No_LINE2.Text = "NA" Then
@@ -160,6 +162,7 @@ Partial Public Class Frm_FI_StationMaster
             X_Str = X_Str + ",2"
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
+            If Not X_Error.Trim = "" Then MsgBox(X_Error, MsgBoxStyle.Exclamation, General_Variables.M_MsgBox_Title) : Exit Sub
         End If
 
         If Not Com_Port_No_LINE3.Text = "NA" Then
@@ -177,6 +180,7 @@ Partial Public Class Frm_FI_StationMaster
             X_Str = X_Str + ",3"
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
+            If Not X_Error.Trim = "" Then MsgBox(X_Error, MsgBoxStyle.Exclamation, General_Variables.M_MsgBox_Title) : Exit Sub
         End If
 
         If Not Com_Port_No_LINE4.Text = "NA" Then
@@ -194,6 +198,7 @@ Partial Public Class Frm_FI_StationMaster
             X_Str = X_Str + ",4"
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
+            If Not X_Error.Trim = "" Then MsgBox(X_Error, MsgBoxStyle.Exclamation, General_Variables.M_MsgBox_Title) : Exit Sub
         End If
 
         If Not Com_Port_No_LINE5.Text = "NA" Then
@@ -211,6 +216,7 @@ Partial Public Class Frm_FI_StationMaster
             X_Str = X_Str + ",5"
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
+            If Not X_Error.Trim = "" Then MsgBox(X_Error, MsgBoxStyle.Exclamation, General_Variables.M_MsgBox_Title) : Exit Sub
         End If
 
         Set_Variables_from_FI_Company_MASTER(X_Error)
