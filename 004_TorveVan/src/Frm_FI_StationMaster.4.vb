@@ -141,6 +141,12 @@ Partial Public Class Frm_FI_StationMaster
         X_Str = X_Str & ",Send_Service_Summary='" & Cbo_Send_Service_Summary.Text.Trim & "'"
         X_Str = X_Str & ",Send_Consolidated_Summary='" & Cbo_Send_Consolidated_Sale_Summary.Text.Trim & "'"
         ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            Dim msE As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, X_Error, "", True, 0, True)
+            msE.ShowDialog()
+            msE.Dispose()
+            Exit Sub
+        End If
         Dim ms2 As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, "Successfully Saved", "", True, 0, True)
 
         ms2.ShowDialog()
@@ -445,14 +451,22 @@ Partial Public Class Frm_FI_StationMaster
             End If
         End If
         ' Deleting every row before the insert keeps FI_SMS_COMMAND at a single row. The insert
-        ' runs even if the delete reported an error.
+        ' runs only when the delete did.
         X_Str = "delete from FI_SMS_COMMAND"
         ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, General_Variables.M_MsgBox_Title)
+            Exit Sub
+        End If
         X_Str = "insert into FI_SMS_COMMAND(SMS_COMMAND,SMS_TO,SMS_MESSAGE) values("
         X_Str = X_Str & "'" & txt_SMS_COMMAND.Text.Trim.Replace("'", "''") & "'"
         X_Str = X_Str & ",'" & txt_SMS_TO.Text.Trim.Replace("'", "''") & "'"
         X_Str = X_Str & ",'" & txt_SMS_MESSAGE.Text.Trim.Replace("'", "''") & "')"
         ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, General_Variables.M_MsgBox_Title)
+            Exit Sub
+        End If
         MsgBox("SuccessFully Saved........!", MsgBoxStyle.Information, General_Variables.M_MsgBox_Title)
     End Sub
 
@@ -465,6 +479,10 @@ Partial Public Class Frm_FI_StationMaster
         X_Str = "update FI_SMS_PARAMETER set Std_Message ='" & Txt_Std_Message_Invoice_Start.Text.Trim.Replace("'", "''") & "' "
         X_Str = X_Str & " where code = 1"
         ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, General_Variables.M_MsgBox_Title)
+            Exit Sub
+        End If
         MsgBox("SuccessFully Saved........!", MsgBoxStyle.Information, General_Variables.M_MsgBox_Title)
     End Sub
 
@@ -472,6 +490,10 @@ Partial Public Class Frm_FI_StationMaster
         X_Str = "update FI_SMS_PARAMETER set Std_Message ='" & Txt_Std_Message_Invoice_End.Text.Trim.Replace("'", "''") & "' "
         X_Str = X_Str & " where code = 2 "
         ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, General_Variables.M_MsgBox_Title)
+            Exit Sub
+        End If
         MsgBox("SuccessFully Saved........!", MsgBoxStyle.Information, General_Variables.M_MsgBox_Title)
     End Sub
 
@@ -481,6 +503,10 @@ Partial Public Class Frm_FI_StationMaster
         ' runs even if it was missing before.
         X_Str = "delete from FI_SMS_PARAMETER where Code=3"
         ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, General_Variables.M_MsgBox_Title)
+            Exit Sub
+        End If
         If Txt_Std_Message_Delilvery_Invoice_Start.Text.Trim <> "" Then
             X_Str = "insert into FI_SMS_PARAMETER("
             X_Str = X_Str & " Code"
@@ -513,6 +539,10 @@ Partial Public Class Frm_FI_StationMaster
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
         End If
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, General_Variables.M_MsgBox_Title)
+            Exit Sub
+        End If
         MsgBox("SuccessFully Saved For Delivery Start Message........!", MsgBoxStyle.Information, General_Variables.M_MsgBox_Title)
     End Sub
 
@@ -528,6 +558,10 @@ Partial Public Class Frm_FI_StationMaster
         ' Removes every pending e-mail row, not only old ones.
         X_Str = "delete from FI_Pend_Events"
         ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, General_Variables.M_MsgBox_Title)
+            Exit Sub
+        End If
         MsgBox("Successfully deleted all pending email...!", MsgBoxStyle.Information, General_Variables.M_MsgBox_Title)
     End Sub
 
