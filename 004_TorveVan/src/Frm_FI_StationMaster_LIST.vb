@@ -37,6 +37,7 @@ Public Class Frm_FI_StationMaster_LIST
         Dim X_Col_Computer_Name_Index As Int32 = fg1.Cols.IndexOf("ComputerName")
         ' Columns are found by name, so these lookups depend on the column names in the
         ' Load_StartUp query, not on their order. The station comes from the grid's current row.
+        If fg1.Row < fg1.Rows.Fixed Then Exit Sub
         Dim X_StationID As Integer = fg1.Item(fg1.Row, X_Col_Index)
         Dim X_StationName As String = fg1.Item(fg1.Row, X_Col_StationName_Index)
         Dim X_Computer_Name As String = fg1.Item(fg1.Row, X_Col_Computer_Name_Index)
