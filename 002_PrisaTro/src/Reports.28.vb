@@ -34,7 +34,7 @@ Partial Public Class Reports
 
         XPayment_Name_Ok = False
 
-        X_Str = "select top 1 card_tip from fi_giishead "
+        X_Str = "select top 1 card_tip from fi_giishead_settled "
         Dset10 = GetDataSet(X_Str, X_Error, "", False)
 
         If X_Error = "" Then
