@@ -27,7 +27,7 @@ Partial Public Class Reports
         Else
             Dim XCash_Tip_Required_Yes_No As Boolean = False
             '-- check csah tip is enbled or not        
-            X_Str = "select top 1 card_tip from fi_giishead "
+            X_Str = "select top 1 card_tip from fi_giishead_settled "
             XDS_PAYMENT_SETTLED = GetDataSet(X_Str, X_Error, "", False)
             If X_Error = "" Then
                 XCash_Tip_Required_Yes_No = True
