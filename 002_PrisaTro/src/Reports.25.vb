@@ -31,7 +31,10 @@ Partial Public Class Reports
         Dim M_DILog As DataSet = New DataSet
 
         If X_SQL_USER_NAME = "" Then X_SQL_USER_NAME = "sa"
-        If X_SQL_PWD = "" Then X_SQL_PWD = "<sql-password>"
+        If X_SQL_PWD = "" Then
+            x_Error = "SQL password not supplied"
+            Return Nothing
+        End If
 
         M_SQL_User = X_SQL_USER_NAME
         M_SQL_Password = X_SQL_PWD
