@@ -97,8 +97,8 @@ Partial Public Class Reports
             X_Date = (Format(X_DS.Tables(0).Rows(0)(0), "dd-MMM-yyyy"))
 
             X_Str = "select OrderType as [Mode],sum(INV_Amount_WT_TAX) as [ModeAmount] from fi_giishead"
-            X_Str = X_Str & " where ref_date >'" & Format(X_Date, "dd-MMM-yyyy") & "'"
-            X_Str = X_Str & "  and  ref_date <='" & Format(X_Date, "dd-MMM-yyyy") & " 23:59'"
+            X_Str = X_Str & " where ref_date >='" & Format(X_Date, "dd-MMM-yyyy") & "'"
+            X_Str = X_Str & "  and  ref_date <'" & Format(X_Date.AddDays(1), "dd-MMM-yyyy") & "'"
             X_Str = X_Str & " group by OrderType"
             X_DS = GetDataSet(X_Str, x_Error, "", False)
             If x_Error.Trim <> "" Then Return (False)
@@ -210,8 +210,8 @@ Partial Public Class Reports
         X_DS = GetDataSet(X_Str, x_Error, "", False)
         X_Date = (Format(X_DS.Tables(0).Rows(0)(0), "dd-MMM-yyyy"))
         X_Str = "select sum(Amount) from FI_PAY_REC_OTHERS"
-        X_Str = X_Str & " where Cashier_Process_date >'" & Format(X_Date, "dd-MMM-yyyy") & "'"
-        X_Str = X_Str & "  and  Cashier_Process_date <='" & Format(X_Date, "dd-MMM-yyyy") & " 23:59'"
+        X_Str = X_Str & " where Cashier_Process_date >='" & Format(X_Date, "dd-MMM-yyyy") & "'"
+        X_Str = X_Str & "  and  Cashier_Process_date <'" & Format(X_Date.AddDays(1), "dd-MMM-yyyy") & "'"
         ' Only outgoing entries (Amount <= 0) count as expenses.
         X_Str = X_Str & "  and  Amount < = 0"
         X_DS = GetDataSet(X_Str, x_Error, "", True)
@@ -241,8 +241,8 @@ Partial Public Class Reports
         X_Date = (Format(X_DS.Tables(0).Rows(0)(0), "dd-MMM-yyyy"))
         ' Settled orders are counted by the date the cashier settled them, not by invoice date.
         X_Str = "select Count(*) from fi_giishead_settled"
-        X_Str = X_Str & " where Cashier_Settled_Date >'" & Format(X_Date, "dd-MMM-yyyy") & "'"
-        X_Str = X_Str & "  and  Cashier_Settled_Date <='" & Format(X_Date, "dd-MMM-yyyy") & " 23:59'"
+        X_Str = X_Str & " where Cashier_Settled_Date >='" & Format(X_Date, "dd-MMM-yyyy") & "'"
+        X_Str = X_Str & "  and  Cashier_Settled_Date <'" & Format(X_Date.AddDays(1), "dd-MMM-yyyy") & "'"
         X_DS = GetDataSet(X_Str, x_Error, "", False)
         If X_DS Is Nothing Then
             X_Amount = 0
@@ -271,8 +271,8 @@ Partial Public Class Reports
         X_Str = X_Str & " where a.loc_code = b.loc_code"
         X_Str = X_Str & " and a.ref_no = b.ref_no"
         X_Str = X_Str & " and b.qty < =0 "
-        X_Str = X_Str & " and ref_Date >'" & Format(X_Date, "dd-MMM-yyyy") & "'"
-        X_Str = X_Str & " and  ref_Date <='" & Format(X_Date, "dd-MMM-yyyy") & " 23:59'"
+        X_Str = X_Str & " and ref_Date >='" & Format(X_Date, "dd-MMM-yyyy") & "'"
+        X_Str = X_Str & " and  ref_Date <'" & Format(X_Date.AddDays(1), "dd-MMM-yyyy") & "'"
         X_Str = X_Str & " group by itemID) t"
         X_DS = GetDataSet(X_Str, x_Error, "", True)
         If X_DS Is Nothing Then
