@@ -204,7 +204,7 @@ Partial Public Class Reports
                     y_stDate = y_stDate.AddDays(-1)
 
 
-                    Sq1 = Sq1 & "  and  Cashier_Settled_DAte <='" & Format(y_stDate, "dd-MMM-yyyy") & " 23:59'"
+                    Sq1 = Sq1 & "  and  Cashier_Settled_DAte <'" & Format(y_stDate.AddDays(1), "dd-MMM-yyyy") & "'"
                     XX = GetDataSet_FROM_CURRENT_SESSION_NEW(Sq1, x_Error, False)
                     If x_Error.Trim <> "" Then
                         Throw New Exception(x_Error)
@@ -291,7 +291,7 @@ Partial Public Class Reports
 
                     Dim x_SerchDate As Date = y_stDate
 
-                    Sq1 = Sq1 & "  and  Cashier_Settled_DAte <='" & Format(y_stDate, "dd-MMM-yyyy") & " 23:59'"
+                    Sq1 = Sq1 & "  and  Cashier_Settled_DAte <'" & Format(y_stDate.AddDays(1), "dd-MMM-yyyy") & "'"
                     XX = GetDataSet_FROM_CURRENT_SESSION_NEW(Sq1, x_Error, False)
                     If x_Error.Trim <> "" Then
                         Throw New Exception(x_Error)
@@ -322,7 +322,7 @@ Partial Public Class Reports
                         ' that earlier month, so the earlier February ends on the 28th or 29th as
                         ' that year requires.
                         Sq1 = Sq1 & " where Cashier_Settled_DAte >='" & Format(y_Day.AddYears(-1), "dd-MMM-yyyy") & "'"
-                        Sq1 = Sq1 & "  and  Cashier_Settled_DAte <='" & Format(y_Day.AddYears(-1).AddMonths(1).AddDays(-1), "dd-MMM-yyyy") & " 23:59'"
+                        Sq1 = Sq1 & "  and  Cashier_Settled_DAte <'" & Format(y_Day.AddYears(-1).AddMonths(1), "dd-MMM-yyyy") & "'"
                         XX = GetDataSet_FROM_CURRENT_SESSION_NEW(Sq1, x_Error, False)
                         If x_Error.Trim <> "" Then
                             Throw New Exception(x_Error)
