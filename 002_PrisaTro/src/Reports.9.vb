@@ -276,7 +276,16 @@ Partial Public Class Reports
         Dim X_Temp_Table As String = M_Proc_Generate_Temp_File_Name(M_User_Name, True, "")
         Dim X_Item_Name As String = "============="
 
+        Dim X_InclusiveExclusive As String = "Inclusive"
+        X_Str = "select distinct top 1  Tax_Price_Mode from fi_giisftr_settled  "
+        X_Str = X_Str & " WHERE  FTR_Ref_Date  >=#" & X_From & "#"
+        X_Str = X_Str & " and Ftr_Ref_Date  <=#" & X_To & "#"
+        If M_MS_Sql_Database = True Then X_Str = Replace(X_Str, "#", "'")
+        XDs = GetDataSet(X_Str, X_Error, "", True)
+        If XDs.Tables(0).Rows.Count > 0 Then X_InclusiveExclusive = XDs.Tables(0).Rows(0).Item(0).ToString.Trim
+        XDs.Dispose()
         X_Str = "update FI_giishead_SETTLED set Discount_Factor=(Discount_Amount/Gross_Amount)"
+        If X_InclusiveExclusive <> "Inclusive" And X_InclusiveExclusive <> "NA" Then X_Str = "update FI_giishead_SETTLED set Discount_Factor=(Discount_Amount/(Gross_Amount-Tax_Amount))"
         X_Str = X_Str + " where Discount_Amount > 0 "
         X_Str = X_Str + " and ref_no in (select Invoice_ID  "
         X_Str = X_Str + " from FI_Payment_SETTLED"
