@@ -215,7 +215,7 @@ Partial Public Class Reports
             args.Graphics.DrawString(PrintText, Printing_Font, mybrush, Curr_x, Curr_y, sf)
             Curr_y = Curr_y + Val(args.Graphics.MeasureString(PrintText, Printing_Font).Height.ToString.Trim)
 
-            PrintText = "Cashier Duration Time : " & DateDiff(DateInterval.Hour, CDate(DT1.Tables(0).Rows(0)("Cashier_In_Datetime")), CDate(DT1.Tables(0).Rows(0)("Cashier_Out_Datetime"))) & " H " & DateDiff(DateInterval.Minute, CDate(DT1.Tables(0).Rows(0)("Cashier_In_Datetime")), CDate(DT1.Tables(0).Rows(0)("Cashier_Out_Datetime"))) & " M"
+            PrintText = "Cashier Duration Time : " & (DateDiff(DateInterval.Second, CDate(DT1.Tables(0).Rows(0)("Cashier_In_Datetime")), CDate(DT1.Tables(0).Rows(0)("Cashier_Out_Datetime"))) \ 3600) & " H " & ((DateDiff(DateInterval.Second, CDate(DT1.Tables(0).Rows(0)("Cashier_In_Datetime")), CDate(DT1.Tables(0).Rows(0)("Cashier_Out_Datetime"))) Mod 3600) \ 60) & " M"
             args.Graphics.DrawString(PrintText, Printing_Font, mybrush, Curr_x, Curr_y, sf)
             Curr_y = Curr_y + Val(args.Graphics.MeasureString(PrintText, Printing_Font).Height.ToString.Trim)
 
@@ -386,6 +386,7 @@ Partial Public Class Reports
             ' This bold font stays in force for everything printed after this point, but only when
             ' OUT denominations are not null. Otherwise the rest of the slip uses the 11-point
             ' font.
+            Printing_Font.Dispose()
             Printing_Font = New Font("Arial", 10, FontStyle.Bold)
             If DT1.Tables(0).Rows(0)("Cashier_OUT_Denominations").ToString.Trim <> "" Then
 
@@ -608,6 +609,7 @@ Partial Public Class Reports
             args.Graphics.DrawString(PrintText, Printing_Font, mybrush, Col_x, Curr_y, sf)
             Curr_y = Curr_y + Val(args.Graphics.MeasureString(PrintText, Printing_Font).Height.ToString.Trim)
 
+            Tot_Amount = 0
             PrintText = "Return Payment Information "
             sf.FormatFlags = StringFormatFlags.NoWrap
             args.Graphics.DrawString(PrintText, Printing_Font, mybrush, 10, Curr_y, sf)
@@ -732,6 +734,9 @@ Partial Public Class Reports
             End If
             Dt.Dispose()
         End If
+        Printing_Font.Dispose()
+        Printing_Font_Small.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
