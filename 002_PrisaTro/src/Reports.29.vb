@@ -48,11 +48,11 @@ Partial Public Class Reports
         X_Str = "update " & X_Temp_Table & " set Time_12F='10 AM-11 AM',Time_24F='10-11' where HourTime =10 "
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
-        X_Str = "update " & X_Temp_Table & " set Time_12F='11 AM-12 AM',Time_24F='11-12' where HourTime =11 "
+        X_Str = "update " & X_Temp_Table & " set Time_12F='11 AM-12 PM',Time_24F='11-12' where HourTime =11 "
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
 
-        X_Str = "update " & X_Temp_Table & " set Time_12F='12 AM-01 PM',Time_24F='12-13' where HourTime =12 "
+        X_Str = "update " & X_Temp_Table & " set Time_12F='12 PM-01 PM',Time_24F='12-13' where HourTime =12 "
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "update " & X_Temp_Table & " set Time_12F='01 PM-02 PM',Time_24F='13-14' where HourTime =13 "
@@ -85,7 +85,7 @@ Partial Public Class Reports
         X_Str = "update " & X_Temp_Table & " set Time_12F='10 PM-11 PM',Time_24F='22-23' where HourTime =22 "
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
-        X_Str = "update " & X_Temp_Table & " set Time_12F='11 PM-12 PM',Time_24F='23-24' where HourTime =23 "
+        X_Str = "update " & X_Temp_Table & " set Time_12F='11 PM-12 AM',Time_24F='23-24' where HourTime =23 "
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
 
@@ -232,7 +232,7 @@ Partial Public Class Reports
                     Height_y = ds_Logo.Tables(0).Rows(0)("P_HEIGHT").ToString
                 End If
             Else
-                Dim M As New MsgBoxThinkSoft(M_MsgBox_Title, Err.Description.Trim, "", True)
+                Dim M As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error.Trim, "", True)
                 M.ShowDialog()
                 M.Dispose()
             End If
@@ -294,7 +294,7 @@ Partial Public Class Reports
             End If
 
 
-            X_Print_Str = M_Company_Data.Name.Trim
+            X_Print_Str = M_Wsr.Tables(0).Rows(0)("LOC_CODE").ToString.Trim
             If Trim(X_Print_Str) <> "" Then
                 X_Print_Str = "Location : " & X_Print_Str
                 args.Graphics.DrawString(X_Print_Str, font, X_Print_Brush, X_Print_X, X_Print_Y_Pixels, X_StringFormat)
@@ -349,6 +349,7 @@ Partial Public Class Reports
 
         ' The denomination block uses a smaller bold font, and every line measured after this uses
         ' it too.
+        font.Dispose()
         font = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         ' The denomination block prints only when the record holds a non-blank list. Otherwise the
         ' slip ends after the opening amount.
@@ -437,6 +438,7 @@ Partial Public Class Reports
         End If
 
 
+        font.Dispose()
     End Sub
 
 
