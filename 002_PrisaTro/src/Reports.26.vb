@@ -114,7 +114,7 @@ Partial Public Class Reports
                 End If
             Else
                 ' After the message is shown, the logo is still drawn at the default geometry.
-                Dim msg As New MsgBoxThinkSoft(M_MsgBox_Title, Err.Description.Trim, "", True)
+                Dim msg As New MsgBoxThinkSoft(M_MsgBox_Title, ErrorFound.Trim, "", True)
                 msg.ShowDialog()
                 msg.Dispose()
             End If
@@ -171,8 +171,7 @@ Partial Public Class Reports
                 Curr_y = Curr_y + Val(args.Graphics.MeasureString(PrintText, Printing_Font).Height.ToString.Trim)
             End If
 
-            ' The Location line repeats the company name.
-            PrintText = M_Company_Data.Name.Trim
+            PrintText = DT1.Tables(0).Rows(0)("LOC_CODE").ToString.Trim
             If PrintText.Trim <> "" Then
                 PrintText = "Location : " & PrintText
                 args.Graphics.DrawString(PrintText, Printing_Font, mybrush, Curr_x, Curr_y, sf)
