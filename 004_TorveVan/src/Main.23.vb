@@ -112,7 +112,7 @@ Partial Module Main
                     P_Height = DS_PR.Tables(0).Rows(0).Item("P_HEIGHT").ToString
                 End If
             Else
-                Dim MsgBTS3 As New MsgBoxThinkSoft(M_MsgBox_Title, Err.Description.Trim, "", True, 0, True)
+                Dim MsgBTS3 As New MsgBoxThinkSoft(M_MsgBox_Title, Msg.Trim, "", True, 0, True)
                 MsgBTS3.ShowDialog()
                 MsgBTS3.Dispose()
             End If
@@ -120,6 +120,7 @@ Partial Module Main
             Fd = My.Application.Info.DirectoryPath & "/logo_KOT.jpg"
             Picture3 = Image.FromFile(Fd)
             args.Graphics.DrawImage(Picture3, P_X, P_Y, P_Width, P_Height)
+            Picture3.Dispose()
         Else
 
             ' With no logo, the height is zeroed so that the later CY += P_Height leaves the
@@ -162,7 +163,7 @@ Partial Module Main
                 args.Graphics.DrawString(Fd, l_Font, mybrush, OL_X, CY, sf)
                 CY += Val(args.Graphics.MeasureString(Fd, l_Font).Height.ToString.Trim)
             End If
-            Fd = M_Company_Data.Name.Trim
+            Fd = DS_CSL.Tables(0).Rows(0).Item("LOC_CODE").ToString.Trim
             If Fd.Trim <> "" Then
                 Fd = "Location : " & Fd
                 args.Graphics.DrawString(Fd, l_Font, mybrush, OL_X, CY, sf)
@@ -304,6 +305,7 @@ Partial Module Main
 
         Dim Temp_Int_Holding_Var As Integer = 0
         ' From here on, the denomination and summary sections use a smaller bold font.
+        l_Font.Dispose()
         l_Font = New Font("Arial", 10, FontStyle.Bold)
 
         If DS_CSL.Tables(0).Rows(0).Item("Cashier_OUT_Denominations").ToString.Trim <> "" Then
@@ -430,6 +432,8 @@ Partial Module Main
 
         End If
 
+        l_Font.Dispose()
+        sf.Dispose()
     End Sub
     Sub Print_FI_PAY_REC_OTHERS_VOUCHER(ByVal X_Record_ID As Long)
         Dim Fd As String = ""
