@@ -172,7 +172,7 @@ Partial Public Class Reports
 
                     Dim M_Temp As Date = (CDate(M_DateTo).AddMonths(1))
                     M_Temp = M_Temp.AddDays(-1)
-                    X_Str = X_Str & "  and  Cashier_Settled_DAte <='" & Format(M_Temp, "dd-MMM-yyyy") & " 23:59" & "'"
+                    X_Str = X_Str & "  and  Cashier_Settled_DAte <'" & Format(M_Temp.AddDays(1), "dd-MMM-yyyy") & "'"
                     'End Date
 
                     X_DS = GetDataSet_FROM_CURRENT_SESSION_NEW(X_Str, x_Error, False)
@@ -248,7 +248,7 @@ Partial Public Class Reports
                     M_End_Date_Last_Year = M_End_Date_Last_Year.AddDays(-1)
                     Dim M_End_Date_Last_Year_1 As Date = M_End_Date_Last_Year
 
-                    X_Str = X_Str & "  and  Cashier_Settled_DAte <='" & Format(M_End_Date_Last_Year, "dd-MMM-yyyy") & " 23:59" & "'"
+                    X_Str = X_Str & "  and  Cashier_Settled_DAte <'" & Format(M_End_Date_Last_Year.AddDays(1), "dd-MMM-yyyy") & "'"
                     'End Date
 
                     X_DS = GetDataSet_FROM_CURRENT_SESSION_NEW(X_Str, x_Error, False)
@@ -276,7 +276,7 @@ Partial Public Class Reports
                         X_Str = "select sum(INV_Amount_WT_TAX) from fi_giishead_settled"
                         X_Str = X_Str & " where Cashier_Settled_DAte >='" & Format(M_Start_Date_Last_Year.AddYears(-1), "dd-MMM-yyyy") & "'"
                         'End Date
-                        X_Str = X_Str & "  and  Cashier_Settled_DAte <='" & Format(M_End_Date_Last_Year_1.AddYears(-1), "dd-MMM-yyyy") & " 23:59" & "'"
+                        X_Str = X_Str & "  and  Cashier_Settled_DAte <'" & Format(M_End_Date_Last_Year_1.AddDays(1).AddYears(-1), "dd-MMM-yyyy") & "'"
 
                         X_DS = GetDataSet_FROM_CURRENT_SESSION_NEW(X_Str, x_Error, False)
                         If x_Error.Trim <> "" Then
