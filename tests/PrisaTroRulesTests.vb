@@ -324,4 +324,18 @@ Public Class PrisaTroRulesTests
         Assert.Equal(1, CInt(db.Scalar("select Service_Provider_ID from FI_Service_Provider where First_name = 'Asha'")))
     End Sub
 
+    <Fact>
+    Public Sub WeekDayTotals_CountEveryBillSettledThatDay_FromMidnightToItsLastMinute()
+        Dim db = StartedDatabase.Create()
+        Dim yesterday = DateTime.Today.AddDays(-1)
+        ' Two bills settled yesterday: 10.00 at midnight and 20.00 half a minute before the day ends.
+        db.Execute("insert into FI_giishead_SETTLED (REF_NO, LOC_CODE, Cashier_Settled_Date, INV_Amount_WT_TAX) values (1, '00002', @p0, 10)", yesterday)
+        db.Execute("insert into FI_giishead_SETTLED (REF_NO, LOC_CODE, Cashier_Settled_Date, INV_Amount_WT_TAX) values (2, '00002', @p0, 20)", yesterday.AddSeconds(86370))
+        Dim days As Short = 7
+        Dim message = ""
+        Dim week = New PrisaTro.Reports(True, "ADMIN", "", "MSSQL", db.Name, db.Server, TestDatabase.User, TestDatabase.Password).WeekDayTotalOrders(True, "ADMIN", "", "MSSQL", db.Name, db.Server, TestDatabase.User, TestDatabase.Password, days, message)
+        Assert.True(week IsNot Nothing, message)
+        Assert.Equal(30.0, CDbl(week.Tables(0).Rows(0)("Amount")))
+    End Sub
+
 End Class
