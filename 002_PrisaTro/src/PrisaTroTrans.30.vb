@@ -150,7 +150,8 @@ Partial Public Class PrisaTroTrans
         ExecuteSQL(Z_SQL, X_Error)
         If X_Error.Trim <> "" Then Return Nothing
 
-
+        Dim Z_Dropped As Boolean = False
+        Try
         Z_SQL = "alter table Temp_Table add DISCOUNT_FACTOR float "
         Z_SQL = Replace(Z_SQL, "Temp_Table", W_File_Name)
         ExecuteSQL(Z_SQL, X_Error)
@@ -299,10 +300,18 @@ Partial Public Class PrisaTroTrans
             Ds_List = GetDataSet("select item_desc as [Item Name],total_sold_qty as [Total Qty],Total_Sold_Amount as [Total Amount] from " & W_File_Name & " order by level_text", X_Error, "")
         End If
 
+        Z_Dropped = True
         Z_SQL = "drop table " & W_File_Name
         ExecuteSQL(Z_SQL, X_Error)
 
         Return Ds_List
+        Finally
+            If Not Z_Dropped Then
+                Dim Z_Saved_Error As String = X_Error
+                ExecuteSQL("drop table " & W_File_Name, X_Error)
+                X_Error = Z_Saved_Error
+            End If
+        End Try
     End Function
 
     Public Sub M_Proc_Group_Summary_Calculation_for_FI_GRP_MASTER(ByVal X_Item_Group_Mast_File_Name As String, ByRef X_Error As String)
