@@ -464,10 +464,11 @@ Partial Public Class Transactions
             ExecuteSQL(X_Sql, X_Sqlerror)
         Else
             X_Sql = " UPDATE  ThinkChatRequests"
-            X_Sql = X_Sql & " FROM= '" & X_Ds_XML_Data.Tables(0).Rows(0).Item("FROM").ToString.Trim.Replace("'", "''") & "'"
-            X_Sql = X_Sql & ",TO  = '" & X_Ds_XML_Data.Tables(0).Rows(0).Item("TO").ToString.Trim.Replace("'", "''") & "'"
-            X_Sql = X_Sql & " WHERE FROM='" & X_Ds_XML_Data.Tables(0).Rows(0).Item("FROM").ToString.Trim.Replace("'", "''") & "'"
-            X_Sql = X_Sql & " AND     TO='" & X_Ds_XML_Data.Tables(0).Rows(0).Item("TO").ToString.Trim.Replace("'", "''") & "'"
+            X_Sql = X_Sql & " SET [From]= '" & X_Ds_XML_Data.Tables(0).Rows(0).Item("FROM").ToString.Trim.Replace("'", "''") & "'"
+            X_Sql = X_Sql & ",[To]  = '" & X_Ds_XML_Data.Tables(0).Rows(0).Item("TO").ToString.Trim.Replace("'", "''") & "'"
+            X_Sql = X_Sql & ",PickedUp=0"
+            X_Sql = X_Sql & " WHERE [From]='" & X_Ds_XML_Data.Tables(0).Rows(0).Item("FROM").ToString.Trim.Replace("'", "''") & "'"
+            X_Sql = X_Sql & " AND     [To]='" & X_Ds_XML_Data.Tables(0).Rows(0).Item("TO").ToString.Trim.Replace("'", "''") & "'"
             ExecuteSQL(X_Sql, X_Sqlerror)
         End If
 
@@ -475,7 +476,7 @@ Partial Public Class Transactions
         X_Sql = "Update ThinkChatUsers set "
         X_Sql = X_Sql & " StatusID=2"
         X_Sql = X_Sql & ",LastUpdated='" & X_Current_date_time & "'"
-        X_Sql = X_Sql & ",LastDevice=' " & pDeviceID.Trim.Replace("'", "''") & "'"
+        X_Sql = X_Sql & ",LastDevice='" & pDeviceID.Trim.Replace("'", "''") & "'"
         X_Sql = X_Sql & " where [USERNAME] ='" & pUserName.Trim.Replace("'", "''") & "'"
         ExecuteSQL(X_Sql, X_Sqlerror)
         ' This fixed one-row result is returned whatever happened to the statements above.
