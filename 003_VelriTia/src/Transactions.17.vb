@@ -180,7 +180,7 @@ Partial Public Class Transactions
         Else
 
             If X_Table_Name.Trim <> "" Then
-                mSqlQuery = "select std_qty from  bommast where item_cd='" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
+                mSqlQuery = "select std_qty from  bommast where item_cd='" & Replace(X_Item_Cd.Trim, "'", "''") & "' and for_item='" & Replace(X_SubAssy_Code.Trim, "'", "''") & "'"
                 mDataSet_BOM = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mCompany_Code)
                 ' mCompany_Code is set to "" above, so whenever an std_qty row exists the quantity
                 ' is divided by it, e.g. qty 2 with std_qty 4 records 0.5. Only the first matching
