@@ -529,7 +529,7 @@ Partial Public Class PrisaTroTrans
 
             If X_Table_Name.Trim <> "" Then
 
-                mSql = "select std_qty from  bommast where item_cd='" & X_Item_Cd.Trim.Replace("'", "''") & "'"
+                mSql = "select std_qty from  bommast where item_cd='" & X_Item_Cd.Trim.Replace("'", "''") & "' and for_item='" & X_SubAssy_Code.Trim.Replace("'", "''") & "'"
                 mDataSet2 = GetDataSet_FROM_CURRENT_SESSION(mSql, mResult)
 
                 If mResult.Trim = "" Then
