@@ -106,10 +106,10 @@ Partial Public Class Transactions
         X_Sql_command = X_Sql_command + ",'" & X_Ref_No.Replace("'", "''") & "'"
 
         X_Sql_Command_Field = X_Sql_Command_Field + ",ref_date"
-        X_Sql_command = X_Sql_command + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_dATE")) & "'"
+        X_Sql_command = X_Sql_command + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_dATE")).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
 
         X_Sql_Command_Field = X_Sql_Command_Field + ",CHEQUE_DATE "
-        X_Sql_command = X_Sql_command + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_dATE")) & "'"
+        X_Sql_command = X_Sql_command + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_dATE")).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
 
         X_Sql_Command_Field = X_Sql_Command_Field + ",acc_code"
         ' This row mirrors the credit above: acc_code and Ref_Acc_Code are swapped and the amount
@@ -181,7 +181,7 @@ Partial Public Class Transactions
                 X_Query = X_Query + "," & 0 & ""
                 X_Query = X_Query + ",'" & X_DataSet.Tables(0).Rows(X_Count).Item("DEBIT_CREDIT").ToString.Trim().Replace("'", "''") & "'"
                 X_Query = X_Query + ",'" & X_DataSet.Tables(0).Rows(X_Count).Item("Type").ToString.Trim().Replace("'", "''") & "'"
-                X_Query = X_Query + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_DATE")) & "'"
+                X_Query = X_Query + ",'" & CDate(X_DS.Tables("SALE_HEADER").Rows(0).Item("REF_DATE")).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                 ' Serial_No is copied from the ledger row, so each allocation stays tied to one
                 ' ledger entry.
                 X_Query = X_Query + "," & X_DataSet.Tables(0).Rows(X_Count).Item("Serial_No").ToString & ")"
@@ -223,7 +223,7 @@ Partial Public Class Transactions
                 X_Query = X_Query + "," & 0 & ""
                 X_Query = X_Query + ",'" & X_DataSet.Tables(0).Rows(X_Count).Item("DEBIT_CREDIT").ToString.Trim().Replace("'", "''") & "'"
                 X_Query = X_Query + ",'" & X_DataSet.Tables(0).Rows(X_Count).Item("Type").ToString.Trim().Replace("'", "''") & "'"
-                X_Query = X_Query + ",'" & CDate(X_DataSet.Tables(0).Rows(X_Count).Item("REF_DATE")) & "'"
+                X_Query = X_Query + ",'" & CDate(X_DataSet.Tables(0).Rows(X_Count).Item("REF_DATE")).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                 X_Query = X_Query + "," & X_DataSet.Tables(0).Rows(X_Count).Item("Serial_No").ToString & ")"
                 ExecuteSQL_Current_Session_NEW(X_Query, X_Result_String)
                 If X_Result_String.Trim <> "" Then
