@@ -59,8 +59,8 @@ Partial Public Class Transactions
                "Valid Mode Of Action: ADD  OR  MODIFY   OR  DELETE" & vbCrLf
             GoTo EventExitSub
         End If
-        ' From here on pAction is compared without trimming, so it must be exactly ADD, MODIFY or
-        ' DELETE. A padded value such as " ADD " passes the trimmed check above but ends here.
+        ' From here on pAction is compared without trimming, so it is trimmed here once.
+        pAction = pAction.Trim
         M_Action_Tranactions = pAction
         If M_Action_Tranactions = "ADD" Or _
            M_Action_Tranactions = "MODIFY" Or _
