@@ -189,4 +189,42 @@ Public Class VelriTiaSaleTests
         Assert.Equal(6D, Convert.ToDecimal(db.Scalar("select Qty from " & tables(3) & " where item_cd = 'L1'")))
     End Sub
 
+    ''' <summary>An ingredient that two recipes use with different standard quantities: its
+    ''' consumption is divided by the standard quantity of the recipe it is used in, not the other's.</summary>
+    <Fact>
+    Public Sub Consumption_OfAnIngredientInTwoRecipes_TakesItsOwnRecipesStdQty()
+        Dim db = SaleDatabase()
+        db.Execute("alter table Bommast add qty decimal(18,5)")
+        db.Execute("alter table FI_ITMMAST add food_dept_code int")
+        db.Execute("insert into FI_ITMMAST_LINK_IXBEVO_ITMMAST (ITEM_CD, IXBEVO_ITEM_CD, CONVERSION_FACTOR, Deduct_BOM_Y_N) values ('M1', 'R1', 1, 'Y')")
+        ' The sub-assembly S2, not on this bill, takes L1 with a standard quantity of 4.
+        db.Execute("insert into Bommast (for_item, item_cd, qty, std_qty) values ('S2', 'L1', 1, 4)")
+        db.Execute("insert into Bommast (for_item, item_cd, qty, std_qty) values ('R1', 'S1', 2, 1)")
+        db.Execute("insert into Bommast (for_item, item_cd, qty, std_qty) values ('S1', 'L1', 3, 1)")
+        db.Execute("insert into FI_GIISFTR (REF_NO, Record_No, ITEM_CD, ItemID, QTY, UNIT, Rate, FTR_REF_DATE, KOTNO, loc_code) values (1, 1, 'M1', 0, 1, 'Pcs', 10, @p0, 1, '00003')", DateTime.Today)
+        Dim s = Session(db)
+        Assert.True(s.CompanyMast_Into_Memory())
+        Dim result As DataSet = Nothing
+        Dim message = ""
+        Dim tables() As String = Nothing
+        Assert.True(s.FI_FoodItems_Consumption_Process_Calculation("00003", Nothing, result, message, "", False, 1, tables, False), message)
+        Assert.Equal(6D, Convert.ToDecimal(db.Scalar("select Qty from " & tables(3) & " where item_cd = 'L1'")))
+    End Sub
+
+    ''' <summary>Recalculating closing stock sets the receipt and issue values afresh: an item with
+    ''' no receipts or issues left keeps no value from an earlier run.</summary>
+    <Fact>
+    Public Sub RecalculatedClosingStock_OfAnItemWithNoMovements_HasNoReceiptOrIssueValue()
+        Dim db = SaleDatabase()
+        db.Execute("update TBL_STKITEMS set OP_STOCK = 10, GI_QTY_MM = 2, GI_VAL_MM = 25, IS_QTY_MM = 1, IS_VAL_MM = 12 where ITEM_CD = @p0", "Z000000001")
+        db.Execute("update itmmast set GI_QTY_MM = 2, GI_VAL_MM = 25, IS_QTY_MM = 1, IS_VAL_MM = 12 where ITEM_CD = @p0", "Z000000001")
+
+        Assert.True(Session(db).Multi_ReCalcClosingStock(""))
+        Dim stk = db.Query("select GI_QTY_MM, GI_VAL_MM, IS_QTY_MM, IS_VAL_MM, CL_STK from TBL_STKITEMS where ITEM_CD = @p0", "Z000000001")
+        Assert.Equal("0|0|0|0|10", String.Join("|", stk.Rows(0).ItemArray.Select(Function(v) Convert.ToDecimal(v).ToString("0.###", Globalization.CultureInfo.InvariantCulture))))
+        Dim itm = db.Query("select GI_VAL_MM, IS_VAL_MM from itmmast where ITEM_CD = @p0", "Z000000001")
+        Assert.Equal(0D, Convert.ToDecimal(itm.Rows(0)("GI_VAL_MM")))
+        Assert.Equal(0D, Convert.ToDecimal(itm.Rows(0)("IS_VAL_MM")))
+    End Sub
+
 End Class
