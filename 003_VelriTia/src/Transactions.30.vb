@@ -269,6 +269,9 @@ Partial Public Class Transactions
                                 mSql = mSql & " and  item_cd = '" & mLastItemCode.Replace("'", "''") & "'"
                                 mSql = mSql & " and  Record_no = " & mRecordNo
                                 ExecuteSQL_Current_Session_NEW(mSql, X_Error)
+                                If X_Error.Trim <> "" Then
+                                    Throw New Exception(X_Error)
+                                End If
                             End If
                         End If
                     Next
@@ -368,6 +371,9 @@ Partial Public Class Transactions
                         ' kept.
                         mSql = mSql & " and item_cd='" & mLastItemCode.Replace("'", "''") & "'"
                         ExecuteSQL_Current_Session_NEW(mSql, X_Error)
+                        If X_Error.Trim <> "" Then
+                            Throw New Exception(X_Error)
+                        End If
                     Next
                 End If
             End If
