@@ -182,7 +182,7 @@ Partial Public Class PrisaTroTrans
             For J As Integer = 0 To X_DataSet.Tables(X_Table_No).Columns.Count - 1
                 mblnfound = False
                 For K = 0 To UBound(s)
-                    If X_DataSet.Tables(X_Table_No).Columns(J).ColumnName.Trim.ToUpper = s(K).ToString.ToUpper Then
+                    If X_DataSet.Tables(X_Table_No).Columns(J).ColumnName.Trim.ToUpper = s(K).ToString.Trim.ToUpper Then
                         If X_DataSet.Tables(X_Table_No).Columns(J).DataType.ToString = "System.String" Or _
                            X_DataSet.Tables(X_Table_No).Columns(J).DataType.ToString = "System.DateTime" Or _
                            X_DataSet.Tables(X_Table_No).Columns(J).DataType.ToString = "System.Boolean" Then
