@@ -160,10 +160,11 @@ Partial Module Main
                 End If
                 ' Takes the text from "DATA" up to the first ";", then everything after the first
                 ' "=". For example, "ONLINEDATA=\\SRV\SHARE\X.MDB;" gives "\\SRV\SHARE\X.MDB". The
-                ' ";" terminator is required: without it the length passed to Mid is negative.
+                ' ";" terminator may be left out; the text then runs to the end of the line.
                 If Mid(c, 1, 10).Trim.ToUpper = "ONLINEDATA" Then
                     startSt = InStr(1, c, "DATA")
                     endSt = InStr(startSt, c, ";")
+                    If endSt = 0 Then endSt = Len(c) + 1
                     RtStr = Mid(c, startSt, endSt - startSt)
                     startSt = InStr(1, RtStr, "=")
                     RtStr = Mid(RtStr, startSt + 1, Len(RtStr))
@@ -188,6 +189,7 @@ Partial Module Main
                         M_POS_ONLINE_WITH_IXBEVO = False
                         startSt = InStr(1, c, "DATA")
                         endSt = InStr(startSt, c, ";")
+                        If endSt = 0 Then endSt = Len(c) + 1
                         RtStr = Mid(c, startSt, endSt - startSt)
                         startSt = InStr(1, RtStr, "=")
                         RtStr = Mid(RtStr, startSt + 1, Len(RtStr))
