@@ -536,6 +536,8 @@ Partial Public Class Transactions
         End If
 
         ''''''''''''''''''''''''''''''''''''''''''' OPEN CONNECTION '''''''''''''''''''''''''''''''''''''''''''
+        Dim mConStr = BuildSQLConnectionString()
+        mOleDBCnn = New OleDbConnection(mConStr)
         mOleDBCnn.ConnectionString = BuildSQLConnectionString()
         mOleDBCnn.Open()
         mOleDBTransaction = mOleDBCnn.BeginTransaction
@@ -545,9 +547,6 @@ Partial Public Class Transactions
 
         Dim mSaleItem_DS As New DataSet
         Dim mSaleGrp_DS1 As New DataSet
-
-        Dim mConStr = BuildSQLConnectionString()
-        mOleDBCnn = New OleDbConnection(mConStr)
 
         If pAction = "ADD" Then
             mCodeSqlStr = "SELECT max(GRP_CD) from GRP_MASTER "
