@@ -410,7 +410,7 @@ X_Common_Code:
                     X_Ds_Max_Item = Get_DataSet_From_Query(X_Query, Err_Description)
 
                     If X_Ds_Max_Item.Tables(0).Rows.Count > 0 Then
-                        If X_Ds_Max_Item.Tables(0).Rows(0)(0) Is Nothing Then
+                        If X_Ds_Max_Item.Tables(0).Rows(0)(0) Is Nothing OrElse IsDBNull(X_Ds_Max_Item.Tables(0).Rows(0)(0)) Then
                             X_Ref_No = "Z000001"
                         Else
                             X_Ref_No = GenerateNewRefNo(X_Ds_Max_Item.Tables(0).Rows(0)(0).ToString.Trim)
