@@ -128,6 +128,17 @@ Public Class VelriTiaSaleTests
     End Sub
 
     <Fact>
+    Public Sub Sale_WithBlankLoyaltyPoints_PostsWithZeroPoints()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+        Dim invoice = "", message = ""
+
+        Dim xml = TemplateSale(s).Replace("<Loyalty_Points_H>0</Loyalty_Points_H>", "<Loyalty_Points_H />")
+        Assert.True(Post(s, xml, invoice, message), message)
+        Assert.Equal(0D, Convert.ToDecimal(db.Scalar("select Loyalty_Points_H from d_giishead where REF_NO = @p0", invoice)))
+    End Sub
+
+    <Fact>
     Public Sub Sale_ForAnUnknownParty_IsRefused_AndWritesNothing()
         Dim db = SaleDatabase()
         Dim s = Session(db)
