@@ -49,7 +49,7 @@ Partial Public Class Transactions
             GoTo Close_And_Exit
         End If
 
-        M_Action_Tranactions = pAction
+        M_Action_Tranactions = pAction.Trim
 
         If M_Action_Tranactions = "ADD" Or M_Action_Tranactions = "DELETE" Then
         Else

@@ -51,7 +51,7 @@ Partial Public Class Transactions
             GoTo Exit_Failed
         End If
 
-        M_Action_Tranactions = pAction
+        M_Action_Tranactions = pAction.Trim
         If M_Action_Tranactions <> "ADD" And M_Action_Tranactions <> "MODIFY" And M_Action_Tranactions <> "DELETE" Then
             X_Return_String = "XML String not provided............!"
             M_Proc_Transactions_Sale = False

@@ -43,7 +43,7 @@ Partial Public Class Transactions
             X_Return_String = "Your supplied Mode of Action : " & pAction.Trim & " is invalid     Valid Mode Of Action: ADD  OR  MODIFY   OR  DELETE"
             GoTo Exit_Failed
         End If
-        GalriNexVariables.M_Action_Tranactions = pAction
+        GalriNexVariables.M_Action_Tranactions = pAction.Trim
 
         If GalriNexVariables.M_Action_Tranactions = "ADD" Or GalriNexVariables.M_Action_Tranactions = "MODIFY" Or GalriNexVariables.M_Action_Tranactions = "DELETE" Then
             'continue

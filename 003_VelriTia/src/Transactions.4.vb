@@ -64,13 +64,12 @@ Partial Public Class Transactions
             X_Return_String = "Please provide the Mode Of Action: ADD  Or  MODIFY   OR  DELETE" & vbNewLine
             GoTo function_Exit
         Else
-            ' The check is case-sensitive and runs on the trimmed text. M_Action_Tranactions
-            ' keeps pAction exactly as passed, untrimmed.
+            ' The check is case-sensitive and runs on the trimmed text, which M_Action_Tranactions keeps.
             If (pAction.Trim = "ADD" Or pAction.Trim = "MODIFY" Or pAction.Trim = "DELETE") = False Then
                 X_Return_String = "Your supplied Mode of Action : " & pAction.Trim & " is invalid " & vbNewLine & "Valid Mode Of Action: ADD  OR  MODIFY   OR  DELETE" & vbNewLine
                 GoTo function_Exit
             Else
-                GalriNexVariables.M_Action_Tranactions = pAction
+                GalriNexVariables.M_Action_Tranactions = pAction.Trim
                 ' MODIFY passes the validation above but is refused here with False, so only
                 ' ADD and DELETE go on. No connection is open yet, so leaving with Exit
                 ' Function needs no cleanup.
@@ -356,7 +355,7 @@ function_Exit:
                 X_Return_String = "Your supplied Mode of Action : " & pAction.Trim & " is invalid " & vbNewLine & "Valid Mode Of Action: ADD  OR  MODIFY   OR  DELETE" & vbNewLine
                 GoTo function_Exit
             Else
-                GalriNexVariables.M_Action_Tranactions = pAction
+                GalriNexVariables.M_Action_Tranactions = pAction.Trim
                 ' MODIFY is refused here with False before any connection is opened; only ADD
                 ' and DELETE go on.
                 If GalriNexVariables.M_Action_Tranactions = "ADD" Or GalriNexVariables.M_Action_Tranactions = "DELETE" Then
