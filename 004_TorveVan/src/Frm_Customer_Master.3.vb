@@ -76,7 +76,7 @@ Partial Public Class Frm_Customer_Master
         Dim X_Ds As DataSet = GetDataSet_With_Parameters("select Rec_dateTime as [Date Time],LineId as [Line] from FI_CallerLog where CallerID=? order by Rec_dateTime desc", X_Error, Txt_CallerID.Text)
         If X_Ds IsNot Nothing Then Fg_Caller_Hisotry.DataSource = X_Ds.Tables(0)
         X_Str = "select REF_NO,REF_DATE,NET_AMOUNT AS [Value],(SELECT MODE_NAME FROM MODE_MASTER WHERE MODE_CODE=A.OrderType) AS [Mode],'Un-Settle' as [Status] from FI_GIISHEAD a where CustomerID=?"
-        X_Str = X_Str & " union all select top 500 REF_NO,REF_DATE,NET_AMOUNT AS [Value],(SELECT MODE_NAME FROM MODE_MASTER WHERE MODE_CODE=A.OrderType) AS [Mode],'Settled' as [Status] from FI_giishead_SETTLED a where CustomerID=? order by ref_no desc"
+        X_Str = X_Str & " union all select * from (select top 500 REF_NO,REF_DATE,NET_AMOUNT AS [Value],(SELECT MODE_NAME FROM MODE_MASTER WHERE MODE_CODE=A.OrderType) AS [Mode],'Settled' as [Status] from FI_giishead_SETTLED a where CustomerID=? order by ref_no desc) S order by ref_no desc"
         X_Ds = GetDataSet_With_Parameters(X_Str, X_Error, Val(Txt_CallerID_Number.Text), Val(Txt_CallerID_Number.Text))
         If X_Ds IsNot Nothing Then Fg_Bill_Hisotry.DataSource = X_Ds.Tables(0)
     End Sub
