@@ -409,6 +409,22 @@ Public Class BackOfficeTests
         Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_Caller_Master")))
     End Sub
 
+    <Fact>
+    Public Sub CustomerAddress_WithNoZoneChosen_IsSaved()
+        Dim db = BackOfficeDatabase()
+        Using answers As New Answerer
+            Dim form = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.Frm_Customer_Master_Additional_Add"), New Object() {7L}), Form)
+            form.Show()
+            Application.DoEvents()
+            Find(Of TextBox)(form, "Txt_Add1_01").Text = "Villa 9, Jumeirah"
+            Find(Of ComboBox)(form, "Cbo_Zone_Master_01").SelectedIndex = -1
+            Find(Of Button)(form, "Cmd_Save").PerformClick()
+            Application.DoEvents()
+            form.Dispose()
+        End Using
+        Assert.Equal("Villa 9, Jumeirah", CStr(db.Scalar("select Addl1 from FI_Caller_Master_Additional_Add where CallerIDNumber=7 and RecordID=1")).Trim())
+    End Sub
+
 #End Region
 
 #Region "Frm_FI_POS_Configuration"
