@@ -207,7 +207,7 @@ Partial Module Main
         sb.Append("<body>")
 
         If X_Report_Title.Trim <> "" Then
-            sb.Append("<table border='1px' cellpadding='5' cellspacing='0' bold='true' ")
+            sb.Append("<table border='1px' cellpadding='5' cellspacing='0' bold='true'>")
             sb.Append("<tr align='center' valign='top'>")
             sb.Append("<td align='left' valign='top' style='border: solid 1px blue;'>")
             sb.Append(X_Report_Title)
