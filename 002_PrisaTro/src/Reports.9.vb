@@ -171,10 +171,10 @@ Partial Public Class Reports
             XDs = GetDataSet(X_Str, X_Error, "", True)
             X_Str = "insert into " & X_Temp_Table & "(ServiceProvidedName,Gross_Value,Discount_Value,Net_Value,Comm_Value)"
             X_Str = X_Str & " values('Total'"
-            X_Str = X_Str & "," & XDs.Tables(0).Rows(0).Item(0)
-            X_Str = X_Str & "," & XDs.Tables(0).Rows(0).Item(1)
-            X_Str = X_Str & "," & XDs.Tables(0).Rows(0).Item(2)
-            X_Str = X_Str & "," & XDs.Tables(0).Rows(0).Item(3)
+            X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(0)), 0, XDs.Tables(0).Rows(0).Item(0))
+            X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(1)), 0, XDs.Tables(0).Rows(0).Item(1))
+            X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(2)), 0, XDs.Tables(0).Rows(0).Item(2))
+            X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(3)), 0, XDs.Tables(0).Rows(0).Item(3))
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
             X_Str = "insert into " & X_Temp_Table & "(ServiceProvidedName,Gross_Value,Discount_Value,Net_Value,Comm_Value)"
