@@ -223,6 +223,12 @@ Partial Public Class Reports
                 If X_Loc_Code_String.Trim <> "" Then
                     X_Str += " and a.loc_code in (" & X_Loc_Code_String & ")"
                 End If
+                If x_Bill_After_Discount_Only Then
+                    X_Str += " and Disc_Remark_H like '%AFTER BILL PRINT%'"
+                End If
+                If X_Cash_Only Then
+                    X_Str += " and a.ref_no in (select Invoice_ID from fi_payment_settled where Invoice_ID=a.ref_no and Payment_Code in (select code from fi_payment_method_master where type='Cash') )"
+                End If
 
                 X_Str += " Order By a.REF_NO asc "
             End If
