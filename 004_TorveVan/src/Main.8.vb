@@ -215,8 +215,10 @@ Partial Module Main
             ' for the key checks below.
             Dim toRead(1024) As Byte
             Dim uniEncoding As New System.Text.UTF8Encoding(True)
-            While fsDest.Read(toRead, 0, toRead.Length) > 0
-                XstrREad = XstrREad + uniEncoding.GetString(toRead)
+            Dim nRead As Integer = fsDest.Read(toRead, 0, toRead.Length)
+            While nRead > 0
+                XstrREad = XstrREad + uniEncoding.GetString(toRead, 0, nRead)
+                nRead = fsDest.Read(toRead, 0, toRead.Length)
             End While
             fsDest.Close()
 
