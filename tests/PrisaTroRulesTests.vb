@@ -286,6 +286,25 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub CorporateOutstandingWithInvoiceDetail_ListsEachCustomersTotalAfterItsOwnBills()
+        Dim db = StartedDatabase.Create()
+        Dim today = DateTime.Today.AddHours(10)
+        For Each caller In {({11, "Amal"}), ({12, "Badr"})}
+            db.Execute("insert into FI_Caller_Master (CallerIDNumber, CallerID, FName) values (@p0, @p0, @p1)", caller(0), caller(1))
+        Next
+        ' One unsettled corporate bill each: 40.00 for Amal (11) and 25.00 for Badr (12).
+        For Each head In {({1, 11, 40D}), ({2, 12, 25D})}
+            db.Execute("insert into FI_giishead (REF_NO, REF_DATE, Net_Amount, CustomerID, OrderType, LOC_CODE) values (@p0, @p1, @p2, @p3, 4, '00002')", head(0), today, head(2), head(1))
+        Next
+        Trans(db)
+        Dim result = ""
+        Dim shown = New PrisaTro.Reports(True, "ADMIN", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "").Bill_Pending_For_Corporate_Customer(Format(today, "dd-MMM-yyyy 00:00"), Format(today, "dd-MMM-yyyy 23:59"), "11,12", "No", result)
+        Assert.Equal("", result)
+        Assert.Equal({"Amal|1|40", "**Total**|Total|40", "Badr|2|25", "**Total**|Total|25"},
+                     shown.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r("Customer").ToString().Trim(), r("Invoice No").ToString().Trim(), CDbl(r("Net Amount")))))
+    End Sub
+
+    <Fact>
     Public Sub CombineInvoice_MovedLine_KeepsItsUserAndStation()
         Dim db = StartedDatabase.Create()
         db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2", "U.A.E.")
