@@ -305,6 +305,22 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub SaleSummary_WithAPendingBill_AddsItToTheSelectedDatesSaleAmount()
+        Dim db = StartedDatabase.Create()
+        Dim today = DateTime.Today.AddHours(10)
+        ' Settled today: 30.00 (A). Still pending today: 12.50 (D).
+        db.Execute("insert into FI_giishead_SETTLED (REF_NO, REF_DATE, Net_Amount, Cashier_Settled_Date, Settle_DT, LOC_CODE) values (1, @p0, 30, @p0, @p0, '00002')", today)
+        db.Execute("insert into FI_giishead (REF_NO, REF_DATE, Net_Amount, LOC_CODE) values (2, @p0, 12.5, '00002')", today)
+        Trans(db)
+        Dim result = ""
+        Dim shown As DataSet
+        Using New ModalAnswerer
+            shown = New PrisaTro.Reports(True, "ADMIN", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "").Sale_Summary2(Format(today, "dd-MMM-yyyy 00:00"), Format(today, "dd-MMM-yyyy 23:59"), 0, "", False, "Cashier Date", result, False, False)
+        End Using
+        Assert.Equal({42.5}, shown.Tables(0).Rows.Cast(Of DataRow)().Where(Function(r) r("Type").ToString().StartsWith("Sale Amount for Selected Date(A+D)")).Select(Function(r) CDbl(r("Amount"))))
+    End Sub
+
+    <Fact>
     Public Sub CombineInvoice_MovedLine_KeepsItsUserAndStation()
         Dim db = StartedDatabase.Create()
         db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2", "U.A.E.")
