@@ -24,7 +24,7 @@ Public Class Frm_Gmail_Sync_Procedures
         X_Text = X_Text & " configure consent screen " & vbCrLf
         X_Text = X_Text & " Select Case extranel " & vbCrLf
         X_Text = X_Text & " publishing status - testing: Click n(PUBLISH APP) THEN CONFIRM." & vbCrLf
-        X_Text = X_Text & " app Name - whatsp, user suppport email-clint email, developer contact information-clint email then save And contiune "
+        X_Text = X_Text & " app Name - whatsp, user suppport email-clint email, developer contact information-clint email then save And contiune " & vbCrLf
         X_Text = X_Text & " scop =just skip " & vbCrLf
         X_Text = X_Text & " then summary just skip And save And contiune" & vbCrLf
         X_Text = X_Text & " create credentional" & vbCrLf
