@@ -84,6 +84,7 @@ Public Class Frm_Help
         ' Name is read late-bound, so any form object is accepted; the weight controls appear only
         ' when the sale form already shows its weight.
         If X_Sender_Form IsNot Nothing Then
+            X_Sender_Form_Name = X_Sender_Form.name
             If X_Sender_Form.name = "Frm_Sale_Transactions" Then
                 If CType(X_Sender_Form, Frm_Sale_Transactions).Lbl_Weight_From_Weighing_Scale.Visible = True Then
                     Me.Cmd_Weight_Scale_Lable_Zero.Visible = True
@@ -274,8 +275,8 @@ Public Class Frm_Help
 
     ''' <summary>
     ''' Fills the array the caller reads through Return_value. Escape gives two empty strings. Enter
-    ''' takes columns 1 to 3 when the grid has more than three columns, otherwise columns 1 and 2;
-    ''' column 0 is the fixed column.
+    ''' takes columns 1 to 3 when the grid has more than three columns, columns 1 and 2 when it has
+    ''' three, otherwise column 1; column 0 is the fixed column.
     ''' </summary>
     Public Sub Assign_Result(ByVal e As System.Windows.Forms.KeyPressEventArgs)
         If e.KeyChar = ChrW(27) Then
@@ -292,7 +293,7 @@ Public Class Frm_Help
                     X_Array(1) = Me.fg1(fg1.Row, 2).ToString.Trim
                     X_Array(2) = Me.fg1(fg1.Row, 3).ToString.Trim
                 End If
-            ElseIf Me.fg1.Cols.Count > 1 Then
+            ElseIf Me.fg1.Cols.Count > 2 Then
                 ReDim X_Array(1)
                 If Me.fg1.Rows.Count > 1 Then
                     X_Array(0) = Me.fg1(fg1.Row, 1).ToString.Trim
@@ -304,7 +305,11 @@ Public Class Frm_Help
                 End If
             Else
                 ReDim X_Array(0)
-                X_Array(0) = Me.fg1(fg1.Row, 1).ToString.Trim
+                If Me.fg1.Rows.Count > 1 Then
+                    X_Array(0) = Me.fg1(fg1.Row, 1).ToString.Trim
+                Else
+                    X_Array(0) = ""
+                End If
             End If
         End If
     End Sub
@@ -628,7 +633,7 @@ Public Class Frm_Help
             If M_Mode_Type = Mode_Type.Corporate Then
                 X_Mode_Type = "Corporate"
             End If
-            If Me.Text = "Corporate Customer List" Then
+            If XX_Form_Caption = "Corporate Customer List" Then
                 X_Mode_Type = "Corporate"
             End If
             ' Reset before the dialog so a value above 0 afterwards means a customer was just
