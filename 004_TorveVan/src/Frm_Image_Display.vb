@@ -31,10 +31,12 @@ Public Class Frm_Image_Display
         Dim xXFileName_With_Path As String
         xXFileName_With_Path = XX_File_Name_With_Path
         Try
-            Using fs As New FileStream(xXFileName_With_Path, FileMode.Open)
+            Using fs As New FileStream(xXFileName_With_Path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 ' The new Bitmap copy lets the Using block close the file, since an image read by
                 ' FromStream needs its stream kept open.
-                PictureBox1.Image = New Bitmap(Image.FromStream(fs))
+                Using srcImage As Image = Image.FromStream(fs)
+                    PictureBox1.Image = New Bitmap(srcImage)
+                End Using
                 PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
             End Using
         Catch ex As Exception
@@ -55,7 +57,8 @@ Public Class Frm_Image_Display
             startInfo.WindowStyle = ProcessWindowStyle.Maximized
 
             ' start the application w/info
-            Dim pStartInfo As System.Diagnostics.Process = Process.Start(startInfo)
+            Using pStartInfo As System.Diagnostics.Process = Process.Start(startInfo)
+            End Using
 
         End If
     End Sub
