@@ -36,7 +36,7 @@ Public Class Frm_Item_Desc
         ' A failed start is shown as a message instead of being raised.
         Try
             Dim P As New Process()
-            P.StartInfo.FileName = "osk.exe"
+            P.StartInfo.FileName = My.Application.Info.DirectoryPath + "\osk.exe"
             P.Start()
         Catch ex As Exception
             Dim MsgBoxThinkSoft As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, ex.Message.Trim(), "", True, MsgBoxStyle.OkOnly, True)
