@@ -63,11 +63,16 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
         ' With right-to-left direction, the point passed to DrawString is where the text ends,
         ' which matches the right edge saved for right-aligned fields.
         stringFormat.FormatFlags = StringFormatFlags.DirectionRightToLeft
-        ' Every row of the table is drawn, including the Grp_Header, Grp_Detail and Grp_Footer
-        ' rows. The layout comes from the database, so unsaved on-screen changes do not print.
+        ' Every visible field row of the table is drawn; the Grp_Header, Grp_Detail and Grp_Footer
+        ' rows are skipped. The layout comes from the database, so unsaved on-screen changes do not print.
         SQLQuery = "select * from FI_KOT_FOMAT_DESIGN "
         ds_Invoice_print = Main.GetDataSet(SQLQuery, X1, "", True)
         For K As Int16 = 0 To ds_Invoice_print.Tables(0).Rows.Count - 1
+            Select Case ds_Invoice_print.Tables(0).Rows(K)("F_NAME").ToString.Trim
+                Case Grp_Header.Name, Grp_Detail.Name, Grp_Footer.Name
+                    Continue For
+            End Select
+            If ds_Invoice_print.Tables(0).Rows(K)("F_VISIBLE").ToString.Trim = "False" Then Continue For
             FieldText = ds_Invoice_print.Tables(0).Rows(K)("F_TEXT").ToString.Trim
             fontSize_IC = CSng(ds_Invoice_print.Tables(0).Rows(K)("F_FONT_SIZE").ToString.Trim)
             fontName_IC = ds_Invoice_print.Tables(0).Rows(K)("F_FONT_NAME").ToString.Trim
@@ -79,6 +84,7 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
                 fs = FontStyle.Regular
             End If
 
+            Font_IC_Pos.Dispose()
             Font_IC_Pos = New Font(fontName_IC, fontSize_IC, fs)
             ' Short limits positions to 32767. A larger stored value throws here.
             FieldLeft = CShort(ds_Invoice_print.Tables(0).Rows(K)("F_LEFT").ToString.Trim)
@@ -91,6 +97,10 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
 
             End If
         Next
+        Font_IC_Pos.Dispose()
+        LABEL_FONT.Dispose()
+        RECEIPT_FONT3.Dispose()
+        stringFormat.Dispose()
     End Sub
    
 
@@ -224,8 +234,10 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
         ' control name.
         Dim SQLDeleteQuery = "DELETE FROM FI_KOT_FOMAT_DESIGN WHERE F_NAME='" & X_GP_HEADER.Name.ToString.Trim & "'"
         Call Main.ExecuteSQL(SQLDeleteQuery, ErrorFound)
+        If Show_Save_Error(ErrorFound) Then Exit Sub
         Dim Q1 As String = Split_String_For_Insert(SQLQuery).ToString.Trim
         Call Main.ExecuteSQL(Q1, ErrorFound)
+        If Show_Save_Error(ErrorFound) Then Exit Sub
 
         '---------------------------------------------
         'Save Detail Info to DataBase
@@ -246,8 +258,10 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
 
         SQLDeleteQuery = "DELETE FROM FI_KOT_FOMAT_DESIGN WHERE F_NAME='" & X_GP_DETAIL.Name.ToString.Trim & "'"
         Call Main.ExecuteSQL(SQLDeleteQuery, ErrorFound)
+        If Show_Save_Error(ErrorFound) Then Exit Sub
         Q1 = Split_String_For_Insert(SQLQuery).ToString.Trim
         Call Main.ExecuteSQL(Q1, ErrorFound)
+        If Show_Save_Error(ErrorFound) Then Exit Sub
 
         '---------------------------------------------
         'Save Footer Info to DataBase
@@ -268,8 +282,10 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
 
         SQLDeleteQuery = "DELETE FROM FI_KOT_FOMAT_DESIGN WHERE F_NAME='" & X_GP_FOOTER.Name.ToString.Trim & "'"
         Call Main.ExecuteSQL(SQLDeleteQuery, ErrorFound)
+        If Show_Save_Error(ErrorFound) Then Exit Sub
         Q1 = Split_String_For_Insert(SQLQuery).ToString.Trim
         Call Main.ExecuteSQL(Q1, ErrorFound)
+        If Show_Save_Error(ErrorFound) Then Exit Sub
 
         '---------------------------------------------
         'Save Header Items to DataBase
@@ -282,8 +298,12 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
                 SQLQuery = SQLQuery & "#NT#" & Txt.Text.Trim & "|"
                 SQLQuery = SQLQuery & "#FN#" & Txt.Font.Name.ToString.Trim & "|"
                 SQLQuery = SQLQuery & "#FS#" & Txt.Font.Size.ToString.Trim & "|"
-                SQLQuery = SQLQuery & "#T#" & Txt.Top.ToString.Trim & "|"
-                SQLQuery = SQLQuery & "#L#" & Txt.Left.ToString.Trim & "|"
+                SQLQuery = SQLQuery & "#T#" & Val(Txt.Top.ToString.Trim) + Val(Grp_Header.Top.ToString.Trim).ToString.Trim & "|"
+                If X_Txt.TextAlign.ToString.Trim = "Right" Then
+                    SQLQuery = SQLQuery & "#L#" & (Val(Txt.Left.ToString.Trim) + Val(Txt.Width.ToString.Trim)).ToString.Trim & "|"
+                Else
+                    SQLQuery = SQLQuery & "#L#" & Txt.Left.ToString.Trim & "|"
+                End If
                 SQLQuery = SQLQuery & "#TA#" & X_Txt.TextAlign.ToString.Trim & "|"
                 SQLQuery = SQLQuery & "#FB#" & X_Txt.Font.Bold.ToString.Trim & "|"
                 SQLQuery = SQLQuery & "#FC#" & X_Txt.ForeColor.Name.Trim & "|"
@@ -429,9 +449,9 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
                 X_Insert = X_Insert & ",'" & Replace(arr(i), "#FN#", "") & "'"
             End If
             ' Font size, Top and Left go in unquoted as numbers. Their text comes from ToString in
-            ' the current culture.
+            ' the current culture; a comma decimal separator in the font size is written as a point.
             If InStr(arr(i), "#FS#", CompareMethod.Text) > 0 Then
-                X_Insert = X_Insert & "," & Replace(arr(i), "#FS#", "")
+                X_Insert = X_Insert & "," & Replace(Replace(arr(i), "#FS#", ""), ",", ".")
             End If
             If InStr(arr(i), "#T#", CompareMethod.Text) > 0 Then
                 X_Insert = X_Insert & "," & Replace(arr(i), "#T#", "")
@@ -582,14 +602,13 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
                         Txt.Left = ds_GetData.Tables(0).Rows(i)("F_LEFT").ToString.Trim
                     End If
 
-                    Txt.Top = ds_GetData.Tables(0).Rows(i)("F_TOP").ToString.Trim
+                    Txt.Top = ds_GetData.Tables(0).Rows(i)("F_TOP").ToString.Trim - Grp_Header.Top
                     Txt.Text = ds_GetData.Tables(0).Rows(i)("F_TEXT").ToString.Trim
                     If ds_GetData.Tables(0).Rows(i)("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        ' CInt rounds the stored size, so 11.25 comes back as 11 and 8.25 as 8.
-                        ' Print_Invoice uses CSng and keeps the fraction.
-                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CInt(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Bold)
+                        ' CSng keeps the fraction of the stored size, as Print_Invoice does.
+                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CSng(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CInt(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Regular)
+                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CSng(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
@@ -609,9 +628,9 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
 
                     Txt.Text = ds_GetData.Tables(0).Rows(i)("F_TEXT").ToString.Trim
                     If ds_GetData.Tables(0).Rows(i)("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CInt(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Bold)
+                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CSng(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CInt(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Regular)
+                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CSng(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
@@ -629,9 +648,9 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
 
                     Txt.Text = ds_GetData.Tables(0).Rows(i)("F_TEXT").ToString.Trim
                     If ds_GetData.Tables(0).Rows(i)("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CInt(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Bold)
+                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CSng(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CInt(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Regular)
+                        Txt.Font = New Font(ds_GetData.Tables(0).Rows(i)("F_FONT_NAME").ToString.Trim, CSng(ds_GetData.Tables(0).Rows(i)("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
@@ -708,6 +727,7 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
         Dim DS_Data As New DataSet
         SQLQuery = "delete from FI_Logo_Picture_Printing_KOT"
         Call Main.ExecuteSQL(SQLQuery, ErrorFound)
+        If Show_Save_Error(ErrorFound) Then Exit Sub
         SQLQuery = "INSERT INTO FI_Logo_Picture_Printing_KOT("
         SQLQuery += " P_X "
         SQLQuery += ",P_Y "
@@ -720,10 +740,18 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
         SQLQuery += "," & DB_HEIGHT.Value
         SQLQuery += ")"
         Call Main.ExecuteSQL(SQLQuery, ErrorFound)
+        If Show_Save_Error(ErrorFound) Then Exit Sub
         Dim M_OK As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, "SuccessFully Save Logo Position for KOT.......!", "", True, 0, True)
         M_OK.ShowDialog()
         M_OK.Dispose()
     End Sub
+    Private Function Show_Save_Error(ErrorFound As String) As Boolean
+        If ErrorFound.Trim = "" Then Return False
+        Dim M_MsgBox As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, ErrorFound, "", True, 0, True)
+        M_MsgBox.ShowDialog()
+        M_MsgBox.Dispose()
+        Return True
+    End Function
     Private Sub Load_Logo_Data()
         Dim SQLQuery As String = ""
         Dim ErrorFound As String = ""
