@@ -365,7 +365,7 @@ Partial Public Class Frm_Main_Entry
             ' The screen number indexes Screen.AllScreens, so it must be below the number of
             ' screens attached. Otherwise the indexing throws.
             If Screen.AllScreens.Length > 1 Then
-                If M_Second_Screen_Number > 0 Then
+                If M_Second_Screen_Number > 0 AndAlso M_Second_Screen_Number < Screen.AllScreens.Length Then
                     M_Second_Monitor_Available = True
                     If Directory.Exists(My.Application.Info.DirectoryPath & "\" & "SlideShow") = False Then
                         Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\" & "SlideShow")
@@ -654,7 +654,7 @@ Partial Public Class Frm_Main_Entry
                 End If
             End If
         End If
-        If M_Company_Data.Tag.ToString.ToUpper = "IXVETEC" Then
+        If M_Company_Data.Tag IsNot Nothing AndAlso M_Company_Data.Tag.ToString.ToUpper = "IXVETEC" Then
             If M_POS_CLIENT_SERVER = "Server" Then
                 Pnl_Special_Report.Visible = True
                 Pnl_Special_Report.BringToFront()
@@ -830,7 +830,7 @@ Partial Public Class Frm_Main_Entry
             lbl_Cloud_Exp_Date.Text = "Cloud Expiry : " & XXX_Cloud_ExpiryDate
             Me.Text = Me.Text & "  {ThinkSoft Rest. Cloud Utility}"
 
-            Loc_Sql_Str = "update cust_rec_Restaurant_Cloud set Last_Software_IN_DT='" & Format(Now, "yyyy-MM-dd hh:mm") & "' where login_id='" & XXX_Cloud_EmailID.Replace("'", "''") & "'"
+            Loc_Sql_Str = "update cust_rec_Restaurant_Cloud set Last_Software_IN_DT='" & Format(Now, "yyyy-MM-dd HH:mm") & "' where login_id='" & XXX_Cloud_EmailID.Replace("'", "''") & "'"
             ExecuteSQL_EVVOTIA(Loc_Sql_Str, Loc_Err_Str)
             Cmd_CDSR.Top = Cmd_CDSR.Top - Pnl_Rest_Cloud_Details.Height
 
