@@ -11,6 +11,7 @@ Public Class Frm_Mode_Selection
     End Sub
 
     Private Sub Frm_Mode_Selection_Load(sender As Object, e As EventArgs) Handles Me.Load
+        LoadData()
     End Sub
 
     Private Sub LoadData()
@@ -27,12 +28,10 @@ Public Class Frm_Mode_Selection
 
     Private Sub Cmd_OK_Click(sender As Object, e As EventArgs) Handles Cmd_OK.Click
         Dim XX As String = ""
-        For Each chkbox As CheckBox In CheckedListBox1.Items
-            If chkbox.Checked Then
-                XX = XX + chkbox.Text.Trim + ","
-            End If
+        For Each chkbox As Object In CheckedListBox1.CheckedItems
+            XX = XX + chkbox.ToString.Trim + ","
         Next
-        If XX.Trim <> "" Then XX = XX.Substring(1, XX.Trim.Length - 1)
+        If XX.Trim <> "" Then XX = XX.Substring(0, XX.Trim.Length - 1)
         XX_Return_String = XX
     End Sub
 End Class
