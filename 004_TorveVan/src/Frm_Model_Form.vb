@@ -25,7 +25,7 @@ Public Class Frm_Model_Form
         For i = 1 To fg1.Rows.Count - 1
             ' Column 1 holds the tick and row 0 is the header. A row counts as chosen if its cell
             ' reads "Select" or is True.
-            If fg1(i, 1).ToString = "Select" Or fg1(i, 1) = True Then
+            If fg1(i, 1) IsNot Nothing AndAlso (fg1(i, 1).ToString = "Select" OrElse String.Equals(fg1(i, 1).ToString, "True", StringComparison.OrdinalIgnoreCase)) Then
                 x = True
                 XX_Selected_Count_Number = XX_Selected_Count_Number + 1
             End If
