@@ -55,7 +55,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
         RemoveHandler Pdoc.PrintPage, AddressOf Print_Invoice
     End Sub
     ''' <summary>
-    ''' Draws every row of FI_RECEIPT_FORMAT_DESIGN at its stored left and top, using the row's font
+    ''' Draws every visible text box row of FI_RECEIPT_FORMAT_DESIGN at its stored left and top, using the row's font
     ''' name, size and bold flag.
     ''' </summary>
     Private Sub Print_Invoice(ByVal sender As Object, _
@@ -113,13 +113,16 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
 
         For XI = 0 To DS_print.Tables(0).Rows.Count - 1
 
+            If DS_print.Tables(0).Rows(XI).Item("F_VISIBLE").ToString.Trim = "False" Then Continue For
+            If DS_print.Tables(0).Rows(XI).Item("F_REPORT_PART").ToString.Trim = Me.Name Then Continue For
+
             XX_Col_1 = DS_print.Tables(0).Rows(XI).Item("F_TEXT").ToString.Trim
             XX_Font_Size = DS_print.Tables(0).Rows(XI).Item("F_FONT_SIZE").ToString.Trim
 
             XX_Font_Name = DS_print.Tables(0).Rows(XI).Item("F_FONT_NAME").ToString.Trim
             Font_Bold = Nothing
-            ' Bold is stored as Boolean text, "True" or "False". Group rows hold "NA" and so print
-            ' regular.
+            ' Bold is stored as Boolean text, "True" or "False". Group rows hold "NA" and are
+            ' skipped above.
             If DS_print.Tables(0).Rows(XI).Item("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
                 Font_Bold = System.Drawing.FontStyle.Bold
             Else
@@ -138,6 +141,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
             Else
                 args.Graphics.DrawString(XX_Col_1.Trim, Font_new, Brushes.Black, Font_Left, Font_Top)
             End If
+            Font_new.Dispose()
 
         Next
 
@@ -305,7 +309,11 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
                     XX_String = XX_String + "#FS#" + .Font.Size.ToString.Trim + "|"
                     ' Header tops are saved relative to Grp_Header, unlike detail and footer tops.
                     XX_String = XX_String + "#T#" + .Top.ToString.Trim + "|"
-                    XX_String = XX_String + "#L#" + .Left.ToString.Trim + "|"
+                    If TB.TextAlign.ToString.Trim = "Right" Then
+                        XX_String = XX_String + "#L#" + (Val(.Left.ToString.Trim) + Val(.Width.ToString.Trim)).ToString.Trim + "|"
+                    Else
+                        XX_String = XX_String + "#L#" + .Left.ToString.Trim + "|"
+                    End If
                     XX_String = XX_String + "#TA#" + TB.TextAlign.ToString.Trim + "|"
                     XX_String = XX_String + "#FB#" + TB.Font.Bold.ToString.Trim + "|"
                     ' Color.Name gives a known name such as Black, or the ARGB hex text for other
@@ -512,7 +520,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
             End If
             ' FS, T and L are written unquoted, so they must be plain numbers in the statement.
             If InStr(SplitData(XI), "#FS#", CompareMethod.Text) > 0 Then
-                XX_QUERY = XX_QUERY + "," & Replace(SplitData(XI), "#FS#", "")
+                XX_QUERY = XX_QUERY + "," & Replace(Replace(SplitData(XI), "#FS#", ""), ",", ".")
             End If
             If InStr(SplitData(XI), "#T#", CompareMethod.Text) > 0 Then
                 XX_QUERY = XX_QUERY + "," & Replace(SplitData(XI), "#T#", "")
@@ -580,10 +588,11 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
     Private Sub Cmd_Print_Invoice_Click(sender As Object, e As EventArgs) Handles Cmd_Print_Invoice.Click
         XX_Display_Message_Required = False
         ' The save is skipped when nothing was flagged as changed. XX_InvoiceSaved is cleared by
-        ' the key handlers, not by mouse-wheel moves of a group.
+        ' the key handlers, mouse-wheel moves of a group and the sample captions.
         If XX_InvoiceSaved = False Then
             Call Cmd_Save_Design_Click(Nothing, Nothing)
         End If
+        XX_Display_Message_Required = True
         Dim XX_Ref_no As String = ""
 
         Dim F1 As New Frm_Multi_Qty("Please Enter Receipt No.......", 0.0, False)
@@ -835,6 +844,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
     ''' Delta.
     ''' </summary>
     Private Sub Grp_Header_MouseWheel(sender As Object, e As MouseEventArgs) Handles Grp_Header.MouseWheel
+        XX_InvoiceSaved = False
         If e.Delta > 0 Then
             Grp_Header.Top = Grp_Header.Top - 1
         Else
@@ -847,6 +857,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
     End Sub
 
     Private Sub Grp_Detail_MouseWheel(sender As Object, e As MouseEventArgs) Handles Grp_Detail.MouseWheel
+        XX_InvoiceSaved = False
         If e.Delta > 0 Then
             Grp_Detail.Top = Grp_Detail.Top - 1
         Else
@@ -855,6 +866,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
     End Sub
 
     Private Sub Grp_Footer_MouseWheel(sender As Object, e As MouseEventArgs) Handles Grp_Footer.MouseWheel
+        XX_InvoiceSaved = False
         If e.Delta > 0 Then
             Grp_Footer.Top = Grp_Footer.Top - 1
         Else
@@ -976,6 +988,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
     ''' Cmd_Save_Design_Click runs.
     ''' </summary>
     Private Sub Cmd_Sample_Data_Second_Language_Click(sender As Object, e As EventArgs) Handles Cmd_Sample_Data_Second_Language.Click
+        XX_InvoiceSaved = False
 
         Dim XX_LINE As String = ""
         XX_LINE = " Receipt / إيصال"
@@ -1065,8 +1078,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
 
                     For XI As Short = 0 To XFUS_Bill_Design.Tables(0).Rows.Count - 1
                         XX_QUERY = "update FI_RECEIPT_FORMAT_DESIGN set"
-                        XX_QUERY = XX_QUERY & " F_TEXT='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_TEXT").ToString.Trim.Replace("'", "''") & "'"
-                        XX_QUERY = XX_QUERY & ",F_LEFT='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_LEFT").ToString.Trim & "'"
+                        XX_QUERY = XX_QUERY & " F_LEFT='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_LEFT").ToString.Trim & "'"
                         XX_QUERY = XX_QUERY & ",F_TOP='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_TOP").ToString.Trim & "'"
                         XX_QUERY = XX_QUERY & ",F_FONT_NAME='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_FONT_NAME").ToString.Trim & "'"
                         XX_QUERY = XX_QUERY & ",F_FONT_SIZE='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_FONT_SIZE").ToString.Trim & "'"
@@ -1074,10 +1086,11 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
                         XX_QUERY = XX_QUERY & ",F_FONT_BOLD_Y_N='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_FONT_BOLD_Y_N").ToString.Trim & "'"
                         XX_QUERY = XX_QUERY & ",F_FONT_COLOR='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_FONT_COLOR").ToString.Trim & "'"
                         If M_MS_Sql_Database = True Then
-                            ' Applied before the WHERE clause is added, so only the SET values
-                            ' become N'' literals.
+                            ' Applied before F_TEXT and the WHERE clause are added; F_TEXT takes
+                            ' its own N prefix below.
                             XX_QUERY = XX_QUERY.Replace("=", "=N")
                         End If
+                        XX_QUERY = XX_QUERY & ",F_TEXT=" & If(M_MS_Sql_Database = True, "N", "") & "'" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_TEXT").ToString.Trim.Replace("'", "''") & "'"
 
                         XX_QUERY = XX_QUERY & " where F_NAME ='" & XFUS_Bill_Design.Tables(0).Rows(XI).Item("F_NAME").ToString.Trim & "'"
 
