@@ -82,8 +82,9 @@ Public Class Frm_Remark_Selection
         Try
             Dim XX_V As DataRowView = Lst_To.SelectedValue
             For X As Int16 = 0 To XX_Selected_Item_DS.Tables(0).Rows.Count - 1
-                If XX_Selected_Item_DS.Tables(0).Rows(X)("Code").ToString.Trim = XX_V.Row(0).ToString.Trim Then
+                If XX_Selected_Item_DS.Tables(0).Rows(X) Is XX_V.Row Then
                     XX_Selected_Item_DS.Tables(0).Rows.Remove(XX_Selected_Item_DS.Tables(0).Rows(X))
+                    Exit For
                 End If
             Next
         Catch ex As Exception
