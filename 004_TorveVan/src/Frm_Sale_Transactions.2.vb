@@ -58,7 +58,10 @@ Partial Public Class Frm_Sale_Transactions
                         Dim L_RR As Long = 0
                         ' Action right 1060 is checked only after the user agrees to discard.
                         ' Without it the screen stays open and nothing is logged.
-                        If M_Proc_Check_Actions_Rights(1060, True, L_RR) = False Then Exit Sub
+                        If M_Proc_Check_Actions_Rights(1060, True, L_RR) = False Then
+                            .Dispose()
+                            Exit Sub
+                        End If
                         ' The unsaved items are logged as deleted before the form is disposed,
                         ' while the grid still holds them.
                         Insert_FI_DELETED_ITEM_BF_SAVE("Cancel", -1)
@@ -89,11 +92,13 @@ Partial Public Class Frm_Sale_Transactions
                             If .X_Return_Value = 1 Then
                                 M_DriveThrough_Logout = True
                             End If
+                            .Dispose()
                         End With
                     End If
                     Call M_Pole_Display_Write_Message(M_FI_StationMaster.PoleDisplayWelcomeMessage1.Trim, M_FI_StationMaster.PoleDisplayWelcomeMessage2.Trim, L_MSG)
                     Me.Dispose()
                 End If
+                .Dispose()
             End With
         Catch ex As Exception
             With New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
