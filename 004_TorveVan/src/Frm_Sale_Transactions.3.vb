@@ -41,6 +41,8 @@ Partial Public Class Frm_Sale_Transactions
             ' Column 0 is read as the row's own index. The scan starts at that row and the cursor
             ' returns to it at the end.
             Cl = fg1(fg1.Row, 0)
+            ' Pass 1 runs the checks and rights prompts, pass 2 changes the quantities.
+            For X_Pass As Integer = 1 To 2
             For Ro = fg1(fg1.Row, 0) To fg1.Rows.Count - 1
                 ' The selected row must be the combo header, where ComboID equals ItemID. These
                 ' values do not change inside the loop, so a component row is rejected on the
@@ -59,16 +61,16 @@ Partial Public Class Frm_Sale_Transactions
                     End If
                 End If
                 If fg1(Ro, fg1.Cols.IndexOf("ComboID")) = X_Combo_ID Then
-                    If fg1(Ro, fg1.Cols.IndexOf("KOTNO")).ToString().Trim() <> "" Then
+                    If fg1(Ro, fg1.Cols.IndexOf("KOTNO")) IsNot Nothing AndAlso fg1(Ro, fg1.Cols.IndexOf("KOTNO")).ToString().Trim() <> "" Then
                         Dim Msg As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, "Sorry already KOT Printed......!", "", True, 0, True)
                         Dim iResult As DialogResult = Msg.ShowDialog()
                         Msg.Dispose()
                         Exit Sub
                     End If
-                    If X_Action_Mode_PLUS_MINUS = "-" Then
+                    If X_Action_Mode_PLUS_MINUS = "-" AndAlso X_Pass = 1 Then
                         ' Taking a row to zero or below needs right 1060, or 1053 once the bill is
-                        ' printed. The check runs for each row that crosses zero, so cancelling
-                        ' stops partway through the combo.
+                        ' printed. The check runs for each row that crosses zero, before any row
+                        ' of the combo is changed.
                         If (fg1(Ro, fg1.Cols.IndexOf("Qty")) - 1) <= 0 Then
                             Dim TCR_Password_User As Long
                             Dim TCR_Function_Code As Int16
@@ -83,13 +85,14 @@ Partial Public Class Frm_Sale_Transactions
                             End If
                         End If
                     End If
-                    If X_Action_Mode_PLUS_MINUS = "+" Then
+                    If X_Action_Mode_PLUS_MINUS = "+" AndAlso X_Pass = 2 Then
                         fg1(Ro, fg1.Cols.IndexOf("Qty")) += 1
                     End If
-                    If X_Action_Mode_PLUS_MINUS = "-" Then
+                    If X_Action_Mode_PLUS_MINUS = "-" AndAlso X_Pass = 2 Then
                         fg1(Ro, fg1.Cols.IndexOf("Qty")) -= 1
                     End If
                 End If
+            Next
             Next
             ' Totals and the second screen are refreshed once, after all rows of the combo have
             ' changed.
@@ -239,12 +242,14 @@ Partial Public Class Frm_Sale_Transactions
                                     Msg.Dispose()
                                 End If
                                 If Retstatus = True Then
+                                    F_HLP_FRM.Dispose()
                                     Exit Do
                                 End If
                             End If
                         Else
                             ' Column 1 of the chosen help row holds the reason text.
                             Old_Return_Opn_Remark = F_HLP_FRM.fg1(F_HLP_FRM.fg1.Row, 1).ToString().Trim()
+                            F_HLP_FRM.Dispose()
                             Exit Do
                         End If
                         F_HLP_FRM.Dispose()
@@ -329,8 +334,10 @@ Partial Public Class Frm_Sale_Transactions
         If Val(F_Mul_Qty.TextBox1.Text.ToString().Trim()) > 0 Then
             M_Multi_Qty = Val(F_Mul_Qty.TextBox1.Text.ToString().Trim())
         Else
+            F_Mul_Qty.Dispose()
             Exit Sub
         End If
+        F_Mul_Qty.Dispose()
         Dim FRI_Combo_Items As New Frm_Combo_Items_Selections(X_ComboID, MyArr(0).ToString().Trim(), M_Multi_Qty, lbl_bill_no.Text.Trim(), lbl_Bill_Date.Text.Trim(), lbl_pax.Text.Trim(), lbl_Station_ID.Text.Trim(), lbl_user_name.Text.Trim(), lbl_tables.Text.Trim(), XX_Language_ID_Selected)
         FRI_Combo_Items.ShowDialog()
         Dim X_Temp_Item_Code As String = ""
