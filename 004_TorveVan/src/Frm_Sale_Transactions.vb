@@ -115,6 +115,10 @@ Partial Public Class Frm_Sale_Transactions
                 '--------
 
                 Me.Controls.Remove(Pnl_Item_Array(I))
+                Pnl_Item_Array(I).Dispose()
+            Next
+            For J As Int16 = 1 To UBound(Cmd_MB_Item)
+                Release_Item_Button(J)
             Next
         Catch ex As Exception
         End Try
@@ -137,9 +141,9 @@ Partial Public Class Frm_Sale_Transactions
             Exit Sub
         End If
 
-        ' Assigning a Double to the Int16 X_PAGE rounds it, and this branch turns that rounding
-        ' into a ceiling. With 32 per frame, 70 rows give 2.19, so 2.19 + 1 becomes 3 pages. 90
-        ' rows give 2.81, which rounds to 3 pages.
+        ' The page count is the ceiling of rows / frame. With 32 per frame, 70 rows give 2.19, so
+        ' Int(2.19) + 1 gives 3 pages, as do 80 rows (2.5). 90 rows give 2.81, which the Int16
+        ' X_PAGE rounds to 3 pages.
         If Tbl_Items.Tables(0).Rows.Count <= X_Total_Item_In_Frame Then
             X_PAGE = 1
         Else
@@ -149,7 +153,7 @@ Partial Public Class Frm_Sale_Transactions
             Else
                 X_Ceiling_Round = Val(Tbl_Items.Tables(0).Rows.Count) / Val(X_Total_Item_In_Frame)
                 If (X_Ceiling_Round - Int(X_Ceiling_Round)) <= 0.5 Then
-                    X_PAGE = Tbl_Items.Tables(0).Rows.Count / X_Total_Item_In_Frame + 1
+                    X_PAGE = Int(X_Ceiling_Round) + 1
                 Else
                     X_PAGE = Tbl_Items.Tables(0).Rows.Count / X_Total_Item_In_Frame
                 End If
@@ -246,9 +250,9 @@ Partial Public Class Frm_Sale_Transactions
                             End If
                         Else
                             If Tbl_Items.Tables(0).Rows(ii - 1).Item("Second Language").ToString.Trim <> "" Then
-                                Cmd_MB_Item_Desc(ii).Text = Tbl_Items.Tables(0).Rows(ii - 1).Item("Second Language").ToString.Trim & vbNewLine & Format(Get_Price(Tbl_Items.Tables(0).Rows(ii - 1)), "###,#0.00")
+                                Cmd_MB_Item_Desc(ii).Text = Tbl_Items.Tables(0).Rows(ii - 1).Item("Second Language").ToString.Trim & vbNewLine & Format(Get_Price(Tbl_Items.Tables(0).Rows(ii - 1)), If(M_Company_Data.Rate_Decimal = 3, "###,#0.000", "###,#0.00"))
                             Else
-                                Cmd_MB_Item_Desc(ii).Text = Tbl_Items.Tables(0).Rows(ii - 1).Item("ITEM_DESC").ToString.Trim & vbNewLine & Format(Get_Price(Tbl_Items.Tables(0).Rows(ii - 1)), "###,#0.00")
+                                Cmd_MB_Item_Desc(ii).Text = Tbl_Items.Tables(0).Rows(ii - 1).Item("ITEM_DESC").ToString.Trim & vbNewLine & Format(Get_Price(Tbl_Items.Tables(0).Rows(ii - 1)), If(M_Company_Data.Rate_Decimal = 3, "###,#0.000", "###,#0.00"))
                             End If
                         End If
                     Else
@@ -352,9 +356,9 @@ Partial Public Class Frm_Sale_Transactions
 
                 Pnl_Item_Array(I).Controls.Add(Cmd_MB_Item(ii))
 
-                ' ii counts across all pages, not per page. Rows line up on every page only when
-                ' the frame size is a multiple of the row size, as with the defaults 32 and 4.
-                If ii Mod X_Total_Item_In_Row > 0 Then
+                ' J counts within the page, so every page starts its rows afresh whatever the
+                ' frame and row sizes are.
+                If J Mod X_Total_Item_In_Row > 0 Then
                     Col_Pnl = Col_Pnl + Cmd_MB_Item(ii).Width + 2
                 Else
                     Row_Pnl = Row_Pnl + Cmd_MB_Item(ii).Height + 2
@@ -422,6 +426,21 @@ Partial Public Class Frm_Sale_Transactions
         Pnl_Main_Item_Array_POSITION = 1
 
         Tbl_Items.Dispose()
+    End Sub
+
+    Private Sub Release_Item_Button(ByVal X_Index As Int16)
+        If Cmd_MB_Item(X_Index) Is Nothing Then Exit Sub
+        If Cmd_MB_Item(X_Index).Image IsNot Nothing AndAlso Cmd_MB_Item(X_Index).Image IsNot Cmd_Item_Sample.Image Then Cmd_MB_Item(X_Index).Image.Dispose()
+        If Cmd_MB_Item_Desc(X_Index) IsNot Nothing Then
+            If Cmd_MB_Item_Desc(X_Index).Parent Is Cmd_MB_Item(X_Index) Then Cmd_MB_Item_Desc(X_Index).Font.Dispose()
+            Cmd_MB_Item_Desc(X_Index).Dispose()
+        End If
+        If lbl_Stock_Display(X_Index) IsNot Nothing Then
+            If lbl_Stock_Display(X_Index).Parent Is Cmd_MB_Item(X_Index) Then lbl_Stock_Display(X_Index).Font.Dispose()
+            lbl_Stock_Display(X_Index).Dispose()
+        End If
+        If Cmd_MB_Item(X_Index).Font IsNot Cmd_Item_Sample.Font AndAlso Cmd_MB_Item(X_Index).Font IsNot Control.DefaultFont Then Cmd_MB_Item(X_Index).Font.Dispose()
+        Cmd_MB_Item(X_Index).Dispose()
     End Sub
 
     Private Sub Group_Button_Action(ByVal sender As Object, ByVal e As EventArgs)
