@@ -58,6 +58,7 @@ Public Class Frm_Select_Report_Columns
 
         X_Str = X_Str & " and  report_name ='" & XX_Report_Name.Trim.Replace("'", "''") & "'"
 
+        X_Error = ""
         ExecuteSQL(X_Str, X_Error)
 
         X_Str = "insert into FG_Report_Coumn_Not_Required("
@@ -71,12 +72,12 @@ Public Class Frm_Select_Report_Columns
 
         X_Str += ")"
 
-        ExecuteSQL(X_Str, X_Error)
+        If X_Error.Trim = "" Then ExecuteSQL(X_Str, X_Error)
 
         If X_Error.Trim <> "" Then
             Dim Msg As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error, "", True, 0, True)
             Msg.ShowDialog() : Msg.Dispose()
-
+            Exit Sub
         End If
         Dim Msg1 As New MsgBoxThinkSoft(M_MsgBox_Title, "SuccessFully Defined.....!", "", True, 0, True)
         Msg1.ShowDialog() : Msg1.Dispose()
