@@ -69,7 +69,7 @@ Public Class Frm_Selection_Date
             X_SQLS = "INSERT INTO RECEIPT_REPRINT_RECORDS (BILL_NO,PRINTER_NAME,COMP_NAME,USER_NAME,DATE_AND_TIME) VALUES("
             ' Doubling each apostrophe keeps names such as O'Brien from ending the SQL literal
             ' early.
-            X_SQLS = X_SQLS & XXX_Invoice_No & ",'" & PP_Printer_Name.Replace("'", "''") & "','" & My.Computer.Name.Trim.Replace("'", "''") & "','" & XX_UserName.Trim.Replace("'", "''") & "','" & Format(Now(), "dd-MMM-yyyy hh:mm:ss tt") & "')"
+            X_SQLS = X_SQLS & MM_Last_Settled_Invoice_No & ",'" & PP_Printer_Name.Replace("'", "''") & "','" & My.Computer.Name.Trim.Replace("'", "''") & "','" & XX_UserName.Trim.Replace("'", "''") & "','" & Format(Now(), "dd-MMM-yyyy hh:mm:ss tt") & "')"
             ExecuteSQL(X_SQLS, X_Error_Message)
             If X_Error_Message.Trim <> "" Then
                 Dim MyP As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error_Message, "", True, 0, True)
