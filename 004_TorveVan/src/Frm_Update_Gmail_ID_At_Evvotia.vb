@@ -55,14 +55,19 @@ Public Class Frm_Update_Gmail_ID_At_Evvotia
         M_SQL_Quer = "update FI_Company_MASTER set Gmail_Id='" & Me.Txt_Gmail_Id.Text.Trim.Replace("'", "''") & "'"
 
         ExecuteSQL(M_SQL_Quer, M_Error_Msg)
+        If M_Error_Msg.Trim <> "" Then
+            MsgBox(M_Error_Msg, vbExclamation, M_MsgBox_Title)
+            Exit Sub
+        End If
+        M_Company_Data.Gmail_ID = Me.Txt_Gmail_Id.Text.Trim
 
         Call M_Proc_Open_Connection_EVVOTIA()
-        ' The central row is looked up by the address already held in M_Company_Data, not by the
-        ' text box.
+        ' The central row is looked up by the address held in M_Company_Data, which now matches
+        ' the text box.
         M_SQL_Quer = "select valid_From_dt,Valid_To_Dt from Gmail_Link_To_Pos_Rest where Gmail_Id='" & M_Company_Data.Gmail_ID.Replace("'", "''") & "'"
 
         DsTemp = GetDataSet_EVVOTIA(M_SQL_Quer, M_Error_Msg, "", True)
-        ' If the lookup fails, nothing is written centrally and no message is shown, but the
+        ' If the lookup fails, nothing is written centrally and the error is shown, and the
         ' connection is still closed below.
         If M_Error_Msg.Trim = "" Then
             If DsTemp.Tables(0).Rows.Count > 0 Then
@@ -107,6 +112,8 @@ Public Class Frm_Update_Gmail_ID_At_Evvotia
                     MsgBox("Updated Sucessfully", MsgBoxStyle.Information, M_MsgBox_Title)
                 End If
             End If
+        Else
+            MsgBox(M_Error_Msg, vbExclamation, M_MsgBox_Title)
         End If
         M_Proc_Close_Connection_EVVOTIA()
     End Sub
