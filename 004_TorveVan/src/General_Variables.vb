@@ -409,7 +409,7 @@ ExitValidEmail:
         ' The port is held as text. 587 converts to "587" here and back to an Integer when set on
         ' the client.
         Dim Str_PortNo As String = 587
-        Dim X_SSL As Boolean = False
+        Dim X_SSL As Boolean = True
 
 
         ' These checks run before any message is built. Each returns False with a message naming
@@ -436,7 +436,7 @@ ExitValidEmail:
         End If
         Try
 
-            Dim mailMessage As New MailMessage()
+            Using mailMessage As New MailMessage()
             mailMessage.From = New MailAddress(Str_Email)
             ' Each recipient list is split on ";" and each part trimmed. A trailing or doubled
             ' semicolon leaves an empty entry. MailAddressCollection.Add throws on it, and the
@@ -476,7 +476,7 @@ ExitValidEmail:
             mailMessage.IsBodyHtml = True
             myMessage = "Testing Your Email ID And Password @ " & Format(Now, "dd-MMM-yyyy HH:mm:ss") & "    ...........!"
             mailMessage.Body = X_Body_Message
-            Dim smtp As SmtpClient = New SmtpClient(Str_Host)
+            Using smtp As SmtpClient = New SmtpClient(Str_Host)
             smtp.Port = Str_PortNo
             smtp.EnableSsl = X_SSL
             smtp.Credentials = New System.Net.NetworkCredential(Str_Email, str_Password)
@@ -484,10 +484,12 @@ ExitValidEmail:
             ' thread that long at most per send attempt.
             smtp.Timeout = 50000
             smtp.Send(mailMessage)
+            End Using
 
             X_ErrorMessage = X_ErrorMessage & vbCrLf & "@" & Now.ToString & "-->" & vbTab & "email Sent to {" & strTo & "}"
 
             mailMessage.Dispose()
+            End Using
 
         Catch ex As SmtpException
             X_Result = ex.Message
