@@ -302,6 +302,7 @@ Partial Public Class MDI_BackOffice
             If FrmObj.Txt_String.Text.Trim = "37924792" Then
                 Dim I As Int16 = MsgBox("Are you sure to delete all Transactions for server : " & M_IXBEVO_SQL_SERVER_NAME & ",  DB " & M_IXBEVO_SQL_DB_NAME & "......?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
                 If I <> 6 Then
+                    FrmObj.Dispose()
                     Exit Sub
                 End If
                 ' Logged only after the Yes answer, whereas the full reset logs before its
