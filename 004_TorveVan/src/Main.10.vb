@@ -82,6 +82,7 @@ Partial Module Main
                 f = x2.Size
                 f *= CSng(M_Form_Ratio_Font_Size)
                 z.Font = New Font(x2.Name, f, x2.Style)
+                x2.Dispose()
 
                 If z.GetType Is GetType(Windows.Forms.RichTextBox) Or _
                 z.GetType Is GetType(Windows.Forms.TextBox) Or _
@@ -268,9 +269,17 @@ Partial Module Main
 
         X_SQL = M_Proc_Make_Invoice_String(P_Tmp_Table_Name, X_Request_Invoice_OR_Receipt)
 
+        XErr_Desc = ""
         X_DS = GetDataSet(X_SQL, XErr_Desc, "", True)
+        If XErr_Desc.Trim <> "" Then
+            MsgBox(XErr_Desc, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            Exit Sub
+        End If
+        If X_DS Is Nothing OrElse X_DS.Tables.Count = 0 Then
+            MsgBox("Sorry Record not created........!")
+            Exit Sub
+        End If
 
-        ' GetDataSet must return at least one table, or this line throws.
         X_DS.Tables(0).TableName = "RS"
 
         ' This check comes before the XML export, because Invoice.xml is written into this folder.
@@ -322,7 +331,12 @@ Partial Module Main
         End If
 
         ' Prints one copy, uncollated, pages 1 to 100. Pages beyond 100 are not printed.
-        Cr_DC.PrintToPrinter(1, False, 1, 100)
+        Try
+            Cr_DC.PrintToPrinter(1, False, 1, 100)
+        Finally
+            Cr_DC.Close()
+            Cr_DC.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -352,7 +366,16 @@ Partial Module Main
 
         X_SQL = M_Proc_Make_Receipt_String(P_Tmp_Table_Name)
 
+        XErr_Desc = ""
         X_Rpt_DS = GetDataSet(X_SQL, XErr_Desc, "", True)
+        If XErr_Desc.Trim <> "" Then
+            MsgBox(XErr_Desc, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            Exit Sub
+        End If
+        If X_Rpt_DS Is Nothing OrElse X_Rpt_DS.Tables.Count = 0 Then
+            MsgBox("Sorry Record not created........!")
+            Exit Sub
+        End If
 
         X_SQL = "select Payment_Code"
         X_SQL += ",(select Name from FI_Payment_Method_Master "
@@ -366,6 +389,14 @@ Partial Module Main
 
 
         X_DS = GetDataSet(X_SQL, XErr_Desc, "", True)
+        If XErr_Desc.Trim <> "" Then
+            MsgBox(XErr_Desc, MsgBoxStyle.Exclamation, M_MsgBox_Title)
+            Exit Sub
+        End If
+        If X_DS Is Nothing OrElse X_DS.Tables.Count = 0 Then
+            MsgBox("Sorry Record not created........!")
+            Exit Sub
+        End If
 
         X_DS.Tables(0).Namespace = "Receipt"
         X_DS.Tables(0).TableName = "Receipt"
@@ -412,7 +443,12 @@ Partial Module Main
             Exit Sub
         End If
 
-        Cr_DC.PrintToPrinter(1, False, 1, 100)
+        Try
+            Cr_DC.PrintToPrinter(1, False, 1, 100)
+        Finally
+            Cr_DC.Close()
+            Cr_DC.Dispose()
+        End Try
     End Sub
 
 End Module

@@ -32,6 +32,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
             If mFileName = "" Then Throw New InvalidOperationException("Load report failed: no report has been loaded.")
         End Sub
+
+        ''' <summary>Unloads the report.</summary>
+        Public Sub Close()
+            mFileName = ""
+            mDataSource = Nothing
+            mParameterValues.Clear()
+        End Sub
     End Class
 
 End Namespace
