@@ -71,7 +71,7 @@ Partial Module Main
             .Cols(.Cols.Count - 1).Caption = "Punch D.T."
             .Cols(.Cols.Count - 1).AllowEditing = False
             .Cols(.Cols.Count - 1).AllowSorting = False
-            .Cols(.Cols.Count - 1).Style.Format = "dd-MMM-yyyy hh:mm:ss"
+            .Cols(.Cols.Count - 1).Style.Format = "dd-MMM-yyyy hh:mm:ss tt"
 
             .Cols.Count += 1
             .Cols(.Cols.Count - 1).Name = "Code"
