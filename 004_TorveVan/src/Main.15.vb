@@ -73,7 +73,7 @@ Partial Module Main
         fg1.Cols(fg1.Cols.Count - 1).Caption = "Punch D.T."
         fg1.Cols(fg1.Cols.Count - 1).AllowEditing() = False
         fg1.Cols(fg1.Cols.Count - 1).AllowSorting = False
-        fg1.Cols(fg1.Cols.Count - 1).Style.Format = "dd-MMM-yyyy hh:mm:ss"
+        fg1.Cols(fg1.Cols.Count - 1).Style.Format = "dd-MMM-yyyy HH:mm:ss"
 
         fg1.Cols.Count += 1
         fg1.Cols(fg1.Cols.Count - 1).Name = "Code"
