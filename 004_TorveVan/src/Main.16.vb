@@ -56,7 +56,7 @@ Partial Module Main
                 str_Tax_pricE_Mode = FG1.Item(l_Row, FG1.Cols.IndexOf("Tax_Price_Mode")).ToString.Trim
 
                 If str_Tax_pricE_Mode = "Inclusive" Then
-                    If Val(lbl_Discount_Value.Text) <> 0 Then
+                    If Val(lbl_Discount_Value.Text) <> 0 AndAlso Val(lbl_Gross_Value.Text.Replace(",", "")) <> 0 Then
                         ' The discount is spread over the lines as the ratio of the discount and
                         ' gross labels as they stand before this call. For example, 10 off 100
                         ' gives a factor of 0.9, and the factor is kept for the following rows.
@@ -151,7 +151,7 @@ Partial Module Main
 
                     l_Gross_Total_Avg = l_Gross_Total_Avg + (l_rate * l_Qty)
                 Else
-                    If Val(lbl_Discount_Value.Text) <> 0 Then
+                    If Val(lbl_Discount_Value.Text) <> 0 AndAlso Val(lbl_Gross_Value.Text.Replace(",", "")) <> 0 Then
                         Discount_AVG = CDbl(lbl_Discount_Value.Text.Replace(",", "")) / CDbl(lbl_Gross_Value.Text.Replace(",", ""))
                         Discount_AVG = 1 - Discount_AVG
                     End If
@@ -244,13 +244,13 @@ Partial Module Main
 
             Dim l_Row As Short
             For l_Row = 1 To FG1.Rows.Count - 1
-                l_Qty = Val(FG1.Item(l_Row, FG1.Cols.IndexOf("Qty")).ToString.Trim)
-                l_rate = Val(FG1.Item(l_Row, FG1.Cols.IndexOf("Rate")).ToString.Trim)
+                l_Qty = Val(Convert.ToString(FG1.Item(l_Row, FG1.Cols.IndexOf("Qty"))).Trim)
+                l_rate = Val(Convert.ToString(FG1.Item(l_Row, FG1.Cols.IndexOf("Rate"))).Trim)
 
                 l_Amount = l_Qty * l_rate
 
                 l_Gross_Total = l_Gross_Total + l_Amount
-                If FG1.Item(l_Row, FG1.Cols.IndexOf("BAR_CODE_NON_BAR_CODE")).ToString.Trim <> "B" Then
+                If Convert.ToString(FG1.Item(l_Row, FG1.Cols.IndexOf("BAR_CODE_NON_BAR_CODE"))).Trim <> "B" Then
                     Dim cs4 As CellStyle = FG1.Styles.Add("Red")
 
                     cs4.ForeColor = Color.Red
