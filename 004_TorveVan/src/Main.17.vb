@@ -149,7 +149,7 @@ Partial Module Main
             lbl_Bill_Date.Text = Format(CDate(ds.Tables(0).Rows(0)("ref_date")), M_Date_Format & " hh:mm tt")
             lbl_Bill_Date.Tag = CDate(ds.Tables(0).Rows(0)("ref_date"))
             lbl_Station_ID.Text = ds.Tables(0).Rows(0)("StationID").ToString.Trim()
-            lbl_tables.Text = CStr(ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim())
+            If M_Mode_Type <> Mode_Type.Delivery Then lbl_tables.Text = CStr(ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim())
             lbl_user_name.Text = ds.Tables(0).Rows(0)("UserName").ToString.Trim()
             lbl_CustomerID.Text = ds.Tables(0).Rows(0)("CustomerID").ToString.Trim()
             lbl_bill_note.Text = ds.Tables(0).Rows(0)("bill_note").ToString.Trim()
