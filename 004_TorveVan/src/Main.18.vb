@@ -164,6 +164,7 @@ Proceed_For_10:
 
             If Val(XDISCount) > XDISCPRSlab Then
                 MsgBox("Sorry maximum Discount allowed : " & XDISCPRSlab, MsgBoxStyle.Information, M_MsgBox_Title)
+                OBJ.Dispose()
                 Exit Sub
             End If
 
@@ -474,6 +475,7 @@ Ext_Auth:
             Try
                 Dim p As Printing.PrintDocument
                 p = New PrintDocument()
+                p.Dispose()
                 Dim Controler As StandardPrintController
                 ' StandardPrintController prints without the progress dialog that PrintDocument
                 ' shows by default.
@@ -484,9 +486,11 @@ Ext_Auth:
                 Dim MsgBoxThinkSoft As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
                 MsgBoxThinkSoft.ShowDialog()
                 MsgBoxThinkSoft.Dispose()
+                pd.Dispose()
                 Exit Sub
             End Try
             RemoveHandler pd.PrintPage, AddressOf M_Proc_Print_Receipt_01
+            pd.Dispose()
 
 
         ElseIf M_FI_StationMaster.ReceiptPrintFormat = "Crystal" Then
