@@ -43,16 +43,20 @@ Partial Module Main
     ''' </summary>
     Function GetProcessOwner(ByVal processId As Double) As String
         Dim query As String = "Select * From Win32_Process Where ProcessID = " & processId
-        Dim searcher As New ManagementObjectSearcher(query)
-        Dim processList As ManagementObjectCollection = searcher.[Get]()
+        Using searcher As New ManagementObjectSearcher(query)
+            Using processList As ManagementObjectCollection = searcher.[Get]()
 
-        For Each obj As ManagementObject In processList
-            Dim argList As String() = {String.Empty, String.Empty}
-            Dim returnVal As Integer = Convert.ToInt32(obj.InvokeMethod("GetOwner", argList))
-            If returnVal = 0 Then
-                Return argList(0)
-            End If
-        Next
+                For Each obj As ManagementObject In processList
+                    Using obj
+                        Dim argList As String() = {String.Empty, String.Empty}
+                        Dim returnVal As Integer = Convert.ToInt32(obj.InvokeMethod("GetOwner", argList))
+                        If returnVal = 0 Then
+                            Return argList(0)
+                        End If
+                    End Using
+                Next
+            End Using
+        End Using
 
         Return "NO OWNER"
     End Function

@@ -8,6 +8,8 @@ Imports System.Text.RegularExpressions
 Namespace Global.System.Management
 
     Public Class ManagementObjectSearcher
+        Inherits ComponentModel.Component
+
         Private ReadOnly mQueryString As String
 
         Public Sub New(ByVal queryString As String)
@@ -24,7 +26,7 @@ Namespace Global.System.Management
     End Class
 
     Public Class ManagementObjectCollection
-        Implements IEnumerable
+        Implements IEnumerable, IDisposable
 
         Private ReadOnly mObjects As List(Of ManagementObject)
 
@@ -35,10 +37,16 @@ Namespace Global.System.Management
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return mObjects.GetEnumerator()
         End Function
+
+        ''' <summary>Holds nothing to release.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     ''' <summary>One Win32_Process instance.</summary>
     Public Class ManagementObject
+        Inherits ComponentModel.Component
+
         Private ReadOnly mProcessId As String
 
         Friend Sub New(ByVal processId As String)
