@@ -244,6 +244,7 @@ Partial Module Main
                         c = Replace(c, ";", "")
                         c = Trim(c)
                         M_IXBEVO_SQL_PASSWORD = c.Trim.ToUpper
+                        If c.Trim <> "" Then M_SQL_Password = PrisaTroTrans.PassWord_Against_Policy(c.Trim)
                     End If
                 End If
                 If Left(UCase(c), Len("IMEI REQUIRED")) = "IMEI REQUIRED" Then
