@@ -17,11 +17,12 @@ Partial Module Main
         Try
             ' The second argument True opens the file for appending and creates it if it does not
             ' exist yet.
-            Dim ioStream As New StreamWriter(My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & "_KOT" & ".log", True)
+            Using ioStream As New StreamWriter(My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & "_KOT" & ".log", True)
             ' The hh and tt parts give a 12-hour clock, so 14:05:09 is written as 02:05:09 PM. The
             ' month abbreviation follows the current culture.
             ioStream.WriteLine(Format(Now(), "dd-MMM-yyyy hh:mm:ss tt") & vbTab & pEvent)
             ioStream.Close()
+            End Using
         Catch ex As Exception
             Dim objLog As New EventLog("Application")
             ' This writes through the shared EventLog.WriteEntry with the assembly name as the
@@ -51,8 +52,8 @@ Partial Module Main
             ' The trimmed socket ID becomes the file name. A Nothing ID, or one with characters
             ' not allowed in file names, throws here and lands in the Catch. FileMode.Append
             ' creates the file when it is missing.
-            Dim fs As New FileStream(My.Application.Info.DirectoryPath & "\Log\" & pSockID.Trim & ".log", FileMode.Append)
-            Dim ioStream As New StreamWriter(fs)
+            Using fs As New FileStream(My.Application.Info.DirectoryPath & "\Log\" & pSockID.Trim & ".log", FileMode.Append)
+            Using ioStream As New StreamWriter(fs)
             ' This log uses a 24-hour clock (HH) and the full weekday name, unlike the 12-hour
             ' format of the KOT log.
             ioStream.WriteLine(Format(Now(), "dddd, dd-MMM-yyyy HH:mm:ss"))
@@ -61,6 +62,8 @@ Partial Module Main
             ioStream.WriteLine("________________________________________")
             ioStream.Close()
             fs.Close()
+            End Using
+            End Using
 
         Catch ex As Exception
             ' After the first failure, file logging is switched off for the later calls described
@@ -124,7 +127,7 @@ Partial Module Main
                 L_Sql_String = "drop index FI_giishead_SETTLED.IDX_FI_giishead_SETTLED_Record_ID_FI_Cashier_IN_OUT_Log"
                 ExecuteSQL(L_Sql_String, L_RPT_SQL)
             Else
-                L_Sql_String = "drop index FI_giishead_SETTLED.IDX_FI_giishead_SETTLED_Record_ID_FI_Cashier_IN_OUT_Log "
+                L_Sql_String = "drop index IDX_FI_giishead_SETTLED_Record_ID_FI_Cashier_IN_OUT_Log on FI_giishead_SETTLED"
                 ExecuteSQL(L_Sql_String, L_RPT_SQL)
             End If
         End If
