@@ -376,6 +376,11 @@ Partial Module Main
         SQL = SQL & ",qty,rate "
         SQL = SQL & ",IMEI1,IMEI2"
         SQL = SQL & ",Record_No as [RecordNo]"
+        SQL = SQL & " ,TAX_Price_Mode"
+        SQL = SQL & " ,TAX1_RAmt"
+        SQL = SQL & " ,TAX2_RAmt"
+        SQL = SQL & " ,TAX1"
+        SQL = SQL & " ,TAX2"
         SQL = SQL & " INTO " & X_GIISFTR_TMP
         SQL = SQL & " from FI_GIISFTR_SETTLED "
         SQL = SQL & " where ref_no =" & XXX_Invoice_No.Trim
