@@ -277,6 +277,10 @@ Partial Module Main
                 Else
                     Temp_DS = GetDataSet_NEW(X_Query, X_ERROR)
                 End If
+                If X_ERROR.Trim <> "" Then
+                    X_Result_XML = X_ERROR
+                    Return False
+                End If
                 If Temp_DS.Tables(0).Rows.Count = 0 Then
                     X_Result_XML = "Party Code : " & X_DS_new.Tables(0).Rows(0)("Party_Cd").ToString.Trim & " not available......!"
                     Return False
@@ -602,7 +606,9 @@ Partial Module Main
                 Dim x_ok As Boolean = False
                 Temp_String = ""
                 x_ok = X_clsTransactions.Update_Avg_Cost_Against_Document(X_Branch_Code, X_Doc_No, Temp_String)
+                If x_ok = False Then Err.Raise(999, "999", Temp_String)
                 x_ok = X_clsTransactions.Update_Avg_Cost_At_FI_GIISFTR_RM_CONSUMPTION(X_Branch_Code, x_pos_loc_code, Temp_String)
+                If x_ok = False Then Err.Raise(999, "999", Temp_String)
 
             End If
         Catch ex As Exception
