@@ -194,6 +194,8 @@ Partial Module Main
         X_SQL_CMD = ".."
         args.Graphics.DrawString(X_SQL_CMD, Font, BoundaryPaths, x_Left1, x_top1)
         x_top1 = x_top1 + Val(args.Graphics.MeasureString(X_SQL_CMD, Font).Height.ToString.Trim)
+        Font.Dispose()
+        StrFormat.Dispose()
 
     End Sub
 
@@ -530,6 +532,8 @@ Partial Module Main
                         End If
 
                         xPrice = Val(xRate_In_QR)
+                    Else
+                        xPrice = Val(x_ds.Tables(0).Rows(0).Item("sale_price").ToString.Trim)
                     End If
 
                     Xweight_In_QR = Xweight_In_QR / 1000
