@@ -556,7 +556,7 @@ Partial Module Main
         Dim pOleDbConnStr As String = BuildSQLConnectionString_SERVER()
 
 
-        Dim pDbDataAdapter As New SqlDataAdapter(pSQLCommand, pOleDbConnStr)
+        Dim pDbDataAdapter As New OleDbDataAdapter(pSQLCommand, pOleDbConnStr)
         pDbDataAdapter.SelectCommand.CommandTimeout = M_Connection_Time_Out
 
         Try
