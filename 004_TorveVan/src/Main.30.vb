@@ -116,7 +116,11 @@ Partial Module Main
                 ' giishead ref_no is compared as text, so the value is quoted with its quotes
                 ' doubled.
                 X_SQL_Stat = "select ttype_cd,type,REF_NO from giishead where ref_no='" & X_IXBEVO_Ref_No.Replace("'", "''") & "'"
-                X_Check_Invoice_Already_Generated = GetDataSet(X_SQL_Stat, X_Err, "", True)
+                If M_Company_Data.MCB = "CLIENT" Then
+                    X_Check_Invoice_Already_Generated = GetDataSet_SERVER(X_SQL_Stat, X_Err, "", False)
+                Else
+                    X_Check_Invoice_Already_Generated = GetDataSet(X_SQL_Stat, X_Err, "", True)
+                End If
                 If X_Check_Invoice_Already_Generated.Tables(0).Rows.Count = 0 Then
                     X_Result_Message = "BACKOFFICE INVOICE NOT FOUND FOR MODIFICATION FOR REF NO :" & x_Ref_No
                     Return False
@@ -632,16 +636,23 @@ Partial Module Main
             ' status as the result.
             Proc_Save_IXBEVO_Sale_Invoice = X_Save_Status
             Logevent("While Making IXBEVO Invoice for POS Invoice No : " & x_Ref_No & " Message " & X_Result_Message)
-            'DROPPING TEMP TABLE
-            X_SQL_Stat = "drop table " & X_Temp_rndgen_Table
-            ' X_Err is not checked here, so a failed drop does not change the result.
-            ExecuteSQL(X_SQL_Stat, X_Err)
 
         Catch ex As Exception
             ' No message box here. The caller gets the exception text in X_Result_Message and
             ' the return value last assigned.
             X_Result_Message = ex.Message.ToString.Trim
             Logevent("Error While Making Invoice for POS Invoice No : " & x_Ref_No & " Error " & ex.Message.ToString.Trim)
+        Finally
+            'DROPPING TEMP TABLE
+            If x_Created_Temp_file Then
+                X_SQL_Stat = "drop table " & X_Temp_rndgen_fi001
+                ' X_Err is not checked here, so a failed drop does not change the result.
+                If M_Company_Data.MCB = "CLIENT" Then
+                    ExecuteSQL_SERVER(X_SQL_Stat, X_Err)
+                Else
+                    ExecuteSQL(X_SQL_Stat, X_Err)
+                End If
+            End If
         End Try
     End Function
 
