@@ -155,8 +155,9 @@ Partial Module Main
 		SQLSTR = SQLSTR & " ,FI_GIISFTR B "
 		SQLSTR = SQLSTR & " WHERE A.REF_NO= B.REF_NO "
 
-		' Rows are selected by KOT number alone, not by invoice. Record_No order sets the line
+		' Rows are selected by KOT number within this invoice. Record_No order sets the line
 		' order on the monitor.
+		SQLSTR = SQLSTR & " AND A.REF_NO = " & X_INVOICE_NO
 		SQLSTR = SQLSTR & " AND KOTNO = " & KOT_NO
 		SQLSTR = SQLSTR & " order by Record_No "
 
@@ -273,11 +274,11 @@ Partial Module Main
 		SQLSTR = SQLSTR & ",From_Dt"
 		SQLSTR = SQLSTR & ",To_Dt"
 		SQLSTR = SQLSTR & " from FI_MONTHLY_OFFER_TRANS a"
-		' Only SQL Server gets the date filter, so Access lists every coupon.
+		' Both database types get the date filter.
 		If M_MS_Sql_Database = True Then
 			SQLSTR = SQLSTR & " where to_dt <=#" & Format(X_Date_Time, "dd-MMM-yyyy") & "#"
 		Else
-
+			SQLSTR = SQLSTR & " where to_dt <=#" & Format(X_Date_Time, "dd-MMM-yyyy") & "#"
 		End If
 		SQLSTR = SQLSTR & " Order By RecordID"
 
@@ -541,10 +542,10 @@ Partial Module Main
 		SSQL = "update fi_itmmast set Food_Dept_Code=1 where Food_Dept_Code is null  "
 		ExecuteSQL(SSQL, ErrMsg)
 
-		SSQL = "alter table giishead add Food_Dept_Code int"
+		SSQL = "alter table FI_giishead add Food_Dept_Code int"
 		ExecuteSQL(SSQL, ErrMsg)
 
-		SSQL = "update giishead  set Food_Dept_Code =1 where Food_Dept_Code is null"
+		SSQL = "update FI_giishead  set Food_Dept_Code =1 where Food_Dept_Code is null"
 		ExecuteSQL(SSQL, ErrMsg)
 
 	End Sub
@@ -555,7 +556,7 @@ Partial Module Main
 		Dim SSQL As String = ""
 		Dim ErrMsg As String = ""
 		Dim Dt As New DataSet
-		SSQL = "select Food_Dept_Name from Food_Dept where Status='Active' order by Food_Dept_Name "
+		SSQL = "select Food_Dept_Name from FI_Food_Dept where Status='Active' order by Food_Dept_Name "
 		Dt = GetDataSet(SSQL, ErrMsg, "", True)
 		If ErrMsg.Trim <> "" Then
 			Dim FRMMsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, ErrMsg, "", True, 0, True)
@@ -582,7 +583,7 @@ Partial Module Main
 		xDataTable.Columns.Add("room_price_max", GetType(Double))
 		xDataTable.Columns.Add("room_number", GetType(String))
 		Dim xRow As DataRow = xDataTable.NewRow
-		xRow("room_type") = room_number
+		xRow("room_type") = room_type
 		xRow("room_price_min") = room_price_min
 		xRow("room_price_max") = room_price_max
 		xRow("room_number") = room_number
