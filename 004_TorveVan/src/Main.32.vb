@@ -69,7 +69,6 @@ Partial Module Main
                     myPrinterQueue.Dispose()
 
                 Catch ex As Exception
-                    printServer.Dispose()
                     ' This is matched on the exception text, so only that exact wording gets the
                     ' setup hint. Any other message is shown as it is.
                     If InStr(ex.Message.ToString.Trim, "The printer name is invalid") > 0 Then
@@ -205,10 +204,13 @@ Partial Module Main
             ' Orphaned detail rows are copied into a new timestamped table before they are
             ' deleted, so they stay readable, and the foreign key added below can then be created
             ' because every remaining ref_no has a header row.
-            SQL = "select * into fi_giisftr_" & Format(Now, "ddmmyyyyhhmmss") & " from fi_giisftr where ref_no not in (select ref_no from fi_giishead)"
+            SQL = "select * into fi_giisftr_" & Format(Now, "ddMMyyyyHHmmss") & " from fi_giisftr where ref_no not in (select ref_no from fi_giishead)"
+            LocalMSG = ""
             ExecuteSQL(SQL, LocalMSG)
-            SQL = "delete from fi_giisftr where ref_no not in (select ref_no from fi_giishead)"
-            ExecuteSQL(SQL, LocalMSG)
+            If LocalMSG.Trim = "" Then
+                SQL = "delete from fi_giisftr where ref_no not in (select ref_no from fi_giishead)"
+                ExecuteSQL(SQL, LocalMSG)
+            End If
         End If
 
         If General_Variables.M_MS_Sql_Database = True Then
@@ -562,8 +564,8 @@ Partial Module Main
 
         SQLString = SQLString & ") values("
 
-        ' Location, action name and reason have single quotes doubled so they fit inside the SQL
-        ' string literals. The date strings and the user name are inserted as they are.
+        ' Location, action name, user name and reason have single quotes doubled so they fit inside the SQL
+        ' string literals. The date strings are inserted as they are.
         SQLString = SQLString & "'" & X_Loc_code.Trim.Replace("'", "''") & "'"
 
         SQLString = SQLString & "," & X_ID
@@ -572,7 +574,7 @@ Partial Module Main
 
         SQLString = SQLString & ",'" & X_entry_Date_Time & "'"
         SQLString = SQLString & "," & X_User_ID
-        SQLString = SQLString & ",'" & X_Mod_User_Name & "'"
+        SQLString = SQLString & ",'" & X_Mod_User_Name.Replace("'", "''") & "'"
         SQLString = SQLString & ",'" & X_Reason.Trim.Replace("'", "''") & "'"
         SQLString = SQLString & ",'" & X_Cashier_DT & "'"
 
@@ -600,14 +602,18 @@ Partial Module Main
             Dim fs As System.IO.FileStream
             fs = System.IO.File.Open(Notes_Filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             ' The buffer holds 1025 bytes because a VB array bound is inclusive. Each pass
-            ' overwrites Bill_Note, so it keeps only the text from the last read.
+            ' appends the text of the bytes actually read to Bill_Note.
             Dim bData(1024) As Byte
 
             ss = New UTF8Encoding(True)
+            Dim dec As Decoder = ss.GetDecoder()
+            Dim cData(ss.GetMaxCharCount(bData.Length)) As Char
+            Dim nRead As Integer = fs.Read(bData, 0, bData.Length)
 
-            Do While fs.Read(bData, 0, bData.Length) > 0
-                uu = ss.GetString(bData)
-                Bill_Note = uu
+            Do While nRead > 0
+                uu = New String(cData, 0, dec.GetChars(bData, 0, nRead, cData, 0))
+                Bill_Note = Bill_Note & uu
+                nRead = fs.Read(bData, 0, bData.Length)
             Loop
 
             fs.Close()
