@@ -8,7 +8,9 @@ Partial Module Main
     ''' </summary>
     Public Function byteArrayToImage(ByVal byteArrayIn() As Byte) As Image
         Using ms As New MemoryStream(byteArrayIn)
-            Return Image.FromStream(ms)
+            Using img As Image = Image.FromStream(ms)
+                Return New Bitmap(img)
+            End Using
         End Using
     End Function
     ''' <summary>
@@ -26,6 +28,7 @@ Partial Module Main
                 .ConnectionString = C_Connection
                 .Open()
             End With
+            Try
             ' A client-side cursor makes RecordCount return the real row count. A server-side
             ' cursor can report -1 here.
             Rs_Customer.CursorLocation = CursorLocationEnum.adUseClient
@@ -45,7 +48,9 @@ Partial Module Main
                 End If
                 Rs_Customer.Close()
             End If
-            ConADO.Close()
+            Finally
+                ConADO.Close()
+            End Try
         End If
 
     End Sub
@@ -135,6 +140,7 @@ Again_1:
                 Disc_Remark.Text = X_DisCount_Remark.Trim
             End If
         End If
+        BtnFrmLARGE.Dispose()
 
 
     End Sub
