@@ -128,6 +128,7 @@ Partial Module Main
             End Try
         End If
 
+        Try
         strsql = "select ref_no,loc_code,IXBEVO_REF_NO,IXBEVO_REF_NO_SI_NO from fi_giishead "
         If M_Company_Data.MCB = "CLIENT" Then
             Ds_Heads = GetDataSet_SERVER(strsql, SQLErr_Title, "", False)
@@ -152,7 +153,9 @@ Partial Module Main
                         If Ds_Heads.Tables(0)(a).Item("IXBEVO_REF_NO").ToString.Trim <> "" Then
                             strsql = "update fi_giishead_settled set IXBEVO_REF_NO ='" & Ds_Heads.Tables(0)(a).Item("IXBEVO_REF_NO").ToString.Trim.Replace("'", "''") & "' where ref_no=" & Ds_Heads.Tables(0)(a).Item("REF_NO").ToString.Trim & " and loc_code='" & Ds_Heads.Tables(0)(a).Item("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
                             If M_Company_Data.MCB = "SERVER" Then
+                                SQLErr_Title = ""
                                 ExecuteSQL(strsql, SQLErr_Title)
+                                If SQLErr_Title.Trim <> "" Then Continue For
                             ElseIf M_Company_Data.MCB = "CLIENT" Then
                                 cmd.CommandText = strsql
                                 cmd.ExecuteNonQuery()
@@ -164,7 +167,9 @@ Partial Module Main
                         If Ds_Heads.Tables(0)(a).Item("IXBEVO_REF_NO_SI_NO").ToString.Trim <> "" Then
                             strsql = "update fi_giishead_settled set IXBEVO_REF_NO_SI_NO ='" & Ds_Heads.Tables(0)(a).Item("IXBEVO_REF_NO_SI_NO").ToString.Trim.Replace("'", "''") & "' where ref_no=" & Ds_Heads.Tables(0)(a).Item("REF_NO").ToString.Trim & " and loc_code='" & Ds_Heads.Tables(0)(a).Item("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
                             If M_Company_Data.MCB = "SERVER" Then
+                                SQLErr_Title = ""
                                 ExecuteSQL(strsql, SQLErr_Title)
+                                If SQLErr_Title.Trim <> "" Then Continue For
                             ElseIf M_Company_Data.MCB = "CLIENT" Then
                                 cmd.CommandText = strsql
                                 cmd.ExecuteNonQuery()
@@ -194,11 +199,13 @@ Partial Module Main
             Next
         End If
 
+        Finally
         ' Only CLIENT opened the connection, so only CLIENT closes it.
         If M_Company_Data.MCB = "CLIENT" Then
             cn.Close()
             cn.Dispose()
         End If
+        End Try
     End Sub
 
     Public Sub Print_Cashier_IN_Report(ByVal X_Record_ID As Integer)
@@ -250,6 +257,7 @@ Partial Module Main
         Dim PrintText As String = ""
         Dim Top_Margin_Counter As Boolean = False
 
+        Try
         Str = "select User_ID"
         Str = Str & " ,StationID,Cashier_IN_Datetime"
         Str = Str & ",Cashier_IN_Amount,Cashier_OUT_ID"
@@ -294,6 +302,7 @@ Partial Module Main
         curr_y = curr_y + Val(args.Graphics.MeasureString(PrintText, myFont).Height.ToString.Trim)
 
         Dim LastPos As Integer = 0
+        myFont.Dispose()
         myFont = New Font("Arial", 10, FontStyle.Bold)
         ' Denominations are stored as comma-separated "value*count" pairs, for example
         ' "500*2,100*3". Each pair prints as value, "*", count, "=" and value times count, e.g.
@@ -356,6 +365,10 @@ Partial Module Main
                 curr_y = curr_y + Val(args.Graphics.MeasureString(PrintText, myFont).Height.ToString.Trim)
             LMargin = LastPos
         End If
+        Finally
+            myFont.Dispose()
+            sf.Dispose()
+        End Try
 
     End Sub
 
