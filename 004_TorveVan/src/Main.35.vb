@@ -393,8 +393,9 @@ Partial Module Main
         ' header Unique_ID.
         X_Sql_Command = "alter table Discount_Scheme_Detail ADD CONSTRAINT FK_Discount_Scheme_Detail FOREIGN KEY (Unique_ID) REFERENCES Discount_Scheme_Header "
         ExecuteSQL(X_Sql_Command, ErrorNo)
-        ' Add the seven day prices, then drop Days_Allowed. A new database and one already holding
-        ' the older detail layout both end with the same columns.
+        ' Add the seven day prices, then drop Days_Allowed. Days_Allowed is dropped only when the
+        ' price columns were added.
+        ErrorNo = ""
         X_Sql_Command = "alter table Discount_Scheme_Detail ADD  "
         X_Sql_Command = X_Sql_Command & " Mon_Price decimal(18,3) not null"
         X_Sql_Command = X_Sql_Command & ",Tue_Price decimal(18,3) not null"
@@ -404,8 +405,10 @@ Partial Module Main
         X_Sql_Command = X_Sql_Command & ",Sat_Price decimal(18,3) not null"
         X_Sql_Command = X_Sql_Command & ",Sun_Price decimal(18,3) not null"
         ExecuteSQL(X_Sql_Command, ErrorNo)
-        X_Sql_Command = "alter table Discount_Scheme_Detail drop column Days_Allowed"
-        ExecuteSQL(X_Sql_Command, ErrorNo)
+        If ErrorNo.Trim = "" Then
+            X_Sql_Command = "alter table Discount_Scheme_Detail drop column Days_Allowed"
+            ExecuteSQL(X_Sql_Command, ErrorNo)
+        End If
         X_Sql_Command = "create table Discount_Scheme_Customer ("
         X_Sql_Command = X_Sql_Command & " Unique_ID int not null"
         X_Sql_Command = X_Sql_Command & ",loc_code varchar(60) not null"
@@ -517,9 +520,9 @@ M_SMTP_UID, M_SMTP_Server_Name, M_SMTP_Email_ID, M_SMTP_Proxy_Password, M_SSL_St
             Return False
         End If
         ' Reaching this line also covers a missing appointment row, a blank customer e-mail and an
-        ' empty SMTP server name. True does not mean a message was sent. X_ReturnString explains
+        ' empty SMTP server name. No message was sent in these cases. X_ReturnString explains
         ' only the blank e-mail case.
-        Return True
+        Return False
     End Function
 
     Public Sub M_Proc_Grid_Filter_Report(dgvSearch As C1.Win.C1FlexGrid.C1FlexGrid, ByRef e As System.Windows.Forms.KeyPressEventArgs, ByRef X_DG_Chractor As String, ByRef LBL_DISPALY As Label, X_Search_Type As String)
@@ -566,9 +569,9 @@ M_SMTP_UID, M_SMTP_Server_Name, M_SMTP_Email_ID, M_SMTP_Proxy_Password, M_SSL_St
                                 If X_Search_Type = "Global" Then
                                     ' Global matches the text anywhere, so "ab" finds "Kebab". Any
                                     ' other search type matches only at the start.
-                                    dataView.RowFilter = "[" & colName & "]" & " like '*" & LBL_DISPALY.Text.Trim & "*'"
+                                    dataView.RowFilter = "[" & colName & "]" & " like '*" & LBL_DISPALY.Text.Trim.Replace("'", "''") & "*'"
                                 Else
-                                    dataView.RowFilter = "[" & colName & "]" & " like '" & LBL_DISPALY.Text.Trim & "*'"
+                                    dataView.RowFilter = "[" & colName & "]" & " like '" & LBL_DISPALY.Text.Trim.Replace("'", "''") & "*'"
                                 End If
 
                             Else
