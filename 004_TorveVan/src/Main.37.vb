@@ -50,6 +50,8 @@ Partial Module Main
             M_TCP_IP_PASS_QUERY = SQL
             If GetDataSet_FROM_TCPSERVER(SQL, MyDataSet, True, Nothing) Then
 
+            Else
+                End
             End If
         Else
             MyDataSet = GetDataSet(SQL, Lc_Error_Message, "", True)
@@ -62,6 +64,8 @@ Partial Module Main
                 M_TCP_IP_PASS_QUERY = SQL
                 If GetDataSet_FROM_TCPSERVER(SQL, MyDataSet, True, Nothing) Then
 
+                Else
+                    End
                 End If
             Else
                 MyDataSet = GetDataSet(SQL, Lc_Error_Message, "", True)
@@ -143,8 +147,11 @@ Partial Module Main
             SQL = SQL & ",'Key Pad'"
             SQL = SQL & ")"
 
+            Lc_Error_Message = ""
             ExecuteSQL(SQL, Lc_Error_Message)
             If Lc_Error_Message.Trim <> "" Then
+                MsgBox(Lc_Error_Message, MsgBoxStyle.Critical, M_MsgBox_Title)
+                End
             End If
             M_FI_StationMaster.StationID = New_Autonumber
         Else
