@@ -139,6 +139,11 @@ Partial Module Main
             ExecuteSQL(M_Sql_String, M_Value)
         End If
         '----------------------------------- FI_TABLE_GROUP_MASTER added 10-Jan-2012
+        ' Keeps only the current location's table groups: rows for any other LOC_CODE are deleted
+        ' on every start. It runs before the seed below, so the seed check sees only this
+        ' location's rows.
+        M_Sql_String = "DELETE FROM FI_TABLE_GROUP_MASTER WHERE LOC_CODE <> '" & M_Company_Data.LOC_CODE.Trim.Replace("'", "''") & "'"
+        ExecuteSQL(M_Sql_String, M_Value)
         M_Sql_String = "select * from FI_TABLE_GROUP_MASTER where TABLE_GRP_CD=1 "
         M_Table_Data_Set = GetDataSet(M_Sql_String, M_Value, "", True)
         ' Group 1 is seeded for the current location only when no row with TABLE_GRP_CD 1 exists.
@@ -156,10 +161,6 @@ Partial Module Main
             M_Sql_String = M_Sql_String & ")"
             ExecuteSQL(M_Sql_String, M_Value)
         End If
-        ' Keeps only the current location's table groups: rows for any other LOC_CODE are deleted
-        ' on every start. It runs after the seed above, so the seeded group survives.
-        M_Sql_String = "DELETE FROM FI_TABLE_GROUP_MASTER WHERE LOC_CODE <> '" & M_Company_Data.LOC_CODE.Trim.Replace("'", "''") & "'"
-        ExecuteSQL(M_Sql_String, M_Value)
         '-----------------
         M_Sql_String = "select PoleDisplayCommPort_Setting from FI_StationMaster "
         ' Same probe pattern: the column is added and defaulted only when selecting it fails.
@@ -1455,8 +1456,10 @@ Partial Module Main
         M_Sql_String = M_Sql_String & " Card_No varchar(25) not null"
         M_Sql_String = M_Sql_String & ",Card_Type_No int not null"
         M_Sql_String = M_Sql_String & ",Caller_ID int not null"
-        M_Sql_String = M_Sql_String & ",Expiry_dt datetime        'optional"
-        M_Sql_String = M_Sql_String & ",constraint Primary key(Card_No,Card_Type_No,Caller_ID)"
+        M_Sql_String = M_Sql_String & ",Expiry_dt datetime"        'optional
+        M_Sql_String = M_Sql_String & ",constraint PK_FI_Third_Party_Card_Detail Primary key(Card_No,Card_Type_No,Caller_ID)"
+        M_Sql_String = M_Sql_String & ")"
+        ExecuteSQL(M_Sql_String, M_Value)
 
         M_Sql_String = "alter table  FI_Payment_Method_Master add Active_InActive char(1)"
         ExecuteSQL(M_Sql_String, M_Value)
