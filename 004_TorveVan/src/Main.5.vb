@@ -298,8 +298,8 @@ Partial Module Main
         X_Error = ""
         Dim pSQlCnnString As String = BuildSQLConnectionString_SERVER()
 
+        Dim pCnn As New OleDb.OleDbConnection
         Try
-            Dim pCnn As New OleDb.OleDbConnection
             pCnn.ConnectionString = pSQlCnnString
             pCnn.Open()
             Dim pCmd As New OleDb.OleDbCommand(pSQl, pCnn)
@@ -309,6 +309,8 @@ Partial Module Main
 
         Catch ex As Exception
             X_Error = ex.Message()
+        Finally
+            pCnn.Dispose()
         End Try
 
     End Function
