@@ -112,7 +112,7 @@ Partial Module Main
         ' User 1 has already returned True above and never reaches the status or rights checks.
         M_SQL_QUERY = "select First_name,Active_InActive from FI_USERMAST where User_ID=" & X_User_ID
         DS = GetDataSet(M_SQL_QUERY, M_Call_From, "", True)
-        If DS Is Nothing Then
+        If DS Is Nothing OrElse DS.Tables(0).Rows.Count = 0 Then
             X_Result_Str = "Sorry User not found......!"
             DS = Nothing
             Return False
@@ -458,14 +458,14 @@ Partial Module Main
     Public Sub AutoSizeCols(fg1 As C1.Win.C1FlexGrid.C1FlexGrid)
         Dim c As Long
         For c = 0 To fg1.Cols.Count - 1
-            fg1.AutoSizeCols(1, CInt(c), fg1.Cols.Count, CInt(c), 2, C1.Win.C1FlexGrid.AutoSizeFlags.SameSize)
+            fg1.AutoSizeCols(1, CInt(c), fg1.Rows.Count - 1, CInt(c), 2, C1.Win.C1FlexGrid.AutoSizeFlags.SameSize)
         Next
     End Sub
 
     Public Sub AutoResizeRows(fg1 As C1.Win.C1FlexGrid.C1FlexGrid, XWordWrap As Boolean)
         Dim c As Long
         For c = 0 To fg1.Rows.Count - 1
-            fg1.Styles(CInt(c)).WordWrap = XWordWrap
+            fg1.Rows(CInt(c)).StyleNew.WordWrap = XWordWrap
             fg1.Row = fg1.Rows.Count - 1
             fg1.AutoSizeRows(CInt(c), 1, CInt(c), 1, 0, C1.Win.C1FlexGrid.AutoSizeFlags.SameSize)
         Next
@@ -513,6 +513,8 @@ Partial Module Main
         Else
             X_Ds = GetDataSet(M_SQL_QUERY, M_Call_From, "", True)
         End If
+
+        If X_Ds.Tables(0).Rows.Count = 0 Then Return 0
 
         If X_Ds.Tables(0).Rows(0).Item("Allow_Change_Rate").ToString.Trim.ToUpper = "Y" Then
 
@@ -625,9 +627,14 @@ Partial Module Main
         End Try
 
         Dim xRdr As New IO.StreamReader(xStr) ' Pipes Stream x into Reader xRdr.
-        Dim result As String = xRdr.ReadToEnd ' Returns the result.
-        xStr.Close()
-        xRdr.Close()
+        Dim result As String
+        Try
+            result = xRdr.ReadToEnd ' Returns the result.
+        Finally
+            xStr.Close()
+            xRdr.Close()
+            x.Dispose()
+        End Try
         ' The page markup is stripped so only the address text remains. If the page layout
         ' differs, the markup stays in the result.
         result = result.Replace("<html><head><title>Current IP Check</title></head><body>", "").Replace("</body></html>", "").ToString ' Tidies up the result.

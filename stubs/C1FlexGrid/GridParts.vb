@@ -158,6 +158,13 @@ Namespace C1.Win.C1FlexGrid
             End Get
         End Property
 
+        ''' <summary>The row's own style, made on first use.</summary>
+        Public ReadOnly Property StyleNew() As CellStyle
+            Get
+                Return StyleDisplay
+            End Get
+        End Property
+
         Public Property HeightDisplay() As Integer
             Get
                 Return If(Height < 0, m_Grid.DefaultRowHeight, Height)
