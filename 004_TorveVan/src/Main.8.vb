@@ -129,8 +129,8 @@ Partial Module Main
             End If
             ' SMS_TO and SMS_MESSAGE hold sample text inside the stored gateway URL. Every
             ' occurrence is swapped for the real number and message, recipient first.
-            SSQL_whook = SSQL_whook.Replace(XOldTO, X_SMS_TO_REPLACE)
-            SSQL_whook = SSQL_whook.Replace(XOldMessage, X_SMS_MESSAGE_REPLACE)
+            If XOldTO <> "" Then SSQL_whook = SSQL_whook.Replace(XOldTO, X_SMS_TO_REPLACE)
+            If XOldMessage <> "" Then SSQL_whook = SSQL_whook.Replace(XOldMessage, Uri.EscapeDataString(X_SMS_MESSAGE_REPLACE))
             ' The time is taken from the server before the gateway call and written in 12-hour
             ' form with AM/PM.
             Dim M_Date_Now As String = Format(M_Proc_Get_Server_Date_Time, "dd-MMM-yyyy hh:mm:ss tt")
@@ -177,7 +177,7 @@ Partial Module Main
     ''' </summary>
     Public Function M_Proc_Send_SMS_SUB_01(ByVal x_string As String) As String
         Try
-            Dim client As System.Net.WebClient = New System.Net.WebClient
+            Using client As System.Net.WebClient = New System.Net.WebClient
             client.Headers.Add("user-agent", "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.2; .NET CLR1.0.3705;)")
             Dim sURL As String
             sURL = x_string
@@ -192,11 +192,13 @@ Partial Module Main
             Catch ex As Exception
                 Return "Error : " & ex.Message & " OR  Internet Might not working"
             End Try
-            Dim streamReader As New IO.StreamReader(stream)
+            Using streamReader As New IO.StreamReader(stream)
             Dim webString As String = streamReader.ReadToEnd
             stream.Close()
             streamReader.Close()
             Return webString
+            End Using
+            End Using
         Catch
             Return ""
         End Try
@@ -324,7 +326,7 @@ Partial Module Main
                 Dim M_Date_File As String = System.Windows.Forms.Application.StartupPath & "\0001" & Loop1.ToString.Trim & ".mdb"
                 If Dir(M_Date_File) <> "" Then
                     M_DB_Exists = True
-                    M_Server_Data_File = "onlinedata=" & System.Windows.Forms.Application.StartupPath & "\00012014.mdb" & ";"
+                    M_Server_Data_File = "onlinedata=" & M_Date_File & ";"
                     Exit For
                 End If
             Next
