@@ -787,12 +787,10 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
                     Cont.Top = DS_print.Tables(0).Rows(X_I).Item("F_TOP").ToString.Trim
                     Cont.Text = DS_print.Tables(0).Rows(X_I).Item("F_TEXT").ToString.Trim
                     If DS_print.Tables(0).Rows(X_I).Item("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        ' CInt rounds the stored size to a whole number before the font is built.
-                        ' For example, 11.25 becomes 11 and 8.25 becomes 8. Print_Invoice keeps
-                        ' the fractional Single size, so screen and print can differ slightly.
-                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CInt(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Bold)
+                        ' CSng keeps the fraction of the stored size, as Print_Invoice does.
+                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CSng(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CInt(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Regular)
+                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CSng(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
@@ -810,9 +808,9 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
 
                     Cont.Text = DS_print.Tables(0).Rows(X_I).Item("F_TEXT").ToString.Trim
                     If DS_print.Tables(0).Rows(X_I).Item("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CInt(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Bold)
+                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CSng(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CInt(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Regular)
+                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CSng(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
@@ -829,9 +827,9 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
 
                     Cont.Text = DS_print.Tables(0).Rows(X_I).Item("F_TEXT").ToString.Trim
                     If DS_print.Tables(0).Rows(X_I).Item("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CInt(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Bold)
+                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CSng(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CInt(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Regular)
+                        Cont.Font = New Font(DS_print.Tables(0).Rows(X_I).Item("F_FONT_NAME").ToString.Trim, CSng(DS_print.Tables(0).Rows(X_I).Item("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
