@@ -550,8 +550,9 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
                 XX_Sql = XX_Sql & ",'" & Replace(XX_Str(XX_Loop), "#FN#", "", 1, -1, CompareMethod.Binary) & "'"
             End If
             If InStr(XX_Str(XX_Loop), "#FS#", CompareMethod.Text) > 0 Then
-                ' Font size, top and left are inserted without quotes, as numbers.
-                XX_Sql = XX_Sql & "," & Replace(XX_Str(XX_Loop), "#FS#", "", 1, -1, CompareMethod.Binary)
+                ' Font size, top and left are inserted without quotes, as numbers; a comma
+                ' decimal separator in the font size is written as a point.
+                XX_Sql = XX_Sql & "," & Replace(Replace(XX_Str(XX_Loop), "#FS#", "", 1, -1, CompareMethod.Binary), ",", ".")
             End If
             If InStr(XX_Str(XX_Loop), "#T#", CompareMethod.Text) > 0 Then
                 XX_Sql = XX_Sql & "," & Replace(XX_Str(XX_Loop), "#T#", "", 1, -1, CompareMethod.Binary)
