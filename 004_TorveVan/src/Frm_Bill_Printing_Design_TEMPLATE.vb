@@ -857,12 +857,11 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
                     ctrl.Top = XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_TOP").ToString.Trim
                     ctrl.Text = XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_TEXT").ToString.Trim
                     If XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        ' CInt rounds the stored size to a whole point; for example, 11.25 loads
-                        ' as 11. Only bold is kept, and any other style chosen in the font dialog
-                        ' is not stored.
-                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CInt(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Bold)
+                        ' CSng keeps the fraction of the stored size, as Print_Invoice does. Only
+                        ' bold is kept, and any other style chosen in the font dialog is not stored.
+                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CSng(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CInt(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Regular)
+                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CSng(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
@@ -885,9 +884,9 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
 
                     ctrl.Text = XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_TEXT").ToString.Trim
                     If XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CInt(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Bold)
+                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CSng(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CInt(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Regular)
+                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CSng(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
@@ -907,9 +906,9 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
 
                     ctrl.Text = XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_TEXT").ToString.Trim
                     If XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
-                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CInt(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Bold)
+                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CSng(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Bold)
                     Else
-                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CInt(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Regular)
+                        ctrl.Font = New Drawing.Font(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_NAME").ToString.Trim, CSng(XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE")), FontStyle.Regular)
                     End If
                 End If
             Next
