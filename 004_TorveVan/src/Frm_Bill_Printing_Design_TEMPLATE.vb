@@ -305,14 +305,18 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
 
                 End If
 
-                ' Header fields keep Top and Left relative to Grp_Header, with no group offset
-                ' added and no right-edge adjustment.
+                ' Header fields keep Top relative to Grp_Header, with no group offset added; a
+                ' right-aligned field stores its right edge, as Load_Screen expects.
                 XX_String = "#NM#" & ctrl.Name.ToString.Trim & "|"
                 XX_String = XX_String & "#NT#" & ctrl.Text.Trim & "|"
                 XX_String = XX_String & "#FN#" & ctrl.Font.Name.ToString.Trim & "|"
                 XX_String = XX_String & "#FS#" & ctrl.Font.Size.ToString.Trim & "|"
                 XX_String = XX_String & "#T#" & ctrl.Top.ToString.Trim & "|"
-                XX_String = XX_String & "#L#" & ctrl.Left.ToString.Trim & "|"
+                If textbxctrl.TextAlign.ToString.Trim = "Right" Then
+                    XX_String = XX_String & "#L#" & (Val(ctrl.Left.ToString.Trim) + Val(ctrl.Width.ToString.Trim)).ToString.Trim & "|"
+                Else
+                    XX_String = XX_String & "#L#" & ctrl.Left.ToString.Trim & "|"
+                End If
 
 
                 XX_String = XX_String & "#TA#" & textbxctrl.TextAlign.ToString.Trim & "|"
