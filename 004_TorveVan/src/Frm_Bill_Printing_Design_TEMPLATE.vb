@@ -612,10 +612,11 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
 
     Private Sub Cmd_Print_Invoice_Click(sender As Object, e As EventArgs) Handles Cmd_Print_Invoice.Click
         XX_Display_Message_Required = False
-        ' Saves only when a move or keypress has marked the design unsaved.
+        ' Saves only when a move, keypress or the sample captions have marked the design unsaved.
         If XX_InvoiceSaved = False Then
             Call Cmd_Save_Design_Click(Nothing, Nothing)
         End If
+        XX_Display_Message_Required = True
 
 
         Dim XX_Bill_No As String = ""
@@ -941,6 +942,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
     ''' size of Delta is ignored.
     ''' </summary>
     Private Sub Grp_Header_MouseWheel(sender As Object, e As MouseEventArgs) Handles Grp_Header.MouseWheel
+        XX_InvoiceSaved = False
         If e.Delta > 0 Then
             Grp_Header.Top = Grp_Header.Top - 1
         Else
@@ -957,6 +959,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
     ''' Uses the same one-pixel step as Grp_Header_MouseWheel.
     ''' </summary>
     Private Sub Grp_Detail_MouseWheel(sender As Object, e As MouseEventArgs) Handles Grp_Detail.MouseWheel
+        XX_InvoiceSaved = False
         If e.Delta > 0 Then
             Grp_Detail.Top = Grp_Detail.Top - 1
         Else
@@ -968,6 +971,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
     ''' Uses the same one-pixel step as Grp_Header_MouseWheel.
     ''' </summary>
     Private Sub Grp_Footer_MouseWheel(sender As Object, e As MouseEventArgs) Handles Grp_Footer.MouseWheel
+        XX_InvoiceSaved = False
         If e.Delta > 0 Then
             Grp_Footer.Top = Grp_Footer.Top - 1
         Else
@@ -1014,6 +1018,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
     ''' Design is pressed.
     ''' </summary>
     Private Sub Cmd_Sample_Data_Second_Language_Click(sender As Object, e As EventArgs) Handles Cmd_Sample_Data_Second_Language.Click
+        XX_InvoiceSaved = False
         Dim XX_String As String = ""
         XX_String = " Invoice / فاتورة"
         TXT_INVOICE_TITLE.Text = "Invoice / فاتورة"
