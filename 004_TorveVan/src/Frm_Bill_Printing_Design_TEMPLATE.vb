@@ -52,7 +52,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
     End Sub
 
     ''' <summary>
-    ''' Draws every row of FI_BILL_FORMAT_DESIGN as text at its stored F_LEFT and F_TOP, in the
+    ''' Draws every visible text box row of FI_BILL_FORMAT_DESIGN as text at its stored F_LEFT and F_TOP, in the
     ''' stored font. On a printer the coordinates are page units, which default to hundredths of an
     ''' inch.
     ''' </summary>
@@ -82,6 +82,8 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
         X_Rowcount = XX_Ds_Design.Tables(0).Rows.Count - 1
         Dim X_Loop As Short
         For X_Loop = 0 To X_Rowcount
+            If XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_VISIBLE").ToString.Trim = "False" Then Continue For
+            If XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_REPORT_PART").ToString.Trim = Me.Name Then Continue For
             XX_Text = XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_TEXT").ToString.Trim
 
             XX_Font_Size = XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_SIZE").ToString.Trim
@@ -89,7 +91,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
 
             Dim XX_font_style As FontStyle = Nothing
             ' Bold is the only style carried, read from the text "True" saved from Font.Bold.
-            ' Group rows were saved with "NA", so they print regular.
+            ' Group rows were saved with "NA" and are skipped above.
             If XX_Ds_Design.Tables(0).Rows(X_Loop).Item("F_FONT_BOLD_Y_N").ToString.Trim = "True" Then
                 XX_font_style = FontStyle.Bold
             Else
@@ -106,6 +108,7 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
             Else
                 args.Graphics.DrawString(XX_Text.Trim, Budget_Font, Brushes.Black, CSng(XX_Left), CSng(XX_Top))
             End If
+            Budget_Font.Dispose()
         Next
 
     End Sub
