@@ -219,4 +219,22 @@ Public Class DialogFormsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OneColumnList_EnterGivesThePickedRow()
+        StartedDatabase.Create()
+        Dim reasons As New DataTable("RS")
+        reasons.Columns.Add("Remarks", GetType(String))
+        reasons.Rows.Add("Damaged")
+        reasons.Rows.Add("Staff meal")
+        Dim ds As New DataSet()
+        ds.Tables.Add(reasons)
+        Using answers As New ModalAnswerer, list As New TorveVan.Frm_Help("Reason For Return", "", Nothing, Nothing, Nothing, ds, "")
+            list.Show()
+            Dim grid = ModalAnswerer.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(list, "fg1")
+            grid.Row = 2
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New KeyPressEventArgs(ChrW(13))})
+            Assert.Equal({"Staff meal"}, list.Return_value().Cast(Of String)())
+        End Using
+    End Sub
+
 End Class
