@@ -101,6 +101,8 @@ Partial Module Main
         End If
         If (XXX_DS.Tables(0).Rows.Count = 0) Then
             MsgBox("Sorry Record not available........!")
+            XXX_SQL = "drop table " & XXX_Temp_Recp_File_Name
+            ExecuteSQL(XXX_SQL, XXX_Err_Msg)
             Exit Sub
         End If
 
@@ -1054,6 +1056,8 @@ aga:
             XXX_DS_Taxes = GetDataSet(XXX_SQL, XXX_Err_Msg, "", True)
             If (XXX_Err_Msg.Trim <> "") Then
                 MsgBox("Please open Bill Design and Save......!", MsgBoxStyle.Information, M_MsgBox_Title)
+                XXX_SQL = "drop table " & XXX_Temp_Recp_File_Name
+                ExecuteSQL(XXX_SQL, XXX_Err_Msg)
                 Exit Sub
             End If
 
