@@ -386,6 +386,7 @@ aga:
             XXX_Total_Net_Amt = XXX_Total_Net_Amt + XXX_Total_Qra_Amt
 
             M_Proc_Print_Receipt_02(XXX_DS_other, "TXT_VALUE_TEXT", XXX_Font, XXX_Footer_Top, XXX_Left, XXX_BoshBrush, XXX_StrFormat, "")
+            XXX_Text_Value = XXX_Total_Qra_Amt.ToString
             If (Val(M_Company_Data.Rate_Decimal) > 0) Then XXX_Text_Value = FormatNumber(XXX_Total_Qra_Amt, M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
 
             args.Graphics.DrawString(XXX_Text_Value, XXX_Font, XXX_BoshBrush, XXX_Item_Value_Left, XXX_Item_Value_Top, XXX_StrFormat)
