@@ -655,6 +655,7 @@ aga:
 
             M_Proc_Print_Invoice_02(XXX_DS_other, "TXT_NETAMT_VALUE", XXX_Font, 0, XXX_Left, XXX_BoshBrush, XXX_StrFormat, XXX_Text_Format)
 
+            XXX_Text_Format = Format(XXX_Net_Amount, XXX_Text_Format)
             If (Val(M_Company_Data.Rate_Decimal) > 0) Then XXX_Text_Format = FormatNumber(XXX_Net_Amount, M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
             If (M_Company_Data.Tag.ToUpper.Trim = "LEBANON") Then XXX_Text_Format = XXX_Text_Format & "LL"
 
