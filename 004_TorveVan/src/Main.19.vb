@@ -672,6 +672,7 @@ aga:
                 XXX_Text_Value = "Tip Amount : " & FormatNumber(XXX_DS.Tables(0).Rows(0)("Card_Tip"), M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
                 args.Graphics.DrawString(XXX_Text_Value, XXX_Font, XXX_BoshBrush, XXX_Left, XXX_Footer_Top, XXX_StrFormat)
                 XXX_Size_Item_Text = args.Graphics.MeasureString(XXX_Text_Value, XXX_Font)
+                XXX_Footer_Top = XXX_Footer_Top + Val(XXX_Size_Item_Text.Height.ToString.Trim)
             End If
         End If
 
