@@ -749,7 +749,7 @@ aga:
             XXX_Data_Set_For_Norms = GetDataSet(XXX_SQL, XXX_Err_Msg, "", True)
 
             If (M_Company_Data.Tag.Trim.ToUpper() <> "BERWAZ") Then
-                If (XXX_Data_Set_For_Norms.Tables(0).Rows.Count = 1 And XXX_Data_Set_For_Norms.Tables(0).Rows(0)("Payment_Code") = 1) Then
+                If (XXX_Data_Set_For_Norms.Tables(0).Rows.Count = 1 AndAlso XXX_Data_Set_For_Norms.Tables(0).Rows(0)("Payment_Code") = 1) Then
                     Dim XXX_Flage As Boolean = False
                     XXX_Flage = M_Proc_Print_Receipt_Check_Visible_Object(XXX_DS_other, "TXT_TENDERED_AMT_TEXT", XXX_Left)
                     If (XXX_Flage = True) Then
