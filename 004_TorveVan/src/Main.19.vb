@@ -820,7 +820,9 @@ aga:
 
                             If (XXX_Card_Details.Trim <> "") Then
                                 XXX_StrFormat.FormatFlags = 0
-                                args.Graphics.DrawString(XXX_Card_Details, New Font("Arial", 10, FontStyle.Bold), XXX_BoshBrush, 5, XXX_Footer_Top, XXX_StrFormat)
+                                Using XXX_Card_Font As New Font("Arial", 10, FontStyle.Bold)
+                                    args.Graphics.DrawString(XXX_Card_Details, XXX_Card_Font, XXX_BoshBrush, 5, XXX_Footer_Top, XXX_StrFormat)
+                                End Using
                                 XXX_Size_Item_Text = args.Graphics.MeasureString(XXX_Card_Details, XXX_Font)
                                 XXX_Footer_Top = XXX_Footer_Top + Val(XXX_Size_Item_Text.Height.ToString.Trim)
                             End If
