@@ -302,7 +302,7 @@ Partial Module Main
 
                     m_Temp_Item_Text = M_Sub_Proc_Get_Value_From_Text(ds_Print_Format_Parts, 0, "TXT_VALUE_TEXT", "F_TEXT")
                     MyArrDesc = m_Temp_Item_Text.Split("/")
-                    If MyArrDesc(Tmp_Header_Loop).ToString.Trim <> "" Then
+                    If MyArrDesc.Length >= Tmp_Header_Loop + 1 AndAlso MyArrDesc(Tmp_Header_Loop).ToString.Trim <> "" Then
                         m_Temp_Item_Text = MyArrDesc(Tmp_Header_Loop).ToString.Trim
                         M_Proc_Print_Receipt_02(ds_Print_Format_Parts, "TXT_VALUE_TEXT", m_Print_Font, m_Print_Top, m_Print_Left, m_Print_Brush, m_StringFormat)
                         args.Graphics.DrawString(m_Temp_Item_Text, m_Print_Font, m_Print_Brush, m_Print_Left, M_Temp_M_print_Top, m_StringFormat)
