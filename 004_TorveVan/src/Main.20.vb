@@ -423,6 +423,8 @@ Partial Module Main
             M_Proc_Print_Receipt_02(ds_Print_Format_Parts, "TXT_VALUE_TEXT", m_Print_Font, m_Print_Top, m_Print_Left, m_Print_Brush, m_StringFormat)
             If Val(General_Variables.M_Company_Data.Rate_Decimal) > 0 Then
                 m_Temp_Item_Text = FormatNumber(m_Item_total_Amount, General_Variables.M_Company_Data.Rate_Decimal, TriState.True)
+            Else
+                m_Temp_Item_Text = m_Item_total_Amount.ToString
             End If
             args.Graphics.DrawString(m_Temp_Item_Text, m_Print_Font, m_Print_Brush, m_Value_Text_Left, m_Value_Text_Top, m_StringFormat)
             m_SizeF_TEMP = args.Graphics.MeasureString(m_Temp_Item_Text, m_Print_Font)
