@@ -646,6 +646,7 @@ Partial Module Main
 
             'Print Total Value
             M_Proc_Print_Invoice_02(ds_Print_Format_Parts, "TXT_NETAMT_VALUE", m_Print_Font, 0, m_Print_Left, m_Print_Brush, m_StringFormat, m_Value_Format)
+            m_Value_Format = Format(m_Invoice_Net_Amount, m_Value_Format)
             If Val(General_Variables.M_Company_Data.Rate_Decimal) > 0 Then
                 m_Value_Format = FormatNumber(m_Invoice_Net_Amount, General_Variables.M_Company_Data.Rate_Decimal, TriState.True)
             End If
