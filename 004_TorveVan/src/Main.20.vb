@@ -677,7 +677,7 @@ Partial Module Main
 
 
         If General_Variables.M_Company_Data.Tag.Trim.ToUpper() <> "TORNEVEX" Then
-            If ds_Payment_Data.Tables(0).Rows.Count = 1 And ds_Payment_Data.Tables(0).Rows(0).Item("Payment_Code") = 1 Then
+            If ds_Payment_Data.Tables(0).Rows.Count = 1 AndAlso ds_Payment_Data.Tables(0).Rows(0).Item("Payment_Code") = 1 Then
                 Dim m_Tendered_Visible As Boolean = M_Proc_Print_Receipt_Check_Visible_Object(ds_Print_Format_Parts, "TXT_TENDERED_AMT_TEXT", m_Print_Left)
                 If m_Tendered_Visible = True Then
                     'Print Paid Tendered
