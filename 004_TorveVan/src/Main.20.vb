@@ -768,7 +768,7 @@ Partial Module Main
         End If
 
 
-        If General_Variables.M_Company_Data.CashierName_In_ReceiptP = "Yes" Then
+        If General_Variables.M_Company_Data.CashierName_In_ReceiptP = "Yes" AndAlso ds_Payment_Data.Tables(0).Rows.Count > 0 Then
             M_Proc_Print_Receipt_02(ds_Print_Format_Parts, "TXT_RETURN_AMT_TEXT", m_Print_Font, 0, 0, m_Print_Brush, m_StringFormat, m_Temp_Item_Text)
             If General_Variables.M_Company_Data.Second_Language = "Arabic" Then
                 m_Value_Format = "Cashier/اسم أمين الصندوق : " + ds_Payment_Data.Tables(0).Rows(0).Item("CashierName").ToString.Trim
