@@ -776,7 +776,9 @@ Partial Module Main
                 m_Value_Format = "Cashier : " + ds_Payment_Data.Tables(0).Rows(0).Item("CashierName").ToString.Trim
             End If
 
-            args.Graphics.DrawString(m_Value_Format, New Font("Arial", 10, FontStyle.Bold), m_Print_Brush, 0, m_Print_Top, Nothing)
+            Using m_Cashier_Font As New Font("Arial", 10, FontStyle.Bold)
+                args.Graphics.DrawString(m_Value_Format, m_Cashier_Font, m_Print_Brush, 0, m_Print_Top, Nothing)
+            End Using
             m_SizeF = args.Graphics.MeasureString(m_Value_Format, m_Print_Font)
 
             m_Print_Top = m_Print_Top + Val(m_SizeF.Height.ToString.Trim)
