@@ -850,7 +850,7 @@ aga:
                 End If
             End If
 
-            If (M_Company_Data.CashierName_In_ReceiptP = "Yes") Then
+            If (M_Company_Data.CashierName_In_ReceiptP = "Yes" AndAlso XXX_Data_Set_For_Norms.Tables(0).Rows.Count > 0) Then
                 M_Proc_Print_Receipt_02(XXX_DS_other, "TXT_RETURN_AMT_TEXT", XXX_Font, 0, 0, XXX_BoshBrush, XXX_StrFormat, XXX_Text_Value)
 
                 If (M_Company_Data.Second_Language = "Arabic") Then
