@@ -858,7 +858,9 @@ aga:
                 Else
                     XXX_Text_Format = "Cashier : " & XXX_Data_Set_For_Norms.Tables(0).Rows(0)("CashierName").ToString.Trim
                 End If
-                args.Graphics.DrawString(XXX_Text_Format, New Font("Arial", 10, FontStyle.Bold), XXX_BoshBrush, 0, XXX_Footer_Top, Nothing)
+                Using XXX_Cashier_Font As New Font("Arial", 10, FontStyle.Bold)
+                    args.Graphics.DrawString(XXX_Text_Format, XXX_Cashier_Font, XXX_BoshBrush, 0, XXX_Footer_Top, Nothing)
+                End Using
                 XXX_Size_Item_Text = args.Graphics.MeasureString(XXX_Text_Format, XXX_Font)
                 XXX_Footer_Top = XXX_Footer_Top + Val(XXX_Size_Item_Text.Height.ToString.Trim)
             End If
