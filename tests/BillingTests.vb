@@ -255,6 +255,22 @@ Public Class BillingTests
     End Sub
 
     <Fact>
+    Public Sub DeliveryBill_InTheBillView_ShowsItsDriver()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        ' The bill as a Delivery order with driver 7, Sam, holds it.
+                        db.Execute("update FI_giishead set OrderType=3, Driver_ID=7, Driver_Name='Sam'")
+                        Using view = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.Frm_Bill_Detail_View"), {CStr(db.Scalar("select REF_NO from FI_giishead")), True}), Form)
+                            Assert.Equal("Sam", view.Controls.Find("lbl_pax", True)(0).Text)
+                            Assert.Equal("7", view.Controls.Find("lbl_tables", True)(0).Text)
+                        End Using
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub KotPrint_GivesTheNewLinesTheNextKotNumber()
         WithProgram(Sub(db, answers, mainScreen)
                         Dim shown As New List(Of String)
