@@ -418,10 +418,12 @@ Partial Module Main
         Ds = GetDataSet(SQL, LocalMSG, "", True)
 
         If Ds.Tables(0).Rows.Count > 0 Then
-            SQL = "select * into fi_giisftr_" & Format(Now, "ddmmyyyyhhmmss") & " from fi_giisftr where ref_no not in (select ref_no from fi_giishead)"
+            SQL = "select * into fi_giisftr_" & Format(Now, "ddMMyyyyHHmmss") & " from fi_giisftr where ref_no not in (select ref_no from fi_giishead)"
             ExecuteSQL(SQL, LocalMSG)
-            SQL = "delete from fi_giisftr where ref_no not in (select ref_no from fi_giishead)"
-            ExecuteSQL(SQL, LocalMSG)
+            If LocalMSG.Trim = "" Then
+                SQL = "delete from fi_giisftr where ref_no not in (select ref_no from fi_giishead)"
+                ExecuteSQL(SQL, LocalMSG)
+            End If
         End If
 
         If General_Variables.M_MS_Sql_Database = True Then
