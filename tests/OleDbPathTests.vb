@@ -96,4 +96,30 @@ Public Class OleDbPathTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TorveVanMain_GetDataSet_SERVER_NEW_ReadsTheRemoteServer()
+        Dim db = CurrencyDatabase()
+        Dim app = Assembly.Load("TorveVan")
+        Dim globals = app.GetType("TorveVan.General_Variables")
+        Dim main = app.GetType("TorveVan.Main")
+        ' The remote server of a CLIENT station, as the company record gives it (the login is sa).
+        Dim saved = globals.GetField("M_Company_Data").GetValue(Nothing)
+        Dim company = CType(saved, PrisaTro.Company_Data)
+        company.RSDB_Type = "SQL"
+        company.RServer_Name = db.Server
+        company.RSDB_Name = db.Name
+        company.RServer_PWD = TestDatabase.Password
+        company.RServer_PWD_POLICY = ""
+        globals.GetField("M_Company_Data").SetValue(Nothing, company)
+        Try
+            Dim read() As Object = {"select Currency_Short_Name from CurrencyMast", Nothing, "", False}
+            Dim ds = CType(Call_(main, Nothing, "GetDataSet_SERVER_NEW", read), DataSet)
+
+            Assert.Equal("", read(1))
+            Assert.Equal("EUR", ds.Tables(0).Rows(0)("Currency_Short_Name"))
+        Finally
+            globals.GetField("M_Company_Data").SetValue(Nothing, saved)
+        End Try
+    End Sub
+
 End Class
