@@ -390,6 +390,23 @@ Public Class BillingTests
     End Sub
 
     <Fact>
+    Public Sub WeightLabel_WithoutARateField_AddsTheItemAtItsPrice()
+        WithProgram(Sub(db, answers, mainScreen)
+                        ' Station Information's barcode settings: item code in 1-3, grams in 4-8, no rate field.
+                        db.Execute("update FI_StationMaster set PLU_ITEM_CD_START=1,PLU_ITEM_CD_LENGTH=3,PLU_AMOUNT_START=0,PLU_AMOUNT_LENGTH=0,PLU_WEIGHT_START=4,PLU_WEIGHT_LENGTH=5,PLU_RATE_START=0,PLU_RATE_LENGTH=0")
+                        Main.GetMethod("Set_Variables_from_FI_Company_MASTER").Invoke(Nothing, {""})
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              Dim code = bill.Controls.Find("Txt_Item_CD", True)(0)
+                                                              code.Text = "T0101250"
+                                                              GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(code, {New KeyEventArgs(Keys.Enter)})
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        Dim lines = db.Query("select ITEM_CD,QTY,RATE from FI_giisftr")
+                        Assert.Equal({"T01:1.25:5"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)).Trim() & ":" & CDbl(r(1)) & ":" & CDbl(r(2))))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ItemWithoutARate_IsRefused()
         WithProgram(Sub(db, answers, mainScreen)
                         Dim lines = -1
