@@ -334,6 +334,24 @@ Public Class BillingTests
     End Sub
 
     <Fact>
+    Public Sub Receipt_InTheRecordNoStyle_ListsTheLines()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CashierIn(answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_MB_Cash")
+                                                          End Sub)
+                        ' Location Information's receipt style RecordNo; the lines as the receipt print (Main.10) stages and reads them.
+                        db.Execute("update FI_Company_MASTER set Bill_Receipt_Print_Style='RecordNo'")
+                        Main.GetMethod("Set_Variables_from_FI_Company_MASTER").Invoke(Nothing, {""})
+                        Main.GetField("XXX_Invoice_No").SetValue(Nothing, CStr(db.Scalar("select REF_NO from FI_giishead_SETTLED")))
+                        Dim lines = db.Query(CStr(Main.GetMethod("M_Proc_Make_Receipt_String").Invoke(Nothing, {"Temp_Rnd_Receipt_Lines"})))
+                        Assert.Equal({"Tea:5", "Coffee:7.5"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("item_desc")).Trim() & ":" & CDbl(r("Rate"))))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Settle_TakesTheBalanceOnThePaymentScreen_AndSettles()
         WithProgram(Sub(db, answers, mainScreen)
                         CashierIn(answers, mainScreen)
