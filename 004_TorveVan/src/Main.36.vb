@@ -32,7 +32,7 @@ Partial Module Main
             DS_X = GetDataSet(sqlstr, X_Error)
         End If
 
-        If X_Error.Trim = "" Then
+        If X_Error.Trim = "" AndAlso DS_X.Tables.Count > 0 Then
             If DS_X.Tables(0).Rows.Count > 0 Then
                 If DS_X.Tables(0).Rows(0).Item("Generate_Sale_Invoice").ToString.Trim = "Yes" And M_Company_Data.MCB = "LOCAL" Then
                     ' X_MsgBoxThinkSoft_Processing must already be created before this runs.
