@@ -462,9 +462,11 @@ Partial Module Main
             ' New Byte(1024) holds 1025 bytes, and the file is read in chunks of that size.
             Dim X_General_read_byte As Byte() = New Byte(1024) {}
             Dim X_General_utf As New System.Text.UTF8Encoding(True)
+            Dim X_General_Decoder As System.Text.Decoder = X_General_utf.GetDecoder()
+            Dim X_General_read_char As Char() = New Char(X_General_utf.GetMaxCharCount(X_General_read_byte.Length)) {}
             Dim X_General_Bytes_Read As Integer = X_General_stream_File.Read(X_General_read_byte, 0, X_General_read_byte.Length)
             While X_General_Bytes_Read > 0
-                X_General_File_Buffer_Content &= X_General_utf.GetString(X_General_read_byte, 0, X_General_Bytes_Read)
+                X_General_File_Buffer_Content &= New String(X_General_read_char, 0, X_General_Decoder.GetChars(X_General_read_byte, 0, X_General_Bytes_Read, X_General_read_char, 0))
                 X_General_Bytes_Read = X_General_stream_File.Read(X_General_read_byte, 0, X_General_read_byte.Length)
             End While
             X_General_stream_File.Close()
