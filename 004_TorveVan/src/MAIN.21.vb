@@ -452,9 +452,9 @@ Partial Module Main
                                 If X_Search_Type = "Global" Then
                                     ' Global matches the typed text anywhere, otherwise only at
                                     ' the start: typing ch gives "[Name] like 'ch*'".
-                                    dv.RowFilter = "[" & X_Col_Name & "] like '*" & LBL_DISPALY.Text.Trim & "*'"
+                                    dv.RowFilter = "[" & X_Col_Name & "] like '*" & LBL_DISPALY.Text.Trim.Replace("'", "''") & "*'"
                                 Else
-                                    dv.RowFilter = "[" & X_Col_Name & "] like '" & LBL_DISPALY.Text.Trim & "*'"
+                                    dv.RowFilter = "[" & X_Col_Name & "] like '" & LBL_DISPALY.Text.Trim.Replace("'", "''") & "*'"
                                 End If
                             Else
                                 ' Typing 25 in a Qty column gives "Qty >=25". Text that is not a
