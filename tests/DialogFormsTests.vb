@@ -162,6 +162,18 @@ Public Class DialogFormsTests
         End Using
     End Sub
 
+    ''' <summary>After the location code changed, the next start's update gives the location its
+    ''' Main Dine-In Room again.</summary>
+    <Fact>
+    Public Sub StartUpUpdate_AfterTheLocationCodeChanged_SeedsTheLocationsTableGroup()
+        Dim db = StartedDatabase.Create()
+        db.Execute("update FI_TABLE_GROUP_MASTER set LOC_CODE = '00001'")
+        Using New ModalAnswerer
+            StartedDatabase.Main.GetMethod("StartUp_Update").Invoke(Nothing, Nothing)
+        End Using
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_TABLE_GROUP_MASTER where LOC_CODE = '00002' and TABLE_GRP_CD = 1 and TABLE_GRP_NAME = 'Main Dine-In Room'")))
+    End Sub
+
     ''' <summary>A port nothing listens on yet.</summary>
     Friend Shared Function FreePort() As Integer
         Dim probe As New TcpListener(IPAddress.Loopback, 0)

@@ -63,4 +63,16 @@ Partial Public Class BackOfficeTests
         Assert.Equal("T01 1 5 3.5 0", String.Join(" ", CStr(price.Rows(0)(0)).Trim(), CInt(price.Rows(0)(1)), CDbl(price.Rows(0)(2)), CDbl(price.Rows(0)(3)), CDbl(price.Rows(0)(4))))
     End Sub
 
+    ''' <summary>The happy-hour update on a database of the older detail layout that holds a row: the
+    ''' row's days are kept.</summary>
+    <Fact>
+    Public Sub HappyHourUpdate_OnTheOlderDetailLayoutWithARow_KeepsItsDays()
+        Dim db = BackOfficeDatabase()
+        db.Execute("drop table Discount_Scheme_Detail")
+        db.Execute("create table Discount_Scheme_Detail(Unique_ID int not null, Item_Cd varchar(50) not null, ItemId int not null, Offer_Rate decimal(18,3) not null, Org_Rate decimal(18,3) not null, Days_Allowed varchar(30) not null)")
+        db.Execute("insert into Discount_Scheme_Detail values(1, 'T01', 1, 4, 5, 'Mon,Tue')")
+        Main.GetMethod("HappyHourCreateModule").Invoke(Nothing, Nothing)
+        Assert.Equal("Mon,Tue", CStr(db.Scalar("select Days_Allowed from Discount_Scheme_Detail")))
+    End Sub
+
 End Class
