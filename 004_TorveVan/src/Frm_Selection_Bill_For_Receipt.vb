@@ -101,7 +101,7 @@ Public Class Frm_Selection_Bill_For_Receipt
     ''' </summary>
     Private Sub Load_Pending_Invoices(ByVal X_Mode As String)
         Dim X_Ds As DataSet = New DataSet
-        Dim X_IncludeCustomerID As Short = 0
+        Dim X_IncludeCustomerID As Long = 0
         Dim X_POS_Terminal_Access As String = "All"
         '*****************************************************************************
         X_Str = "SELECT Cashier_Settlement FROM FI_USERMAST WHERE User_ID=" & M_User_ID
@@ -124,7 +124,7 @@ Public Class Frm_Selection_Bill_For_Receipt
             Frm.ShowDialog()
             XX_OutSideFormRequest = True
             If Frm.X_Selected = True Then
-                ' X_IncludeCustomerID is a Short, so CallerIDNumber must fit in -32768 to 32767.
+                ' X_IncludeCustomerID is a Long, so it holds any CallerIDNumber.
                 X_IncludeCustomerID = Frm.fg1(Frm.fg1.Row, Frm.fg1.Cols.IndexOf("CallerIDNumber"))
             End If
             Frm.Dispose()
@@ -221,6 +221,8 @@ Public Class Frm_Selection_Bill_For_Receipt
         M_Proc_Fg_Beautification(fg1, True)
         For X As Short = 1 To fg1.Rows.Count - 1
             fg1.Rows(X).HeightDisplay = 40 '14 * 2
+        Next
+        For X As Short = 1 To fg1.Cols.Count - 1
             If X = 1 Then
                 fg1.Cols(X).Width = 60  'Mode
             ElseIf X = 2 Then
@@ -384,7 +386,7 @@ Public Class Frm_Selection_Bill_For_Receipt
             ' then leaves here with only the mode total filled in.
             Exit Sub
         End Try
-        If X_OrderType = 1 Or X_OrderType = 2 Then
+        If X_OrderType = 1 Or X_OrderType = 2 Or X_OrderType = 5 Or X_OrderType = 6 Then
             ' Dine-in and Counter bills are totalled by the shared D_C_P_REF_NO shown as ModeRef.
             X_Str = "select sum(Net_Amount) from FI_giishead where D_C_P_REF_NO='" & Replace(X_DCP_REF_NO, "'", "''") & "'"
 
@@ -656,6 +658,11 @@ Public Class Frm_Selection_Bill_For_Receipt
             If X_Ds.Tables(0).Rows.Count > 0 Then
                 Dim W As Boolean = False
                 W = M_Proc_Give_Discount_AUTO(XX_Invoice_Number, 0, X_Error)
+                If W = False Then
+                    Dim MsgBoxThinkSoft1 As New MsgBoxThinkSoft(M_MsgBox_Title, X_Error, "", True, 0, True)
+                    MsgBoxThinkSoft1.ShowDialog()
+                    MsgBoxThinkSoft1.Dispose()
+                End If
             End If
         End If
 
@@ -969,9 +976,9 @@ Public Class Frm_Selection_Bill_For_Receipt
                         MsgBoxThinkSoft.Dispose()
                     Else
                         XXX_Invoice_No = X_Invoice_NO
-                        X_Driver_Code = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Driver"))
-                        X_Driver_Name = Frm.fg1(X, Frm.fg1.Cols.IndexOf("CName"))
-                        X_Driver_Addl1 = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Addl1"))
+                        X_Driver_Code = Convert.ToString(Frm.fg1(X, Frm.fg1.Cols.IndexOf("Driver")))
+                        X_Driver_Name = Convert.ToString(Frm.fg1(X, Frm.fg1.Cols.IndexOf("CName")))
+                        X_Driver_Addl1 = Convert.ToString(Frm.fg1(X, Frm.fg1.Cols.IndexOf("Addl1")))
                         XX_Selected_Amount = Frm.fg1(X, Frm.fg1.Cols.IndexOf("Net Amount"))
                         X_Invoice_Date = Format(Frm.fg1(X, Frm.fg1.Cols.IndexOf("Date")), "dd/MM/yyyy")
                         X_Total_Amt += XX_Selected_Amount
@@ -1035,7 +1042,6 @@ Public Class Frm_Selection_Bill_For_Receipt
                     Exit Sub
                 End If
                 If X_Ds Is Nothing Then
-                    X_Ds.Dispose()
                     MsgBox("not create datasaet", MsgBoxStyle.Information)
                     Exit Sub
                 End If
