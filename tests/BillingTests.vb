@@ -558,4 +558,25 @@ Public Class BillingTests
                     End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ItemPages_OfEightyItems_AreThree()
+        WithProgram(Sub(db, answers, mainScreen)
+                        ' 80 items at the default 32 a page: two full pages and half a third.
+                        Dim tea = db.Query("select * from FI_ITMMAST where ITEM_CD='T01'")
+                        Dim columns = tea.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName).ToList()
+                        For i = 4 To 80
+                            tea.Rows(0)("ITEM_CD") = "T" & i.ToString("00")
+                            tea.Rows(0)("ITEM_DESC") = "Tea " & i
+                            tea.Rows(0)("ItemID") = i
+                            db.Execute("insert into FI_ITMMAST(" & String.Join(",", columns) & ") values(" & String.Join(",", columns.Select(Function(c, k) "@p" & k)) & ")", tea.Rows(0).ItemArray)
+                        Next
+                        Dim pages = -1
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              pages = UBound(DirectCast(bill.GetType().GetField("Pnl_Item_Array", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(bill), Panel()))
+                                                              Press(bill, "Cmd_MB_Cancel")
+                                                          End Sub)
+                        Assert.Equal(3, pages)
+                    End Sub)
+    End Sub
+
 End Class
