@@ -174,6 +174,32 @@ Public Class DialogFormsTests
         Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_TABLE_GROUP_MASTER where LOC_CODE = '00002' and TABLE_GRP_CD = 1 and TABLE_GRP_NAME = 'Main Dine-In Room'")))
     End Sub
 
+    <Fact>
+    Public Sub ItemNotes_RemovingOneOfTwoFreeNotes_KeepsTheOther()
+        Dim db = StartedDatabase.Create()
+        ' Free notes are stored under the non-barcode item NA.
+        db.Execute("insert into FI_ITMMAST (ITEM_CD, ITEM_DESC, BAR_CODE_NON_BAR_CODE, ItemID) values ('NA', 'Note', 'N', 99)")
+        Dim typed As New Queue(Of String)({"No ice", "Less sugar"})
+        Using answers As New ModalAnswerer, notes As New TorveVan.Frm_Remark_Selection("T01", "Tea")
+            answers.Answer = Function(f)
+                                 If f.GetType().Name <> "Frm_Key_Board_INPUT" Then Return False
+                                 ModalAnswerer.Find(Of TextBox)(f, "Txt_input").Text = typed.Dequeue()
+                                 ModalAnswerer.Find(Of Button)(f, "Cmd_MB_Select").PerformClick()
+                                 Return True
+                             End Function
+            notes.Show()
+            ' Sub main's idle handler enables the form again after each dialog, before the next click.
+            Dim enable As Action = Sub() StartedDatabase.Main.GetMethod("M_Proc_Enable_Forms_After_Dialog").Invoke(Nothing, {Nothing, EventArgs.Empty})
+            ModalAnswerer.Find(Of Button)(notes, "ThinkSoftLib0012").PerformClick()
+            enable()
+            ModalAnswerer.Find(Of Button)(notes, "ThinkSoftLib0012").PerformClick()
+            enable()
+            ModalAnswerer.Find(Of ListBox)(notes, "Lst_To").SelectedIndex = 1
+            ModalAnswerer.Find(Of Button)(notes, "Cmd_MB_Remove").PerformClick()
+            Assert.Equal({"No ice"}, notes.XX_Selected_Item_DS.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Name"))))
+        End Using
+    End Sub
+
     ''' <summary>A port nothing listens on yet.</summary>
     Friend Shared Function FreePort() As Integer
         Dim probe As New TcpListener(IPAddress.Loopback, 0)
