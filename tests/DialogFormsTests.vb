@@ -200,6 +200,26 @@ Public Class DialogFormsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ReprintOfTheLastSettledBill_IsLoggedUnderThatBill()
+        Dim db = StartedDatabase.Create()
+        Dim last = StartedDatabase.Main.GetField("MM_Last_Settled_Invoice_No")
+        ' Bill 7 was settled last; bill 3 was the last one printed before it. The station prints
+        ' receipts by design, none saved yet.
+        last.SetValue(Nothing, 7L)
+        StartedDatabase.Main.GetField("XXX_Invoice_No").SetValue(Nothing, "3")
+        Using StartedDatabase.Keep("M_FI_StationMaster")
+            StartedDatabase.SetStation("ReceiptPrintFormat", "Design")
+            StartedDatabase.SetStation("ReceiptPrinterName", "")
+            Using answers As New ModalAnswerer, dates As New TorveVan.Frm_Selection_Date("Reprint", 1)
+                dates.Show()
+                ModalAnswerer.Find(Of Button)(dates, "Cmd_MB_Print_Last_Settled_Invoice").PerformClick()
+            End Using
+        End Using
+        last.SetValue(Nothing, 0L)
+        Assert.Equal(7, CInt(db.Scalar("select BILL_NO from RECEIPT_REPRINT_RECORDS")))
+    End Sub
+
     ''' <summary>A port nothing listens on yet.</summary>
     Friend Shared Function FreePort() As Integer
         Dim probe As New TcpListener(IPAddress.Loopback, 0)
