@@ -220,6 +220,26 @@ Public Class DialogFormsTests
         Assert.Equal(7, CInt(db.Scalar("select BILL_NO from RECEIPT_REPRINT_RECORDS")))
     End Sub
 
+    <Fact>
+    Public Sub PendingBills_OfACorporateCustomerNumberedAbove32767_AreListed()
+        Dim db = StartedDatabase.Create()
+        db.Execute("insert into FI_Caller_Master (CallerIDNumber, CallerID, FName, Caller_Type, Status) values (40000, '0501112223', 'Rania', 1, 1)")
+        db.Execute("insert into FI_GIISHEAD (REF_NO, D_C_P_REF_NO, OrderType, CustomerID, REF_DATE, Net_Amount, Print_Seq_Number_Bill, LOC_CODE) values (31, 'C1', 4, 40000, @p0, 10, 0, '00002')", DateTime.Now)
+        Using answers As New ModalAnswerer, bills As New TorveVan.Frm_Selection_Bill_For_Receipt
+            answers.Answer = Function(f)
+                                 If f.GetType().Name <> "Frm_Help" Then Return False
+                                 ModalAnswerer.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "fg1").Row = 1
+                                 ModalAnswerer.Find(Of Button)(f, "Cmd_Select").PerformClick()
+                                 Return True
+                             End Function
+            bills.Show()
+            ModalAnswerer.Find(Of Button)(bills, "Cmd_MB_Corporate_Sale").PerformClick()
+            Dim grid = ModalAnswerer.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(bills, "fg1")
+            Assert.Equal(2, grid.Rows.Count)
+            Assert.Equal(31, CInt(grid(1, grid.Cols.IndexOf("Invoice No"))))
+        End Using
+    End Sub
+
     ''' <summary>A port nothing listens on yet.</summary>
     Friend Shared Function FreePort() As Integer
         Dim probe As New TcpListener(IPAddress.Loopback, 0)
