@@ -28,6 +28,9 @@ Public NotInheritable Class TestDatabase
     Public Shared Function Create() As TestDatabase
         Dim server = Environment.GetEnvironmentVariable("TEST_SQL_SERVER")
         If String.IsNullOrEmpty(server) Then Throw New InvalidOperationException("TEST_SQL_SERVER is not set: run the tests with tests/run")
+        ' The program's pooled connections to earlier tests' databases stay open on the stand-in,
+        ' one file each, until the run runs out of open files; they are closed here.
+        SqlConnection.ClearAllPools()
         Dim db As New TestDatabase(server, "T" & Guid.NewGuid().ToString("N").Substring(0, 16))
         Dim script = File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(TestDatabase).Assembly.Location), "Schema.sql"))
         For Each batch In Regex.Split(script, "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
