@@ -265,8 +265,8 @@ Partial Public Class Transactions
                 l_SQL2 = l_SQL2 & ",'" & X_Dt.Rows(l_Tpv)("Other_Charge").ToString.Trim.Replace("'", "''") & "'"
 
                 l_SQL1 = l_SQL1 & ",SalePer_Id"
-                ' The Short id is widened to Integer and written as an unquoted number.
-                l_SQL2 = l_SQL2 & "," & CStr(CInt(m_SalePer_Id))
+                ' The Short id is written as an unquoted number.
+                l_SQL2 = l_SQL2 & "," & CStr(m_SalePer_Id)
                 l_SQL1 = l_SQL1 & ",Discount_Amount"
                 l_SQL2 = l_SQL2 & "," & M_Proc_Sql_Number(X_Dt.Rows(l_Tpv)("Discount_Amount"))
                 l_SQL1 = l_SQL1 & ",TERMS_OF_PAYMENT"
