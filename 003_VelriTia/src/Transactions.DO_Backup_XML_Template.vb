@@ -235,7 +235,7 @@ Partial Public Class Transactions
                     If mDs_XML.Tables(Table_Index).TableName.ToUpper().Trim = "FI_GIISFTR_RM_CONSUMPTION" Then
                         ' REF_DATE is passed as text in dd-MMM-yyyy, for example 01-Mar-2014 under
                         ' an English culture.
-                        If Not PROC_FI_GIISFTR_RM_CONSUMPTIONByVal(mDOC_Number, mDs_XML.Tables(Table_Index), Format(CDate(mDs_XML.Tables(0).Rows(0).Item("REF_DATE")), "dd-MMM-yyyy").ToString.Trim, X_Return_String) Then Err.Raise(999, "999", X_Return_String)
+                        If Not PROC_FI_GIISFTR_RM_CONSUMPTION(mDOC_Number, mDs_XML.Tables(Table_Index), Format(CDate(mDs_XML.Tables(0).Rows(0).Item("REF_DATE")), "dd-MMM-yyyy").ToString.Trim, X_Return_String) Then Err.Raise(999, "999", X_Return_String)
                     End If
                 Next
 

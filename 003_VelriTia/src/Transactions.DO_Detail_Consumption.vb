@@ -373,7 +373,7 @@ Partial Public Class Transactions
     ''' Inserts one consumption row per table row, stopping at the first failure.
     ''' X_Ref_Date_DDMMMYYYY must already be formatted text, because it is only quote-escaped.
     ''' </summary>
-    Private Function PROC_FI_GIISFTR_RM_CONSUMPTIONByVal(ByVal X_Genrrated_DO_No As String, ByVal X_Table As DataTable, ByVal X_Ref_Date_DDMMMYYYY As String, ByRef X_Return_String As String) As Boolean
+    Private Function PROC_FI_GIISFTR_RM_CONSUMPTION(ByVal X_Genrrated_DO_No As String, ByVal X_Table As DataTable, ByVal X_Ref_Date_DDMMMYYYY As String, ByRef X_Return_String As String) As Boolean
         Dim SQL As String = ""
         Dim RESULT As String = ""
 

@@ -343,7 +343,7 @@ Partial Public Class Transactions
 
                     If mDs.Tables(mCntr).TableName.ToUpper.Trim = "FI_GIISFTR_RM_CONSUMPTION" Then
                         ' The document date is passed as text in dd-MMM-yyyy form.
-                        If PROC_FI_GIISFTR_RM_CONSUMPTIONByVal(mRefNo, mDs.Tables(mCntr), Format(CDate(mDs.Tables(0).Rows(0)("REF_DATE")), "dd-MMM-yyyy").ToString.Trim, X_Return_String) = False Then
+                        If PROC_FI_GIISFTR_RM_CONSUMPTION(mRefNo, mDs.Tables(mCntr), Format(CDate(mDs.Tables(0).Rows(0)("REF_DATE")), "dd-MMM-yyyy").ToString.Trim, X_Return_String) = False Then
                             Err.Raise(999, "999", X_Return_String)
                         End If
                     End If
