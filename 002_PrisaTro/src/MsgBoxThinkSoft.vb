@@ -90,13 +90,13 @@ Public Class MsgBoxThinkSoft
 
     Private Sub Cmd_MB_Yes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_Yes.Click
         ' Hides instead of closing so the caller can still read X_Return_Value.
-        Me.X_Return_Value = 1
+        Me.X_Return_Value = Buttons_MsgBox.BUTTON_YES
         Me.Hide()
     End Sub
 
 
     Private Sub Cmd_MB_No_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_MB_No.Click
-        Me.X_Return_Value = 0
+        Me.X_Return_Value = Buttons_MsgBox.BUTTON_NO
         Me.Hide()
     End Sub
 
