@@ -502,7 +502,7 @@ Partial Public Class Frm_Itmmast
         If CStr(LBL_ACTION.Tag) = "DELETE" Then
             Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to delete item : " & TXT_ITEM_DESC.Text.Trim & "  ......?", "YesNo", True)
             X_MsgBox.ShowDialog()
-            Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = 1)
+            Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES)
             X_MsgBox.Dispose()
             If X_Yes = False Then Exit Sub
         End If
