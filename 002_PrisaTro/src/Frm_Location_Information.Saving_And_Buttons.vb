@@ -296,7 +296,7 @@ Partial Public Class Frm_Location_Information
     Private Sub Cmd_MB_Remov_Settings_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cmd_MB_Remov_Settings.Click
         Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Remove the remote and cloud server settings......?", "YesNo", True)
         X_MsgBox.ShowDialog()
-        Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = 1)
+        Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES)
         X_MsgBox.Dispose()
         If X_Yes = False Then Exit Sub
         For Each X_Text As TextBox In New TextBox() {Txt_RServer_Name, Txt_RServer_PWD, Txt_RServer_PWD_POLICY, Txt_RSDB_Name, Txt_RMAccess_File, Txt_Cloud_Server_Name, Txt_Cloud_DB_Name, Txt_Cloud_DB_User_Name, Txt_Cloud_DB_Pwd}
