@@ -15,7 +15,7 @@ Partial Public Class Reports
         X_Filt_Date_Column_Name = ""
         Dim Sq As String = PrisaTro_General_Variables.M_Proc_Generate_Temp_File_Name(PrisaTro_General_Variables.M_User_Name, True, "")
         Dim Sq1 As String = PrisaTro_General_Variables.M_Proc_Generate_Temp_File_Name(PrisaTro_General_Variables.M_User_Name, True, "Te")
-        Dim Happy As String = "============="
+        Dim X_Line As String = "============="
         X_Str = "Create table tempX(type varchar(50),Amount float) "
         X_Str = X_Str.Replace("tempX", Sq)
         ExecuteSQL_Current_Session(X_Str, X_Error)
@@ -55,7 +55,7 @@ Partial Public Class Reports
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
 
-        X_Str = "insert into " & Sq & "(Type) values('" & Happy & "')"
+        X_Str = "insert into " & Sq & "(Type) values('" & X_Line & "')"
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "insert into " & Sq & "(Type,Amount) select"
@@ -82,7 +82,7 @@ Partial Public Class Reports
 
 
 
-        X_Str = "insert into " & Sq & "(Type) values('" & Happy & "')"
+        X_Str = "insert into " & Sq & "(Type) values('" & X_Line & "')"
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
 
@@ -122,7 +122,7 @@ Partial Public Class Reports
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
 
-        X_Str = "insert into " & Sq & "(Type) values('" & Happy & "')"
+        X_Str = "insert into " & Sq & "(Type) values('" & X_Line & "')"
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "insert into " & Sq & "(Type,Amount) "
@@ -154,7 +154,7 @@ Partial Public Class Reports
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
 
-        X_Str = "insert into " & Sq & "(Type) values('" & Happy & "')"
+        X_Str = "insert into " & Sq & "(Type) values('" & X_Line & "')"
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "select "
@@ -206,13 +206,13 @@ Partial Public Class Reports
         X_Str = X_Str & " group by GrpName"
         X_Str = X_Str & " Order by GrpName"
         ExecuteSQL_Current_Session(X_Str, X_Error)
-        X_Str = "insert into " & Sq & "(Type) values('" & Happy & "')"
+        X_Str = "insert into " & Sq & "(Type) values('" & X_Line & "')"
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "insert into " & Sq & "(Type,Amount) "
         X_Str = X_Str & "select 'Gross Amt.',sum(Amount) from " & Sq1
         ExecuteSQL_Current_Session(X_Str, X_Error)
-        X_Str = "insert into " & Sq & "(Type) values('" & Happy & "')"
+        X_Str = "insert into " & Sq & "(Type) values('" & X_Line & "')"
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "insert into " & Sq & "(Type,Amount) "
@@ -267,13 +267,13 @@ Partial Public Class Reports
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
 
-        X_Str = "insert into " & Sq & "(Type) values('" & Happy & "')"
+        X_Str = "insert into " & Sq & "(Type) values('" & X_Line & "')"
         ExecuteSQL_Current_Session(X_Str, X_Error)
         X_Str = "insert into " & Sq & "(Type,Amount) "
         X_Str = X_Str & "select 'Net Amt.',sum(Amount) from " & Sq1
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
-        X_Str = "insert into " & Sq & "(Type) values('" & Happy & "')"
+        X_Str = "insert into " & Sq & "(Type) values('" & X_Line & "')"
         ExecuteSQL_Current_Session(X_Str, X_Error)
 
         X_Str = "select item_Desc"
