@@ -287,18 +287,18 @@ Partial Public Class Frm_Sale_Summary
             a.Dispose()
             Exit Sub
         End If
-        Dim XX_TK As String = ""
-        Dim XX_SS As String = ""
+        Dim XX_From_Date As String = ""
+        Dim XX_To_Date As String = ""
         If XX_CSD = "Cashier Date" Then
-            XX_TK = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
-            XX_SS = Format(Dt_To.Value, "dd-MMM-yyyy 23:59").Trim
+            XX_From_Date = Format(Dt_From.Value, "dd-MMM-yyyy 00:00").Trim
+            XX_To_Date = Format(Dt_To.Value, "dd-MMM-yyyy 23:59").Trim
         Else
-            XX_TK = Format(Dt_From.Value, "dd-MMM-yyyy hh:mm tt").Trim
-            XX_SS = Format(Dt_To.Value, "dd-MMM-yyyy hh:mm tt").Trim
+            XX_From_Date = Format(Dt_From.Value, "dd-MMM-yyyy hh:mm tt").Trim
+            XX_To_Date = Format(Dt_To.Value, "dd-MMM-yyyy hh:mm tt").Trim
         End If
         ' The query gets the remembered XX_Selected_Locations rather than a value local to this
         ' click.
-        X_Ds = X.Sale_Summary2_Item_Payment(XX_TK, XX_SS, XX_CSD, XX_Selected_Locations, X_Error)
+        X_Ds = X.Sale_Summary2_Item_Payment(XX_From_Date, XX_To_Date, XX_CSD, XX_Selected_Locations, X_Error)
         If X_Error.Trim <> "" Then
             MsgBox(X_Error, MsgBoxStyle.Exclamation, M_MsgBox_Title)
             Exit Sub
