@@ -547,10 +547,9 @@ Partial Public Class Frm_FI_StationMaster
     End Sub
 
     Private Sub Cmd_Mb_delete_Old_Pending_Email_Click(sender As Object, e As EventArgs) Handles Cmd_Mb_delete_Old_Pending_Email.Click
-        ' MsgBox returns 6 for Yes. DefaultButton2 makes No the default, so pressing Enter does
-        ' not delete.
+        ' DefaultButton2 makes No the default, so pressing Enter does not delete.
         Dim mYN As Int16 = MsgBox("Are you sure to delete all Pending Email if any.....?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, General_Variables.M_MsgBox_Title)
-        If mYN <> 6 Then
+        If mYN <> MsgBoxResult.Yes Then
             Exit Sub
         End If
 
