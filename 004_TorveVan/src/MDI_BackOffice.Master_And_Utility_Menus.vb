@@ -285,10 +285,6 @@ Partial Public Class MDI_BackOffice
         XX_Show_Form(New Frm_Purchase_Return(True, M_User_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_Company_Data.LOC_CODE.Trim))
     End Sub
 
-    ''' <summary>
-    ''' Posts again to the back office every settled bill of this location that has no
-    ''' back-office invoice yet.
-    ''' </summary>
     Private Sub Mnu_Issue_Monthly_Coupon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Issue_Monthly_Coupon.Click
         Dim X_Str As String = "select RecordID,CustomerID,Food_Ref_no,Food_Name,Ref_Code,From_Dt,To_Dt,Amount,Rec_Amount,Disc_Amt,Bill_Amt_Without_Disc,Remarks,Cashier_Process_ID"
         X_Str = X_Str & " from FI_MONTHLY_OFFER_TRANS where loc_code=? order by RecordID"
@@ -317,6 +313,10 @@ Partial Public Class MDI_BackOffice
         XX_Message("SMS sent to Customers : " & X_Ds.Tables(0).Rows.Count)
     End Sub
 
+    ''' <summary>
+    ''' Posts again to the back office every settled bill of this location that has no
+    ''' back-office invoice yet.
+    ''' </summary>
     Private Sub Mnu_ReProcess_BackOffice_Invoice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_ReProcess_BackOffice_Invoice.Click
         M_Frm_Main_Entry.XX_Upload_Sales_To_BackOffice()
     End Sub
