@@ -43,8 +43,8 @@ Namespace ADODB
         ''' <summary>1 (adStateOpen) while open, else 0 (adStateClosed).</summary>
         Public ReadOnly Property State As Integer
             Get
-                If SqlConnection IsNot Nothing AndAlso SqlConnection.State = ConnectionState.Open Then Return 1
-                Return 0
+                If SqlConnection IsNot Nothing AndAlso SqlConnection.State = ConnectionState.Open Then Return ObjectStateEnum.adStateOpen
+                Return ObjectStateEnum.adStateClosed
             End Get
         End Property
 
