@@ -241,10 +241,10 @@ Partial Module Main
             SetForegroundWindow(lt_hwnd)
 
             If IsIconic(lt_hwnd) Then
-                ' 9 restores a minimized window; 5 shows it at its current size and place.
-                ShowWindow(lt_hwnd, 9)
+                ' SW_RESTORE restores a minimized window; SW_SHOW shows it at its current size and place.
+                ShowWindow(lt_hwnd, SW_RESTORE)
             Else
-                ShowWindow(lt_hwnd, 5)
+                ShowWindow(lt_hwnd, SW_SHOW)
             End If
         End If
 
