@@ -114,12 +114,12 @@ Partial Module Main
             M_Mode_Type = M_Proc_Mode_Type_Select(CShort(ds.Tables(0).Rows(0)("OrderType").ToString()))
 
             If M_Mode_Type = Mode_Type.Dine_IN Then
-                lbl_pax.Text = CStr(ds.Tables(0).Rows(0).Item("pax").ToString.Trim())
-                lbl_tables.Text = CStr(ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim())
-                Mode_Res = "Mode : Dine IN,Selected Table : " & CStr(ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim())
+                lbl_pax.Text = ds.Tables(0).Rows(0).Item("pax").ToString.Trim()
+                lbl_tables.Text = ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim()
+                Mode_Res = "Mode : Dine IN,Selected Table : " & ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim()
             End If
             If M_Mode_Type = Mode_Type.Counter Then
-                Mode_Res = "Mode : Counter,Selected Counter : " & CStr(ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim())
+                Mode_Res = "Mode : Counter,Selected Counter : " & ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim()
                 lbl_pax.Visible = False
                 lbl_pax.Visible = False
                 If Not lbl_pax_caption Is Nothing Then
@@ -130,12 +130,12 @@ Partial Module Main
                 If Not lbl_pax_caption Is Nothing Then
                     lbl_pax_caption.Text = "Driver"
                 End If
-                lbl_pax.Text = CStr(ds.Tables(0).Rows(0).Item("Driver_Name").ToString.Trim())
+                lbl_pax.Text = ds.Tables(0).Rows(0).Item("Driver_Name").ToString.Trim()
                 If Not lbl_tables_caption Is Nothing Then
                     lbl_tables_caption.Text = "Driver ID"
                 End If
 
-                lbl_tables.Text = CStr(ds.Tables(0).Rows(0).Item("Driver_ID").ToString.Trim())
+                lbl_tables.Text = ds.Tables(0).Rows(0).Item("Driver_ID").ToString.Trim()
             ElseIf M_Mode_Type = Mode_Type.Drive_Through Then
                 Mode_Res = "Mode : Driver Through"
             ElseIf M_Mode_Type = Mode_Type.Corporate Then
@@ -149,17 +149,17 @@ Partial Module Main
             lbl_Bill_Date.Text = Format(CDate(ds.Tables(0).Rows(0)("ref_date")), M_Date_Format & " hh:mm tt")
             lbl_Bill_Date.Tag = CDate(ds.Tables(0).Rows(0)("ref_date"))
             lbl_Station_ID.Text = ds.Tables(0).Rows(0)("StationID").ToString.Trim()
-            If M_Mode_Type <> Mode_Type.Delivery Then lbl_tables.Text = CStr(ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim())
+            If M_Mode_Type <> Mode_Type.Delivery Then lbl_tables.Text = ds.Tables(0).Rows(0).Item("D_C_P_REF_NO").ToString.Trim()
             lbl_user_name.Text = ds.Tables(0).Rows(0)("UserName").ToString.Trim()
             lbl_CustomerID.Text = ds.Tables(0).Rows(0)("CustomerID").ToString.Trim()
             lbl_bill_note.Text = ds.Tables(0).Rows(0)("bill_note").ToString.Trim()
             ' Handed back to the caller as text through the ByRef parameter.
-            X_Disc_Per = (CStr(ds.Tables(0).Rows(0)("Disc_per").ToString.Trim()))
+            X_Disc_Per = ds.Tables(0).Rows(0)("Disc_per").ToString.Trim()
             If Not TXT_TRN_NO Is Nothing Then
-                TXT_TRN_NO.Text = (CStr(ds.Tables(0).Rows(0)("TRN").ToString.Trim()))
+                TXT_TRN_NO.Text = ds.Tables(0).Rows(0)("TRN").ToString.Trim()
             End If
             If Not Disc_Remark_H Is Nothing Then
-                Disc_Remark_H.Text = (CStr(ds.Tables(0).Rows(0)("Disc_Remark_H").ToString.Trim()))
+                Disc_Remark_H.Text = ds.Tables(0).Rows(0)("Disc_Remark_H").ToString.Trim()
             End If
 
             ' The Int16 counter limits the loop to 32,767 lines.
@@ -170,64 +170,64 @@ Partial Module Main
                 fg1(fg1.Rows.Count - 1, 0) = fg1.Rows.Count - 1
                 ' Columns are found by name, so the grid must already define every column named
                 ' here.
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Code")) = CStr(ds.Tables(0).Rows(i).Item("ITEM_CD").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Name")) = CStr(ds.Tables(0).Rows(i).Item("ITEM_DESC").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Qty")) = CStr(ds.Tables(0).Rows(i).Item("QTY").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Rate")) = CStr(ds.Tables(0).Rows(i).Item("RATE").ToString.Trim())
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Code")) = ds.Tables(0).Rows(i).Item("ITEM_CD").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Name")) = ds.Tables(0).Rows(i).Item("ITEM_DESC").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Qty")) = ds.Tables(0).Rows(i).Item("QTY").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Rate")) = ds.Tables(0).Rows(i).Item("RATE").ToString.Trim()
                 ' Both strings are converted to numbers at run time, so "2" times "12.50" gives
                 ' 25. A blank or non-numeric qty or rate throws.
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Amount")) = CStr(ds.Tables(0).Rows(i).Item("QTY").ToString.Trim()) * CStr(ds.Tables(0).Rows(i).Item("Rate").ToString.Trim())
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Amount")) = ds.Tables(0).Rows(i).Item("QTY").ToString.Trim() * ds.Tables(0).Rows(i).Item("Rate").ToString.Trim()
 
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("KOTNO")) = CStr(ds.Tables(0).Rows(i).Item("KOTNO").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Punch D.Time")) = CStr(ds.Tables(0).Rows(i).Item("FTR_REF_DATE").ToString.Trim())
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("KOTNO")) = ds.Tables(0).Rows(i).Item("KOTNO").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Punch D.Time")) = ds.Tables(0).Rows(i).Item("FTR_REF_DATE").ToString.Trim()
 
 
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("USERID")) = CStr(ds.Tables(0).Rows(i).Item("userID2").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("USERNAME")) = CStr(ds.Tables(0).Rows(i).Item("userName2").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("STATIONID")) = CStr(ds.Tables(0).Rows(i).Item("StationID2").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("STATIONNAME")) = CStr(ds.Tables(0).Rows(i).Item("StationName2").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("BAR_CODE_NON_BAR_CODE")) = CStr(ds.Tables(0).Rows(i).Item("BARCODENONBARCODE").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Service_Provider_Require")) = CStr(ds.Tables(0).Rows(i).Item("ServiceProviderRequire").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Service_Provider_ID")) = CStr(ds.Tables(0).Rows(i).Item("Service_Provider_ID").ToString.Trim())
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("USERID")) = ds.Tables(0).Rows(i).Item("userID2").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("USERNAME")) = ds.Tables(0).Rows(i).Item("userName2").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("STATIONID")) = ds.Tables(0).Rows(i).Item("StationID2").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("STATIONNAME")) = ds.Tables(0).Rows(i).Item("StationName2").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("BAR_CODE_NON_BAR_CODE")) = ds.Tables(0).Rows(i).Item("BARCODENONBARCODE").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Service_Provider_Require")) = ds.Tables(0).Rows(i).Item("ServiceProviderRequire").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Service_Provider_ID")) = ds.Tables(0).Rows(i).Item("Service_Provider_ID").ToString.Trim()
                 If ds.Tables(0).Columns.IndexOf("Service_Provider_Name") > 0 Then
-                    fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Service_Provider_Name")) = CStr(ds.Tables(0).Rows(i).Item("Service_Provider_Name").ToString.Trim())
+                    fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Service_Provider_Name")) = ds.Tables(0).Rows(i).Item("Service_Provider_Name").ToString.Trim()
                 Else
                     fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Service_Provider_Name")) = ""
                 End If
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("ItemID")) = CStr(ds.Tables(0).Rows(i).Item("ItemID").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("ComboID")) = CStr(ds.Tables(0).Rows(i).Item("ComboID").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("IMEI_Req")) = CStr(ds.Tables(0).Rows(i).Item("IMEIReq").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("IMEI1_NO")) = CStr(ds.Tables(0).Rows(i).Item("IMEI1").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("IMEI2_NO")) = CStr(ds.Tables(0).Rows(i).Item("IMEI2").ToString.Trim())
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("ItemID")) = ds.Tables(0).Rows(i).Item("ItemID").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("ComboID")) = ds.Tables(0).Rows(i).Item("ComboID").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("IMEI_Req")) = ds.Tables(0).Rows(i).Item("IMEIReq").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("IMEI1_NO")) = ds.Tables(0).Rows(i).Item("IMEI1").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("IMEI2_NO")) = ds.Tables(0).Rows(i).Item("IMEI2").ToString.Trim()
 
                 If IsDBNull(ds.Tables(0).Rows(i).Item("Item_Return_Remark")) Then
                     fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Item_Return_Remark")) = ""
                 Else
-                    fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Item_Return_Remark")) = CStr(ds.Tables(0).Rows(i).Item("Item_Return_Remark").ToString.Trim())
+                    fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Item_Return_Remark")) = ds.Tables(0).Rows(i).Item("Item_Return_Remark").ToString.Trim()
                 End If
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Rate_WOT")) = CStr(ds.Tables(0).Rows(i).Item("Rate_WOT").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX1_RAmt")) = CStr(ds.Tables(0).Rows(i).Item("TAX1_RAmt").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX2_RAmt")) = CStr(ds.Tables(0).Rows(i).Item("TAX2_RAmt").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Rate_WTT")) = CStr(ds.Tables(0).Rows(i).Item("Rate_WTT").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX_Price_Mode")) = CStr(ds.Tables(0).Rows(i).Item("TAX_Price_Mode").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX1_Per")) = CStr(ds.Tables(0).Rows(i).Item("TAX1").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX2_Per")) = CStr(ds.Tables(0).Rows(i).Item("TAX2").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("MC_PER")) = CStr(ds.Tables(0).Rows(i).Item("MC_PER").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("MC_AMT")) = CStr(ds.Tables(0).Rows(i).Item("MC_AMT").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("SC_PER")) = CStr(ds.Tables(0).Rows(i).Item("SC_PER").ToString.Trim())
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("SC_AMT")) = CStr(ds.Tables(0).Rows(i).Item("SC_AMT").ToString.Trim())
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Rate_WOT")) = ds.Tables(0).Rows(i).Item("Rate_WOT").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX1_RAmt")) = ds.Tables(0).Rows(i).Item("TAX1_RAmt").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX2_RAmt")) = ds.Tables(0).Rows(i).Item("TAX2_RAmt").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Rate_WTT")) = ds.Tables(0).Rows(i).Item("Rate_WTT").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX_Price_Mode")) = ds.Tables(0).Rows(i).Item("TAX_Price_Mode").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX1_Per")) = ds.Tables(0).Rows(i).Item("TAX1").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("TAX2_Per")) = ds.Tables(0).Rows(i).Item("TAX2").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("MC_PER")) = ds.Tables(0).Rows(i).Item("MC_PER").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("MC_AMT")) = ds.Tables(0).Rows(i).Item("MC_AMT").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("SC_PER")) = ds.Tables(0).Rows(i).Item("SC_PER").ToString.Trim()
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("SC_AMT")) = ds.Tables(0).Rows(i).Item("SC_AMT").ToString.Trim()
                 ' Defaults to ITEM_DESC. It is replaced only when Name_Display is non-null and not
                 ' blank.
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Name_Display")) = CStr(ds.Tables(0).Rows(i).Item("ITEM_DESC").ToString.Trim())
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Name_Display")) = ds.Tables(0).Rows(i).Item("ITEM_DESC").ToString.Trim()
                 If ds.Tables(0).Columns.IndexOf("Name_Display") > 0 Then
                     If IsDBNull(ds.Tables(0).Rows(i)("Name_Display")) = False Then
-                        If CStr(ds.Tables(0).Rows(i)("Name_Display").ToString.Trim) <> "" Then
-                            fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Name_Display")) = CStr(ds.Tables(0).Rows(i).Item("Name_Display").ToString.Trim())
+                        If ds.Tables(0).Rows(i)("Name_Display").ToString.Trim <> "" Then
+                            fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Name_Display")) = ds.Tables(0).Rows(i).Item("Name_Display").ToString.Trim()
                         End If
                     End If
                 End If
 
-                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Record_No")) = CStr(ds.Tables(0).Rows(i).Item("Record_No").ToString.Trim())
+                fg1(fg1.Rows.Count - 1, fg1.Cols.IndexOf("Record_No")) = ds.Tables(0).Rows(i).Item("Record_No").ToString.Trim()
             Next
 
             ' The format follows the company rate decimals. For example, 1234.5 shows as
