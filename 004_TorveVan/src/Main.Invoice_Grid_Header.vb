@@ -173,9 +173,9 @@ Partial Module Main
             ' keeps every later column at the same position whatever the setting is.
             If General_Variables.M_IMEI_REQUIRED = False Then
                 ' The names here must match the names set just above, character for character.
-                .Cols(CInt(.Cols.IndexOf("IMEI_Req").ToString.Trim)).Visible = False
-                .Cols(CInt(.Cols.IndexOf("IMEI1_NO").ToString.Trim)).Visible = False
-                .Cols(CInt(.Cols.IndexOf("IMEI2_NO").ToString.Trim)).Visible = False
+                .Cols(.Cols.IndexOf("IMEI_Req")).Visible = False
+                .Cols(.Cols.IndexOf("IMEI1_NO")).Visible = False
+                .Cols(.Cols.IndexOf("IMEI2_NO")).Visible = False
             End If
             .Cols.Count += 1
             .Cols(.Cols.Count - 1).Name = "Item_Return_Remark"
