@@ -175,9 +175,9 @@ Partial Module Main
         ' lookups by name keep working whatever the setting. The names used here must match the
         ' Names set above.
         If M_IMEI_REQUIRED = False Then
-            fg1.Cols(CInt(fg1.Cols.IndexOf("IMEI_Req").ToString.Trim)).Visible = False
-            fg1.Cols(CInt(fg1.Cols.IndexOf("IMEI1_NO").ToString.Trim)).Visible = False
-            fg1.Cols(CInt(fg1.Cols.IndexOf("IMEI2_NO").ToString.Trim)).Visible = False
+            fg1.Cols(fg1.Cols.IndexOf("IMEI_Req")).Visible = False
+            fg1.Cols(fg1.Cols.IndexOf("IMEI1_NO")).Visible = False
+            fg1.Cols(fg1.Cols.IndexOf("IMEI2_NO")).Visible = False
         End If
 
 
