@@ -27,15 +27,15 @@ Partial Module Main
 
         ' Ratios are taken once from the target size and passed unchanged into the recursion, so
         ' each level scales positions within its own parent.
-        ry = CDbl(Xh / 600)
-        rx = CDbl(Xw / 800)
+        ry = Xh / 600
+        rx = Xw / 800
 
         If FX IsNot Nothing Then
         Else
             For Each z As Windows.Forms.Control In X_Form.Controls
                 If z.GetType Is GetType(gTimePickerControl.gTimePicker) Then
-                    sy = CDbl(z.Height)
-                    sx = CDbl(z.Width)
+                    sy = z.Height
+                    sx = z.Width
                 End If
                 ' Any error on this control is skipped, and the remaining steps still run. The
                 ' handler is reset at the end of each pass and set again here for the next
