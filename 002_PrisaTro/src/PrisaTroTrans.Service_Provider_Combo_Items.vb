@@ -234,7 +234,7 @@ Partial Public Class PrisaTroTrans
             mMsgBox.Dispose()
 
             ' Fallback color used after any error: alpha 255, red 75, green 0, blue 130.
-            mColor = System.Drawing.Color.FromArgb(CInt(CType(255, Byte)), CInt(CType(75, Byte)), CInt(CType(0, Byte)), CInt(CType(130, Byte)))
+            mColor = System.Drawing.Color.FromArgb(255, 75, 0, 130)
             Return mColor
         End Try
 
