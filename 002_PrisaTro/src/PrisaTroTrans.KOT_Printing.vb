@@ -358,7 +358,7 @@ Partial Public Class PrisaTroTrans
                 ' shows by default.
                 Dim pstd_PritnController As StandardPrintController
                 pstd_PritnController = New StandardPrintController
-                print_Document.PrintController = CType(pstd_PritnController, PrintController)
+                print_Document.PrintController = pstd_PritnController
 
                 print_Document.Print()
 
