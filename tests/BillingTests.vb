@@ -326,7 +326,7 @@ Public Class BillingTests
                         Assert.Equal(1, paid.Rows.Count)
                         Assert.Equal(1, CInt(paid.Rows(0)(0)))
                         Assert.Equal(12.5, CDbl(paid.Rows(0)(2)))
-                        ' The lines as the receipt print (Main.19) stages and reads them, at their rates.
+                        ' The lines as the receipt print (M_Proc_Print_Receipt_01) stages and reads them, at their rates.
                         Main.GetField("XXX_Invoice_No").SetValue(Nothing, CStr(db.Scalar("select REF_NO from FI_giishead_SETTLED")))
                         Dim lines = db.Query(CStr(Main.GetMethod("M_Proc_Make_Invoice_String").Invoke(Nothing, {"Temp_Rnd_Receipt_Lines", "Receipt"})))
                         Assert.Equal({"Coffee:7.5:7.5", "Tea:5:5"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("item_desc")).Trim() & ":" & CDbl(r("Rate")) & ":" & CDbl(r("Org_Rate"))))
@@ -342,7 +342,7 @@ Public Class BillingTests
                                                               ClickItem(bill, "T02")
                                                               Press(bill, "Cmd_MB_Cash")
                                                           End Sub)
-                        ' Location Information's receipt style RecordNo; the lines as the receipt print (Main.10) stages and reads them.
+                        ' Location Information's receipt style RecordNo; the lines as the receipt print (M_Proc_Print_Receipt_01) stages and reads them.
                         db.Execute("update FI_Company_MASTER set Bill_Receipt_Print_Style='RecordNo'")
                         Main.GetMethod("Set_Variables_from_FI_Company_MASTER").Invoke(Nothing, {""})
                         Main.GetField("XXX_Invoice_No").SetValue(Nothing, CStr(db.Scalar("select REF_NO from FI_giishead_SETTLED")))

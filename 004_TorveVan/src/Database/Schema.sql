@@ -1000,7 +1000,7 @@ GO
 -- customer group COMMON and ledger group CREDITORS, under which the purchase screen creates its
 -- suppliers; and the sale, purchase and purchase return accounts the POS configuration lists by
 -- their level text (00030 sales, 00032 purchases). The codes are those the program uses:
--- the location link's defaults (PrisaTroTrans.3), the supplier group of
+-- the location link's defaults (CommonUpdate_IXBEVO_AND_TMATSHOSP), the supplier group of
 -- FrmSupplierMast_BACKOFFICE, 003's sale and delivery templates. Balances start at 0.
 -- The store stands under the root location 00001, the primary group 003's location master
 -- (M_Proc_Transaction_LOC_MASTER) takes as the default parent, written as the root item group is
