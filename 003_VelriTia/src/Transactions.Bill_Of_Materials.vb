@@ -19,7 +19,7 @@ Partial Public Class Transactions
 
         Dim mIXBEVO_DataSet As New DataSet
         Dim mSqlQuery As String = ""
-        Dim mCompany_Code As String = ""
+        Dim mErrorString As String = ""
         Dim mSqlInsert As String = ""
 
 
@@ -44,7 +44,7 @@ Partial Public Class Transactions
 
         Try
         mSqlQuery = "select * from FI_ITMMAST_LINK_IXBEVO_ITMMAST where item_cd='" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
-        mIXBEVO_DataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mCompany_Code)
+        mIXBEVO_DataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mErrorString)
         If mIXBEVO_DataSet.Tables(0).Rows.Count > 0 Then
 
             ' The Int16 index overflows if more than 32767 rows are returned.
@@ -74,8 +74,8 @@ Partial Public Class Transactions
                         mSqlInsert = mSqlInsert & ",'" & Replace(X_Main_Menu_Item.Trim, "'", "''") & "'"
                         mSqlInsert = mSqlInsert & "," & X_Food_Dept_Code
                         mSqlInsert = mSqlInsert & ")"
-                        ExecuteSQL_Current_Session_NEW(mSqlInsert, mCompany_Code) ' Need to change to Revenue
-                        If mCompany_Code.Trim <> "" Then Throw New Exception(mCompany_Code)
+                        ExecuteSQL_Current_Session_NEW(mSqlInsert, mErrorString) ' Need to change to Revenue
+                        If mErrorString.Trim <> "" Then Throw New Exception(mErrorString)
 
                     End If
                 Else
@@ -92,7 +92,7 @@ Partial Public Class Transactions
             ' With no link rows, the item is treated as a bill-of-materials parent. Each
             ' component's quantity is scaled by X_Qty before expanding it.
             mSqlQuery = "select * from Bommast where for_item='" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
-            mIXBEVO_DataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mCompany_Code)
+            mIXBEVO_DataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mErrorString)
             If mIXBEVO_DataSet.Tables(0).Rows.Count > 0 Then
 
                 For I As Int16 = 0 To mIXBEVO_DataSet.Tables(0).Rows.Count - 1
@@ -119,8 +119,8 @@ Partial Public Class Transactions
                     mSqlInsert = mSqlInsert & ",'" & Replace(X_Main_Menu_Item.Trim, "'", "''") & "'"
                     mSqlInsert = mSqlInsert & "," & X_Food_Dept_Code
                     mSqlInsert = mSqlInsert & ")"
-                    ExecuteSQL_Current_Session_NEW(mSqlInsert, mCompany_Code) ' Need to change to Revenue
-                    If mCompany_Code.Trim <> "" Then Throw New Exception(mCompany_Code)
+                    ExecuteSQL_Current_Session_NEW(mSqlInsert, mErrorString) ' Need to change to Revenue
+                    If mErrorString.Trim <> "" Then Throw New Exception(mErrorString)
                 End If
 
             End If
@@ -158,7 +158,7 @@ Partial Public Class Transactions
 
         Dim mSqlDataSet As New DataSet
         Dim mSqlQuery As String = ""
-        Dim mCompany_Code As String = ""
+        Dim mErrorString As String = ""
         Dim mSqlInsert As String = ""
         Dim mDataSet_BOM As New DataSet
         Dim mStd_Qty As Double = 0
@@ -170,7 +170,7 @@ Partial Public Class Transactions
         ' Recurses while the component has its own bill of materials. Only leaf components are
         ' written to the table.
         mSqlQuery = "select * from Bommast where for_item='" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
-        mSqlDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mCompany_Code)
+        mSqlDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mErrorString)
         If mSqlDataSet.Tables(0).Rows.Count > 0 Then
 
             For I As Int16 = 0 To mSqlDataSet.Tables(0).Rows.Count - 1
@@ -181,11 +181,11 @@ Partial Public Class Transactions
 
             If X_Table_Name.Trim <> "" Then
                 mSqlQuery = "select std_qty from  bommast where item_cd='" & Replace(X_Item_Cd.Trim, "'", "''") & "' and for_item='" & Replace(X_SubAssy_Code.Trim, "'", "''") & "'"
-                mDataSet_BOM = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mCompany_Code)
-                ' mCompany_Code is set to "" above, so whenever an std_qty row exists the quantity
+                mDataSet_BOM = GetDataSet_FROM_CURRENT_SESSION_NEW(mSqlQuery, mErrorString)
+                ' mErrorString is set to "" above, so whenever an std_qty row exists the quantity
                 ' is divided by it, e.g. qty 2 with std_qty 4 records 0.5. Only the first matching
                 ' row is used. An std_qty of 0 leaves the quantity as it is.
-                If mCompany_Code.Trim = "" Then
+                If mErrorString.Trim = "" Then
                     If mDataSet_BOM.Tables.Count > 0 Then
                         If mDataSet_BOM.Tables(0).Rows.Count > 0 Then
                             mStd_Qty = Val(mDataSet_BOM.Tables(0).Rows(0).Item(0).ToString)
@@ -206,8 +206,8 @@ Partial Public Class Transactions
                 mSqlQuery = mSqlQuery & ",'" & Replace(X_Ref_Date_ddMMMyyyy, "'", "''") & "'"
                 mSqlQuery = mSqlQuery & ",'" & Replace(X_Main_Menu_Item, "'", "''") & "'"
                 mSqlQuery = mSqlQuery & ")"
-                ExecuteSQL_Current_Session_NEW(mSqlQuery, mCompany_Code) ' Need to change to Revenue
-                If mCompany_Code.Trim <> "" Then Throw New Exception(mCompany_Code)
+                ExecuteSQL_Current_Session_NEW(mSqlQuery, mErrorString) ' Need to change to Revenue
+                If mErrorString.Trim <> "" Then Throw New Exception(mErrorString)
             End If
 
         End If

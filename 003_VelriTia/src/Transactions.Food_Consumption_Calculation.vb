@@ -14,7 +14,7 @@ Partial Public Class Transactions
     '==================================
     Public Function FI_FoodItems_Consumption_Process_Calculation(ByVal X_Loc_Code As String, ByVal X_Date_MM_DDD_YYYY As String, ByRef X_Result_Ds As System.Data.DataSet, ByRef X_Result_Str As String, ByVal X_Result_Consumption_Table_Name As String, ByVal XPending_Only As Boolean, ByVal X_Ref_no As Long, ByRef XTempTableName() As String, ByVal XisSettle As Boolean) As Boolean
         Dim M_SqlStr As String = ""
-        Dim mCurrdate As String = ""
+        Dim mErrorString As String = ""
         Dim M_DataSet As New DataSet
         Dim mDsTmp1 As New DataSet
         Dim mDsTmp2 As New DataSet
@@ -96,7 +96,7 @@ Partial Public Class Transactions
         Dim mLastSyncDate As New DataSet
         Try
             If M_MS_Sql_Database Then
-                mLastSyncDate = GetDataSet_FROM_CURRENT_SESSION_NEW("select getdate()", mCurrdate)
+                mLastSyncDate = GetDataSet_FROM_CURRENT_SESSION_NEW("select getdate()", mErrorString)
             End If
             M_SqlStr = "select  LOC_CODE"
             M_SqlStr = M_SqlStr & ",ref_no"
@@ -158,38 +158,38 @@ Partial Public Class Transactions
                 M_SqlStr = M_SqlStr.Substring(0, mLocEnd) & M_SqlStr.Substring(mLocEnd).Replace("#", "'")
             End If
             '---------------------
-            ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
-            ' The helpers return error text in mCurrdate instead of throwing. Err.Raise turns that
+            ExecuteSQL_Current_Session_NEW(M_SqlStr, mErrorString)
+            ' The helpers return error text in mErrorString instead of throwing. Err.Raise turns that
             ' text into an exception so the Catch rolls back the transaction.
-            If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
+            If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString.Trim)
             '=====================================================================================================
             '           Creating Temp File 
             '======================================================================================================
             M_SqlStr = Create_String_For_Consumption_Table(XRAwMaterialItemsTmpTable)
-            ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
-            If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
+            ExecuteSQL_Current_Session_NEW(M_SqlStr, mErrorString)
+            If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString.Trim)
 
             If X_Result_Consumption_Table_Name.Trim <> "" Then
                 M_SqlStr = "SELECT TOP 1 * FROM " & X_Result_Consumption_Table_Name
-                ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
+                ExecuteSQL_Current_Session_NEW(M_SqlStr, mErrorString)
                 ' The probe fails when the result table does not exist, and the helper reports
-                ' that failure as text in mCurrdate. In that case an empty table is created with
+                ' that failure as text in mErrorString. In that case an empty table is created with
                 ' the raw-material columns. The condition 1=-1 is never true, so only the
                 ' structure is copied.
-                If mCurrdate <> "" Then
+                If mErrorString <> "" Then
                     M_SqlStr = "select * into " & X_Result_Consumption_Table_Name
                     M_SqlStr = M_SqlStr & " from " & XRAwMaterialItemsTmpTable & " where 1=-1"
-                    ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
-                    If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
+                    ExecuteSQL_Current_Session_NEW(M_SqlStr, mErrorString)
+                    If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString.Trim)
                 End If
             End If
             ' The expected probe error has to be cleared here, or the next error check would raise
             ' it.
-            mCurrdate = ""
+            mErrorString = ""
             '===========================
             M_SqlStr = "SELECT * FROM " & mTmpDOTAB1_Name
-            mDsTmp1 = GetDataSet_FROM_CURRENT_SESSION_NEW(M_SqlStr, mCurrdate)
-            If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
+            mDsTmp1 = GetDataSet_FROM_CURRENT_SESSION_NEW(M_SqlStr, mErrorString)
+            If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString.Trim)
             '================================================
             If mDsTmp1.Tables(0).Rows.Count > 0 Then
                 For I As Integer = 0 To mDsTmp1.Tables(0).Rows.Count - 1
@@ -202,8 +202,8 @@ Partial Public Class Transactions
             If X_Result_Consumption_Table_Name.Trim <> "" Then
                 M_SqlStr = "insert into " & X_Result_Consumption_Table_Name
                 M_SqlStr = M_SqlStr & " select * from " & XRAwMaterialItemsTmpTable
-                ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
-                If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
+                ExecuteSQL_Current_Session_NEW(M_SqlStr, mErrorString)
+                If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString.Trim)
             End If
 
         Catch ex As Exception
@@ -270,7 +270,7 @@ Partial Public Class Transactions
     Public Function FI_FoodItems_Consumption_Process_Calculation_SUB_PROC01(ByVal X_Loc_Code As String, ByVal X_Result_Table As String, ByRef X_Result_Str As String, ByVal X_Ds As System.Data.DataSet) As Boolean
 
         Dim M_SqlStr As String = ""
-        Dim mCurrdate As String = ""
+        Dim mErrorString As String = ""
 
         '========================
         If M_MS_Access_Database Then
@@ -315,20 +315,20 @@ Partial Public Class Transactions
 
             Dim mLastSyncDate As New DataSet
             If M_MS_Sql_Database Then
-                mLastSyncDate = GetDataSet_FROM_CURRENT_SESSION_NEW("select getdate()", mCurrdate)
+                mLastSyncDate = GetDataSet_FROM_CURRENT_SESSION_NEW("select getdate()", mErrorString)
             End If
             '=================================================================================
 
             M_SqlStr = "update " & X_Result_Table & " set Qty = Qty*Menu_Qty "
             '-----------
-            ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
-            If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
+            ExecuteSQL_Current_Session_NEW(M_SqlStr, mErrorString)
+            If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString.Trim)
             ' The update above multiplies Qty in place, so it must run only once per result table.
             ' For example, Qty 2 with Menu_Qty 3 becomes 6, and a second call would make it 18.
             M_SqlStr = "delete from " & X_Result_Table & "  where For_Item_Cd='' or For_Item_Cd is null"
             '-----------
-            ExecuteSQL_Current_Session_NEW(M_SqlStr, mCurrdate)
-            If mCurrdate.Trim <> "" Then Err.Raise(999, "999", mCurrdate.Trim)
+            ExecuteSQL_Current_Session_NEW(M_SqlStr, mErrorString)
+            If mErrorString.Trim <> "" Then Err.Raise(999, "999", mErrorString.Trim)
             '================================================================================
             '                   CREATE DO_DETAIL
             '            and Add a localtion and ref no to Dataset
@@ -337,7 +337,7 @@ Partial Public Class Transactions
             M_SqlStr = "select item_cd,For_item_Cd,Food_Dept_Code,sum(qty) as [tot_qty] from " & X_Result_Table
             M_SqlStr = M_SqlStr & " group by item_cd,For_item_Cd,Food_Dept_Code "
 
-            M_DsTmp04 = GetDataSet_FROM_CURRENT_SESSION_NEW(M_SqlStr, mCurrdate)
+            M_DsTmp04 = GetDataSet_FROM_CURRENT_SESSION_NEW(M_SqlStr, mErrorString)
             ' A DataTable can belong to only one DataSet, so a copy is added instead of the
             ' original.
             X_Ds.Tables.Add(M_DsTmp04.Tables(0).Copy)
@@ -347,7 +347,7 @@ Partial Public Class Transactions
             M_SqlStr = "SELECT DISTINCT '" & Replace(X_Loc_Code, "'", "''") & "' AS [LOCATION],REF_NO AS [REFNO] FROM " & X_Result_Table
 
 
-            M_DsTmp05 = GetDataSet_FROM_CURRENT_SESSION_NEW(M_SqlStr, mCurrdate)
+            M_DsTmp05 = GetDataSet_FROM_CURRENT_SESSION_NEW(M_SqlStr, mErrorString)
             M_DsTmp05.Tables(0).TableName = "FI_GIISHEAD"
             X_Ds.Tables.Add(M_DsTmp05.Tables(0).Copy)
             X_Ds.Tables(1).TableName = "FI_GIISHEAD"
@@ -366,7 +366,7 @@ Partial Public Class Transactions
             M_SqlStr = M_SqlStr & ",For_Item_Cd AS [ITEM_CD]"
             M_SqlStr = M_SqlStr & ",Menu_Qty AS [QTY]"
             M_SqlStr = M_SqlStr & " From " & X_Result_Table
-            M_DsTmp04 = GetDataSet_FROM_CURRENT_SESSION_NEW(M_SqlStr, mCurrdate)
+            M_DsTmp04 = GetDataSet_FROM_CURRENT_SESSION_NEW(M_SqlStr, mErrorString)
             X_Ds.Tables.Add(M_DsTmp04.Tables(0).Copy)
             X_Ds.Tables(2).TableName = "FI_GIISFTR_RM_CONSUMPTION"
         Catch ex As Exception
@@ -455,7 +455,7 @@ Partial Public Class Transactions
         '=======================================================================================================
         Dim Temp_Table_Name As String = ""
         Dim SqlStr As String = ""
-        Dim mCurrdate As String = ""
+        Dim mErrorString As String = ""
 
         If X_Extra_Name_To_Be_Added.Trim = "" Then
             'Create Temp_Name
@@ -475,10 +475,10 @@ Partial Public Class Transactions
         'Drop Temp_Name
         '-----------------------------------------------
         If X_Old_File_To_Be_Deleted = True Then
-            ' If the table does not exist, the drop fails. That error is left in mCurrdate and not
+            ' If the table does not exist, the drop fails. That error is left in mErrorString and not
             ' checked.
             SqlStr = "drop table " & Temp_Table_Name
-            ExecuteSQL(SqlStr, mCurrdate)
+            ExecuteSQL(SqlStr, mErrorString)
         End If
         Return Temp_Table_Name
         '-----------------------------------------------
