@@ -39,7 +39,7 @@ Partial Class Frm_Purchase_Return
         If X_Ds IsNot Nothing AndAlso X_Ds.Tables(0).Rows.Count > 0 Then
             With X_Ds.Tables(0).Rows(0)
                 XX_Doc_Code = .Item("Purchase_Return_Template_Code").ToString.Trim
-                XX_Debit_to_PURCHASE = .Item("Credit_to_PURCHASE_RETURN").ToString.Trim
+                XX_Credit_to_PURCHASE_RETURN = .Item("Credit_to_PURCHASE_RETURN").ToString.Trim
                 XX_curr_code_PURCHASE = .Item("curr_code_PURCHASE_RETURN").ToString.Trim
                 DbCurrConvFac.Value = Math.Max(Val(.Item("Conv_Fac_PURCHASE_RETURN").ToString), 1)
                 XX_Cost_Code_Purchase = .Item("COST_CODE_PURCHASE_RETURN").ToString.Trim
@@ -170,7 +170,7 @@ Partial Class Frm_Purchase_Return
         Dim X_Ds As DataSet = Nothing
         X_Trans.M_Proc_Sale_Transaction_XML_Template("", "", False, IO.Path.Combine(IO.Path.GetTempPath, "PURCHASE_RETURN.xml"), IO.Path.Combine(IO.Path.GetTempPath, "PURCHASE_RETURN.xsd"), X_Ds, "PURCHASE_RETURN")
         Dim X_Error As String = ""
-        Dim X_Names As DataSet = GetDataSet_With_Parameters("select (select cost_sname from COSTCENTER_MASTER where cost_code=@P1) as [COST_SNAME],(select branch_sname from TBL_BRANCH_MASTER where branch_code=@P2) as [BRANCH_SNAME],(select party_nm from PTMAST where party_cd=@P3) as [DEBIT_CREDIT_NAME]", X_Error, New List(Of Object) From {XX_Cost_Code_Purchase, XX_Branch_Code_Purchase, XX_Debit_to_PURCHASE})
+        Dim X_Names As DataSet = GetDataSet_With_Parameters("select (select cost_sname from COSTCENTER_MASTER where cost_code=@P1) as [COST_SNAME],(select branch_sname from TBL_BRANCH_MASTER where branch_code=@P2) as [BRANCH_SNAME],(select party_nm from PTMAST where party_cd=@P3) as [DEBIT_CREDIT_NAME]", X_Error, New List(Of Object) From {XX_Cost_Code_Purchase, XX_Branch_Code_Purchase, XX_Credit_to_PURCHASE_RETURN})
         Dim X_Header As DataRow = X_Ds.Tables("SALE_HEADER").NewRow
         For Each X_Column As String In {"COST_SNAME", "BRANCH_SNAME", "DEBIT_CREDIT_NAME"}
             X_Header(X_Column) = X_Names.Tables(0).Rows(0)(X_Column).ToString.Trim

@@ -80,7 +80,7 @@ Partial Public Class Frm_Purchase_Return
     Dim X_Purchase_Locations_In_Refnorecord As String
 
     Dim XX_Cost_Code_Purchase As String
-    Dim XX_Debit_to_PURCHASE As String
+    Dim XX_Credit_to_PURCHASE_RETURN As String
     Dim XX_curr_code_PURCHASE As String
 
     Dim XX_Help_ON As String
