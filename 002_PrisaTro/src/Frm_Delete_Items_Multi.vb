@@ -104,7 +104,7 @@ Public Class Frm_Delete_Items_Multi
         KKK_Msg.ShowDialog()
 
         ' A nonzero return means the user chose Yes.
-        X_Retu_Value = KKK_Msg.X_Return_Value <> 0
+        X_Retu_Value = KKK_Msg.X_Return_Value <> MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_NO
 
         KKK_Msg.Dispose()
 

@@ -842,7 +842,7 @@ Public Class Frm_User_Master
             Dim x_m As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to remove Finger Print........?", "YesNo", True)
             x_m.ShowDialog()
             ' A return value of 1 means Yes was chosen.
-            If x_m.X_Return_Value = 1 Then
+            If x_m.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                 xSql = "delete from FI_Finger_Print where user_id=" & Db_User_ID.Value
                 ExecuteSQL(xSql, xMsg)
                 If xMsg.Trim = "" Then

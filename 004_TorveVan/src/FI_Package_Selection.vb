@@ -61,7 +61,7 @@ Public Class FI_Package_Selection
 
 
             MsgBox_Obj.ShowDialog()
-            If MsgBox_Obj.X_Return_Value = 1 Then
+            If MsgBox_Obj.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                 ' The handler ignores sender and e, so passing Nothing is enough.
                 Cmd_Mb_Trans_Details_Click(Nothing, Nothing)
             End If

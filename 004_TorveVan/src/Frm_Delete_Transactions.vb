@@ -17,7 +17,7 @@ Public Class Frm_Delete_Transactions
         Dim X_Msg As New MsgBoxThinkSoft(M_MsgBox_Title, X_Question, "YesNo", True, 0, True)
         X_Msg.ShowDialog()
         ' 1 is the Yes answer.
-        Confirmed = (X_Msg.X_Return_Value = 1)
+        Confirmed = (X_Msg.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES)
         X_Msg.Dispose()
     End Function
 

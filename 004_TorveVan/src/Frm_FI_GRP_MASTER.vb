@@ -116,7 +116,7 @@ Public Class Frm_FI_GRP_MASTER
         End If
         Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to delete group : " & Txt_Grp_SName.Text & "  ......?", "YesNo", True, 0, True)
         X_MsgBox.ShowDialog()
-        Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = 1)
+        Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES)
         X_MsgBox.Dispose()
         If X_Yes Then Save_Data("DELETE")
     End Sub

@@ -12,7 +12,7 @@ Partial Public Class Frm_FI_POS_Configuration
     Private Sub MB_Cmd_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MB_Cmd_Delete.Click
         Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to delete POS Location : " & Txt_Pos_Loc_Code.Text.Trim & "  ......?", "YesNo", True, 0, True)
         X_MsgBox.ShowDialog()
-        Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = 1)
+        Dim X_Yes As Boolean = (X_MsgBox.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES)
         X_MsgBox.Dispose()
         If X_Yes Then Save_Data("DELETE")
     End Sub

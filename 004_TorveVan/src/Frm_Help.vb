@@ -713,7 +713,7 @@ Public Class Frm_Help
             Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you Sure to delete Customer : " & X_Name & "   ......?", "YesNo", True, 0, True)
             X_MsgBox.ShowDialog()
             ' Any return value other than 1 cancels the delete.
-            If X_MsgBox.X_Return_Value <> 1 Then
+            If X_MsgBox.X_Return_Value <> MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                 X_MsgBox.Dispose()
                 Exit Sub
             End If

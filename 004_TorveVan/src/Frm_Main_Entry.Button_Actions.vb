@@ -178,7 +178,7 @@ Partial Public Class Frm_Main_Entry
                 Case 107
                     With New MsgBoxThinkSoft(M_MsgBox_Title, "Are You Sure to Shutdown Computer.......?", "YesNo", True, 0, True)
                         .ShowDialog()
-                        If .X_Return_Value = 1 Then
+                        If .X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                             M_Proc_ShutDown_Restart_LogOff("ShutDown")
                             Me.Enabled = True
                             Me.Close()
@@ -192,7 +192,7 @@ Partial Public Class Frm_Main_Entry
                 Case 999
                     With New MsgBoxThinkSoft(M_MsgBox_Title, "Are You Sure to Exit Program.......?", "YesNo", True, 0, True)
                         .ShowDialog()
-                        If .X_Return_Value = 1 Then
+                        If .X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                             ' A dialog that hides itself leaves this form disabled under Mono, and a
                             ' disabled form is not closed.
                             Me.Enabled = True

@@ -95,7 +95,7 @@ Partial Public Class Frm_Main_Entry
             ' A return value of 1 deletes every row with this station name. The application then
             ' ends whichever answer is given, so after a Yes the next start finds no row and
             ' registers the station again.
-            If FRM_Message_Box.X_Return_Value = 1 Then
+            If FRM_Message_Box.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                 SQLSTR = "delete from FI_StationMaster WHERE StationName='" & Replace(M_FI_StationMaster.StationName.Trim, "'", "''") & "' "
                 ExecuteSQL(SQLSTR, M_Err_String)
             End If

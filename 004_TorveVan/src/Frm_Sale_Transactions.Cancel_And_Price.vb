@@ -54,7 +54,7 @@ Partial Public Class Frm_Sale_Transactions
                 ' Otherwise the screen closes without asking.
                 If Is_New_Invoice(fg1) = True Then
                     .ShowDialog()
-                    If .X_Return_Value = 1 Then
+                    If .X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                         Dim L_RR As Long = 0
                         ' Action right 1060 is checked only after the user agrees to discard.
                         ' Without it the screen stays open and nothing is logged.
@@ -89,7 +89,7 @@ Partial Public Class Frm_Sale_Transactions
                         ' the drive-through user is logged out.
                         With New MsgBoxThinkSoft(M_MsgBox_Title, "Are You Sure to LogOff From Drive Through .......?", "YesNo", True, 0, True)
                             .ShowDialog()
-                            If .X_Return_Value = 1 Then
+                            If .X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                                 M_DriveThrough_Logout = True
                             End If
                             .Dispose()

@@ -275,7 +275,7 @@ Partial Public Class Frm_Sale_Transactions
         If M_Proc_Check_Actions_Rights(X_Right, True, X_Passed_User) = False Then Exit Sub
         With New MsgBoxThinkSoft(M_MsgBox_Title, "Are You Sure to Void this Bill.......?", "YesNo", True, 0, True)
             .ShowDialog()
-            If .X_Return_Value <> 1 Then
+            If .X_Return_Value <> MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                 .Dispose()
                 Exit Sub
             End If

@@ -226,7 +226,7 @@ Partial Public Class Frm_Sale_Transactions
                                     Dim Msg As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, "Do you want to add Reason :" + Old_Return_Opn_Remark + "     In master....?", "YesNo", True, 0, True)
 
                                     Dim iResult As DialogResult = Msg.ShowDialog()
-                                    If Msg.X_Return_Value = 1 Then
+                                    If Msg.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                                         ' The N prefix marks a Unicode literal for SQL Server. The
                                         ' MS Access path omits it.
                                         If General_Variables.M_MS_Access_Database Then

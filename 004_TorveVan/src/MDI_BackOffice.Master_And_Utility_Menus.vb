@@ -16,7 +16,7 @@ Partial Public Class MDI_BackOffice
     Private Function XX_Ask(ByVal X_Question As String) As Boolean
         Dim X_MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, X_Question, "YesNo", True, 0, True)
         X_MsgBox.ShowDialog()
-        XX_Ask = (X_MsgBox.X_Return_Value = 1)
+        XX_Ask = (X_MsgBox.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES)
         X_MsgBox.Dispose()
     End Function
 

@@ -35,7 +35,7 @@ Partial Module Main
             Msg.ShowDialog()
             ' A return value of 1 deletes every row with this name, on any computer. The program
             ' ends either way, and the next start inserts a fresh row.
-            If Msg.X_Return_Value = 1 Then
+            If Msg.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
                 SQL = "delete from FI_StationMaster WHERE StationName='" & M_FI_StationMaster.StationName.Trim.Replace("'", "''") & "' "
                 ExecuteSQL(SQL, Lc_Error_Message)
             End If
