@@ -52,7 +52,7 @@ Public Class Frm_Sale_Driver_Summary
         PrisaTroTrans.SystemCfg_FromPOSINI()
     End Sub
 
-    Private Sub Frm_Sale_User_Summary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_Sale_Driver_Summary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cbo_By_Cashier_Date_OR_Settled_Date.Items.Add("Cashier Date")
         Cbo_By_Cashier_Date_OR_Settled_Date.Items.Add("Settled Date")
         Cbo_By_Cashier_Date_OR_Settled_Date.Items.Add("Invoice Date")
