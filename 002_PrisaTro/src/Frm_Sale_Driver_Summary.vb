@@ -78,10 +78,10 @@ Public Class Frm_Sale_Driver_Summary
         ' passed as an empty location list.
         If M_Company_Data.MCB = "SERVER" Then
             ' The last non-empty pick is handed back to the dialog.
-            Dim mFri_Selection_Date As New Frm_Selection_FI_LOC_MASTER(XX_Selected_Locations)
-            mFri_Selection_Date.ShowDialog()
-            X_Str = mFri_Selection_Date.xx_ReturnString
-            mFri_Selection_Date.Dispose()
+            Dim X_Frm_Selection_Location As New Frm_Selection_FI_LOC_MASTER(XX_Selected_Locations)
+            X_Frm_Selection_Location.ShowDialog()
+            X_Str = X_Frm_Selection_Location.xx_ReturnString
+            X_Frm_Selection_Location.Dispose()
             ' An empty return keeps the remembered pick for the next dialog, but this run still
             ' passes the empty X_Str.
             If X_Str.Trim = "" Then
@@ -121,10 +121,10 @@ Public Class Frm_Sale_Driver_Summary
         X_Error = ""
         Dim X_Str As String = ""
         If M_Company_Data.MCB = "SERVER" Then
-            Dim mFri_Selection_Date As New Frm_Selection_FI_LOC_MASTER(XX_Selected_Locations)
-            mFri_Selection_Date.ShowDialog()
-            X_Str = mFri_Selection_Date.xx_ReturnString
-            mFri_Selection_Date.Dispose()
+            Dim X_Frm_Selection_Location As New Frm_Selection_FI_LOC_MASTER(XX_Selected_Locations)
+            X_Frm_Selection_Location.ShowDialog()
+            X_Str = X_Frm_Selection_Location.xx_ReturnString
+            X_Frm_Selection_Location.Dispose()
             If X_Str.Trim = "" Then
             Else
                 XX_Selected_Locations = X_Str
@@ -157,10 +157,10 @@ Public Class Frm_Sale_Driver_Summary
         X_Error = ""
         Dim X_Str As String = ""
         If M_Company_Data.MCB = "SERVER" Then
-            Dim mFri_Selection_Date As New Frm_Selection_FI_LOC_MASTER(XX_Selected_Locations)
-            mFri_Selection_Date.ShowDialog()
-            X_Str = mFri_Selection_Date.xx_ReturnString
-            mFri_Selection_Date.Dispose()
+            Dim X_Frm_Selection_Location As New Frm_Selection_FI_LOC_MASTER(XX_Selected_Locations)
+            X_Frm_Selection_Location.ShowDialog()
+            X_Str = X_Frm_Selection_Location.xx_ReturnString
+            X_Frm_Selection_Location.Dispose()
             If X_Str.Trim = "" Then
             Else
                 XX_Selected_Locations = X_Str
@@ -188,10 +188,10 @@ Public Class Frm_Sale_Driver_Summary
     Private Sub ThinkSoftLib0013_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThinkSoftLib0013.Click
         Dim X_Str As String = ""
         If M_Company_Data.MCB = "SERVER" Then
-            Dim mFri_Selection_Date As New Frm_Selection_FI_LOC_MASTER(XX_Selected_Locations)
-            mFri_Selection_Date.ShowDialog()
-            X_Str = mFri_Selection_Date.xx_ReturnString
-            mFri_Selection_Date.Dispose()
+            Dim X_Frm_Selection_Location As New Frm_Selection_FI_LOC_MASTER(XX_Selected_Locations)
+            X_Frm_Selection_Location.ShowDialog()
+            X_Str = X_Frm_Selection_Location.xx_ReturnString
+            X_Frm_Selection_Location.Dispose()
             If X_Str.Trim = "" Then
             Else
                 XX_Selected_Locations = X_Str
