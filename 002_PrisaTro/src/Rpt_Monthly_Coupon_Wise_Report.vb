@@ -37,7 +37,7 @@ Public Class Rpt_Monthly_Coupon_Wise_Report
     ''' <summary>
     ''' Replaces the designer's dd/MM/yyyy with the format passed to the constructor.
     ''' </summary>
-    Private Sub Frm_Sale_User_Summary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Rpt_Monthly_Coupon_Wise_Report_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dt_From.Format = DateTimePickerFormat.Custom
         Dt_From.CustomFormat = XX_DateFormat
         Dt_To.Format = DateTimePickerFormat.Custom
