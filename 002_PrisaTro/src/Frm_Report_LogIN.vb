@@ -47,7 +47,7 @@ Public Class Frm_Report_LogIN
     ''' Loads the kitchen list for the KD report and sets the default filters: kitchen All, status
     ''' Prepared.
     ''' </summary>
-    Private Sub Frm_Sale_Summary_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Frm_Report_LogIN_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim X_Ds As New DataSet
         Dim X_Error As String = ""
 
