@@ -51,7 +51,7 @@ Public Class Frm_Report_SMS_HISTORY
     ''' Replaces the designer's fixed dd/MM/yyyy with the caller's format. It runs at Load, after
     ''' InitializeComponent, so the designer values do not overwrite it.
     ''' </summary>
-    Private Sub Frm_Sale_Summary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Frm_Report_SMS_HISTORY_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dt_From.Format = DateTimePickerFormat.Custom
         Dt_From.CustomFormat = XX_DateFormat
         Dt_To.Format = DateTimePickerFormat.Custom
