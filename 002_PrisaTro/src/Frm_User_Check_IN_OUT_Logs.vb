@@ -47,7 +47,7 @@ Public Class Frm_User_Check_IN_OUT_Logs
     ''' here, replacing the designer's "dd/MM/yyyy hh:mm", so the format set in the constructor is
     ''' what the user sees.
     ''' </summary>
-    Private Sub Frm_Sale_Summary_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Frm_User_Check_IN_OUT_Logs_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dt_From.Format = DateTimePickerFormat.Custom : Dt_From.CustomFormat = XX_DateFormat : Dt_To.Format = DateTimePickerFormat.Custom : Dt_To.CustomFormat = XX_DateFormat
         ' The string is converted back to a Date using the current culture. The range starts as
         ' the whole of today, from 00:00 to 23:59, so one click with no edits covers the day so
