@@ -8,7 +8,7 @@ Public Class MCB_Message
         Me.Text = X_Title.Trim
 
     End Sub
-    Private Sub MsgBoxThinkSoft_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub MCB_Message_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
     End Sub
     Private Sub Timer1_Tick(sender As Object, e As EventArgs)
