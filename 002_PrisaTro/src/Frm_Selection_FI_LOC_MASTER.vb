@@ -48,8 +48,8 @@ Public Class Frm_Selection_FI_LOC_MASTER
                 For i As Short = 1 To fg1.Rows.Count - 1
                     ' Expects the quoted list built by Cmd_Process_Click, so the name is searched
                     ' with its quotes, and a match may start at index 0.
-                    If XX_Selected_Locations.IndexOf("'" & fg1(CInt(i), 2).ToString.Trim & "'") >= 0 Then
-                        fg1(CInt(i), 1) = "1"
+                    If XX_Selected_Locations.IndexOf("'" & fg1(i, 2).ToString.Trim & "'") >= 0 Then
+                        fg1(i, 1) = "1"
                     End If
                 Next
 
@@ -68,8 +68,8 @@ Public Class Frm_Selection_FI_LOC_MASTER
             For I As Short = 1 To fg1.Rows.Count - 1
                 ' Accepts both "1", as written by code, and "True", as the Boolean cell may report
                 ' it.
-                If fg1(CInt(I), 1).ToString.Trim = "1" Or fg1(CInt(I), 1).ToString.Trim = "True" Then
-                    X_Selected_Account = X_Selected_Account & "'" & fg1(CInt(I), 2).ToString.Trim & "',"
+                If fg1(I, 1).ToString.Trim = "1" Or fg1(I, 1).ToString.Trim = "True" Then
+                    X_Selected_Account = X_Selected_Account & "'" & fg1(I, 2).ToString.Trim & "',"
 
                 End If
             Next
@@ -89,9 +89,9 @@ Public Class Frm_Selection_FI_LOC_MASTER
         For I As Short = 1 To fg1.Rows.Count - 1
 
             If Chk_Select_All.Checked = True Then
-                fg1(CInt(I), 1) = "1"
+                fg1(I, 1) = "1"
             Else
-                fg1(CInt(I), 1) = "0"
+                fg1(I, 1) = "0"
             End If
         Next
     End Sub
