@@ -211,7 +211,7 @@ Public Class Frm_User_Master
 
             ' The authorisation code is still loaded, so Row_Changes can copy it into the masked
             ' text box, but it is never shown in the grid.
-            fg1.Cols(CInt(fg1.Cols.IndexOf("Authorize Code").ToString.Trim)).Visible = False
+            fg1.Cols(fg1.Cols.IndexOf("Authorize Code")).Visible = False
 
             fg1.Font = fg_font
 
