@@ -49,12 +49,12 @@ Partial Public Class Transactions
       End If
     End If
 
-    M_IXBEVO_SQL_DB_NAME = M_DB_Name.ToString.Trim
-    M_IXBEVO_DB_Path_For_access = M_DB_Name.ToString.Trim
+    M_IXBEVO_SQL_DB_NAME = M_DB_Name.Trim
+    M_IXBEVO_DB_Path_For_access = M_DB_Name.Trim
     If X_SQL_SERVER_NM Is Nothing Then
       M_IXBEVO_SQL_SERVER_NAME = ""
     Else
-      M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM.ToString.Trim
+      M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM.Trim
     End If
 
     M_User_Name = X_IXBEVO_User_Name
