@@ -16,7 +16,7 @@ Module GeneralFunctions
             X_Connection_String.ConnectionString = "Provider=SQLOLEDB;Server=" & M_IXBEVO_SQL_SERVER_NAME & "; Database=" & M_IXBEVO_SQL_DB_NAME & ";Extended Properties=Connect Timeout=" & M_Connection_Time_Out
             X_Connection_String.Add("User ID", M_SQL_User)
             X_Connection_String.Add("Password", M_SQL_Password)
-            BuildSQLConnectionString = X_Connection_String.ConnectionString.ToString
+            BuildSQLConnectionString = X_Connection_String.ConnectionString
         Else
             Dim X_Connection_String As New OleDb.OleDbConnectionStringBuilder
             X_Connection_String.ConnectionString = "Data Source=" & M_IXBEVO_DB_Path_For_access
