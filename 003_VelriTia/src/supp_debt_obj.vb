@@ -182,7 +182,7 @@ Public Class generate_Data_ForSuppliar
             End If
 
         Catch ex As Exception
-            MsgBox("Error at m_proc_sample_json_data_for_customer while create test model for customer" & ex.Message.ToString)
+            MsgBox("Error at m_proc_sample_json_data_for_customer while create test model for customer" & ex.Message)
 
         Finally
 
@@ -294,7 +294,7 @@ Public Class generate_Data_ForSuppliar
             End If
 
         Catch ex As Exception
-            MsgBox("Error at m_proc_sample_json_data_for_customer while create test model for customer" & ex.Message.ToString)
+            MsgBox("Error at m_proc_sample_json_data_for_customer while create test model for customer" & ex.Message)
 
         Finally
 
