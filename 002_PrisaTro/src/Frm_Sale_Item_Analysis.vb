@@ -114,7 +114,7 @@ Public Class Frm_Sale_Item_Analysis
 
         Catch ex As Exception
 
-            Dim MSG_FI As New MsgBoxThinkSoft(PrisaTro_General_Variables.M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim MSG_FI As New MsgBoxThinkSoft(PrisaTro_General_Variables.M_MsgBox_Title, ex.Message.Trim, "", True)
             MSG_FI.ShowDialog()
             MSG_FI.Dispose()
             Return ""
