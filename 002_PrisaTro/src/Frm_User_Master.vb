@@ -832,7 +832,7 @@ Public Class Frm_User_Master
                 x.Dispose()
                 FPSettings("Available")
             Catch ex As Exception
-                Dim x_msg As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+                Dim x_msg As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
                 x_msg.ShowDialog()
                 x_msg.Dispose()
             End Try
@@ -911,7 +911,7 @@ Public Class Frm_User_Master
 
             y.Dispose()
         Catch ex As Exception
-            Dim x_msg As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim x_msg As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             x_msg.ShowDialog()
             x_msg.Dispose()
         End Try
