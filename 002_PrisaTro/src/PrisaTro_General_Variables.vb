@@ -122,7 +122,7 @@ Public Partial Module PrisaTro_General_Variables
             Dim IpAddress As IPAddress = CType(MyIPs.AddressList.GetValue(0), Net.IPAddress)
             M_Proc_Get_Local_IP = IpAddress.ToString()
         Catch ex As Exception
-            MsgBox("Error : " & ex.Message.ToString.Trim & " while taking IP")
+            MsgBox("Error : " & ex.Message.Trim & " while taking IP")
         End Try
 
     End Function
@@ -141,7 +141,7 @@ Public Partial Module PrisaTro_General_Variables
             Next
             Return (N(0).GetPhysicalAddress.ToString)
         Catch ex As Exception
-            MsgBox("Error : " & ex.Message.ToString.Trim & " while taking MAC Address")
+            MsgBox("Error : " & ex.Message.Trim & " while taking MAC Address")
             GetMacAddress = ""
         End Try
     End Function
@@ -408,7 +408,7 @@ Public Partial Module PrisaTro_General_Variables
                 N1.Nodes.Add(chNode)
             Next
         Catch ex As Exception
-            MsgBox(ex.Message.ToString.Trim & " at ====> " & M_ms_DS.Tables(0).Rows(lNodeCount).Item("Name").ToString.Trim, vbInformation + vbOKOnly, M_MsgBox_Heading)
+            MsgBox(ex.Message.Trim & " at ====> " & M_ms_DS.Tables(0).Rows(lNodeCount).Item("Name").ToString.Trim, vbInformation + vbOKOnly, M_MsgBox_Heading)
             MsgBox("Please goto Setup-->Utility-->Refresh Menu Group Tree", vbInformation + vbOKOnly, M_MsgBox_Heading)
         End Try
         M_ms_DS.Dispose()
