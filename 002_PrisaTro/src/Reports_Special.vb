@@ -32,7 +32,7 @@ Partial Public Class Reports
         Catch ex As Exception
             ' On failure the output parameter carries the error message instead of XML, and the
             ' method returns False.
-            X_ResuldXMLData = ex.Message.ToString
+            X_ResuldXMLData = ex.Message
 
             Return (False)
         End Try
@@ -73,7 +73,7 @@ Partial Public Class Reports
             End If
             X_DS.Dispose()
         Catch ex As Exception
-            x_Error = ex.Message.ToString.Trim
+            x_Error = ex.Message.Trim
             ' On failure x_Error holds the message and the returned number is not a sales total.
             ' Callers must check x_Error.
             Return (9.99)
@@ -131,7 +131,7 @@ Partial Public Class Reports
             End If
             X_DS.Dispose()
         Catch ex As Exception
-            x_Error = ex.Message.ToString.Trim
+            x_Error = ex.Message.Trim
             Return (False)
         End Try
         Return (True)
@@ -172,7 +172,7 @@ Partial Public Class Reports
                 End If
             End If
         Catch ex As Exception
-            x_Error = ex.Message.ToString.Trim
+            x_Error = ex.Message.Trim
             Return (False)
         End Try
         Return (True)
