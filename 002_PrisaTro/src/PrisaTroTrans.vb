@@ -90,16 +90,16 @@ Partial Public Class PrisaTroTrans
         M_Local_Station = X_Local_Station
 
         ' One trimmed value serves as the SQL Server database name and as the Access file path.
-        M_IXBEVO_SQL_DB_NAME = M_DB_Name.ToString.Trim
-        M_IXBEVO_DB_Path_For_access = M_DB_Name.ToString.Trim
+        M_IXBEVO_SQL_DB_NAME = M_DB_Name.Trim
+        M_IXBEVO_DB_Path_For_access = M_DB_Name.Trim
         If X_SQL_SERVER_NM Is Nothing Then
             M_IXBEVO_SQL_SERVER_NAME = ""
         Else
-            M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM.ToString.Trim
+            M_IXBEVO_SQL_SERVER_NAME = X_SQL_SERVER_NM.Trim
         End If
         M_User_Name = X_IXBEVO_User_Name
         M_User_PassWord = X_IXBEVO_User_Password
-        M_ComputerName = My.Computer.Name.ToString.Trim
+        M_ComputerName = My.Computer.Name.Trim
     End Sub
 
 End Class
