@@ -160,7 +160,7 @@ Public Class Frm_User_Check_IN_OUT_Logs
         MyArr.Add("Without Items") : MyArr.Add("With Items")
         Dim tFrm As New Frm_Selection_From_Combo(Me.Name, MyArr, "")
         tFrm.ShowDialog()
-        Dim X_Print_Items As String = tFrm.X_Return_Text.ToString.Trim
+        Dim X_Print_Items As String = tFrm.X_Return_Text.Trim
         tFrm.Dispose()
         Dim X_Loc_Names As String = ""
         '
@@ -223,7 +223,7 @@ Public Class Frm_User_Check_IN_OUT_Logs
         Dim MyArr As New ArrayList
         MyArr.Add("Summary") : MyArr.Add("Invoice Wise")
         Dim tFrm As New Frm_Selection_From_Combo(Me.Name, MyArr, "")
-        tFrm.ShowDialog() : X_Report_Type = tFrm.X_Return_Text.ToString.Trim : tFrm.Dispose()
+        tFrm.ShowDialog() : X_Report_Type = tFrm.X_Return_Text.Trim : tFrm.Dispose()
         Dim X_New_Name As String = Me.Name.Trim
         Dim X_Date_Option As String = ""
         Dim X_Loc_Code As String = ""
