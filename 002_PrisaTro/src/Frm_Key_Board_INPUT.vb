@@ -119,8 +119,8 @@ Public Class Frm_Key_Board_INPUT
                 My.Computer.Keyboard.SendKeys(btn.Text.ToString.Trim)
             Else
                 keybd_event(CType(btn.Tag.ToString, Byte), &H0, &H0, 0)
-                ' Flag &H2 is key-up, so each press is a full down/up pair.
-                keybd_event(CType(btn.Tag.ToString, Byte), &H0, &H2, 0)
+                ' The second call is the key-up, so each press is a full down/up pair.
+                keybd_event(CType(btn.Tag.ToString, Byte), &H0, KEYEVENTF_KEYUP, 0)
                 shiftrelease()
                 altrelease()
                 leftaltrelease()
