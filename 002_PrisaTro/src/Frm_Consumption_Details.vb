@@ -543,9 +543,8 @@ Public Class Frm_Consumption_Details
     Private Sub Cmd_Mb_Recalculate_Menu_Item_Cost_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cmd_Mb_Recalculate_Menu_Item_Cost.Click
         ' DefaultButton2 makes No the default, so pressing Enter does not start the recalculation.
         Dim Z_Reply As Int16 = MsgBox("Are you sure to process for Recaculate Menu Cost......?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
-        ' A reply of 6 is Yes. Any other reply, including closing the box, leaves every table
-        ' untouched.
-        If Z_Reply = 6 Then
+        ' Any reply other than Yes, including closing the box, leaves every table untouched.
+        If Z_Reply = MsgBoxResult.Yes Then
             Dim Temp_abc_cost As String
             Temp_abc_cost = M_Proc_Generate_Temp_File_Name(M_User_Name, True, "ReclcMenuCost")
             ' Create temp table
