@@ -94,7 +94,7 @@ Public Class Frm_Customer_Sale
             If fg1_CUSTOMERS(i, 1).ToString.Trim = "True" Or fg1_CUSTOMERS(i, 1).ToString.Trim = "1" Then
                 ' The CustomerID column is found by its alias from Load_Customer, so that alias
                 ' must stay unchanged.
-                X_Corporate_Customers = X_Corporate_Customers & fg1_CUSTOMERS(i, CInt(fg1_CUSTOMERS.Cols.IndexOf("CustomerID").ToString.Trim)) & ","
+                X_Corporate_Customers = X_Corporate_Customers & fg1_CUSTOMERS(i, fg1_CUSTOMERS.Cols.IndexOf("CustomerID")) & ","
             End If
         Next
         ' The report needs at least one customer, so an empty list stops here with a message.
