@@ -207,7 +207,7 @@ Public Class Frm_Combo2_Item_Define
 
         ' Row 0 is the header row.
         For i As Integer = 1 To Fg_Combo_Selection.Rows.Count - 1
-            I_Col = Fg_Combo_Selection.Cols.IndexOf("Offered_Qty").ToString.Trim
+            I_Col = Fg_Combo_Selection.Cols.IndexOf("Offered_Qty")
             ' Val reads the leading number, so "3" gives 3 and is kept, while "", "0" or "abc"
             ' give 0 and the item is left out of the combo.
             If Val(Fg_Combo_Selection.Item(i, I_Col).ToString.Trim) > 0 Then
@@ -217,12 +217,12 @@ Public Class Frm_Combo2_Item_Define
                 ' to the target.
                 dr.Item("ComboID") = XX_ComboID
 
-                I_Col = Fg_Combo_Selection.Cols.IndexOf("ItemID").ToString.Trim
+                I_Col = Fg_Combo_Selection.Cols.IndexOf("ItemID")
                 dr.Item("ItemID") = Fg_Combo_Selection.Item(i, I_Col).ToString.Trim
 
-                I_Col = Fg_Combo_Selection.Cols.IndexOf("Offered_Qty").ToString.Trim
+                I_Col = Fg_Combo_Selection.Cols.IndexOf("Offered_Qty")
                 dr.Item("Qty") = Val(Fg_Combo_Selection.Item(i, I_Col).ToString.Trim)
-                I_Col = Fg_Combo_Selection.Cols.IndexOf("Offered_Price").ToString.Trim
+                I_Col = Fg_Combo_Selection.Cols.IndexOf("Offered_Price")
                 ' A blank price is stored as 0.
                 dr.Item("Rate") = Val(Fg_Combo_Selection.Item(i, I_Col).ToString.Trim)
                 dt.Rows.Add(dr)
