@@ -574,19 +574,19 @@ Public Class Frm_Export_Sale_To_Tally
                             ' from the hour result are skipped instead of raising. Example:
                             ' Dine_IN_Amt 120.5 and Delivery_Amt 30 in one row give 150.5 in
                             ' para03.
-                            If Val(Xds1.Tables(0).Columns.IndexOf("Dine_IN_Amt").ToString) > 0 Then
+                            If Xds1.Tables(0).Columns.IndexOf("Dine_IN_Amt") > 0 Then
                                 X_Total = X_Total + Val(Xds1.Tables(0).Rows(X_Tmp).Item("Dine_IN_Amt").ToString)
                             End If
-                            If Val(Xds1.Tables(0).Columns.IndexOf("Counter_Amt").ToString) > 0 Then
+                            If Xds1.Tables(0).Columns.IndexOf("Counter_Amt") > 0 Then
                                 X_Total = X_Total + Val(Xds1.Tables(0).Rows(X_Tmp).Item("Counter_Amt").ToString)
                             End If
-                            If Val(Xds1.Tables(0).Columns.IndexOf("Delivery_Amt").ToString) > 0 Then
+                            If Xds1.Tables(0).Columns.IndexOf("Delivery_Amt") > 0 Then
                                 X_Total = X_Total + Val(Xds1.Tables(0).Rows(X_Tmp).Item("Delivery_Amt").ToString)
                             End If
-                            If Val(Xds1.Tables(0).Columns.IndexOf("Corporate_Sale_Amt").ToString) > 0 Then
+                            If Xds1.Tables(0).Columns.IndexOf("Corporate_Sale_Amt") > 0 Then
                                 X_Total = X_Total + Val(Xds1.Tables(0).Rows(X_Tmp).Item("Corporate_Sale_Amt").ToString)
                             End If
-                            If Val(Xds1.Tables(0).Columns.IndexOf("Drive_Through_Amt").ToString) > 0 Then
+                            If Xds1.Tables(0).Columns.IndexOf("Drive_Through_Amt") > 0 Then
                                 X_Total = X_Total + Val(Xds1.Tables(0).Rows(X_Tmp).Item("Drive_Through_Amt").ToString)
                             End If
                             X_Str = X_Str & "," & X_Total
