@@ -77,11 +77,11 @@ Public Class Frm_Combo2_Item_Define
     ''' Both click and keyboard cell entry reload the right grid for the selected combo.
     ''' </summary>
     Private Sub Fg1_Combo_Items_Click(sender As Object, e As EventArgs) Handles Fg1_Combo_Items.Click
-        Process01()
+        Load_Selected_Combo()
     End Sub
 
     Private Sub Fg1_Combo_Items_EnterCell(sender As Object, e As EventArgs) Handles Fg1_Combo_Items.EnterCell
-        Process01()
+        Load_Selected_Combo()
     End Sub
 
     Private Sub Fill_Data(X_ComboID As Integer)
@@ -119,7 +119,7 @@ Public Class Frm_Combo2_Item_Define
     Private Sub Reset_Objects()
 
     End Sub
-    Private Sub Process01()
+    Private Sub Load_Selected_Combo()
         ' Errors here are caught without any message.
         Try
 
