@@ -128,7 +128,7 @@ Public Class Frm_Import_Standard_Form
     End Sub
 
     Private Sub Cmd_Copy_Data_Click(sender As Object, e As EventArgs) Handles Cmd_Copy_Data.Click
-        Proc_001()
+        Paste_Clipboard_Into_Grid()
     End Sub
 
 
@@ -168,7 +168,7 @@ Public Class Frm_Import_Standard_Form
     ''' per-cell Trim removes it. A trailing line break yields one extra line that writes an empty
     ''' string into column 0 of the next row.
     ''' </summary>
-    Private Sub Proc_001()
+    Private Sub Paste_Clipboard_Into_Grid()
         With fg1
             .Col = 0
             .Row = 0
@@ -209,7 +209,7 @@ Public Class Frm_Import_Standard_Form
     End Sub
 
     Private Sub Cmd_MB_Copy_Data_Click(sender As Object, e As EventArgs) Handles Cmd_MB_Copy_Data.Click
-        Proc_001()
+        Paste_Clipboard_Into_Grid()
     End Sub
 
     Private Sub Cmd_MB_Exit_Click(sender As Object, e As EventArgs) Handles Cmd_MB_Exit.Click
