@@ -345,7 +345,7 @@ Public Class Frm_Item_Category_Summary
         Dim pd As New PrintDocument
         pd.PrinterSettings.PrinterName = ps.PrinterName
 
-        AddHandler pd.PrintPage, AddressOf Print_Direct_Report_Proc_01
+        AddHandler pd.PrintPage, AddressOf Print_Direct_Report_Page
 
         ' Any exception from the print job is shown in the form's own message box rather than
         ' thrown to the caller.
@@ -359,7 +359,7 @@ Public Class Frm_Item_Category_Summary
             Exit Sub
         End Try
 
-        RemoveHandler pd.PrintPage, AddressOf Print_Direct_Report_Proc_01
+        RemoveHandler pd.PrintPage, AddressOf Print_Direct_Report_Page
 
     End Sub
 
@@ -368,7 +368,7 @@ Public Class Frm_Item_Category_Summary
     ''' Draws the whole report on one page. HasMorePages is never set, so every row goes onto that
     ''' single page.
     ''' </summary>
-    Private Sub Print_Direct_Report_Proc_01(ByVal sender As Object, ByVal args As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub Print_Direct_Report_Page(ByVal sender As Object, ByVal args As System.Drawing.Printing.PrintPageEventArgs)
         Dim Y_str As String = ""
         Dim Y_Empty_Str As String = ""
 
