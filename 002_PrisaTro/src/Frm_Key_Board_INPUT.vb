@@ -29,11 +29,11 @@ Public Class Frm_Key_Board_INPUT
             Txt_input.Text = X_Default_String.Trim
         End If
     End Sub
-    Private Sub Frm_Help_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+    Private Sub Frm_Key_Board_INPUT_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
        Handles Me.KeyDown
 
     End Sub
-    Private Sub Frm_Help_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
+    Private Sub Frm_Key_Board_INPUT_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
             Handles Me.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             Exit Sub
@@ -227,7 +227,7 @@ Public Class Frm_Key_Board_INPUT
 
         Next
     End Sub
-    Private Sub Frm_Help_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub Frm_Key_Board_INPUT_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles Me.LocationChanged
 
     End Sub
