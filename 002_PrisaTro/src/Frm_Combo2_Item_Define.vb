@@ -245,7 +245,7 @@ Public Class Frm_Combo2_Item_Define
 
         Dim X_Msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to delete combo : " & X_Combo_Name & " ......?", "YesNo", True)
         X_Msg_box.ShowDialog()
-        ' Only a return value of 1 goes on to delete.
+        ' Only Yes goes on to delete.
         If X_Msg_box.X_Return_Value = MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
 
             Dim X_XML As String = ""
