@@ -113,9 +113,9 @@ Public Class Frm_FI_Card_Type_Master_Discount
     End Sub
     Private Sub Cmd_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Add.Click
         XX_Action_Tag = "ADD"
-        Call Proc_02()
+        Call Proc_Edit_Mode()
     End Sub
-    Private Sub Proc_02()
+    Private Sub Proc_Edit_Mode()
 
         ' Disabling the grid stops RowColChange from calling Row_Changes, which would otherwise
         ' overwrite the fields while they are being edited.
@@ -240,7 +240,7 @@ Public Class Frm_FI_Card_Type_Master_Discount
 
     Private Sub Cmd_Modify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Modify.Click
         XX_Action_Tag = "MODIFY"
-        Call Proc_02()
+        Call Proc_Edit_Mode()
     End Sub
 
 
@@ -272,21 +272,21 @@ Public Class Frm_FI_Card_Type_Master_Discount
             msg = New MsgBoxThinkSoft(M_MsgBox_Title, "SuccessFully Save Data..........!", "", True)
             msg.ShowDialog()
             msg.Dispose()
-            ' The grid is reloaded before Proc_01 so that its Row_Changes call reads the refreshed
+            ' The grid is reloaded before Proc_Browse_Mode so that its Row_Changes call reads the refreshed
             ' row.
             Call Fill_Data_In_Grid()
             If XX_Action_Tag = "MODIFY" Then
             End If
             If XX_Action_Tag = "DELETE" Then
             End If
-            Call Proc_01()
+            Call Proc_Browse_Mode()
         End If
     End Sub
     ''' <summary>
     ''' Returns the form to browse mode. It clears the action tag and refills the fields from the
     ''' current row, which discards any edits that were not saved.
     ''' </summary>
-    Private Sub Proc_01()
+    Private Sub Proc_Browse_Mode()
 
 
         Pnl_Entry_Data.Enabled = False

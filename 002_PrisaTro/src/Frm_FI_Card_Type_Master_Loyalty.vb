@@ -121,10 +121,10 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
 
     Private Sub Cmd_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Add.Click
         XX_Action_Tag = "ADD"
-        Proc_02()
+        Proc_Edit_Mode()
     End Sub
 
-    Private Sub Proc_02()
+    Private Sub Proc_Edit_Mode()
         ' Disabling the grid stops row changes from calling Row_Changes and overwriting the fields
         ' while they are being edited.
         Pnl_Grid.Enabled = False
@@ -263,7 +263,7 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
 
     Private Sub Cmd_Modify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Modify.Click
         XX_Action_Tag = "MODIFY"
-        Proc_02()
+        Proc_Edit_Mode()
     End Sub
 
     Private Sub Cmd_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Delete.Click
@@ -295,8 +295,8 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
 
             End If
 
-            ' Proc_01 clears XX_Action_Tag, so any check on the action must come before this call.
-            Proc_01()
+            ' Proc_Browse_Mode clears XX_Action_Tag, so any check on the action must come before this call.
+            Proc_Browse_Mode()
         End If
 
     End Sub
@@ -305,7 +305,7 @@ Public Class Frm_FI_Card_Type_Master_Loyalty
     ''' Returns to browse mode. Row_Changes reloads the fields from the selected row, so unsaved
     ''' edits are dropped on this path.
     ''' </summary>
-    Private Sub Proc_01()
+    Private Sub Proc_Browse_Mode()
         Pnl_Entry_Data.Enabled = False
         Pnl_Grid.Enabled = True
         XX_Action_Tag = ""

@@ -61,7 +61,7 @@ Public Class Frm_Payment_Method_Master
             MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation, M_MsgBox_Title)
         End Try
         '
-        Call Proc_01()
+        Call Proc_Browse_Mode()
         ' The location list is filled only in SERVER mode, and it is made visible only in the same
         ' mode below.
         If M_Company_Data.MCB = "SERVER" Then
@@ -244,7 +244,7 @@ Public Class Frm_Payment_Method_Master
         ' Delete only arms the action. The record is removed when Save is pressed, which goes
         ' through Proc_Delete_Data.
         XX_Action_Tag = "DELETE"
-        Call Proc_02()
+        Call Proc_Edit_Mode()
     End Sub
 
     Private Sub Cmd_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Save.Click
@@ -308,15 +308,15 @@ Public Class Frm_Payment_Method_Master
         End If
         ' This runs only when the chosen action succeeded. On failure the routine exits first, so
         ' the entry panel stays editable.
-        Call Proc_01()
+        Call Proc_Browse_Mode()
         MsgBox("SuccessFully Save data......!", MsgBoxStyle.Information, M_MsgBox_Title)
     End Sub
 
     Private Sub Cmd_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Add.Click
         XX_Action_Tag = "New"
-        Call Proc_02()
+        Call Proc_Edit_Mode()
     End Sub
-    Private Sub Proc_01()
+    Private Sub Proc_Browse_Mode()
         ' This is the browse state. Entry is locked, the grid is usable, and no action is pending.
         Pnl_Entry_Data.Enabled = False
         Pnl_Grid.Enabled = True
@@ -329,7 +329,7 @@ Public Class Frm_Payment_Method_Master
         Cmd_Cancel.Enabled = False
 
     End Sub
-    Private Sub Proc_02()
+    Private Sub Proc_Edit_Mode()
         '......Blank All fields....
         Pnl_Grid.Enabled = False
         Pnl_Entry_Data.Enabled = True
@@ -358,7 +358,7 @@ Public Class Frm_Payment_Method_Master
     End Sub
 
     Private Sub Cmd_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Cancel.Click
-        Call Proc_01()
+        Call Proc_Browse_Mode()
     End Sub
     Private Function Proc_Add_Data(ByVal X_Action As String, ByRef X_Result_String As String) As Boolean
 
@@ -420,7 +420,7 @@ Public Class Frm_Payment_Method_Master
 
     Private Sub Cmd_Modify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Modify.Click
         XX_Action_Tag = "MODIFY"
-        Call Proc_02()
+        Call Proc_Edit_Mode()
     End Sub
     Private Sub To_Fix_length_Of_Text_Objects()
         ' This runs after the designer sets a length of 32367, so 25 is the limit in effect.

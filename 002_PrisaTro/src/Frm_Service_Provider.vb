@@ -67,7 +67,7 @@ Public Class Frm_Service_Provider
 
         ' These run outside the Try, so tab order and browse mode are set even when loading fails.
         Call Defin_Tab_Index()
-        Call Proc_01()
+        Call Proc_Browse_Mode()
         Resize_Form(Me)
     End Sub
 
@@ -136,7 +136,7 @@ Public Class Frm_Service_Provider
     ''' Browse mode: an empty XX_Action_Tag means nothing is pending, and the entry fields are
     ''' refilled from the current grid row.
     ''' </summary>
-    Private Sub Proc_01()
+    Private Sub Proc_Browse_Mode()
         Pnl_Entry_Data.Enabled = False
         Pnl_Grid.Enabled = True
 
@@ -151,7 +151,7 @@ Public Class Frm_Service_Provider
         Call Row_Changes()
     End Sub
 
-    Private Sub Proc_02()
+    Private Sub Proc_Edit_Mode()
 
         Pnl_Grid.Enabled = False
         Pnl_Entry_Data.Enabled = True
@@ -200,12 +200,12 @@ Public Class Frm_Service_Provider
 
         Db_Service_Provider_ID.Value = 0
 
-        Call Proc_02()
+        Call Proc_Edit_Mode()
     End Sub
 
     Private Sub Cmd_Modify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Modify.Click
         XX_Action_Tag = "MODIFY"
-        Call Proc_02()
+        Call Proc_Edit_Mode()
     End Sub
 
     ''' <summary>
@@ -229,12 +229,12 @@ Public Class Frm_Service_Provider
 
             If X_Yes_No <> vbYes Then Exit Sub
             XX_Action_Tag = "DELETE"
-            Call Proc_02()
+            Call Proc_Edit_Mode()
         End If
     End Sub
 
     Private Sub Cmd_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Cancel.Click
-        Call Proc_01()
+        Call Proc_Browse_Mode()
     End Sub
 
     Private Sub fg1_RowColChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fg1.RowColChange
@@ -303,7 +303,7 @@ Public Class Frm_Service_Provider
             End If
         End If
 
-        Call Proc_01()
+        Call Proc_Browse_Mode()
     End Sub
     ''' <summary>
     ''' The ID sent for ADD is 0; the record travels as the XML of a one-row dataset, with the

@@ -129,11 +129,11 @@ Public Class Frm_User_Master
 
         End Try
 
-        ' Tab order and browse mode are set after the grid is bound. Proc_01 then copies the
+        ' Tab order and browse mode are set after the grid is bound. Proc_Browse_Mode then copies the
         ' current grid row into the entry fields.
         Defin_Tab_Index()
 
-        Proc_01()
+        Proc_Browse_Mode()
 
         If XX_LanguageID > 1 Then
             ' Only rights above 10000 are fetched. The Tag values on this form's controls lie in
@@ -256,7 +256,7 @@ Public Class Frm_User_Master
     ''' Enters browse mode. Any fingerprint captured but not applied is discarded here, because
     ''' Cancel and every successful Apply pass through this method.
     ''' </summary>
-    Private Sub Proc_01()
+    Private Sub Proc_Browse_Mode()
 
         Pnl_Entry_Data.Enabled = False
 
@@ -286,7 +286,7 @@ Public Class Frm_User_Master
     ''' Enters edit mode for the action in XX_Action_Tag. Only "NEW" clears the fields, so MODIFY
     ''' and DELETE keep the row loaded by Row_Changes.
     ''' </summary>
-    Private Sub Proc_02()
+    Private Sub Proc_Edit_Mode()
 
         Pnl_Grid.Enabled = False
         Pnl_Entry_Data.Enabled = True
@@ -337,13 +337,13 @@ Public Class Frm_User_Master
 
     Private Sub Cmd_Add_Click(sender As Object, e As EventArgs) Handles Cmd_Add.Click
         XX_Action_Tag = "NEW"
-        Proc_02()
+        Proc_Edit_Mode()
     End Sub
 
     Private Sub Cmd_Modify_Click(sender As Object, e As EventArgs) Handles Cmd_Modify.Click
         XX_Action_Tag = "MODIFY"
 
-        Proc_02()
+        Proc_Edit_Mode()
     End Sub
 
     ''' <summary>
@@ -365,12 +365,12 @@ Public Class Frm_User_Master
 
         XX_Action_Tag = "DELETE"
 
-        Proc_02()
+        Proc_Edit_Mode()
 
     End Sub
 
     Private Sub Cmd_Cancel_Click(sender As Object, e As EventArgs) Handles Cmd_Cancel.Click
-        Proc_01()
+        Proc_Browse_Mode()
     End Sub
 
     Private Sub fg1_RowColChange(sender As Object, e As EventArgs) Handles fg1.RowColChange
@@ -395,7 +395,7 @@ Public Class Frm_User_Master
     End Sub
 
     ''' <summary>
-    ''' Applies the pending action. A failed save exits without Proc_01, so the form stays in edit
+    ''' Applies the pending action. A failed save exits without Proc_Browse_Mode, so the form stays in edit
     ''' mode with the entered values for correction.
     ''' </summary>
     Private Sub Cmd_Save_Click(sender As Object, e As EventArgs) Handles Cmd_Save.Click
@@ -467,7 +467,7 @@ Public Class Frm_User_Master
         End If
 
         ' Reached only after success, or with no pending action.
-        Proc_01()
+        Proc_Browse_Mode()
 
     End Sub
 
