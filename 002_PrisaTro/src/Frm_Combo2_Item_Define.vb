@@ -46,7 +46,7 @@ Public Class Frm_Combo2_Item_Define
 
     End Sub
 
-    Private Sub Frm_Combo_Item_Define_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Frm_Combo2_Item_Define_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         X_Str = "select Item_Desc as [Name]"
         X_Str = X_Str & ",ItemID as [ID]"
         X_Str = X_Str & ",sale_price as [Price]"

@@ -51,7 +51,7 @@ Public Class Frm_Consumption_Details
 
     End Sub
 
-    Private Sub Frm_Sale_Summary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_Consumption_Details_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The text is converted to a Date implicitly, so the month abbreviation must parse under
         ' the current culture. Both pickers start at today, midnight.

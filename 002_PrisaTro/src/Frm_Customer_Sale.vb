@@ -41,7 +41,7 @@ Public Class Frm_Customer_Sale
         Me.Dispose()
     End Sub
 
-    Private Sub Frm_Customer_Outstanding_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Frm_Customer_Sale_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Cbo_Customer_Type.Items.Add("Corporate")
         Cbo_Customer_Type.Items.Add("Local")
         ' Setting Text selects the item, which raises SelectedIndexChanged and fills the grid with

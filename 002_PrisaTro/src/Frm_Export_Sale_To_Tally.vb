@@ -70,7 +70,7 @@ Public Class Frm_Export_Sale_To_Tally
     ''' sets X_Error. That failure is taken to mean Export_AT does not exist yet, so the column is
     ''' added, the text box stays empty, and no read is retried.
     ''' </summary>
-    Private Sub Frm_Sale_Summary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Frm_Export_Sale_To_Tally_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         X_Str = "select Export_AT from FI_StationMaster"
         X_Ds = GetDataSet(X_Str, X_Error, "", True)
         If X_Error.Trim <> "" Then

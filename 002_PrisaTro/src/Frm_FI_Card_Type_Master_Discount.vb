@@ -23,7 +23,7 @@ Public Class Frm_FI_Card_Type_Master_Discount
         XX_SQL_SERVER_NM = X_SQL_SERVER_NM
 
     End Sub
-    Private Sub Frm_FI_Card_Master_Discount_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_FI_Card_Type_Master_Discount_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cbo_Status.Items.Add("Active")
         Cbo_Status.Items.Add("InActive")
         Cbo_Status.Text = "Active"

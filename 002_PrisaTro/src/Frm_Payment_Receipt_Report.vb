@@ -52,7 +52,7 @@ Public Class Frm_Payment_Receipt_Report
 
     End Sub
 
-    Private Sub Frm_Sale_Summary_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Frm_Payment_Receipt_Report_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         Cbo_Payment_Receipt.Items.Add("Payment")
         Cbo_Payment_Receipt.Items.Add("Receipt")
