@@ -43,9 +43,9 @@ Public Class Frm_Model_Form
         End If
         Dim X_MsgBoxThinkSoft As New MsgBoxThinkSoft(M_MsgBox_Title, X_Message, "YesNo", False, 0, True)
         X_MsgBoxThinkSoft.ShowDialog()
-        ' Only a return value of "1" marks the selection confirmed and hides the form; any other
+        ' Only a Yes answer marks the selection confirmed and hides the form; any other
         ' answer leaves it open.
-        If X_MsgBoxThinkSoft.X_Return_Value <> CStr(1) Then
+        If X_MsgBoxThinkSoft.X_Return_Value <> MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
             X_MsgBoxThinkSoft.Dispose()
         Else
             X_MsgBoxThinkSoft.Dispose()
