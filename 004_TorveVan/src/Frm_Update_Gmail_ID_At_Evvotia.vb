@@ -39,8 +39,8 @@ Public Class Frm_Update_Gmail_ID_At_Evvotia
 
         Dim FRM As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to update....?", "YesNo", False, 0, True)
         FRM.ShowDialog()
-        ' Only a return of "1" continues; any other answer cancels before anything is written.
-        If FRM.X_Return_Value <> "1" Then
+        ' Only a Yes answer continues; any other answer cancels before anything is written.
+        If FRM.X_Return_Value <> MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
             FRM.Dispose()
             Exit Sub
         Else
