@@ -42,7 +42,7 @@ Public Class FRM_FI_KOT_MONITOR_LOG_PREPAREDFOOD
         Dim Msgboxresults As Int16 = MSgboxthinksoft.X_Return_Value
         MSgboxthinksoft.Dispose()
         Dim Results As String = ""
-        If Msgboxresults = 1 Then
+        If Msgboxresults = PrisaTro.MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
 
             ' Stamped with the server's time rather than this PC's clock, so stations share one
             ' clock.
