@@ -596,8 +596,8 @@ Public Class Frm_Selection_Bill_For_Receipt
         End If
         Dim Answer1 As New MsgBoxThinkSoft(M_MsgBox_Title, "Are you sure to Re-Open Settled Invoice : " & XX_Invoice_Number, "YesNo", True, 0, True)
         Answer1.ShowDialog()
-        ' Any answer other than 1 (Yes) cancels.
-        If Answer1.X_Return_Value <> 1 Then
+        ' Any answer other than Yes cancels.
+        If Answer1.X_Return_Value <> PrisaTro.MsgBoxThinkSoft.Buttons_MsgBox.BUTTON_YES Then
             Answer1.Dispose()
             Cmd_MB_ReOpen_Settled_Bill.BaseColor = Color.Red
             fg1.Focus()
@@ -626,9 +626,8 @@ Public Class Frm_Selection_Bill_For_Receipt
             XX_Reason = Frm.Txt_input.Text.Trim
             Frm.Dispose()
             If XX_Reason.Trim = "" Then
-                Dim x111 As Short = MsgBox("Are you Sure to Continune To Reopen Bill Press Y, N for exit....?", MsgBoxStyle.YesNo, "Reason Fore Re-open Bill is compulsory")
-                ' 6 is MsgBoxResult.Yes.
-                If x111 = 6 Then '<---yes
+                Dim X_Answer As Short = MsgBox("Are you Sure to Continune To Reopen Bill Press Y, N for exit....?", MsgBoxStyle.YesNo, "Reason Fore Re-open Bill is compulsory")
+                If X_Answer = MsgBoxResult.Yes Then '<---yes
                 Else
                     Cmd_MB_ReOpen_Settled_Bill.BaseColor = Color.Red
                     fg1.Focus()
