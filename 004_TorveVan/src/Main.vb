@@ -163,9 +163,9 @@ Partial Module Main
         '----------------------------------------------------------------------
         If PrevInstance() Then
             Dim AProcessName As String = System.Diagnostics.Process.GetCurrentProcess().ProcessName
-            Dim AAA As New MsgBoxThinkSoft(M_MsgBox_Title, "Already Process : " + AProcessName + " running.....!", "", True, 0, True)
-            AAA.ShowDialog()
-            AAA.Dispose()
+            Dim X_MsgBoxThinkSoft As New MsgBoxThinkSoft(M_MsgBox_Title, "Already Process : " + AProcessName + " running.....!", "", True, 0, True)
+            X_MsgBoxThinkSoft.ShowDialog()
+            X_MsgBoxThinkSoft.Dispose()
             End
         Else
             Dim MK_Cmdlinestr As String = ""
