@@ -40,9 +40,9 @@ Public Class Frm_Item_Detail_View
 
     Private Sub Cmd_MB_Change_Qty_Click(sender As Object, e As EventArgs) Handles Cmd_MB_Change_Qty.Click
         Dim X As Frm_Multi_Qty
-        Dim XXXX As String
-        XXXX = "Please Entery Qty"
-        X = New Frm_Multi_Qty(XXXX, 1, False)
+        Dim X_Message As String
+        X_Message = "Please Entery Qty"
+        X = New Frm_Multi_Qty(X_Message, 1, False)
         X.ShowDialog()
         ' A blank entry keeps the current quantity.
         If X.XX_Entered_String.Trim <> "" Then
