@@ -178,13 +178,13 @@ Public Class Frm_Discount_Scheme
         Dim M_MAC_ID As String = GetMacAddress()
 
         Dim M_ErrMsg As String = ""
-        Dim tObjHpTL As PrisaTro.PrisaTroTrans
-        tObjHpTL = New PrisaTro.PrisaTroTrans(True, M_User_First_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, "")
+        Dim tObjPrisaTroTrans As PrisaTro.PrisaTroTrans
+        tObjPrisaTroTrans = New PrisaTro.PrisaTroTrans(True, M_User_First_Name, M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, "")
 
         Dim tmp_blnRes As Boolean = False
         ' On failure M_ErrMsg holds the message shown below; on success the screen returns to
         ' Start.
-        tmp_blnRes = tObjHpTL.M_Proc_Save_Discount_Scheme(Val(txt_Unique_ID.Text), M_Company_Data.LOC_CODE, tmp_str, M_ComputerName, LocalIP, M_MAC_ID, M_Qry, M_ErrMsg)
+        tmp_blnRes = tObjPrisaTroTrans.M_Proc_Save_Discount_Scheme(Val(txt_Unique_ID.Text), M_Company_Data.LOC_CODE, tmp_str, M_ComputerName, LocalIP, M_MAC_ID, M_Qry, M_ErrMsg)
 
         If tmp_blnRes = True Then
             ChageButton("Start")
