@@ -29,11 +29,11 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
     Private Sub Proc_Print_Design(ByVal XX_Ref_no As String)
         XX_Ref_no = TXT_BILL_NO.Text.Trim
 
-        Dim X_Print_Doc_Ine As New System.Drawing.Printing.PrinterSettings
+        Dim X_Default_Printer_Settings As New System.Drawing.Printing.PrinterSettings
         Dim MyPD As New System.Drawing.Printing.PrintDocument
         ' A new PrinterSettings holds the default printer name, so the page goes to the default
         ' printer.
-        MyPD.PrinterSettings.PrinterName = X_Print_Doc_Ine.PrinterName
+        MyPD.PrinterSettings.PrinterName = X_Default_Printer_Settings.PrinterName
 
         XX_Ref_no = TXT_BILL_NO.Text.Trim
         AddHandler MyPD.PrintPage, AddressOf Print_Invoice
@@ -43,9 +43,9 @@ Public Class Frm_Bill_Printing_Design_TEMPLATE
     End Sub
 
     Private Sub Proc_Print_Invoice()
-        Dim X_Print_Doc_Ine As New System.Drawing.Printing.PrinterSettings
+        Dim X_Default_Printer_Settings As New System.Drawing.Printing.PrinterSettings
         Dim MyPD As New System.Drawing.Printing.PrintDocument
-        MyPD.PrinterSettings.PrinterName = X_Print_Doc_Ine.PrinterName
+        MyPD.PrinterSettings.PrinterName = X_Default_Printer_Settings.PrinterName
         AddHandler MyPD.PrintPage, AddressOf Print_Invoice
         MyPD.Print()
         RemoveHandler MyPD.PrintPage, AddressOf Print_Invoice
