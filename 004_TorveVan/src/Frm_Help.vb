@@ -558,7 +558,7 @@ Public Class Frm_Help
 
         ElseIf XX_Form_Caption = "Customer List" Or XX_Form_Caption = "Supplier List" Or XX_Form_Caption = "Corporate Customer List" Then
             ' Rows.Count includes the header row, so 1 or less means no records.
-            If CBool(Me.fg1.Rows.Count > 1) = False Then
+            If (Me.fg1.Rows.Count > 1) = False Then
                 Dim MsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Please create customer......!", "", True, 0, True)
                 MsgBox.ShowDialog()
                 MsgBox.Dispose()
@@ -566,7 +566,7 @@ Public Class Frm_Help
             End If
 
         End If
-        If CBool(Me.fg1.Rows.Count > 1) = False Then
+        If (Me.fg1.Rows.Count > 1) = False Then
 
 
             ' Only this caption, spelled exactly this way, may be confirmed with an empty list.
