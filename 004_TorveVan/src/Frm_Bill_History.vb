@@ -123,7 +123,7 @@ Public Class Frm_Bill_History
         End If
         Dim M_Reports_Class As New PrisaTro.Reports(True, "sa", M_User_PassWord, M_DB_TYPE, M_IXBEVO_DB_Path_For_access, M_IXBEVO_SQL_SERVER_NAME, M_SQL_User, M_SQL_Password)
         Dim X_SUBTITE As String = "Invoice For Customer : " & XX_CustomerName
-        Dim X_Frm_Rpt_Vw As New PrisaTro.Frm_Report_Viewer(X_SUBTITE, X_Val_Ds, Me.Name.Trim, CInt(M_FI_StationMaster.StationID), RptType.FI_Simple)
+        Dim X_Frm_Rpt_Vw As New PrisaTro.Frm_Report_Viewer(X_SUBTITE, X_Val_Ds, Me.Name.Trim, M_FI_StationMaster.StationID, RptType.FI_Simple)
         X_Frm_Rpt_Vw.ShowDialog()
         X_Frm_Rpt_Vw.Dispose()
 
