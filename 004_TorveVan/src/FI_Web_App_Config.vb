@@ -74,13 +74,13 @@ Public Class FI_Web_App_Config
         On Error Resume Next
         ' Columns are found by name; if one is missing or a cell is empty, On Error Resume Next
         ' leaves that box unchanged.
-        Cbo_Bill_Printer.Text = fg1(fg1.Row, CInt(fg1.Cols.IndexOf("Bill_Printer_Name").ToString)).ToString.Trim
-        Cbo_KOT_Monitor_Print_Req.Text = fg1(fg1.Row, CInt(fg1.Cols.IndexOf("KOT_Monitor_Print_Req").ToString)).ToString.Trim
+        Cbo_Bill_Printer.Text = fg1(fg1.Row, fg1.Cols.IndexOf("Bill_Printer_Name")).ToString.Trim
+        Cbo_KOT_Monitor_Print_Req.Text = fg1(fg1.Row, fg1.Cols.IndexOf("KOT_Monitor_Print_Req")).ToString.Trim
     End Sub
 
     Private Sub fg1_KeyUp(sender As Object, e As KeyEventArgs) Handles fg1.KeyUp
         On Error Resume Next
-        Cbo_Bill_Printer.Text = fg1(fg1.Row, CInt(fg1.Cols.IndexOf("Bill_Printer_Name").ToString)).ToString.Trim
-        Cbo_KOT_Monitor_Print_Req.Text = fg1(fg1.Row, CInt(fg1.Cols.IndexOf("KOT_Monitor_Print_Req").ToString)).ToString.Trim
+        Cbo_Bill_Printer.Text = fg1(fg1.Row, fg1.Cols.IndexOf("Bill_Printer_Name")).ToString.Trim
+        Cbo_KOT_Monitor_Print_Req.Text = fg1(fg1.Row, fg1.Cols.IndexOf("KOT_Monitor_Print_Req")).ToString.Trim
     End Sub
 End Class
