@@ -68,10 +68,10 @@ Public Class FI_Web_Stations_Settings
         If Me.fg1.Rows.Count > 1 Then
             ' Row 0 is the header row, so a count above 1 means at least one data row. Columns are
             ' found by name, so they must match the aliases in the select.
-            Me.Txt_Comp_Name.Text = Me.fg1.Item(Me.fg1.Row, CInt(Me.fg1.Cols.IndexOf("comp_name").ToString)).ToString.Trim
-            Me.Txt_DBName.Text = Me.fg1.Item(Me.fg1.Row, CInt(Me.fg1.Cols.IndexOf("DBName").ToString)).ToString.Trim
-            Me.Txt_DBserver.Text = Me.fg1.Item(Me.fg1.Row, CInt(Me.fg1.Cols.IndexOf("DBserver").ToString)).ToString.Trim
-            Me.Txt_DBuser.Text = Me.fg1.Item(Me.fg1.Row, CInt(Me.fg1.Cols.IndexOf("DBuser").ToString)).ToString.Trim
+            Me.Txt_Comp_Name.Text = Me.fg1.Item(Me.fg1.Row, Me.fg1.Cols.IndexOf("comp_name")).ToString.Trim
+            Me.Txt_DBName.Text = Me.fg1.Item(Me.fg1.Row, Me.fg1.Cols.IndexOf("DBName")).ToString.Trim
+            Me.Txt_DBserver.Text = Me.fg1.Item(Me.fg1.Row, Me.fg1.Cols.IndexOf("DBserver")).ToString.Trim
+            Me.Txt_DBuser.Text = Me.fg1.Item(Me.fg1.Row, Me.fg1.Cols.IndexOf("DBuser")).ToString.Trim
         End If
     End Sub
     Private Sub fg1_Click(sender As Object, e As EventArgs) Handles fg1.Click
