@@ -8,7 +8,7 @@ Public Class FRM_FI_KOT_MONITOR_LOG
     Private Sub FI_KOT_MONITOR_LOG_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' The screen number must be a valid index into Screen.AllScreens, or loading throws.
-        Dim X_Screen = Screen.AllScreens(CInt(FRM_FI_KOT_MONITOR_LOG_Screen_Location_No))
+        Dim X_Screen = Screen.AllScreens(FRM_FI_KOT_MONITOR_LOG_Screen_Location_No)
         Dim SHeight As Integer
         Dim SWidth As Integer
 
@@ -21,7 +21,7 @@ Public Class FRM_FI_KOT_MONITOR_LOG
         Me.Width = SWidth
         Me.Height = SHeight
         Resize_Form_Second(Me, SHeight, SWidth)
-        Me.Location = Screen.AllScreens(CInt(FRM_FI_KOT_MONITOR_LOG_Screen_Location_No)).Bounds.Location
+        Me.Location = Screen.AllScreens(FRM_FI_KOT_MONITOR_LOG_Screen_Location_No).Bounds.Location
 
     End Sub
 
@@ -141,7 +141,7 @@ Public Class FRM_FI_KOT_MONITOR_LOG
         ' Dropping TopMost lets the modal dialog sit above this form. It is restored once the
         ' dialog closes.
         Me.TopMost = False
-        Dim X_Ref_No As String = fg1(fg1.Row, CInt(fg1.Cols.IndexOf("Ref_No").ToString.Trim))
+        Dim X_Ref_No As String = fg1(fg1.Row, fg1.Cols.IndexOf("Ref_No"))
         Dim X_Form = New FRM_FI_KOT_MONITOR_LOG_PREPAREDFOOD(X_Ref_No, X_org_Db)
         X_Form.ShowDialog()
         X_Form.Dispose()
