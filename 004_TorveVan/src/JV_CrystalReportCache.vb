@@ -44,8 +44,7 @@ Public Class CachedCrystalReport1
     ''' Returning Nothing leaves the cache key to the framework's default.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
 End Class
 
@@ -84,7 +83,6 @@ Public Class CachedRpt_Invoice
     End Function
 
     Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
 End Class
