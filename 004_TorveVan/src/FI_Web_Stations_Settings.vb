@@ -55,7 +55,7 @@ Public Class FI_Web_Stations_Settings
 
 
         ' After each reload the fields are filled again from the current grid row.
-        Me.Proc01()
+        Me.Show_Selected_Station_Details()
     End Sub
 
 
@@ -63,7 +63,7 @@ Public Class FI_Web_Stations_Settings
     Private Sub FI_Web_Stations_Settings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Fill_Data_IN_Grid()
     End Sub
-    Private Sub Proc01()
+    Private Sub Show_Selected_Station_Details()
         'Displaying data in textboxes
         If Me.fg1.Rows.Count > 1 Then
             ' Row 0 is the header row, so a count above 1 means at least one data row. Columns are
@@ -75,14 +75,14 @@ Public Class FI_Web_Stations_Settings
         End If
     End Sub
     Private Sub fg1_Click(sender As Object, e As EventArgs) Handles fg1.Click
-        Proc01()
+        Show_Selected_Station_Details()
     End Sub
 
     ''' <summary>
     ''' Arrow-key moves change the row without a click, so fields refresh here too.
     ''' </summary>
     Private Sub fg1_KeyUp(sender As Object, e As KeyEventArgs) Handles fg1.KeyUp
-        Proc01()
+        Show_Selected_Station_Details()
     End Sub
 
     Private Sub MB_Cmd_Delete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MB_Cmd_Delete.Click
