@@ -26,7 +26,7 @@ Public Class Frm_Select_Report_Columns
         XX_UserID = X_UserID
         Me.Text = Me.Text & " (" & X_Report_Name & ")"
         ' Runs after the grid is bound so that the saved ticks can land on existing rows.
-        Call Proc01()
+        Call Mark_Columns_Not_Required()
 
     End Sub
     Private Sub Frm_Select_Report_Columns_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -46,7 +46,7 @@ Public Class Frm_Select_Report_Columns
             ' Drops the trailing separator, so "A;B;" becomes "A;B".
             X_Column = Microsoft.VisualBasic.Left(X_Column, X_Column.Trim.Length - 1)
         End If
-        ' Uses the same underscore form as Proc01 so the key matches the stored rows.
+        ' Uses the same underscore form as Mark_Columns_Not_Required so the key matches the stored rows.
         XX_Report_Name = XX_Report_Name.Replace(" ", "_")
         XX_Report_Name = XX_Report_Name.Replace("-", "_")
         XX_Report_Name = XX_Report_Name.Replace(".", "_")
@@ -84,7 +84,7 @@ Public Class Frm_Select_Report_Columns
         Me.Dispose()
     End Sub
 
-    Private Sub Proc01()
+    Private Sub Mark_Columns_Not_Required()
         Try
             Dim DS As New DataSet
             XX_Report_Name = XX_Report_Name.Replace(" ", "_")
