@@ -82,7 +82,7 @@ Public Class FI_Package_Trans_History
         Me.Dispose()
     End Sub
 
-    Private Sub Process_001(ByVal xCustomerID As Int16)
+    Private Sub Load_Customer_Packages(ByVal xCustomerID As Int16)
         Dim Mysql As String = ""
         Dim MyEr As String = ""
         Dim DsGetPoint As New DataSet
@@ -110,7 +110,7 @@ Public Class FI_Package_Trans_History
             DsGetPoint.Dispose()
         End If
     End Sub
-    Private Sub Process_002(ByVal xRecordID As Int16)
+    Private Sub Show_Package_Details(ByVal xRecordID As Int16)
         Dim Mysql As String = ""
         Dim MyEr As String = ""
         Dim DsGetPoint As New DataSet
@@ -149,9 +149,9 @@ Public Class FI_Package_Trans_History
         Pnl_Purchased_Package_Ag_Customer.Enabled = True
         DsGetPoint.Dispose()
         ' The grid is refilled even when no header row was found for this RecordID.
-        Call Process_003(xRecordID)
+        Call Load_Services_Done(xRecordID)
     End Sub
-    Private Sub Process_003(ByVal xRecordID As Int16)
+    Private Sub Load_Services_Done(ByVal xRecordID As Int16)
         Dim Mysql As String = ""
         Dim MyEr As String = ""
         Dim DsGetPoint As New DataSet
@@ -176,7 +176,7 @@ Public Class FI_Package_Trans_History
         Try
             ' SelectedValue is converted to Int16. Any failure here or in the lookups is
             ' swallowed, and the labels keep their previous text.
-            Call Process_002(Cbo_Purchased_Package_Ag_Customer.SelectedValue)
+            Call Show_Package_Details(Cbo_Purchased_Package_Ag_Customer.SelectedValue)
         Catch ex As Exception
 
         End Try
@@ -202,7 +202,7 @@ Public Class FI_Package_Trans_History
                     Exit For
                 End If
             Next
-            Process_001(XReturnCustomerID.ToString.Trim)
+            Load_Customer_Packages(XReturnCustomerID.ToString.Trim)
         End If
         Cmd_MB_Select_Cust.BaseColor = Color.Gold
     End Sub
