@@ -15,7 +15,7 @@ Public Class FrmSupplierMast_BACKOFFICE
         XX_Party_cd = X_Party_Cd
     End Sub
 
-    Private Sub FrmCustMast_BACKOFFICE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSupplierMast_BACKOFFICE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim M_Ctl As Control
         ' Only controls inside Panel1 are tracked. The Key Board and List buttons sit outside it,
         ' so clicking them does not replace the field the keyboard should fill.
