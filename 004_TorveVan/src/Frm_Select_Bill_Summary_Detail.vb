@@ -10,7 +10,7 @@ Public Class Frm_Select_Bill_Summary_Detail
         ' Add any initialization after the InitializeComponent() call.
     End Sub
 
-    Private Sub Frm_Select_Mode_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Frm_Select_Bill_Summary_Detail_Load(sender As Object, e As EventArgs) Handles Me.Load
     End Sub
 
     Private Sub Button_Action(sender As Object, e As EventArgs)
