@@ -33,7 +33,7 @@ Public Class Frm_Selection_Date
         Me.Hide()
     End Sub
 
-    Private Sub Frm_Reprint_Invoice_Selection_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Frm_Selection_Date_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dt_From.Value = Now
         Dt_To.Value = Now
     End Sub
