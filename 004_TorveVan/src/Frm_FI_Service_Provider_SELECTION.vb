@@ -73,7 +73,7 @@ Public Class Frm_FI_Service_Provider_SELECTION
 
     End Sub
 
-    Private Sub Pnl_Main11_Paint(sender As Object, e As PaintEventArgs) Handles Pnl_Service_Provider.Paint
+    Private Sub Pnl_Service_Provider_Paint(sender As Object, e As PaintEventArgs) Handles Pnl_Service_Provider.Paint
 
     End Sub
     Private Sub MB_Main_Group_Action(ByVal sender As System.Object, ByVal e As System.EventArgs)
