@@ -78,7 +78,7 @@ Public Class Frm_Customer_Item_Sale_Detail
 
     End Sub
 
-    Private Sub Frm_Bill_Detail_View_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_Customer_Item_Sale_Detail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadData()
         Resize_Form(Me)
     End Sub
