@@ -67,7 +67,7 @@ Public Class Frm_Bill_Detail_View_Before_Save
         End If
     End Sub
 
-    Private Sub Frm_Bill_Detail_View_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_Bill_Detail_View_Before_Save_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Main.Resize_Form(Me)
     End Sub
 
