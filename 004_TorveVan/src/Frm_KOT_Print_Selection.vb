@@ -25,7 +25,7 @@ Public Class Frm_KOT_Print_Selection
 
     End Sub
 
-    Private Sub Frm_PAX_OR_Customer_Selection_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_KOT_Print_Selection_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
