@@ -123,7 +123,7 @@ Public Class FI_Package_Selection
         Me.Hide()
     End Sub
 
-    Private Sub Label4_Click(sender As Object, e As EventArgs) Handles Lbl_Expiry_Date.Click
+    Private Sub Lbl_Expiry_Date_Click(sender As Object, e As EventArgs) Handles Lbl_Expiry_Date.Click
 
     End Sub
 
