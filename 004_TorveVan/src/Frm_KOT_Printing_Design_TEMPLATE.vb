@@ -130,7 +130,7 @@ Public Class Frm_KOT_Printing_Design_TEMPLATE
     Private Sub Txt_Bill_No_TextChanged(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TXT_MODE_VALUE.TextChanged
+    Private Sub TXT_MODE_VALUE_TextChanged(sender As Object, e As EventArgs) Handles TXT_MODE_VALUE.TextChanged
 
     End Sub
     ''' <summary>
