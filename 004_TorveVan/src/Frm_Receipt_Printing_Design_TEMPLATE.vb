@@ -174,7 +174,7 @@ Public Class Frm_Receipt_Printing_Design_TEMPLATE
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TXT_MODE_VALUE.TextChanged
+    Private Sub TXT_MODE_VALUE_TextChanged(sender As Object, e As EventArgs) Handles TXT_MODE_VALUE.TextChanged
 
     End Sub
 
