@@ -11,7 +11,7 @@ Public Class Frm_Client
         tmrSocketMonitor.Enabled = False
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles txT_DB.TextChanged
+    Private Sub txT_DB_TextChanged(sender As Object, e As EventArgs) Handles txT_DB.TextChanged
 
     End Sub
 
