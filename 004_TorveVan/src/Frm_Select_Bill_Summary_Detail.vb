@@ -24,7 +24,7 @@ Public Class Frm_Select_Bill_Summary_Detail
         Me.Hide()
     End Sub
 
-    Private Sub Cmd_Mb_Button_Click(sender As Object, e As EventArgs) Handles Cmd_Mb_Button_Summary.Click
+    Private Sub Cmd_Mb_Button_Summary_Click(sender As Object, e As EventArgs) Handles Cmd_Mb_Button_Summary.Click
         XX_Selected_Option = "Summary"
         Me.Hide()
 
