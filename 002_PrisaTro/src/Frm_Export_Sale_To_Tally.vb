@@ -894,7 +894,7 @@ Public Class Frm_Export_Sale_To_Tally
                 Throw New Exception("Record not found")
             End If
         Catch ex As Exception
-            Dim X_MB As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim X_MB As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             X_MB.ShowDialog()
             X_MB.Dispose()
             Return ""

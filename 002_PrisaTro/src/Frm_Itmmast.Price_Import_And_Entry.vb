@@ -150,7 +150,7 @@ Partial Public Class Frm_Itmmast
                 Throw New System.Exception("Record not found")
             End If
         Catch ex As Exception
-            Dim MsgFrom As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim MsgFrom As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             MsgFrom.ShowDialog()
             MsgFrom.Dispose()
             Return ""

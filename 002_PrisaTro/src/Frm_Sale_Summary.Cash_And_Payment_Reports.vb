@@ -97,7 +97,7 @@ Partial Public Class Frm_Sale_Summary
             X_Ds = GetDataSet(X_Sql_String, X_Error_String, "", True)
             If X_Ds.Tables(0).Rows.Count = 0 Then Throw New System.Exception("Record not found")
         Catch ex As Exception
-            Dim f_msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim f_msg_box As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             f_msg_box.ShowDialog() : f_msg_box.Dispose()
             Return ""
         End Try

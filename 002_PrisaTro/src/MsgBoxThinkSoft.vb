@@ -68,7 +68,7 @@ Public Class MsgBoxThinkSoft
         Catch ex As Exception
             ' Stopped first so ticks cannot re-enter while the MsgBox is open.
             Timer1.Stop()
-            MsgBox("From Messagebox for Title : " & Me.Text & "  Message : " & Me.lbl_Message.Text.Trim & " :" & ex.Message.ToString)
+            MsgBox("From Messagebox for Title : " & Me.Text & "  Message : " & Me.lbl_Message.Text.Trim & " :" & ex.Message)
 
 
             Me.Hide()

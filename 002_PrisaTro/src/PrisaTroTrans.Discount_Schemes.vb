@@ -383,7 +383,7 @@ Partial Public Class PrisaTroTrans
             ' opened.
             X_xml_Data = PrisaTro_General_Variables.M_Proc_XML_TO_DataSet(pXML)
         Catch ex As Exception
-            X_Return_String = ex.Message.ToString
+            X_Return_String = ex.Message
             M_Proc_Save_BuyGetScheme = False
             Exit Function
         End Try
@@ -610,7 +610,7 @@ Partial Public Class PrisaTroTrans
             ' Err_Trap alone decides, in Finally, whether the transaction is committed or rolled
             ' back. The message goes back through X_Return_String.
             Err_Trap = True
-            X_Return_String = ex.Message.ToString
+            X_Return_String = ex.Message
         Finally
             If Err_Trap = False Then
                 If PrisaTro_General_Variables.M_MS_Access_Database = True Then

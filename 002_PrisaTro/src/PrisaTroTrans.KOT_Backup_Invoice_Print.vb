@@ -203,7 +203,7 @@ Partial Public Class PrisaTroTrans
                     mSqlCnn.Close()
                     mSqlCnn.Dispose()
                 End If
-                Logevent_KOT_RECORDS("FOR KOT : " & XX_KOT_No & "  BILL NO : " & XXX_Invoice_No & "    " & ex.Message.ToString.Trim)
+                Logevent_KOT_RECORDS("FOR KOT : " & XX_KOT_No & "  BILL NO : " & XXX_Invoice_No & "    " & ex.Message.Trim)
                 Return False
             Finally
             End Try

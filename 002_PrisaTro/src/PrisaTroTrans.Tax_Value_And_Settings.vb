@@ -165,7 +165,7 @@ Partial Public Class PrisaTroTrans
             ' the caller gets an empty string.
             If l_Ds.Tables(0).Rows.Count = 0 Then Throw New Exception("Record not found")
         Catch ex As Exception
-            Dim l_Msgbox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim l_Msgbox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             l_Msgbox.ShowDialog() : l_Msgbox.Dispose()
             Return ""
         End Try
@@ -193,7 +193,7 @@ Partial Public Class PrisaTroTrans
             ' the caller gets an empty string.
             If l_Ds.Tables(0).Rows.Count = 0 Then Throw New Exception("Record not found")
         Catch ex As Exception
-            Dim l_Msgbox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim l_Msgbox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             l_Msgbox.ShowDialog() : l_Msgbox.Dispose()
             Return ""
         End Try

@@ -401,7 +401,7 @@ Partial Module PrisaTro_General_Variables
             End If
 
         Catch ex As Exception
-            Dim MsgBoxObj As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim MsgBoxObj As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             MsgBoxObj.ShowDialog()
             MsgBoxObj.Dispose()
             Return ""

@@ -272,7 +272,7 @@ Partial Public Class Reports
             M_DataSet = GetDataSet(X_Str, X_Error, "", True)
             If M_DataSet.Tables(0).Rows.Count = 0 Then Throw New Exception("Record not found")
         Catch ex As Exception
-            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True)
+            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True)
             X.ShowDialog()
             X.Dispose()
             Return ""
@@ -351,7 +351,7 @@ Partial Public Class Reports
             End If
             MDs.Dispose()
         Catch Ex As Exception
-            x_Error = Ex.Message.ToString.Trim
+            x_Error = Ex.Message.Trim
             Return 9.99
         End Try
 

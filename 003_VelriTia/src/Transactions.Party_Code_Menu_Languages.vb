@@ -120,7 +120,7 @@ Back_SuppCode:
             Return cd
 
         Catch ex As Exception
-            X_Error = ex.Message.ToString.Trim
+            X_Error = ex.Message.Trim
         End Try
     End Function
 
@@ -178,7 +178,7 @@ Back_SuppCode:
             End If
             Return cd
         Catch ex As Exception
-            X_Error = ex.Message.ToString.Trim
+            X_Error = ex.Message.Trim
         End Try
     End Function
 End Class

@@ -101,7 +101,7 @@ Public Class Frm_Counter_Selection
             Next
 
         Catch ex As Exception
-            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             X.ShowDialog()
             X.Dispose()
         End Try
@@ -220,7 +220,7 @@ Public Class Frm_Counter_Selection
             Next
 
         Catch ex As Exception
-            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim X As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             X.ShowDialog()
             X.Dispose()
         End Try

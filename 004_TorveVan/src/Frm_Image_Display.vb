@@ -40,7 +40,7 @@ Public Class Frm_Image_Display
                 PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
             End Using
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, M_MsgBox_Title)
+            MsgBox(ex.Message, MsgBoxStyle.Information, M_MsgBox_Title)
         End Try
     End Sub
 

@@ -346,7 +346,7 @@ Partial Public Class Frm_Main_Entry
                 Throw New Exception(SFileName)
             End If
         Catch ex As Exception
-            Logevent(ex.Message.ToString.Trim)
+            Logevent(ex.Message.Trim)
         End Try
     End Sub
 

@@ -592,7 +592,7 @@ Partial Public Class Frm_Main_Entry
             End If
 
         Catch ex As Exception
-            Logevent(ex.Message.ToString.Trim)
+            Logevent(ex.Message.Trim)
         End Try
 
 

@@ -101,7 +101,7 @@ Partial Public Class Frm_Sale_Transactions
                 .Dispose()
             End With
         Catch ex As Exception
-            With New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            With New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
                 .ShowDialog()
                 .Dispose()
             End With
@@ -189,7 +189,7 @@ Partial Public Class Frm_Sale_Transactions
             MsgBox("Mode Error", MsgBoxStyle.Exclamation, M_MsgBox_Title)
 
         Catch ex As Exception
-            With New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            With New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
                 .ShowDialog()
                 .Dispose()
             End With

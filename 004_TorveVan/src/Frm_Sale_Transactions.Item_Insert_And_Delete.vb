@@ -131,7 +131,7 @@ Partial Public Class Frm_Sale_Transactions
                 Insert_Item(X_Tag, X_Text, 0, 0, 0, "", X_Part(6), 0)
             End If
         Catch ex As Exception
-            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             MsgBox_ThinkSoft2.ShowDialog()
             MsgBox_ThinkSoft2.Dispose()
         End Try

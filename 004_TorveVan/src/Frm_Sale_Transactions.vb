@@ -450,7 +450,7 @@ Partial Public Class Frm_Sale_Transactions
             Fill_Items_As_Per_Group(sender.tag.ToString.Trim, sender.text.ToString)
             Txt_Item_CD.Focus()
         Catch ex As Exception
-            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             MsgBox_ThinkSoft2.ShowDialog()
             MsgBox_ThinkSoft2.Dispose()
         End Try
@@ -477,7 +477,7 @@ Partial Public Class Frm_Sale_Transactions
 
             Call Show_Item(Pnl_Main_Item_Array_POSITION)
         Catch ex As Exception
-            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             MsgBox_ThinkSoft2.ShowDialog()
             MsgBox_ThinkSoft2.Dispose()
             Txt_Item_CD.Focus()
@@ -509,7 +509,7 @@ Partial Public Class Frm_Sale_Transactions
                 Exit Sub
             End If
         Catch ex As Exception
-            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
 
             MsgBox_ThinkSoft2.ShowDialog()
             MsgBox_ThinkSoft2.Dispose()
@@ -524,7 +524,7 @@ Partial Public Class Frm_Sale_Transactions
             Call Delete_Row(fg1.Row)
             Txt_Item_CD.Focus()
         Catch ex As Exception
-            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim MsgBox_ThinkSoft2 As MsgBoxThinkSoft = New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             MsgBox_ThinkSoft2.ShowDialog()
             MsgBox_ThinkSoft2.Dispose()
 

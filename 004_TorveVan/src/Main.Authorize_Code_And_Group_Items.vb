@@ -57,7 +57,7 @@ Partial Module Main
                 ' shown.
                 If Not X_Ath_Code.Trim = "" Then Exit Sub
             Catch ex As Exception
-                Dim MsgObj As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+                Dim MsgObj As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
                 MsgObj.ShowDialog()
                 MsgObj.Dispose()
 

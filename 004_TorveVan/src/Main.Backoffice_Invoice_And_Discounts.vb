@@ -400,7 +400,7 @@ Partial Module Main
             xSqlConnection.ConnectionString = Backoffice_SQL_Expresss_connection_Name
             xSqlConnection.Open()
         Catch ex As Exception
-            Dim MsgBoxthinkSoft_V As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim MsgBoxthinkSoft_V As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             MsgBoxthinkSoft_V.ShowDialog()
             MsgBoxthinkSoft_V.Dispose()
             Return False

@@ -421,7 +421,7 @@ Partial Module Main
 
         Catch ex As Exception
             X01 = False
-            Dim X99 As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim X99 As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             X99.ShowDialog()
             X99.Dispose()
             Return False

@@ -25,7 +25,7 @@ Partial Module Main
 			gOleDBCnn.Open()
 			gOleDBCommand.Connection = gOleDBCnn
 		Catch ex As Exception
-			Dim frmMsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+			Dim frmMsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
 			frmMsgBox.ShowDialog()
 			frmMsgBox.Dispose()
 		End Try
@@ -36,7 +36,7 @@ Partial Module Main
 				gSQLCnn.Open()
 				gSQLCommand.Connection = gSQLCnn
 			Catch ex As Exception
-				Dim frmMsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Error While SQL open : " & ex.Message.ToString.Trim, "", True, 0, True)
+				Dim frmMsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, "Error While SQL open : " & ex.Message.Trim, "", True, 0, True)
 				frmMsgBox.ShowDialog()
 				frmMsgBox.Dispose()
 			End Try
@@ -51,7 +51,7 @@ Partial Module Main
 			gKotOleDBCnn.Open()
 			gKotOleDBCommand.Connection = gKotOleDBCnn
 		Catch ex As Exception
-			Dim frmMsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+			Dim frmMsgBox As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
 			frmMsgBox.ShowDialog()
 			frmMsgBox.Dispose()
 		End Try

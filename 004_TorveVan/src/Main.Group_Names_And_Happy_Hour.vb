@@ -133,7 +133,7 @@ Partial Module Main
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString.Trim, MsgBoxStyle.Information, General_Variables.M_MsgBox_Title)
+            MsgBox(ex.Message.Trim, MsgBoxStyle.Information, General_Variables.M_MsgBox_Title)
         End Try
     End Function
 

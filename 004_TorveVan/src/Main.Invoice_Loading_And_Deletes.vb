@@ -257,7 +257,7 @@ Partial Module Main
             Exit Sub
         Catch ex As Exception
             ' An error part way through leaves the grid holding only the lines loaded so far.
-            Dim MsgBox_Form As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.ToString.Trim(), "", True, 0, True)
+            Dim MsgBox_Form As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim(), "", True, 0, True)
             MsgBox_Form.ShowDialog()
             MsgBox_Form.Dispose()
         End Try

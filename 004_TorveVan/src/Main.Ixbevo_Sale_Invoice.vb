@@ -640,8 +640,8 @@ Partial Module Main
         Catch ex As Exception
             ' No message box here. The caller gets the exception text in X_Result_Message and
             ' the return value last assigned.
-            X_Result_Message = ex.Message.ToString.Trim
-            Logevent("Error While Making Invoice for POS Invoice No : " & x_Ref_No & " Error " & ex.Message.ToString.Trim)
+            X_Result_Message = ex.Message.Trim
+            Logevent("Error While Making Invoice for POS Invoice No : " & x_Ref_No & " Error " & ex.Message.Trim)
         Finally
             'DROPPING TEMP TABLE
             If x_Created_Temp_file Then

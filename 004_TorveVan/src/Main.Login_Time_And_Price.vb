@@ -320,7 +320,7 @@ Partial Module Main
             LocalIP = System.Net.Dns.GetHostByName(strHostName).AddressList.GetValue(0).ToString
 
         Catch EX As Exception
-            MsgBox("Error : " + EX.Message.ToString.Trim + " while taking IP")
+            MsgBox("Error : " + EX.Message.Trim + " while taking IP")
         End Try
 
         Return LocalIP
@@ -345,7 +345,7 @@ Partial Module Main
             Return All_Adapter(0).GetPhysicalAddress.ToString
 
         Catch EX As Exception
-            MsgBox("Error : " + EX.Message.ToString.Trim + " while taking MAC Address")
+            MsgBox("Error : " + EX.Message.Trim + " while taking MAC Address")
         End Try
 
         Return ""

@@ -71,10 +71,10 @@ Partial Module Main
                 Catch ex As Exception
                     ' This is matched on the exception text, so only that exact wording gets the
                     ' setup hint. Any other message is shown as it is.
-                    If InStr(ex.Message.ToString.Trim, "The printer name is invalid") > 0 Then
+                    If InStr(ex.Message.Trim, "The printer name is invalid") > 0 Then
                         LocalMSG = "KOT Printer : " & Ds.Tables(0).Rows(X)("Printer_Name").ToString.Trim & " not define in System....!" & vbCrLf & "Please goto Setup-->Menu Items -- > Define Kitchen for an items-->KOT Printers"
                     Else
-                        LocalMSG = ex.Message.ToString.Trim
+                        LocalMSG = ex.Message.Trim
                     End If
 
                     ' The error dialog appears only while this counter is below 1, and each
@@ -644,7 +644,7 @@ Partial Module Main
                 Throw New Exception("Record not found")
             End If
         Catch ex As Exception
-            Dim dg As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, ex.Message.ToString.Trim, "", True, 0, True)
+            Dim dg As New MsgBoxThinkSoft(General_Variables.M_MsgBox_Title, ex.Message.Trim, "", True, 0, True)
             dg.ShowDialog()
             dg.Dispose()
             Return ""

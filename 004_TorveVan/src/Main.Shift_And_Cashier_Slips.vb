@@ -62,7 +62,7 @@ Partial Module Main
             Ds1.Dispose()
             Return False
         Catch ex As Exception
-            MsgBox(ex.Message.ToString.Trim, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, M_MsgBox_Title)
+            MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, M_MsgBox_Title)
             If Not Ds1 Is Nothing Then Ds1.Dispose()
         End Try
     End Function
@@ -123,7 +123,7 @@ Partial Module Main
                 cn.Open()
                 cmd.Connection = cn
             Catch ex As Exception
-                MsgBox(ex.Message.ToString.Trim, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, M_MsgBox_Title)
+                MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, M_MsgBox_Title)
                 Exit Sub
             End Try
         End If
