@@ -115,8 +115,8 @@ Public Class Frm_Key_Board_INPUT
             ' These three characters are sent as text. Every other key sends its Tag as a
             ' virtual-key code, so that Tag must convert to a Byte (0 to 255) or the Catch shows
             ' the error.
-            If btn.Text.ToString.Trim = "@" Or btn.Text.ToString.Trim = "-" Or btn.Text.ToString.Trim = "_" Then
-                My.Computer.Keyboard.SendKeys(btn.Text.ToString.Trim)
+            If btn.Text.Trim = "@" Or btn.Text.Trim = "-" Or btn.Text.Trim = "_" Then
+                My.Computer.Keyboard.SendKeys(btn.Text.Trim)
             Else
                 keybd_event(CType(btn.Tag.ToString, Byte), &H0, &H0, 0)
                 ' The second call is the key-up, so each press is a full down/up pair.

@@ -409,10 +409,10 @@ Public Class Frm_Help
 
                 ' These three characters go out as text through SendKeys rather than as
                 ' virtual-key codes from Tag.
-                If x_button.Text.ToString.Trim = "@" Or x_button.Text.ToString.Trim = "-" Or x_button.Text.ToString.Trim = "_" Then
+                If x_button.Text.Trim = "@" Or x_button.Text.Trim = "-" Or x_button.Text.Trim = "_" Then
 
-                    My.Computer.Keyboard.SendKeys(x_button.Text.ToString.Trim)
-                ElseIf x_button.Text.ToString.Trim = "Clear" Then
+                    My.Computer.Keyboard.SendKeys(x_button.Text.Trim)
+                ElseIf x_button.Text.Trim = "Clear" Then
                     Me.LBL_DISPALY.Text = ""
                     X_DG_Chractor = ""
                     Dim X_E As New System.Windows.Forms.KeyPressEventArgs(" "c)

@@ -144,9 +144,9 @@ Partial Public Class Frm_Sale_Transactions
                         ' non-numeric input (Val gives 0) leaves the row unchanged.
                         Dim F_Mul_Qty As New Frm_Multi_Qty("Please Enter Qty", fg1(fg1.Row, fg1.Cols.IndexOf("Qty")), False)
                         F_Mul_Qty.ShowDialog()
-                        TmpQ = Val(F_Mul_Qty.TextBox1.Text.ToString().Trim())
+                        TmpQ = Val(F_Mul_Qty.TextBox1.Text.Trim())
                         If TmpQ > 0 Then
-                            fg1(fg1.Row, fg1.Cols.IndexOf("Qty")) = Val(F_Mul_Qty.TextBox1.Text.ToString().Trim())
+                            fg1(fg1.Row, fg1.Cols.IndexOf("Qty")) = Val(F_Mul_Qty.TextBox1.Text.Trim())
                         End If
                         F_Mul_Qty.Dispose()
                     Else
@@ -165,11 +165,11 @@ Partial Public Class Frm_Sale_Transactions
                         Dim F_Mul_Qty As New Frm_Multi_Qty("Please enter Return  Qty", fg1(fg1.Row, fg1.Cols.IndexOf("Qty")), False)
                         F_Mul_Qty.ShowDialog()
                         Dim TmpQ As Double
-                        TmpQ = Val(F_Mul_Qty.TextBox1.Text.ToString().Trim())
+                        TmpQ = Val(F_Mul_Qty.TextBox1.Text.Trim())
                         If TmpQ > 0 Then
                             ' The entered amount is stored as a negative quantity. For example, 3
                             ' becomes -3.
-                            fg1(fg1.Row, fg1.Cols.IndexOf("Qty")) = Val(F_Mul_Qty.TextBox1.Text.ToString().Trim()) * -1
+                            fg1(fg1.Row, fg1.Cols.IndexOf("Qty")) = Val(F_Mul_Qty.TextBox1.Text.Trim()) * -1
                         End If
                         F_Mul_Qty.Dispose()
                     End If
@@ -181,7 +181,7 @@ Partial Public Class Frm_Sale_Transactions
                         Dim FMK As New Frm_Multi_Qty("Qty For : " + fg1(fg1.Row, fg1.Cols.IndexOf("Name")).ToString().Trim(), Math.Abs(fg1(fg1.Row, fg1.Cols.IndexOf("Qty"))), False)
 
                         FMK.ShowDialog()
-                        X_Default_Qty = Val(FMK.TextBox1.Text.ToString().Trim())
+                        X_Default_Qty = Val(FMK.TextBox1.Text.Trim())
                         FMK.Dispose()
                         If X_Default_Qty = 0 Then
                             Exit Sub
@@ -216,8 +216,8 @@ Partial Public Class Frm_Sale_Transactions
                         ' A grid with only its header row means no stored reason was picked, so
                         ' the typed text is used. Empty text reopens the dialog.
                         If F_HLP_FRM.fg1.Rows.Count = 1 Then
-                            If F_HLP_FRM.LBL_DISPALY.Text.ToString().Trim() <> "" Then
-                                Old_Return_Opn_Remark = F_HLP_FRM.LBL_DISPALY.Text.ToString().Trim()
+                            If F_HLP_FRM.LBL_DISPALY.Text.Trim() <> "" Then
+                                Old_Return_Opn_Remark = F_HLP_FRM.LBL_DISPALY.Text.Trim()
                                 Retstatus = True
                                 ' The reason is placed inside a quoted SQL literal below, so a
                                 ' single quote is refused and the dialog reopens.
@@ -283,8 +283,8 @@ Partial Public Class Frm_Sale_Transactions
         Dim FMK As New Frm_Multi_Qty("Please Enter Return Qty", 1, False)
 
         FMK.ShowDialog()
-        If Val(FMK.TextBox1.Text.ToString().Trim()) > 0 Then
-            X_Default_Qty = Val(FMK.TextBox1.Text.ToString().Trim()) * -1
+        If Val(FMK.TextBox1.Text.Trim()) > 0 Then
+            X_Default_Qty = Val(FMK.TextBox1.Text.Trim()) * -1
         Else
             X_Default_Qty = -1
         End If
@@ -296,8 +296,8 @@ Partial Public Class Frm_Sale_Transactions
         Dim FMK As New Frm_Multi_Qty("Please Enter Qty", 0, False)
 
         FMK.ShowDialog()
-        If Val(FMK.TextBox1.Text.ToString().Trim()) > 0 Then
-            X_Default_Qty = Val(FMK.TextBox1.Text.ToString().Trim())
+        If Val(FMK.TextBox1.Text.Trim()) > 0 Then
+            X_Default_Qty = Val(FMK.TextBox1.Text.Trim())
         Else
             X_Default_Qty = 1
         End If
@@ -331,8 +331,8 @@ Partial Public Class Frm_Sale_Transactions
         F_Mul_Qty.ShowDialog()
 
         ' Zero, negative or invalid input adds nothing.
-        If Val(F_Mul_Qty.TextBox1.Text.ToString().Trim()) > 0 Then
-            M_Multi_Qty = Val(F_Mul_Qty.TextBox1.Text.ToString().Trim())
+        If Val(F_Mul_Qty.TextBox1.Text.Trim()) > 0 Then
+            M_Multi_Qty = Val(F_Mul_Qty.TextBox1.Text.Trim())
         Else
             F_Mul_Qty.Dispose()
             Exit Sub

@@ -585,8 +585,8 @@ Public Class Frm_Selection_Bill_For_Receipt
         Dim Ans As New Frm_Multi_Qty("Please Enter Settled Invoice Number", 0, False)
         Ans.ShowDialog()
         ' Non-numeric or non-positive input gives Val <= 0 and stops the re-open.
-        If Val(Ans.TextBox1.Text.ToString.Trim) > 0 Then
-            XX_Invoice_Number = Val(Ans.TextBox1.Text.ToString.Trim)
+        If Val(Ans.TextBox1.Text.Trim) > 0 Then
+            XX_Invoice_Number = Val(Ans.TextBox1.Text.Trim)
         End If
         Ans.Dispose()
         If Val(XX_Invoice_Number.ToString.Trim) <= 0 Then

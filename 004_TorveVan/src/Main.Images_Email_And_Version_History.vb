@@ -99,7 +99,7 @@ Again_1:
         ' rows.
         If BtnFrmLARGE.fg1.Rows.Count = 1 Then 'If No row available to display in the help then only enable 
             If Not (BtnFrmLARGE.LBL_DISPALY.Text.Trim = "") Then
-                X_DisCount_Remark = BtnFrmLARGE.LBL_DISPALY.Text.ToString.Trim
+                X_DisCount_Remark = BtnFrmLARGE.LBL_DISPALY.Text.Trim
                 Dim BtnYesl_D As New MsgBoxThinkSoft(M_MsgBox_Title, "Do you want to add Reason :" & X_DisCount_Remark & "     In master....?", "YesNo", True)
                 BtnYesl_D.ShowDialog()
                 If BtnYesl_D.X_Return_Value = MsgBoxResult.Ok Then

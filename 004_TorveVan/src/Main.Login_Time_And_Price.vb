@@ -549,7 +549,7 @@ Partial Module Main
 
             ' Val reads only the leading numeric part of the text, so "12abc" gives 12 and plain
             ' text gives 0.
-            XRate_Actual = Val(XPrice_Input.TextBox1.Text.ToString.Trim)
+            XRate_Actual = Val(XPrice_Input.TextBox1.Text.Trim)
             XPrice_Input.Dispose()
 
 
