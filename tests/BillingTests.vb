@@ -35,6 +35,7 @@ Public Class BillingTests
         Public Code As String = "1"
         Public Counter As String = "1CR01"
         Private ReadOnly m_Answered As New HashSet(Of Form)
+        Private m_Top As Form
         Private ReadOnly m_Timer As New Timer With {.Interval = 100}
         Private Shared ReadOnly Closing As FieldInfo = GetType(Form).GetField("closing", BindingFlags.NonPublic Or BindingFlags.Instance)
 
@@ -46,7 +47,11 @@ Public Class BillingTests
         Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
             ' A window that set its DialogResult (Mono's closing) is ending its dialog, and isn't answered.
             Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not CBool(Closing.GetValue(x)))
-            If top Is Nothing OrElse Not m_Answered.Add(top) Then Exit Sub
+            ' A window is answered once it is still on top at the next tick: one that ends its own
+            ' dialog in Load (after a message box it shows there) is on top for one tick at most.
+            Dim seen = m_Top
+            m_Top = top
+            If top Is Nothing OrElse top IsNot seen OrElse Not m_Answered.Add(top) Then Exit Sub
             Dim message = top.Controls.Find("lbl_Message", True)
             ' Mono's MessageBox (MsgBox) draws its text, which it keeps in msgbox_text.
             Dim drawn = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
