@@ -178,6 +178,25 @@ Public Class VelriTiaSaleTests
         Assert.Equal(before, Snapshot(db))
     End Sub
 
+    ''' <summary>A socket login (RQ_LOGIN) of a user whose stored password is blank checks the
+    ''' password as for any other user: only a blank one lets that user in.</summary>
+    <Fact>
+    Public Sub SocketLogin_OfAUserWithABlankPassword_RefusesAnyOtherPassword()
+        Dim db = SaleDatabase()
+        db.Execute("insert into SockRequestMaster (Request) values (@p0)", "RQ_LOGIN")
+        Dim s = Session(db)
+        Dim login = Function(user As String, password As String) As String
+                        Dim result = ""
+                        s.M_Proc_WinSocket_Action("RQ_LOGIN", user, "PDT", "PDT1", result, Nothing, "<DS><SOCK_DATA><USER_NAME>" & user & "</USER_NAME><PASSWORD>" & password & "</PASSWORD></SOCK_DATA></DS>")
+                        Return CStr(s.M_Proc_XML_TO_DataSet(result).Tables(0).Rows(0)("Result"))
+                    End Function
+
+        Assert.Equal("1", login("Administrator", ""))
+        Assert.Equal("0", login("Administrator", "anything"))
+        Assert.Equal("1", login(Cashier, CashierPassword))
+        Assert.Equal("0", login(Cashier, "wrong"))
+    End Sub
+
     ''' <summary>A menu item linked to a stock item whose bill of materials has a sub-assembly: the
     ''' base ingredient's consumption is its quantity in the sub-assembly times the sub-assembly's
     ''' quantity in the stock item.</summary>

@@ -242,14 +242,10 @@ Partial Public Class Transactions
             ElseIf mDataSet_Temp.Tables(0).Rows.Count = 0 Then
                 mSqlStr = "select 0 as Result,'User Not Available........' as Message"
             Else
-                If mDataSet_Temp.Tables(0).Rows(0).Item("PASS_WORD").ToString.Trim <> "" Then
-                    If mDataSet_Temp.Tables(0).Rows(0).Item("PASS_WORD").ToString.Trim = mDataset_From_XML.Tables("SOCK_DATA").Rows(0).Item("PASSWORD").ToString.Trim Then
-                        mSqlStr = "select 1 as Result,'Successfully login........' as Message"
-                    Else
-                        mSqlStr = "select 0 as Result,'Sorry invalid password........' as Message"
-                    End If
-                Else
+                If mDataSet_Temp.Tables(0).Rows(0).Item("PASS_WORD").ToString.Trim = mDataset_From_XML.Tables("SOCK_DATA").Rows(0).Item("PASSWORD").ToString.Trim Then
                     mSqlStr = "select 1 as Result,'Successfully login........' as Message"
+                Else
+                    mSqlStr = "select 0 as Result,'Sorry invalid password........' as Message"
                 End If
             End If
 
