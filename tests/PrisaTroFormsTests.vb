@@ -184,15 +184,21 @@ Public Class PrisaTroFormsTests
         Using answers As New Answerer, form = ItemForm(db)
             ClickTool(form, "TL_ADD")
             TypeItem(form, "T002", "Chef's Tea", 5D)
+            Find(Of TextBox)(form, "TXT_ITEM_DESC_SL").Text = "Chef's Chai"
+            Find(Of TextBox)(form, "TXT_ITEM_DESC_KOT").Text = "Chef's"
+            Find(Of Control)(form, "Txt_Ingredients").Text = "Chef's leaves"
             ClickPanel(form, "SAVE")
             Assert.Equal("Chef's Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T002")).Trim())
+            Assert.Equal("Chef's Chai|Chef's|Chef's leaves", String.Join("|", db.Query("select ITEM_DESC_SL, ITEM_DESC_KOT, Ingredients from FI_ITMMAST where ITEM_CD = @p0", "T002").Rows(0).ItemArray.Select(Function(v) CStr(v).Trim())))
 
             ClickTool(form, "TL_MODIFY")
             answers.Pick = "T002"
             Find(Of Button)(form, "Cmd_MB_Call_Item_Help").PerformClick()
             Find(Of TextBox)(form, "TXT_ITEM_DESC").Text = "Chef's Ginger Tea"
+            Find(Of TextBox)(form, "TXT_ITEM_DESC_SL").Text = "Chef's Ginger Chai"
             ClickPanel(form, "SAVE")
             Assert.Equal("Chef's Ginger Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T002")).Trim())
+            Assert.Equal("Chef's Ginger Chai", CStr(db.Scalar("select ITEM_DESC_SL from FI_ITMMAST where ITEM_CD = @p0", "T002")).Trim())
         End Using
     End Sub
 

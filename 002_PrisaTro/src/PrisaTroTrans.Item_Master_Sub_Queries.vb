@@ -129,25 +129,25 @@ Partial Public Class PrisaTroTrans
             M_sql_Stmt += ") VALUES ("
 
             If M_MS_Access_Database = True Then
-                M_sql_Stmt_Value = "'" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim & "'"
+                M_sql_Stmt_Value = "'" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
             Else
-                M_sql_Stmt_Value = "N'" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim & "'"
+                M_sql_Stmt_Value = "N'" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
             End If
             If M_MS_Access_Database = True Then
                 M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim.Replace("'", "''") & "'"
             Else
                 M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("ITEM_DESC").ToString.Trim.Replace("'", "''") & "'"
             End If
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("UNIT").ToString.Trim & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("UNIT").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("SALE_PRICE")
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("USER_NAME").ToString.Trim & "'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ACTIVE_INACTIVE").ToString.Trim & "'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("TYPE_OF_ITEM").ToString.Trim & "'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("BAR_CODE_NON_BAR_CODE").ToString.Trim & "'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ALLOW_CHANGE_RATE").ToString.Trim & "'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("GRP_CD").ToString.Trim & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("USER_NAME").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ACTIVE_INACTIVE").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("TYPE_OF_ITEM").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("BAR_CODE_NON_BAR_CODE").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ALLOW_CHANGE_RATE").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("GRP_CD").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("MAKE_TIME").ToString.Trim
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("SERVICE_PROVIDER_REQUIRE").ToString.Trim & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("SERVICE_PROVIDER_REQUIRE").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt_Value += "," & XITEMID
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("Dine_IN_Price")
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("Drive_Through_Price")
@@ -155,12 +155,12 @@ Partial Public Class PrisaTroTrans
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("Delivery_Price")
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("Corporate_Price")
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("Staff_Price")
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Product_Mode").ToString.Trim & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Product_Mode").ToString.Trim.Replace("'", "''") & "'"
             If X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim <> "" Then
                 If M_MS_Access_Database = True Then
-                    M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim & "'"
+                    M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim.Replace("'", "''") & "'"
                 Else
-                    M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim & "'"
+                    M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim.Replace("'", "''") & "'"
                 End If
             Else
                 M_sql_Stmt_Value += ",' '"
@@ -171,24 +171,24 @@ Partial Public Class PrisaTroTrans
             M_sql_Stmt_Value += ",0"
             M_sql_Stmt_Value += ",0"
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("Order_By").ToString.Trim
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("BarCode").ToString & "'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Single_Inventory_Item").ToString.Trim & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("BarCode").ToString.Replace("'", "''") & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Single_Inventory_Item").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("item_cost").ToString.Trim
             M_sql_Stmt_Value += ",'255,192,192,192'"
             M_sql_Stmt_Value += ",'255,0,0,0'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("IMEI_Req").ToString.Trim & "'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Change_Name_Allow").ToString.Trim & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("IMEI_Req").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Change_Name_Allow").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("KOT_Display_At_Station_ID").ToString.Trim
             If M_MS_Access_Database = True Then
-                M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Ingredients").ToString.Trim & "'"
+                M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Ingredients").ToString.Trim.Replace("'", "''") & "'"
             Else
-                M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("Ingredients").ToString.Trim & "'"
+                M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("Ingredients").ToString.Trim.Replace("'", "''") & "'"
             End If
             M_sql_Stmt_Value += "," & M_Proc_Get_Food_Dept_Code_from_Food_Dept_Name_NEW(X_Itmmast_Data_Row("Food_Dept_Name").ToString.Trim)
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("Allow_KOT_Void_Time").ToString.Trim
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("TAX1").ToString.Trim
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("TAX2").ToString.Trim
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("TAX_Price_Mode").ToString.Trim & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("TAX_Price_Mode").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("MC_PER").ToString.Trim
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("SC_PER").ToString.Trim
             M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("Max_Allow_Discount_Per").ToString.Trim
@@ -197,12 +197,12 @@ Partial Public Class PrisaTroTrans
             M_sql_Stmt_Value += ",8"
             M_sql_Stmt_Value += ",1"
             M_sql_Stmt_Value += ",'" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm") & "'"
-            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Veg_Non_Veg").ToString.Trim & "'"
+            M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Veg_Non_Veg").ToString.Trim.Replace("'", "''") & "'"
             If X_Itmmast_Data_Row.Table.Columns.Contains("ITEM_DESC_KOT") = True Then
                 If M_MS_Access_Database = True Then
-                    M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ITEM_DESC_KOT").ToString.Trim & "'"
+                    M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ITEM_DESC_KOT").ToString.Trim.Replace("'", "''") & "'"
                 Else
-                    M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("ITEM_DESC_KOT").ToString.Trim & "'"
+                    M_sql_Stmt_Value += ",N'" & X_Itmmast_Data_Row("ITEM_DESC_KOT").ToString.Trim.Replace("'", "''") & "'"
                 End If
             End If
 
@@ -222,14 +222,14 @@ Partial Public Class PrisaTroTrans
             End If
             If X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim <> "" Then
                 If M_MS_Access_Database = True Then
-                    M_sql_Stmt += ",ITEM_DESC_SL ='" & X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim & "'"
+                    M_sql_Stmt += ",ITEM_DESC_SL ='" & X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim.Replace("'", "''") & "'"
                 Else
-                    M_sql_Stmt += ",ITEM_DESC_SL =N'" & X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim & "'"
+                    M_sql_Stmt += ",ITEM_DESC_SL =N'" & X_Itmmast_Data_Row("ITEM_DESC_SL").ToString.Trim.Replace("'", "''") & "'"
                 End If
             Else
                 M_sql_Stmt += ",ITEM_DESC_SL =' '"
             End If
-            M_sql_Stmt += ",UNIT ='" & X_Itmmast_Data_Row("UNIT").ToString.Trim & "'"
+            M_sql_Stmt += ",UNIT ='" & X_Itmmast_Data_Row("UNIT").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt += ",SALE_PRICE =" & X_Itmmast_Data_Row("SALE_PRICE").ToString.Trim
             M_sql_Stmt += ",Dine_IN_Price =" & X_Itmmast_Data_Row("Dine_IN_Price").ToString.Trim
             M_sql_Stmt += ",Drive_Through_Price =" & X_Itmmast_Data_Row("Drive_Through_Price").ToString.Trim
@@ -237,26 +237,26 @@ Partial Public Class PrisaTroTrans
             M_sql_Stmt += ",Delivery_Price =" & X_Itmmast_Data_Row("Delivery_Price").ToString.Trim
             M_sql_Stmt += ",Corporate_Price =" & X_Itmmast_Data_Row("Corporate_Price").ToString.Trim
             M_sql_Stmt += ",Staff_Price =" & X_Itmmast_Data_Row("Staff_Price").ToString.Trim
-            M_sql_Stmt += ",ACTIVE_INACTIVE ='" & X_Itmmast_Data_Row("ACTIVE_INACTIVE").ToString.Trim & "'"
-            M_sql_Stmt += ",TYPE_OF_ITEM ='" & X_Itmmast_Data_Row("TYPE_OF_ITEM").ToString.Trim & "'"
-            M_sql_Stmt += ",BAR_CODE_NON_BAR_CODE ='" & X_Itmmast_Data_Row("BAR_CODE_NON_BAR_CODE").ToString.Trim & "'"
-            M_sql_Stmt += ",ALLOW_CHANGE_RATE ='" & X_Itmmast_Data_Row("ALLOW_CHANGE_RATE").ToString.Trim & "'"
-            M_sql_Stmt += ",GRP_CD ='" & X_Itmmast_Data_Row("GRP_CD").ToString.Trim & "'"
+            M_sql_Stmt += ",ACTIVE_INACTIVE ='" & X_Itmmast_Data_Row("ACTIVE_INACTIVE").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt += ",TYPE_OF_ITEM ='" & X_Itmmast_Data_Row("TYPE_OF_ITEM").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt += ",BAR_CODE_NON_BAR_CODE ='" & X_Itmmast_Data_Row("BAR_CODE_NON_BAR_CODE").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt += ",ALLOW_CHANGE_RATE ='" & X_Itmmast_Data_Row("ALLOW_CHANGE_RATE").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt += ",GRP_CD ='" & X_Itmmast_Data_Row("GRP_CD").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt += ",MAKE_TIME=" & X_Itmmast_Data_Row("MAKE_TIME").ToString.Trim
-            M_sql_Stmt += ",SERVICE_PROVIDER_REQUIRE='" & X_Itmmast_Data_Row("SERVICE_PROVIDER_REQUIRE").ToString.Trim & "'"
-            M_sql_Stmt += ",Product_Mode ='" & X_Itmmast_Data_Row("Product_Mode").ToString.Trim & "'"
-            M_sql_Stmt += ",BarCode ='" & X_Itmmast_Data_Row("BarCode").ToString & "'"
+            M_sql_Stmt += ",SERVICE_PROVIDER_REQUIRE='" & X_Itmmast_Data_Row("SERVICE_PROVIDER_REQUIRE").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt += ",Product_Mode ='" & X_Itmmast_Data_Row("Product_Mode").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt += ",BarCode ='" & X_Itmmast_Data_Row("BarCode").ToString.Replace("'", "''") & "'"
             M_sql_Stmt += ",Order_By =" & X_Itmmast_Data_Row("Order_By").ToString.Trim
-            M_sql_Stmt += ",Single_Inventory_Item ='" & X_Itmmast_Data_Row("Single_Inventory_Item").ToString.Trim & "'"
+            M_sql_Stmt += ",Single_Inventory_Item ='" & X_Itmmast_Data_Row("Single_Inventory_Item").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt += ",item_cost =" & X_Itmmast_Data_Row("item_cost").ToString.Trim
-            M_sql_Stmt += ",IMEI_Req ='" & X_Itmmast_Data_Row("IMEI_Req").ToString.Trim & "'"
-            M_sql_Stmt += ",Change_Name_Allow ='" & X_Itmmast_Data_Row("Change_Name_Allow").ToString.Trim & "'"
+            M_sql_Stmt += ",IMEI_Req ='" & X_Itmmast_Data_Row("IMEI_Req").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt += ",Change_Name_Allow ='" & X_Itmmast_Data_Row("Change_Name_Allow").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt += ",KOT_Display_At_Station_ID =" & X_Itmmast_Data_Row("KOT_Display_At_Station_ID").ToString.Trim
             If X_Itmmast_Data_Row("Ingredients").ToString.Trim <> "" Then
                 If M_MS_Access_Database = True Then
-                    M_sql_Stmt += ",Ingredients ='" & X_Itmmast_Data_Row("Ingredients").ToString.Trim & "'"
+                    M_sql_Stmt += ",Ingredients ='" & X_Itmmast_Data_Row("Ingredients").ToString.Trim.Replace("'", "''") & "'"
                 Else
-                    M_sql_Stmt += ",Ingredients =N'" & X_Itmmast_Data_Row("Ingredients").ToString.Trim & "'"
+                    M_sql_Stmt += ",Ingredients =N'" & X_Itmmast_Data_Row("Ingredients").ToString.Trim.Replace("'", "''") & "'"
                 End If
             Else
                 M_sql_Stmt += ",Ingredients =' '"
@@ -265,17 +265,17 @@ Partial Public Class PrisaTroTrans
             M_sql_Stmt += ",Allow_KOT_Void_Time=" & X_Itmmast_Data_Row("Allow_KOT_Void_Time").ToString.Trim
             M_sql_Stmt += ",TAX1=" & X_Itmmast_Data_Row("TAX1").ToString.Trim
             M_sql_Stmt += ",TAX2=" & X_Itmmast_Data_Row("TAX2").ToString.Trim
-            M_sql_Stmt += ",TAX_Price_Mode='" & X_Itmmast_Data_Row("TAX_Price_Mode").ToString.Trim & "'"
+            M_sql_Stmt += ",TAX_Price_Mode='" & X_Itmmast_Data_Row("TAX_Price_Mode").ToString.Trim.Replace("'", "''") & "'"
             M_sql_Stmt += ",MC_PER=" & X_Itmmast_Data_Row("MC_PER").ToString.Trim
             M_sql_Stmt += ",SC_PER=" & X_Itmmast_Data_Row("SC_PER").ToString.Trim
             M_sql_Stmt += ",Max_Allow_Discount_Per=" & X_Itmmast_Data_Row("Max_Allow_Discount_Per").ToString.Trim
             M_sql_Stmt += ",DateModified='" & Format(M_Proc_Get_Server_Date_Time(), "dd-MMM-yyyy HH:mm") & "'"
-            M_sql_Stmt += ",Veg_Non_Veg='" & X_Itmmast_Data_Row("Veg_Non_Veg").ToString.Trim & "'"
+            M_sql_Stmt += ",Veg_Non_Veg='" & X_Itmmast_Data_Row("Veg_Non_Veg").ToString.Trim.Replace("'", "''") & "'"
             If X_Itmmast_Data_Row.Table.Columns.Contains("ITEM_DESC_KOT") = True Then
                 If M_MS_Access_Database = True Then
-                    M_sql_Stmt += ",ITEM_DESC_KOT ='" & X_Itmmast_Data_Row("ITEM_DESC_KOT").ToString.Trim & "'"
+                    M_sql_Stmt += ",ITEM_DESC_KOT ='" & X_Itmmast_Data_Row("ITEM_DESC_KOT").ToString.Trim.Replace("'", "''") & "'"
                 Else
-                    M_sql_Stmt += ",ITEM_DESC_KOT =N'" & X_Itmmast_Data_Row("ITEM_DESC_KOT").ToString.Trim & "'"
+                    M_sql_Stmt += ",ITEM_DESC_KOT =N'" & X_Itmmast_Data_Row("ITEM_DESC_KOT").ToString.Trim.Replace("'", "''") & "'"
                 End If
             End If
             M_sql_Stmt += " WHERE ITEMID = " & X_Itmmast_Data_Row("ITEMID").ToString.Trim
@@ -302,11 +302,11 @@ Partial Public Class PrisaTroTrans
         M_sql_Stmt += ",SALE_PRICE"
         M_sql_Stmt += ",ACTIVE_INACTIVE"
         M_sql_Stmt += ",Kitchen_No) VALUES("
-        M_sql_Stmt_Value = "'" & X_Itmmast_Data_Row("ITEM_CD") & "'"
-        M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("LOC_CODE").ToString.Trim & "'"
+        M_sql_Stmt_Value = "'" & X_Itmmast_Data_Row("ITEM_CD").ToString.Replace("'", "''") & "'"
+        M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
         M_sql_Stmt_Value += "," & X_Itmmast_Data_Row("SALE_PRICE")
-        M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ACTIVE_INACTIVE") & "'"
-        M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Kitchen_No") & "'"
+        M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("ACTIVE_INACTIVE").ToString.Replace("'", "''") & "'"
+        M_sql_Stmt_Value += ",'" & X_Itmmast_Data_Row("Kitchen_No").ToString.Replace("'", "''") & "'"
         M_sql_Stmt_Value += ")"
         M_sql_Stmt_Value = M_sql_Stmt + M_sql_Stmt_Value
 
@@ -337,11 +337,11 @@ Partial Public Class PrisaTroTrans
 
 
             If M_MS_Access_Database = True Then
-                M_sql_Stmt_Value_Insert = "'" & X_Itmmast_Data_Row("ITEM_CD") & "'"
+                M_sql_Stmt_Value_Insert = "'" & X_Itmmast_Data_Row("ITEM_CD").ToString.Replace("'", "''") & "'"
             Else
-                M_sql_Stmt_Value_Insert = "N'" & X_Itmmast_Data_Row("ITEM_CD") & "'"
+                M_sql_Stmt_Value_Insert = "N'" & X_Itmmast_Data_Row("ITEM_CD").ToString.Replace("'", "''") & "'"
             End If
-            M_sql_Stmt_Value_Insert += ",'" & X_Itmmast_Data_Row("LOC_CODE") & "'"
+            M_sql_Stmt_Value_Insert += ",'" & X_Itmmast_Data_Row("LOC_CODE").ToString.Replace("'", "''") & "'"
             M_sql_Stmt_Value_Insert += "," & X_Itmmast_Data_Row("SALE_PRICE")
             M_sql_Stmt_Value_Insert += "," & X_Itmmast_Data_Row("Dine_IN_Price")
             M_sql_Stmt_Value_Insert += "," & X_Itmmast_Data_Row("Counter_Price")
@@ -363,8 +363,8 @@ Partial Public Class PrisaTroTrans
         End If
 
         If pAction = "MODIFY" Then
-            M_sql_Stmt = "SELECT ITEM_CD FROM  FI_Itmmast_location WHERE ITEM_CD='" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim & "'"
-            M_sql_Stmt += " AND LOC_CODE='" & X_Itmmast_Data_Row("LOC_CODE").ToString.Trim & "'"
+            M_sql_Stmt = "SELECT ITEM_CD FROM  FI_Itmmast_location WHERE ITEM_CD='" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
+            M_sql_Stmt += " AND LOC_CODE='" & X_Itmmast_Data_Row("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
             M_Data_Set = GetDataSet(M_sql_Stmt, M_Valid, "")
             If M_Data_Set.Tables(0).Rows.Count = 0 Then
                 If X_Itmmast_Data_Row("SELECTED").ToString = "1" Then
@@ -389,13 +389,13 @@ Partial Public Class PrisaTroTrans
                     Else
                         M_sql_Stmt_Value += ",ACTIVE_INACTIVE ='0'"
                     End If
-                    M_sql_Stmt_Value += " WHERE ITEM_CD='" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim & "'"
-                    M_sql_Stmt_Value += " AND LOC_CODE='" & X_Itmmast_Data_Row("LOC_CODE").ToString.Trim & "'"
+                    M_sql_Stmt_Value += " WHERE ITEM_CD='" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
+                    M_sql_Stmt_Value += " AND LOC_CODE='" & X_Itmmast_Data_Row("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
 
                     Return M_sql_Stmt_Value
                 Else
-                    M_sql_Stmt = "DELETE FI_Itmmast_location  WHERE ITEM_CD='" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim & "'"
-                    M_sql_Stmt += " AND LOC_CODE='" & X_Itmmast_Data_Row("LOC_CODE").ToString.Trim & "'"
+                    M_sql_Stmt = "DELETE FI_Itmmast_location  WHERE ITEM_CD='" & X_Itmmast_Data_Row("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
+                    M_sql_Stmt += " AND LOC_CODE='" & X_Itmmast_Data_Row("LOC_CODE").ToString.Trim.Replace("'", "''") & "'"
                     M_sql_Stmt_Value = M_sql_Stmt
                     Return M_sql_Stmt_Value
                 End If
