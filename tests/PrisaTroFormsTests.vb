@@ -202,6 +202,24 @@ Public Class PrisaTroFormsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MenuItem_CodeWithApostrophe_Saved_AndModified()
+        Dim db = StoreDatabase()
+        Using answers As New Answerer, form = ItemForm(db)
+            ClickTool(form, "TL_ADD")
+            TypeItem(form, "T'03", "Lemon Tea", 4D)
+            ClickPanel(form, "SAVE")
+            Assert.Equal("Lemon Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T'03")).Trim())
+
+            ClickTool(form, "TL_MODIFY")
+            answers.Pick = "T'03"
+            Find(Of Button)(form, "Cmd_MB_Call_Item_Help").PerformClick()
+            Find(Of TextBox)(form, "TXT_ITEM_DESC").Text = "Iced Lemon Tea"
+            ClickPanel(form, "SAVE")
+            Assert.Equal("Iced Lemon Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T'03")).Trim())
+        End Using
+    End Sub
+
 #End Region
 
 #Region "Frm_Location_Information"

@@ -148,7 +148,7 @@ Partial Public Class PrisaTroTrans
                 If mErr_Msg <> "" Then
                     Throw New Exception(mErr_Msg)
                 End If
-                mStr = "DELETE FROM FI_ITMMAST_LINK_IXBEVO_ITMMAST WHERE ITEM_CD='" & mI_Mat_Dt.Tables("FI_ITMMAST")(0).Item("ITEM_CD").ToString.Trim & "'"
+                mStr = "DELETE FROM FI_ITMMAST_LINK_IXBEVO_ITMMAST WHERE ITEM_CD='" & mI_Mat_Dt.Tables("FI_ITMMAST")(0).Item("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
                 ExecuteSQL_Current_Session_NEW(mStr, mErr_Msg)
                 If mErr_Msg <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -219,7 +219,7 @@ Partial Public Class PrisaTroTrans
                             mLoc_Txt = mI_Mat_Dt.Tables("FI_ITMMAST_LOCATION").Rows(mRow)("LOC_CODE").ToString.Trim
                         End If
 
-                        mStrSql = "select top 1 ref_no from fi_giisftr where item_cd='" & mI_Mat_Dt.Tables("FI_ITMMAST_LOCATION")(mRow)("item_cd").ToString.Trim & "' and loc_code='" & mLoc_Txt & "'"
+                        mStrSql = "select top 1 ref_no from fi_giisftr where item_cd='" & mI_Mat_Dt.Tables("FI_ITMMAST_LOCATION")(mRow)("item_cd").ToString.Trim.Replace("'", "''") & "' and loc_code='" & mLoc_Txt.Replace("'", "''") & "'"
                         mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStrSql, mErr_Msg, False)
                         If mErr_Msg.Trim <> "" Then
                             Throw New Exception(mErr_Msg)
@@ -229,7 +229,7 @@ Partial Public Class PrisaTroTrans
                             Throw New Exception(mErr_Msg)
                         End If
 
-                        mStrSql = "select top 1 ref_no from fi_giisftr_settled where item_cd='" & mI_Mat_Dt.Tables("FI_ITMMAST_LOCATION")(mRow)("item_cd").ToString.Trim & "' and loc_code='" & mLoc_Txt & "'"
+                        mStrSql = "select top 1 ref_no from fi_giisftr_settled where item_cd='" & mI_Mat_Dt.Tables("FI_ITMMAST_LOCATION")(mRow)("item_cd").ToString.Trim.Replace("'", "''") & "' and loc_code='" & mLoc_Txt.Replace("'", "''") & "'"
                         mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStrSql, mErr_Msg, False)
                         If mErr_Msg.Trim <> "" Then
                             Throw New Exception(mErr_Msg)
@@ -252,7 +252,7 @@ Partial Public Class PrisaTroTrans
             End If
 
             If pAction = "MODIFY" Then
-                mStr = "DELETE FROM FI_ITMMAST_LINK_IXBEVO_ITMMAST WHERE ITEM_CD='" & mI_Mat_Dt.Tables("FI_ITMMAST")(0).Item("ITEM_CD").ToString.Trim & "'"
+                mStr = "DELETE FROM FI_ITMMAST_LINK_IXBEVO_ITMMAST WHERE ITEM_CD='" & mI_Mat_Dt.Tables("FI_ITMMAST")(0).Item("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
                 mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                 If mErr_Msg.Trim <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -262,7 +262,7 @@ Partial Public Class PrisaTroTrans
             If pAction = "MODIFY" Or pAction = "ADD" Then
                 If Not (mI_Mat_Dt.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST") Is Nothing) Then
                     For mRow As Int16 = 0 To mI_Mat_Dt.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST").Rows.Count - 1
-                        mStr = "SELECT ITEM_CD FROM FI_ITMMAST WHERE ITEM_CD ='" & mI_Mat_Dt.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST").Rows(mRow)("ITEM_CD").ToString.Trim & "'"
+                        mStr = "SELECT ITEM_CD FROM FI_ITMMAST WHERE ITEM_CD ='" & mI_Mat_Dt.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST").Rows(mRow)("ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
                         mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                         If mErr_Msg.Trim <> "" Then
                             Err.Raise(999, "999", mErr_Msg)
@@ -270,7 +270,7 @@ Partial Public Class PrisaTroTrans
                         If mDs.Tables(0).Rows.Count = 0 Then
                             Err.Raise(999, "999", "Item Code : " & mI_Mat_Dt.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST").Rows(mRow)("ITEM_CD").ToString.Trim & " Not Available In Menu Master......!")
                         End If
-                        mStr = "SELECT ITEM_CD FROM ITMMAST WHERE ITEM_CD ='" & mI_Mat_Dt.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST").Rows(mRow)("IXBEVO_ITEM_CD").ToString.Trim & "'"
+                        mStr = "SELECT ITEM_CD FROM ITMMAST WHERE ITEM_CD ='" & mI_Mat_Dt.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST").Rows(mRow)("IXBEVO_ITEM_CD").ToString.Trim.Replace("'", "''") & "'"
                         mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                         If mErr_Msg.Trim <> "" Then
                             Err.Raise(999, "999", mErr_Msg)
@@ -278,7 +278,7 @@ Partial Public Class PrisaTroTrans
                         If mDs.Tables(0).Rows.Count = 0 Then
                             Err.Raise(999, "999", "Item Code : " & mI_Mat_Dt.Tables("FI_ITMMAST_LINK_IXBEVO_ITMMAST").Rows(mRow)("IXBEVO_ITEM_CD").ToString.Trim & " Not Available In Item Master ......!")
                         End If
-                        mSeq_number = Insert_InTo_History_Header_NEW("FI_ITMMAST_LINK_IXBEVO_ITMMAST", pAction.Trim, "ITEM_CD = '" & mI_Mat_Dt.Tables(0).Rows(0)("ITEM_CD").ToString.Trim & "'", mErr_Msg, 0)
+                        mSeq_number = Insert_InTo_History_Header_NEW("FI_ITMMAST_LINK_IXBEVO_ITMMAST", pAction.Trim, "ITEM_CD = '" & mI_Mat_Dt.Tables(0).Rows(0)("ITEM_CD").ToString.Trim.Replace("'", "''") & "'", mErr_Msg, 0)
                         If mSeq_number = 0 Then
                             Err.Raise(999, 999, "Error at Insert_InTo_History_Header " & vbCrLf & mErr_Msg)
                         End If
@@ -295,7 +295,7 @@ Partial Public Class PrisaTroTrans
             End If
 
 
-            mSeq_number = Insert_InTo_History_Header_NEW("FI_ITMMAST_LINK_IXBEVO_ITMMAST", pAction.Trim, "ITEM_CD = '" & mI_Mat_Dt.Tables(0).Rows(0)("ITEM_CD").ToString.Trim & "'", mErr_Msg, 0)
+            mSeq_number = Insert_InTo_History_Header_NEW("FI_ITMMAST_LINK_IXBEVO_ITMMAST", pAction.Trim, "ITEM_CD = '" & mI_Mat_Dt.Tables(0).Rows(0)("ITEM_CD").ToString.Trim.Replace("'", "''") & "'", mErr_Msg, 0)
             If mSeq_number = 0 Then
                 Err.Raise(999, 999, "Error at Insert_InTo_History_Header " & vbCrLf & mErr_Msg)
             End If
@@ -310,7 +310,7 @@ Partial Public Class PrisaTroTrans
             Dim mItem_Str As String = ""
             If mI_Mat_Dt.Tables(0).Rows(0).Item("Handle_Inventory").ToString = "1" Then
                 Dim mGrp_CD As String = ""
-                mStr = "SELECT GRP_CD,GRP_SNAME FROM GRP_MASTER WHERE GRP_SNAME='" & mI_Mat_Dt.Tables(0).Rows(0).Item("GRP_SNAME").ToString.Trim & "'"
+                mStr = "SELECT GRP_CD,GRP_SNAME FROM GRP_MASTER WHERE GRP_SNAME='" & mI_Mat_Dt.Tables(0).Rows(0).Item("GRP_SNAME").ToString.Trim.Replace("'", "''") & "'"
                 mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                 If mErr_Msg.Trim <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -337,8 +337,8 @@ Partial Public Class PrisaTroTrans
                         mStr += ",Notes"
                         mStr += ") values("
                         mStr += "'" & mGrp_CD.Trim & "'"
-                        mStr += ",'" & mI_Mat_Dt.Tables(0).Rows(0).Item("GRP_SNAME").ToString.Trim & "'"
-                        mStr += ",'" & mI_Mat_Dt.Tables(0).Rows(0).Item("GRP_SNAME").ToString.Trim & "'"
+                        mStr += ",'" & mI_Mat_Dt.Tables(0).Rows(0).Item("GRP_SNAME").ToString.Trim.Replace("'", "''") & "'"
+                        mStr += ",'" & mI_Mat_Dt.Tables(0).Rows(0).Item("GRP_SNAME").ToString.Trim.Replace("'", "''") & "'"
                         mStr += ",'" & "00001" & "'"
                         mStr += ",'" & "N" & "'"
                         mStr += ",'" & mItem_Str.Trim & "'"
@@ -368,7 +368,7 @@ Partial Public Class PrisaTroTrans
                     mStr += ") VALUES("
                     mStr += " 'PCS'"
                     mStr += ",'PCS'"
-                    mStr += ",'" & M_User_Name & "'"
+                    mStr += ",'" & M_User_Name.Replace("'", "''") & "'"
                     mStr += ")"
                     ExecuteSQL_Current_Session_NEW(mStr, mErr_Msg)
                     If mErr_Msg.Trim <> "" Then
@@ -376,7 +376,7 @@ Partial Public Class PrisaTroTrans
                     End If
                 End If
                 mItemCode = "R*" & mI_Mat_Dt.Tables(0).Rows(0).Item("ITEM_CD").ToString.Trim
-                mStr = "select count(*) from FI_ITMMAST_LINK_IXBEVO_ITMMAST where ITEM_CD ='" & mI_Mat_Dt.Tables(0).Rows(0)("ITEM_CD").ToString.Trim & "' and  IXBEVO_ITEM_CD <> '" & mItemCode & "' "
+                mStr = "select count(*) from FI_ITMMAST_LINK_IXBEVO_ITMMAST where ITEM_CD ='" & mI_Mat_Dt.Tables(0).Rows(0)("ITEM_CD").ToString.Trim.Replace("'", "''") & "' and  IXBEVO_ITEM_CD <> '" & mItemCode.Replace("'", "''") & "' "
                 mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                 If mErr_Msg.Trim <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -386,7 +386,7 @@ Partial Public Class PrisaTroTrans
                     Throw New Exception(mErr_Msg)
                 End If
 
-                mStr = "SELECT ITEM_CD FROM ITMMAST WHERE ITEM_CD='" & mItemCode & "'"
+                mStr = "SELECT ITEM_CD FROM ITMMAST WHERE ITEM_CD='" & mItemCode.Replace("'", "''") & "'"
                 mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                 If mErr_Msg.Trim <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -395,7 +395,7 @@ Partial Public Class PrisaTroTrans
                 If mDs.Tables(0).Rows.Count = 0 Then
                     mStr = "insert into itmmast("
                     mStr += " item_cd"
-                    mVal += "'" & mItemCode & "'"
+                    mVal += "'" & mItemCode.Replace("'", "''") & "'"
                     mStr += ",Bar_code"
                     mVal += ",''"
                     mStr += ",cl_stk"
@@ -415,7 +415,7 @@ Partial Public Class PrisaTroTrans
                     mStr += ",Packing_Unit"
                     mVal += ",''"
                     mStr += ",user_name"
-                    mVal += ",'" & M_User_Name & "'"
+                    mVal += ",'" & M_User_Name.Replace("'", "''") & "'"
                     mStr += ",Active_InActive"
                     mVal += ",'A'"
                     mStr += ",Inv_NonInv"
@@ -534,7 +534,7 @@ Partial Public Class PrisaTroTrans
                 Else
                     mStr = "UPDATE ITMMAST SET MIN_STK_LEVEL=" & Val(mI_Mat_Dt.Tables(0).Rows(0).Item("MIN_STK_LEVEL").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
                     mStr = mStr & ",MAX_STK_LEVEL=" & Val(mI_Mat_Dt.Tables(0).Rows(0).Item("MAX_STK_LEVEL").ToString.Trim).ToString(System.Globalization.CultureInfo.InvariantCulture)
-                    mStr = mStr & " WHERE ITEM_CD='" & mItemCode & "'"
+                    mStr = mStr & " WHERE ITEM_CD='" & mItemCode.Replace("'", "''") & "'"
                     ExecuteSQL_Current_Session_NEW(mStr, mErr_Msg)
                     If mErr_Msg.Trim <> "" Then
                         Throw New Exception(mErr_Msg)
@@ -550,7 +550,7 @@ Partial Public Class PrisaTroTrans
                 Dim mDs_TblStkItems As New DataSet
                 For lLoop As Int16 = 0 To mDs.Tables(0).Rows.Count - 1
                     mVal = ""
-                    mStr = "select loc_code from TBL_STKITEMS where loc_code='" & mDs.Tables(0).Rows(lLoop).Item("LOC_CODE").ToString.Trim & "' AND ITEM_CD ='" & mItemCode.Trim & "'"
+                    mStr = "select loc_code from TBL_STKITEMS where loc_code='" & mDs.Tables(0).Rows(lLoop).Item("LOC_CODE").ToString.Trim & "' AND ITEM_CD ='" & mItemCode.Trim.Replace("'", "''") & "'"
                     mDs_TblStkItems = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                     If mErr_Msg.Trim <> "" Then
                         Throw New Exception(mErr_Msg)
@@ -558,7 +558,7 @@ Partial Public Class PrisaTroTrans
                     If mDs_TblStkItems.Tables(0).Rows.Count = 0 Then
                         mStr = " INSERT INTO TBL_STKITEMS ("
                         mStr += " ITEM_CD"
-                        mVal += "'" & mItemCode & "'"
+                        mVal += "'" & mItemCode.Replace("'", "''") & "'"
                         mStr += ",trasfer_item_to_loc_y_n"
                         mVal += ",'" & "N" & "'"
                         mStr += ",LOC_CODE"
@@ -594,7 +594,7 @@ Partial Public Class PrisaTroTrans
                         mStr += ",XYZ"
                         mVal += ",'" & "X" & "'"
                         mStr += ",C_USER"
-                        mVal += ",'" & M_User_Name & "'"
+                        mVal += ",'" & M_User_Name.Replace("'", "''") & "'"
                         mStr += ",CL_STK"
                         mVal += "," & 0
                         mStr += ") VALUES ("
@@ -607,7 +607,7 @@ Partial Public Class PrisaTroTrans
                     End If
                 Next
 
-                mStr = "select item_cd from FI_ITMMAST_LINK_IXBEVO_ITMMAST where item_cd='" & mI_Mat_Dt.Tables(0).Rows(0).Item("item_cd").ToString.Trim & "' and  IXBEVO_ITEM_CD = '" & mItemCode & "'"
+                mStr = "select item_cd from FI_ITMMAST_LINK_IXBEVO_ITMMAST where item_cd='" & mI_Mat_Dt.Tables(0).Rows(0).Item("item_cd").ToString.Trim.Replace("'", "''") & "' and  IXBEVO_ITEM_CD = '" & mItemCode.Replace("'", "''") & "'"
                 mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                 If mErr_Msg.Trim <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -619,8 +619,8 @@ Partial Public Class PrisaTroTrans
                     mStr += ",CONVERSION_FACTOR"
                     mStr += ",Deduct_BOM_Y_N"
                     mStr += ") values("
-                    mStr += " '" & mI_Mat_Dt.Tables(0).Rows(0).Item("item_cd").ToString.Trim & "'"
-                    mStr += ",'" & mItemCode & "'"
+                    mStr += " '" & mI_Mat_Dt.Tables(0).Rows(0).Item("item_cd").ToString.Trim.Replace("'", "''") & "'"
+                    mStr += ",'" & mItemCode.Replace("'", "''") & "'"
                     mStr += "," & 1
                     mStr += ",'Y'"
                     mStr += ")"
@@ -629,7 +629,7 @@ Partial Public Class PrisaTroTrans
                         Throw New Exception(mErr_Msg)
                     End If
                 End If
-                mStr = "update fi_itmmast set  Inventory_Item_Code='" & mItemCode & "',Handle_Inventory=1 where ItemID=" & mItemID
+                mStr = "update fi_itmmast set  Inventory_Item_Code='" & mItemCode.Replace("'", "''") & "',Handle_Inventory=1 where ItemID=" & mItemID
                 ExecuteSQL_Current_Session_NEW(mStr, mErr_Msg)
                 If mErr_Msg.Trim <> "" Then
                     Throw New Exception(mErr_Msg)
@@ -646,17 +646,17 @@ Partial Public Class PrisaTroTrans
                         If mDs.Tables(0).Rows(0).Item(0).ToString.Trim <> "" Then
                             mItemCode = "R*" & mI_Mat_Dt.Tables(0).Rows(0).Item("ITEM_CD").ToString.Trim
                         End If
-                        mStr = "select top 1 item_cd from giisftr where item_cd= '" & mItemCode & "'"
+                        mStr = "select top 1 item_cd from giisftr where item_cd= '" & mItemCode.Replace("'", "''") & "'"
                         mDs = GetDataSet_FROM_CURRENT_SESSION_NEW(mStr, mErr_Msg, False)
                         If mErr_Msg.Trim <> "" Then
                             Throw New Exception(mErr_Msg)
                         End If
                         If mDs.Tables(0).Rows.Count = 0 Then
-                            mStr = "delete from TBL_STKITEMS where item_cd='" & mItemCode.Trim & "'"
+                            mStr = "delete from TBL_STKITEMS where item_cd='" & mItemCode.Trim.Replace("'", "''") & "'"
                             ExecuteSQL_Current_Session_NEW(mStr, mErr_Msg)
                             If mErr_Msg.Trim <> "" Then
                             End If
-                            mStr = "delete from itmmast where item_cd='" & mItemCode.Trim & "'"
+                            mStr = "delete from itmmast where item_cd='" & mItemCode.Trim.Replace("'", "''") & "'"
                             ExecuteSQL_Current_Session_NEW(mStr, mErr_Msg)
                             If mErr_Msg.Trim <> "" Then
                             End If
