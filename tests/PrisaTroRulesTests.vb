@@ -217,6 +217,35 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub DayCashSummary_PaymentSummary_OfALocationWithAnApostrophe_RunsItsQuery()
+        Dim db = StartedDatabase.Create()
+        db.Execute("insert into FI_LOC_MASTER (LOC_CODE, LOC_SNAME, LOC_NAME, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) values ('00003', @p0, @p0, 'N', '00001', '00001/00003')", "Joe's")
+        Trans(db)
+        Dim mcb = PrisaTro.PrisaTro_General_Variables.M_Company_Data.MCB
+        PrisaTro.PrisaTro_General_Variables.M_Company_Data.MCB = "SERVER"
+        Try
+            Using answers As New ModalAnswerer, form As New PrisaTro.Frm_Day_Cash_Summary(True, "ADMIN", "", "MSSQL", db.Name, db.Server, "00002", "dd/MM/yyyy", 1)
+                answers.Answer = Function(f)
+                                     If TypeOf f IsNot PrisaTro.Frm_Selection_FI_LOC_MASTER Then Return False
+                                     Dim grid = ModalAnswerer.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "fg1")
+                                     For r = 1 To grid.Rows.Count - 1
+                                         If CStr(grid(r, 2)).Trim = "Joe's" Then grid(r, 1) = "1"
+                                     Next
+                                     ModalAnswerer.Find(Of Button)(f, "Cmd_Process").PerformClick()
+                                     f.DialogResult = DialogResult.OK
+                                     Return True
+                                 End Function
+                form.Show()
+                Application.DoEvents()
+                ModalAnswerer.Find(Of Button)(form, "Cmd_Payment_Summary").PerformClick()
+                Assert.Equal("Frm_Selection_FI_LOC_MASTER|Sorry Record not found.....!", String.Join("|", answers.Told.Select(Function(t) If(t = "", "Frm_Selection_FI_LOC_MASTER", t))))
+            End Using
+        Finally
+            PrisaTro.PrisaTro_General_Variables.M_Company_Data.MCB = mcb
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PaymentChange_IntoTwoPayments_SavesEachWithItsOwnIDAndTheOldRate()
         Dim db = StartedDatabase.Create()
         Dim paid = New DateTime(2026, 3, 5, 14, 30, 0)

@@ -463,21 +463,31 @@ Partial Public Class Reports
         M_TAX_Tempfile = M_Proc_Generate_Temp_File_Name(M_User_Name, True, "PModeSum2")
         M_CashLog_Loc = M_Proc_Generate_Temp_File_Name(M_User_Name, True, "loc_code")
 
+        Dim X_Values As New List(Of Object) From {CDate(X_From), CDate(X_To)}
         X_Str = "select loc_code,Record_id,Cashier_In_Datetime "
         X_Str = X_Str & " into " & M_CashLog_Loc
         X_Str = X_Str & " from FI_Cashier_IN_OUT_Log  "
-        X_Str = X_Str & " WHERE  Cashier_IN_Datetime  >=#" & X_From & "#"
-        X_Str = X_Str & " And Cashier_IN_Datetime  <=#" & X_To & "#"
+        X_Str = X_Str & " WHERE  Cashier_IN_Datetime  >=@P1"
+        X_Str = X_Str & " And Cashier_IN_Datetime  <=@P2"
         If X_Loc_Code_String <> "" Then
-            X_Str = X_Str & " And loc_code in (" & X_Loc_Code_String & ")"
+            X_Str = X_Str & " And loc_code in (" & M_Proc_SQL_IN_Parameters(X_Loc_Code_String, X_Values) & ")"
         End If
         If X_Record_ID_FI_Cashier_IN_OUT_Log_String <> "" Then
-            X_Str = X_Str & " and Record_ID in (" & X_Record_ID_FI_Cashier_IN_OUT_Log_String & ")"
+            X_Str = X_Str & " and Record_ID in (" & M_Proc_SQL_IN_Parameters(X_Record_ID_FI_Cashier_IN_OUT_Log_String, X_Values) & ")"
         End If
 
         If M_MS_Sql_Database Then X_Str = X_Str.Replace("#", "'")
         X_Error = ""
+        For I As Integer = 0 To X_Values.Count - 1
+            If M_MS_Access_Database Then
+                mOleDBCommand.Parameters.AddWithValue("@P" & (I + 1), X_Values(I))
+            Else
+                mSqlCommand.Parameters.AddWithValue("@P" & (I + 1), X_Values(I))
+            End If
+        Next
         ExecuteSQL_Current_Session(X_Str, X_Error)
+        mOleDBCommand.Parameters.Clear()
+        mSqlCommand.Parameters.Clear()
         If X_Error <> "" Then
             CloseTrans(X_Result_Str)
             X_Result_Str = X_Error
