@@ -262,6 +262,20 @@ Public Class PrisaTroFormsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LocationSettings_WithoutTheCounterMode_OpenWithEachModeNameOnItsOwnButton()
+        Dim db = StoreDatabase()
+        db.Execute("delete from MODE_MASTER where MODE_CODE = @p0", 2)
+        Using answers As New Answerer
+            Using form = LocationForm(db)
+                Assert.Equal("Dine-IN", Find(Of Button)(form, "Cmd_MB_DineIN").Text)
+                Assert.Equal("Counter", Find(Of Button)(form, "Cmd_MB_Counter").Text)
+                Assert.Equal("Delivery", Find(Of Button)(form, "Cmd_MB_Delivery").Text)
+                Assert.Equal("Corporate Sale", Find(Of Button)(form, "Cmd_MB_Corporate").Text)
+            End Using
+        End Using
+    End Sub
+
 #End Region
 
 #Region "Frm_Payment_Method_Master"

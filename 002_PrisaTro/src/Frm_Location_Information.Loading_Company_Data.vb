@@ -149,16 +149,13 @@ Partial Public Class Frm_Location_Information
 
         SS = "select mode_name,mode_code from MODE_MASTER where mode_code in (1,2,3,4) order by mode_code"
         DS = GetDataSet(SS, Msg, "", True)
-        ' Every pass sets all four captions from rows 0 to 3, not from row J. The query must
-        ' therefore return at least four rows, and this part is outside the Try, so fewer rows
-        ' throw. With zero rows the loop never runs and the designer captions stay.
+        ' Each row sets the caption of the button of its own mode_code; a mode with no row keeps
+        ' its designer caption.
         For J As Integer = 0 To DS.Tables(0).Rows.Count - 1
-            ' Rows are ordered by mode_code, so row 0 is mode 1 only when every mode from 1 to 4
-            ' exists. A missing mode shifts the later captions up one button.
-            Cmd_MB_DineIN.Text = DS.Tables(0).Rows(0).Item(0).ToString.Trim
-            Cmd_MB_Counter.Text = DS.Tables(0).Rows(1).Item(0).ToString.Trim
-            Cmd_MB_Delivery.Text = DS.Tables(0).Rows(2).Item(0).ToString.Trim
-            Cmd_MB_Corporate.Text = DS.Tables(0).Rows(3).Item(0).ToString.Trim
+            If Val(DS.Tables(0).Rows(J).Item(1).ToString) = 1 Then Cmd_MB_DineIN.Text = DS.Tables(0).Rows(J).Item(0).ToString.Trim
+            If Val(DS.Tables(0).Rows(J).Item(1).ToString) = 2 Then Cmd_MB_Counter.Text = DS.Tables(0).Rows(J).Item(0).ToString.Trim
+            If Val(DS.Tables(0).Rows(J).Item(1).ToString) = 3 Then Cmd_MB_Delivery.Text = DS.Tables(0).Rows(J).Item(0).ToString.Trim
+            If Val(DS.Tables(0).Rows(J).Item(1).ToString) = 4 Then Cmd_MB_Corporate.Text = DS.Tables(0).Rows(J).Item(0).ToString.Trim
         Next
         x_Temp_MCB_Message_FirstTime_StartUp = False
 
