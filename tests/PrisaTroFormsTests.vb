@@ -278,6 +278,25 @@ Public Class PrisaTroFormsTests
 
 #End Region
 
+#Region "Frm_FI_Card_Type_Master"
+
+    <Fact>
+    Public Sub IssueCard_ToACustomerNumberedAbove32767_OpensTheIssueForm()
+        Dim db = StoreDatabase()
+        ' The customer list reads Zone_CD, which 002's Startup_Update adds at the next start, once
+        ' 004's StartUp_Update has made FI_Caller_Master.
+        db.Execute("alter table FI_Caller_Master add Zone_CD int")
+        db.Execute("insert into FI_Caller_Master (CallerIDNumber, CallerID, FName, LName, Caller_Type, Status) values (@p0, @p1, @p2, @p3, 0, 1)", 40000, "0501112223", "Rania", "Haddad")
+        Using answers As New Answerer With {.Pick = "Rania"}, form As New PrisaTro.Frm_FI_Card_Type_Master(True, User, "", "MSSQL", db.Name, db.Server, "00002")
+            form.Show()
+            Application.DoEvents()
+            Find(Of Button)(form, "Cmd_MB_Issue_Card_Creation").PerformClick()
+            Assert.True(answers.Told.Contains("Issue Card"), String.Join(" | ", answers.Told))
+        End Using
+    End Sub
+
+#End Region
+
 #Region "Frm_Payment_Method_Master"
 
     <Fact>

@@ -75,8 +75,7 @@ Public Class Frm_FI_Card_Type_Master
         msg = "select FName,CallerID,MName,LName,EmailID,Gender,Nationality,Addl1,Addl2,Addl3,Addl4,Addl5,City,Country,TRN,Fix_Per_Discount,Notes,Type,CallerIDNumber,(case Caller_Type when 0 then 'Local' else 'Corporate' end) as [Caller Type],(case Status when 1 then 'Active' else 'In-Active' end) as [Status],(select zone_name from FI_ZONE_MASTER WHERE zone_cd=a.zone_cd) as [ZoneName],Access_Card_No as  [AccessCardNo]  from FI_Caller_Master a where Status=1 and Caller_Type in(0,1) order by  FName,CallerID "
         Dim frmHlp As New Frm_Help("Customer List", msg, Date.MinValue, Date.MinValue, Me.Name, Nothing)
         frmHlp.ShowDialog()
-        ' Customer number is a Short, so a CallerIDNumber above 32767 fails on conversion below.
-        Dim X_Customer_No As Short = 0
+        Dim X_Customer_No As Long = 0
         Dim X_Customer_contact_no As String = ""
         Dim X_Customer_Name As String = ""
         Dim X_Customer_LName As String = ""
