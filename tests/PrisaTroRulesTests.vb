@@ -350,6 +350,28 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub DeliveryBillStatement_ShowsTheReport_AndKeepsTheSessionsLogin()
+        Dim db = StartedDatabase.Create()
+        Trans(db)
+        PrisaTro.PrisaTro_General_Variables.M_Company_Data.MCB = "LOCAL"
+        Dim viewer = False
+        Using answers As New ModalAnswerer, form As New PrisaTro.Frm_Sale_Summary(True, TestDatabase.User, TestDatabase.Password, "MSSQL", db.Name, db.Server, "00002", "dd/MM/yyyy hh:mm tt", 1, 1, TestDatabase.User)
+            answers.Answer = Function(f)
+                                 If TypeOf f IsNot PrisaTro.Frm_Report_Viewer Then Return False
+                                 viewer = True
+                                 f.Close()
+                                 Return True
+                             End Function
+            form.Show()
+            Application.DoEvents()
+            ModalAnswerer.Find(Of Button)(form, "Cmd_Delivery_Bill_Statement").PerformClick()
+        End Using
+        Assert.True(viewer)
+        ' The statement's reads ran as the logged-in user, who is still the one reports log in as.
+        Assert.Equal(TestDatabase.User, PrisaTro.PrisaTro_General_Variables.M_SQL_User)
+    End Sub
+
+    <Fact>
     Public Sub CombineInvoice_MovedLine_KeepsItsUserAndStation()
         Dim db = StartedDatabase.Create()
         db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2", "U.A.E.")

@@ -208,11 +208,11 @@ Partial Public Class Frm_Sale_Summary
             MsgBox("This Report is avaibale for local mode.........!", MsgBoxStyle.Information, M_MsgBox_Heading)
             Exit Sub
         End If
-        X_Serv_ip = X_Report.GetReportForOnLineWeb(True, "DemoOutlet", "<PASSWORD>", "SQL", "DemoOutlet" _
-                    , XX_SQL_SERVER_NM, "DemoOutlet", "<PASSWORD>", X_Error_String)
+        X_Serv_ip = X_Report.GetReportForOnLineWeb(XX_POS_Local, XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name _
+                    , XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password, X_Error_String)
 
-        X_Ds1 = X_Report.WeekDayTotalOrders(True, "DemoOutlet", "<PASSWORD>", "SQL", "DemoOutlet" _
-                , XX_SQL_SERVER_NM, "DemoOutlet", "<PASSWORD>", 12, X_Error_String)
+        X_Ds1 = X_Report.WeekDayTotalOrders(XX_POS_Local, XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name _
+                , XX_SQL_SERVER_NM, M_SQL_User, M_SQL_Password, 12, X_Error_String)
 
         Dim X_Report_Cashier_Date As Reports
         X_Report_Cashier_Date = New Reports(XX_POS_Local, XX_IXBEVO_User_Name, M_User_PassWord, XX_Db_Type, XX_DB_Name _
