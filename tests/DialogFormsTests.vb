@@ -84,6 +84,30 @@ Public Class DialogFormsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LocationCodeDefine_PasswordTypedWithASpace_IsRefused_AndNothingIsSaved()
+        Using StartedDatabase.Keep("M_Location_Code_Password")
+            Dim db = StartedDatabase.Create()
+            ' The code the shipped POS.ini gives SystemCfg.
+            StartedDatabase.SetGlobal("M_Location_Code_Password", "37923792")
+            Dim name = CStr(db.Scalar("select loc_name from FI_Company_MASTER"))
+            Using answers As New ModalAnswerer, form As New TorveVan.Frm_Location_Code_Define
+                answers.Answer = Function(f)
+                                     If f.GetType().Name <> "Frm_Check_Authorize_Code" Then Return False
+                                     ModalAnswerer.Find(Of Control)(f, "Txt_String").Text = "3792 3792"
+                                     ModalAnswerer.Find(Of Button)(f, "Cmd_MB_Enter").PerformClick()
+                                     Return True
+                                 End Function
+                form.Show()
+                Application.DoEvents()
+                ModalAnswerer.Find(Of Control)(form, "Txt_Location_Name").Text = "Branch Two"
+                ModalAnswerer.Find(Of Button)(form, "Cmd_MB_OK").PerformClick()
+                Assert.Contains("Sorry invalid Password....", answers.Told)
+            End Using
+            Assert.Equal(name, CStr(db.Scalar("select loc_name from FI_Company_MASTER")))
+        End Using
+    End Sub
+
     ''' <summary>A bill on a table (or counter) in a mode, printed or not, with its net amount.</summary>
     Private Shared Sub OpenBill(ByVal db As TestDatabase, ByVal number As Integer, ByVal table As String, ByVal mode As Integer, ByVal printed As Integer, ByVal net As Decimal)
         db.Execute("insert into FI_GIISHEAD (REF_NO, D_C_P_REF_NO, OrderType, CustomerID, REF_DATE, Net_Amount, Print_Seq_Number_Bill, LOC_CODE) values (@p0, @p1, @p2, 0, @p3, @p4, @p5, '00002')",

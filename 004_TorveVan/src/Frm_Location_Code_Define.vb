@@ -25,11 +25,9 @@ Public Class Frm_Location_Code_Define
         X_Pwd.Text = "Please Enter Password (3*2)"
         X_Pwd.ShowDialog()
         X_PW = X_Pwd.Txt_String.Text.Trim
-        ' The password entry goes through the same filter as the location code before it is
-        ' compared.
-        X_PW = M_Proc_Remove_Non_Numeric_Charactor(X_PW)
         X_Pwd.Dispose()
-        If X_PW <> "37923792" Then
+        ' The entry is compared as typed with the POS.ini code; an empty one never passes.
+        If X_PW = "" Or X_PW <> M_Location_Code_Password Then
             Dim X_MsgBoxThinkSoft As New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry invalid Password....", "", True, 0, True)
             X_MsgBoxThinkSoft.ShowDialog()
             X_MsgBoxThinkSoft.Dispose()

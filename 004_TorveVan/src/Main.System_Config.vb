@@ -311,6 +311,8 @@ Partial Module Main
                     c = Replace(c, ";", "")
                     If c.Trim <> "" Then M_Evvotia_Server_Name = c.Trim
                 End If
+                ' Codes and passwords are taken after the first "=" as written, not upper-cased.
+                If Left(UCase(c), Len("LOCATION CODE PASSWORD")) = "LOCATION CODE PASSWORD" Then M_Location_Code_Password = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
             End If
 NxtPrt:
         Next
