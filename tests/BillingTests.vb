@@ -543,7 +543,8 @@ Public Class BillingTests
                                                               Press(bill, "Cmd_MB_Cash")
                                                           End Sub)
                         Dim settled = CInt(db.Scalar("select REF_NO from FI_giishead_SETTLED"))
-                        ' The back office's Delete Transactions asks for its own code.
+                        ' The back office's Delete Transactions asks for its own code, which SystemCfg reads from POS.ini.
+                        SetGlobal("M_Delete_Transactions_Code", "37924792")
                         answers.Scripts("MDI_BackOffice") = Sub(f)
                                                                 answers.Code = "37924792"
                                                                 MenuItem(f, "Mnu_Delete_Transaction").PerformClick()

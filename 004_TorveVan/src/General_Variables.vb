@@ -669,6 +669,9 @@ ExitValidEmail:
     Public M_SQL_Password As String = "<SQL_PASSWORD>"
     ' Codes that guard the back office's changes, read from POS.ini by SystemCfg.
     Public M_Location_Code_Password As String
+    Public M_Delete_Transactions_And_Masters_Code As String
+    Public M_Delete_Masters_Code As String
+    Public M_Delete_Transactions_Code As String
     Public M_Format_Style_Group_Digit As String = ""
     Public M_MsgBox_Title As String = "IXBEVO-POS-Hospitality"
 

@@ -257,7 +257,7 @@ Partial Public Class MDI_BackOffice
             FrmObj.Dispose()
             Exit Sub
         End If
-        If FrmObj.Txt_String.Text.Trim = "57926792" Then
+        If FrmObj.Txt_String.Text.Trim = M_Delete_Transactions_And_Masters_Code Then
             M_Proc_Write_Report_Click_Record("Delete all Transaction and Masters")
             Dim I As Int16 = MsgBox("Are you sure to delete all Transactions + Masters for server : " & M_IXBEVO_SQL_SERVER_NAME & ",  DB " & M_IXBEVO_SQL_DB_NAME & "......?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
             ' 6 is MsgBoxResult.Yes. Any other answer skips both deletions and the restart.
@@ -271,7 +271,7 @@ Partial Public Class MDI_BackOffice
                 M_Frm_Check_Authorize_Code_Load_Add_Caption = "6*8*"
                 Dim FrmObj1 As New Frm_Check_Authorize_Code
                 FrmObj1.ShowDialog()
-                If FrmObj1.Txt_String.Text.Trim = "67928792" Then
+                If FrmObj1.Txt_String.Text.Trim <> "" And FrmObj1.Txt_String.Text.Trim = M_Delete_Masters_Code Then
                     Delete_Masters()
                 Else
                     Dim MyMsgBoxThinkSoft_1 As New MsgBoxThinkSoft(M_MsgBox_Title, "Sorry Wrong Password for removing the masters....!", "", True, 0, True)
@@ -299,7 +299,7 @@ Partial Public Class MDI_BackOffice
         Dim FrmObj As New Frm_Check_Authorize_Code
         FrmObj.ShowDialog()
         If FrmObj.Txt_String.Text.Trim <> "" Then
-            If FrmObj.Txt_String.Text.Trim = "37924792" Then
+            If FrmObj.Txt_String.Text.Trim = M_Delete_Transactions_Code Then
                 Dim I As Int16 = MsgBox("Are you sure to delete all Transactions for server : " & M_IXBEVO_SQL_SERVER_NAME & ",  DB " & M_IXBEVO_SQL_DB_NAME & "......?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
                 If I <> 6 Then
                     FrmObj.Dispose()

@@ -313,6 +313,9 @@ Partial Module Main
                 End If
                 ' Codes and passwords are taken after the first "=" as written, not upper-cased.
                 If Left(UCase(c), Len("LOCATION CODE PASSWORD")) = "LOCATION CODE PASSWORD" Then M_Location_Code_Password = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
+                If Left(UCase(c), Len("DELETE TRANSACTIONS AND MASTERS CODE")) = "DELETE TRANSACTIONS AND MASTERS CODE" Then M_Delete_Transactions_And_Masters_Code = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
+                If Left(UCase(c), Len("DELETE MASTERS CODE")) = "DELETE MASTERS CODE" Then M_Delete_Masters_Code = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
+                If Left(UCase(c), Len("DELETE TRANSACTIONS CODE")) = "DELETE TRANSACTIONS CODE" Then M_Delete_Transactions_Code = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
             End If
 NxtPrt:
         Next
