@@ -666,7 +666,8 @@ ExitValidEmail:
     Public M_IXBEVO_IS_REGISTERED As Boolean = False
     '=============================================================================
 
-    Public M_SQL_Password As String = "<SQL_PASSWORD>"
+    ' The SQL login password when POS.ini's SQL Password names no policy, from SQL Default Password.
+    Public M_SQL_Password As String = ""
     ' Codes that guard the back office's changes, read from POS.ini by SystemCfg.
     Public M_Location_Code_Password As String
     Public M_Delete_Transactions_And_Masters_Code As String
