@@ -573,7 +573,7 @@ ExitValidEmail:
     Public M_IXBEVO_SQL_PASSWORD As String
     Public M_IXBEVO_SQL_ENTRY_SERVER_NAME_EVVOTIA As String
     Public M_IXBEVO_SQL_ENTRY_SERVER_EVVOTIA_USER As String = "reportuser"
-    Public M_IXBEVO_SQL_ENTRY_SERVER_EVVOTIA_PWD As String = "<REPORT_SQL_PASSWORD>"
+    Public M_IXBEVO_SQL_ENTRY_SERVER_EVVOTIA_PWD As String
     Public M_IXBEVO_SQL_MAIN_DB_NAME As String
     Public M_User_PassWord As String
     Public M_User_Login_Date_Time As DateTime
