@@ -404,7 +404,7 @@ ExitValidEmail:
         myMessage = "Report Generated as on " + DateTime.Now.ToString("dd-MMM-yyyy hh:mm:ss") + ".<br>Please refer system for details</p>" + myMessage + ""
 
         Dim Str_Host As String = "mail.example"
-        Dim str_Password As String = "<SMTP_PASSWORD>"
+        Dim str_Password As String = M_SMTP_Password
         Dim Str_Email As String = "reports@mail.example"
         ' The port is held as text. 587 converts to "587" here and back to an Integer when set on
         ' the client.
@@ -673,6 +673,8 @@ ExitValidEmail:
     Public M_Delete_Transactions_And_Masters_Code As String
     Public M_Delete_Masters_Code As String
     Public M_Delete_Transactions_Code As String
+    ' The password of the reports mail account of M_Proc_Send_Email, from POS.ini.
+    Public M_SMTP_Password As String = ""
     Public M_Format_Style_Group_Digit As String = ""
     Public M_MsgBox_Title As String = "IXBEVO-POS-Hospitality"
 
