@@ -610,7 +610,7 @@ Public Class IxbevoIntProc : Inherits SqlConnectionUtilities
 
         strSub = "Report Generated as on " & Date.Now.ToString("dd-MMM-yyyy hh:mm:ss") & ".<br>" & "Please refer system for details</p>" & strSub
         Dim XSMTP_ADDRESS As String = "mail.mailhost.example"
-        Dim XSMTP_PASSWORD As String = "<SMTP_PASSWORD>"
+        Dim XSMTP_PASSWORD As String = M_Reporting_SMTP_Password
         Dim XSMTP_FROM_EMAIL_ID As String = "reports@mailhost.example"
         Dim XSMTP_Authenticate_PORT As String = 587
         Dim X_enableSSL As Boolean = False

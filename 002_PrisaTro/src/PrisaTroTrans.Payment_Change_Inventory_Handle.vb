@@ -628,7 +628,9 @@ Partial Public Class PrisaTroTrans
     Private Shared Function get_dataset_from_Evvotia(X_Str As String) As DataSet
         Dim xDataset As New DataSet("DS")
         Dim strSqlCnn As New SqlConnectionStringBuilder
-        strSqlCnn.ConnectionString = "Data Source=203.0.113.10;Initial Catalog=evvotia_Report_DB_Entry;User ID=<db-user>;Password=<db-password>"
+        strSqlCnn.ConnectionString = "Data Source=" & M_Report_Entry_Server_Name & ";Initial Catalog=evvotia_Report_DB_Entry"
+        strSqlCnn.Add("User ID", M_Report_Entry_DB_User)
+        strSqlCnn.Add("Password", M_Report_Entry_DB_Password)
         Dim Cnn_WHR As New SqlConnection
         Cnn_WHR.ConnectionString = strSqlCnn.ConnectionString
         Cnn_WHR.Open()

@@ -426,16 +426,26 @@ Partial Public Class PrisaTroTrans
                         mString = Trim(mString)
                         M_IXBEVO_SQL_SERVER_NAME = mString.Trim.ToUpper
                     End If
+                    If Left(UCase(mString), Len("EVVOTIA SERVER")) = "EVVOTIA SERVER" Then
+                        mString = Replace(UCase(mString), "EVVOTIA SERVER", "")
+                        mString = Replace(mString, "=", "")
+                        mString = Replace(mString, ";", "")
+                        If mString.Trim <> "" Then M_Report_Entry_Server_Name = mString.Trim
+                    End If
+                    ' Logins and passwords are taken after the first "=" as written, not upper-cased.
+                    If Left(mString, Len("EVVOTIA DB USER")) = "EVVOTIA DB USER" Then M_Report_Entry_DB_User = Mid(mIniFileStringList(lineItem), InStr(mIniFileStringList(lineItem), "=") + 1).Trim
+                    If Left(mString, Len("EVVOTIA DB PASSWORD")) = "EVVOTIA DB PASSWORD" Then M_Report_Entry_DB_Password = Mid(mIniFileStringList(lineItem), InStr(mIniFileStringList(lineItem), "=") + 1).Trim
+                    If Left(mString, Len("REPORTING SMTP PASSWORD")) = "REPORTING SMTP PASSWORD" Then M_Reporting_SMTP_Password = Mid(mIniFileStringList(lineItem), InStr(mIniFileStringList(lineItem), "=") + 1).Trim
 
                 End If
             End If
         Next
-        ' A named alias is mapped to a fixed address, and the cloud lookup below runs only when
-        ' the server equals that address.
+        ' A named alias is mapped to the report-entry server (POS.ini EVVOTIA SERVER), and the
+        ' cloud lookup below runs only when the server equals that server.
         If M_IXBEVO_SQL_SERVER_NAME = UCase("ZendeZaRestCloudUtility") Then
-            M_IXBEVO_SQL_SERVER_NAME = "203.0.113.10"
+            M_IXBEVO_SQL_SERVER_NAME = M_Report_Entry_Server_Name
         End If
-        If M_IXBEVO_SQL_SERVER_NAME = "203.0.113.10" Then
+        If M_IXBEVO_SQL_SERVER_NAME = M_Report_Entry_Server_Name Then
             ' The login comes from the per-user registry settings under the product name. Quotes
             ' are doubled before the value goes into the query.
             Dim mLogin_id As String = GetSetting(System.Windows.Forms.Application.ProductName, "RestaurantCloudSettings", "EmailID", "")

@@ -69,6 +69,12 @@ Public Partial Module PrisaTro_General_Variables
     Public M_ACCESS_Password As String = "<ACCESS_PASSWORD>"
     Public M_SQL_User As String = "sa"
     Public M_SQL_Password As String = "<SQL_PASSWORD>"
+    ' Read from POS.ini by PrisaTroTrans.SystemCfg_FromPOSINI: the reporting mail account's password,
+    ' and the report-entry (cloud) database's server (this machine without the key) and login.
+    Public M_Reporting_SMTP_Password As String = ""
+    Public M_Report_Entry_Server_Name As String = "localhost"
+    Public M_Report_Entry_DB_User As String = ""
+    Public M_Report_Entry_DB_Password As String = ""
     Public M_MsgBox_Title As String = "IXBEVO MULTI LOCATION"
     ''' <summary>
     ''' Grid date columns use this format, with " HH:mm:ss" appended for time columns.
