@@ -666,7 +666,7 @@ ExitValidEmail:
     Public M_IXBEVO_IS_REGISTERED As Boolean = False
     '=============================================================================
 
-    ' The SQL login password when POS.ini's SQL Password names no policy, from SQL Default Password.
+    ' The SQL login password, from POS.ini's SQL Default Password; a policy named by SQL Password replaces it.
     Public M_SQL_Password As String = ""
     ' Codes that guard the back office's changes, read from POS.ini by SystemCfg.
     Public M_Location_Code_Password As String

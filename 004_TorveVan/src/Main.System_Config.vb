@@ -316,7 +316,7 @@ Partial Module Main
                 If Left(UCase(c), Len("DELETE TRANSACTIONS AND MASTERS CODE")) = "DELETE TRANSACTIONS AND MASTERS CODE" Then M_Delete_Transactions_And_Masters_Code = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
                 If Left(UCase(c), Len("DELETE MASTERS CODE")) = "DELETE MASTERS CODE" Then M_Delete_Masters_Code = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
                 If Left(UCase(c), Len("DELETE TRANSACTIONS CODE")) = "DELETE TRANSACTIONS CODE" Then M_Delete_Transactions_Code = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
-                If Left(UCase(c), Len("SQL DEFAULT PASSWORD")) = "SQL DEFAULT PASSWORD" And M_IXBEVO_SQL_PASSWORD = "" Then M_SQL_Password = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
+                If Left(UCase(c), Len("SQL DEFAULT PASSWORD")) = "SQL DEFAULT PASSWORD" Then M_SQL_Password = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
                 If Left(UCase(c), Len("ENTRY SERVER SQL PASSWORD")) = "ENTRY SERVER SQL PASSWORD" Then M_IXBEVO_SQL_ENTRY_SERVER_EVVOTIA_PWD = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
                 If Left(UCase(c), Len("SMTP PASSWORD")) = "SMTP PASSWORD" Then M_SMTP_Password = Mid(arrStr(i), InStr(arrStr(i), "=") + 1).Trim
             End If
