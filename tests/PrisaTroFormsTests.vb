@@ -183,40 +183,22 @@ Public Class PrisaTroFormsTests
         Dim db = StoreDatabase()
         Using answers As New Answerer, form = ItemForm(db)
             ClickTool(form, "TL_ADD")
-            TypeItem(form, "T002", "Chef's Tea", 5D)
+            TypeItem(form, "T'02", "Chef's Tea", 5D)
             Find(Of TextBox)(form, "TXT_ITEM_DESC_SL").Text = "Chef's Chai"
             Find(Of TextBox)(form, "TXT_ITEM_DESC_KOT").Text = "Chef's"
             Find(Of Control)(form, "Txt_Ingredients").Text = "Chef's leaves"
             ClickPanel(form, "SAVE")
-            Assert.Equal("Chef's Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T002")).Trim())
-            Assert.Equal("Chef's Chai|Chef's|Chef's leaves", String.Join("|", db.Query("select ITEM_DESC_SL, ITEM_DESC_KOT, Ingredients from FI_ITMMAST where ITEM_CD = @p0", "T002").Rows(0).ItemArray.Select(Function(v) CStr(v).Trim())))
+            Assert.Equal("Chef's Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T'02")).Trim())
+            Assert.Equal("Chef's Chai|Chef's|Chef's leaves", String.Join("|", db.Query("select ITEM_DESC_SL, ITEM_DESC_KOT, Ingredients from FI_ITMMAST where ITEM_CD = @p0", "T'02").Rows(0).ItemArray.Select(Function(v) CStr(v).Trim())))
 
             ClickTool(form, "TL_MODIFY")
-            answers.Pick = "T002"
+            answers.Pick = "T'02"
             Find(Of Button)(form, "Cmd_MB_Call_Item_Help").PerformClick()
             Find(Of TextBox)(form, "TXT_ITEM_DESC").Text = "Chef's Ginger Tea"
             Find(Of TextBox)(form, "TXT_ITEM_DESC_SL").Text = "Chef's Ginger Chai"
             ClickPanel(form, "SAVE")
-            Assert.Equal("Chef's Ginger Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T002")).Trim())
-            Assert.Equal("Chef's Ginger Chai", CStr(db.Scalar("select ITEM_DESC_SL from FI_ITMMAST where ITEM_CD = @p0", "T002")).Trim())
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub MenuItem_CodeWithApostrophe_Saved_AndModified()
-        Dim db = StoreDatabase()
-        Using answers As New Answerer, form = ItemForm(db)
-            ClickTool(form, "TL_ADD")
-            TypeItem(form, "T'03", "Lemon Tea", 4D)
-            ClickPanel(form, "SAVE")
-            Assert.Equal("Lemon Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T'03")).Trim())
-
-            ClickTool(form, "TL_MODIFY")
-            answers.Pick = "T'03"
-            Find(Of Button)(form, "Cmd_MB_Call_Item_Help").PerformClick()
-            Find(Of TextBox)(form, "TXT_ITEM_DESC").Text = "Iced Lemon Tea"
-            ClickPanel(form, "SAVE")
-            Assert.Equal("Iced Lemon Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T'03")).Trim())
+            Assert.Equal("Chef's Ginger Tea", CStr(db.Scalar("select ITEM_DESC from FI_ITMMAST where ITEM_CD = @p0", "T'02")).Trim())
+            Assert.Equal("Chef's Ginger Chai", CStr(db.Scalar("select ITEM_DESC_SL from FI_ITMMAST where ITEM_CD = @p0", "T'02")).Trim())
         End Using
     End Sub
 
