@@ -257,4 +257,24 @@ Public Class VelriTiaSaleTests
         Assert.Equal(0D, Convert.ToDecimal(itm.Rows(0)("IS_VAL_MM")))
     End Sub
 
+    ''' <summary>Company parameters saved from an XML that gives only some of them: those given are
+    ''' stored, the others are left alone.</summary>
+    <Fact>
+    Public Sub CompanyPara_OfSomeParameters_StoresThoseGiven()
+        Dim db = SaleDatabase()
+        db.Execute("delete from CompanyPara where Para_No between 1000 and 1004")
+        Dim s = Session(db)
+        Dim message = ""
+
+        Assert.True(s.M_Proc_Transactions_CompanyPara(Cashier, "<DS><CompanyPara><para_no>1000</para_no><para_set>Retail</para_set><Remark>O'Neil</Remark></CompanyPara><CompanyPara><para_no>1003</para_no><para_set>Yes</para_set><Remark /></CompanyPara></DS>", message), message)
+        Dim rows = db.Query("select Para_No, para_Desc, PARA_SET, Remark from CompanyPara where Para_No between 1000 and 1004 order by Para_No")
+        Assert.Equal(2, rows.Rows.Count)
+        Assert.Equal(1000, Convert.ToInt32(rows.Rows(0)("Para_No")))
+        Assert.Equal("Sale Price 1 Caption", CStr(rows.Rows(0)("para_Desc")))
+        Assert.Equal("Retail", CStr(rows.Rows(0)("PARA_SET")))
+        Assert.Equal("O'Neil", CStr(rows.Rows(0)("Remark")))
+        Assert.Equal(1003, Convert.ToInt32(rows.Rows(1)("Para_No")))
+        Assert.Equal("Yes", CStr(rows.Rows(1)("PARA_SET")))
+    End Sub
+
 End Class

@@ -79,8 +79,8 @@ Partial Public Class Transactions
 
 
                 ' Every number in 1000 to 1050 is visited, but only numbers with a description in
-                ' M_CompanyPara_Parameters_Numbers (1000 to 1004) produce SQL. The rest return an
-                ' empty string and are skipped.
+                ' M_CompanyPara_Parameters_Numbers (1000 to 1004) and a row in the XML produce SQL.
+                ' The rest return an empty string and are skipped.
                 For I As Short = 1000 To 1050
                     X_CompanyPara_User_Rows = X_Ds_Cmpy_Ctrl.Tables(0).Select("para_no=" & I & "")
                     X_CompanyPara_Para_No_Rows = X_Ds.Tables(0).Select("para_no=" & I & "")
@@ -127,9 +127,9 @@ X_Common_Code:
 
     ''' <summary>
     ''' Returns an insert when CompanyPara has no row for the number, an update otherwise, or ""
-    ''' when the number has no description. para_Desc is always taken from the fixed list, never
-    ''' from the XML. Single quotes in para_set and Remark are doubled, so a value like O'Neil is
-    ''' stored as typed.
+    ''' when the number has no description or the XML gives no row for it. para_Desc is always
+    ''' taken from the fixed list, never from the XML. Single quotes in para_set and Remark are
+    ''' doubled, so a value like O'Neil is stored as typed.
     ''' </summary>
     Private Function M_Proc_CompanyPara_Transactions_SUB01_SQL_STRING(ByVal X_User_Data_Row() As Data.DataRow, ByVal X_Para_No_Row() As Data.DataRow, ByVal x_Para_No As String) As String
 
@@ -138,6 +138,7 @@ X_Common_Code:
         Dim X_Para_Desc As String = M_CompanyPara_Parameters_Numbers(CShort(x_Para_No))
         If X_Para_Desc Is Nothing Then Return X_SQL_STRING
         If X_Para_Desc.Trim() = "" Then Return X_SQL_STRING
+        If X_User_Data_Row.Count() = 0 Then Return X_SQL_STRING
 
         If X_Para_No_Row.Count() = 0 Then
             X_SQL_STRING = "insert into CompanyPara(Para_No"
