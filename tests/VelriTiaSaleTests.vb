@@ -277,4 +277,25 @@ Public Class VelriTiaSaleTests
         Assert.Equal("Yes", CStr(rows.Rows(1)("PARA_SET")))
     End Sub
 
+    Private Shared Function GroupXml(ByVal shortName As String, ByVal underGroup As String) As String
+        Return "<DS><GRP_MASTER><GRP_CD /><GRP_SNAME>" & shortName & "</GRP_SNAME><GRP_NAME>" & shortName & " Goods</GRP_NAME><GROUP_YN>N</GROUP_YN><FOR_GRP_CD>" & underGroup & "</FOR_GRP_CD>" &
+               "<Export_To_Zen_Cart>N</Export_To_Zen_Cart><Customer_Profit_Percentage>0</Customer_Profit_Percentage><Delear_Profit_Percentage>0</Delear_Profit_Percentage></GRP_MASTER></DS>"
+    End Function
+
+    ''' <summary>A group added under a group that does not exist is refused with its message, as
+    ''' a failed save, and the session then saves the next group as usual.</summary>
+    <Fact>
+    Public Sub GroupAdd_UnderAnUnknownGroup_IsRefused_AndTheNextAddIsSaved()
+        Dim db = SaleDatabase()
+        db.Execute("delete from GRP_MASTER")
+        db.Execute("insert into GRP_MASTER (GRP_CD, GRP_SNAME, GRP_NAME, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) values (@p0, @p1, @p1, @p2, @p0, @p0)", "00001", "ALL", "Y")
+        Dim s = Session(db)
+        Dim message = ""
+
+        Assert.False(s.M_Proc_Transaction_Grp_Master(GroupXml("DRY", "00009"), "ADD", message))
+        Assert.Contains("Uner Group Code not found", message)
+        Assert.True(s.M_Proc_Transaction_Grp_Master(GroupXml("DRY", "00001"), "ADD", message), message)
+        Assert.Equal("0000100002", CStr(db.Scalar("select LEVEL_TEXT from GRP_MASTER where GRP_SNAME = @p0", "DRY")).Trim())
+    End Sub
+
 End Class

@@ -545,59 +545,58 @@ Partial Public Class Transactions
         mOleDBCommand.Transaction = mOleDBTransaction
         mOleDBCommand.Connection = mOleDBCnn
 
-        Dim mSaleItem_DS As New DataSet
-        Dim mSaleGrp_DS1 As New DataSet
+        Try
+            Dim mSaleItem_DS As New DataSet
+            Dim mSaleGrp_DS1 As New DataSet
 
-        If pAction = "ADD" Then
-            mCodeSqlStr = "SELECT max(GRP_CD) from GRP_MASTER "
+            If pAction = "ADD" Then
+                mCodeSqlStr = "SELECT max(GRP_CD) from GRP_MASTER "
+                mSaleGrp_DS1 = GetDataSet_FROM_CURRENT_SESSION(mCodeSqlStr, mErrormsg)
+                If Trim(mErrormsg).ToUpper <> "" Then
+                    Err.Raise(999, "999", mErrormsg)
+                End If
+                ' MAX returns a single NULL row when GRP_MASTER is empty, so at least one group must
+                ' already exist before ADD can create a code.
+                If IsDBNull(mSaleGrp_DS1.Tables(0).Rows(0)(0)) Then
+                    mErrormsg = "Error while creating Code.......!"
+                    Err.Raise(999, "999", mErrormsg)
+                End If
+
+                mSaleGrp_CodeStr = GenerateNewRefNo(mSaleGrp_DS1.Tables(0).Rows(0)(0).ToString.Trim)
+            Else
+                If mSaleGrp_DS.Tables(0).Rows(0)("GRP_CD").ToString.Trim = "" Then
+                    mErrormsg = "Please provide Group Code.......!"
+                    Err.Raise(999, "999", mErrormsg)
+                End If
+
+                mSaleGrp_CodeStr = mSaleGrp_DS.Tables(0).Rows(0)("GRP_CD").ToString.Trim
+            End If
+
+            mCodeSqlStr = "SELECT LEVEL_TEXT FROM GRP_MASTER WHERE GRP_CD='" & mSaleGrp_DS.Tables(0).Rows(0)("FOR_GRP_CD").ToString.Trim.Replace("'", "''") & "'"
             mSaleGrp_DS1 = GetDataSet_FROM_CURRENT_SESSION(mCodeSqlStr, mErrormsg)
             If Trim(mErrormsg).ToUpper <> "" Then
-                Err.Raise(999, "999", mErrormsg)
-            End If
-            ' MAX returns a single NULL row when GRP_MASTER is empty, so at least one group must
-            ' already exist before ADD can create a code.
-            If IsDBNull(mSaleGrp_DS1.Tables(0).Rows(0)(0)) Then
-                mErrormsg = "Error while creating Code.......!"
+                ' Any lookup error is replaced by this fixed message, so the database error text does
+                ' not reach the caller.
+                mErrormsg = "Sorry leveltext not found .......!"
                 Err.Raise(999, "999", mErrormsg)
             End If
 
-            mSaleGrp_CodeStr = GenerateNewRefNo(mSaleGrp_DS1.Tables(0).Rows(0)(0).ToString.Trim)
-        Else
-            If mSaleGrp_DS.Tables(0).Rows(0)("GRP_CD").ToString.Trim = "" Then
-                mErrormsg = "Please provide Group Code.......!"
+            If mSaleGrp_DS1.Tables(0).Rows.Count = 0 Then
+                mErrormsg = "Sorry Uner Group Code not found .......!"
                 Err.Raise(999, "999", mErrormsg)
             End If
 
-            mSaleGrp_CodeStr = mSaleGrp_DS.Tables(0).Rows(0)("GRP_CD").ToString.Trim
-        End If
+            If mSaleGrp_DS1.Tables(0).Rows(0)("LEVEL_TEXT").ToString.Trim = "" Then
+                mErrormsg = "Sorry leveltext not Blank .......!"
+                Err.Raise(999, "999", mErrormsg)
+            End If
 
-        mCodeSqlStr = "SELECT LEVEL_TEXT FROM GRP_MASTER WHERE GRP_CD='" & mSaleGrp_DS.Tables(0).Rows(0)("FOR_GRP_CD").ToString.Trim.Replace("'", "''") & "'"
-        mSaleGrp_DS1 = GetDataSet_FROM_CURRENT_SESSION(mCodeSqlStr, mErrormsg)
-        If Trim(mErrormsg).ToUpper <> "" Then
-            ' Any lookup error is replaced by this fixed message, so the database error text does
-            ' not reach the caller.
-            mErrormsg = "Sorry leveltext not found .......!"
-            Err.Raise(999, "999", mErrormsg)
-        End If
+            ' LEVEL_TEXT is the parent's LEVEL_TEXT followed by this group's code. For example, parent
+            ' "0001" and code "0005" give "00010005". It is built for DELETE as well, so the parent
+            ' group must exist even then.
+            mGrp1 = mSaleGrp_DS1.Tables(0).Rows(0)(0).ToString.Trim
 
-        If mSaleGrp_DS1.Tables(0).Rows.Count = 0 Then
-            mErrormsg = "Sorry Uner Group Code not found .......!"
-            Err.Raise(999, "999", mErrormsg)
-        End If
-
-        If mSaleGrp_DS1.Tables(0).Rows(0)("LEVEL_TEXT").ToString.Trim = "" Then
-            mErrormsg = "Sorry leveltext not Blank .......!"
-            Err.Raise(999, "999", mErrormsg)
-        End If
-
-        ' LEVEL_TEXT is the parent's LEVEL_TEXT followed by this group's code. For example, parent
-        ' "0001" and code "0005" give "00010005". It is built for DELETE as well, so the parent
-        ' group must exist even then.
-        mGrp1 = mSaleGrp_DS1.Tables(0).Rows(0)(0).ToString.Trim
-
-        mGrp1 = mGrp1.Trim & mSaleGrp_CodeStr
-
-        Try
+            mGrp1 = mGrp1.Trim & mSaleGrp_CodeStr
 
             If pAction = "DELETE" Then
                 ' A group still used by any item cannot be deleted. The first item found is named
