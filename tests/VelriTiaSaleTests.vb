@@ -298,4 +298,41 @@ Public Class VelriTiaSaleTests
         Assert.Equal("0000100002", CStr(db.Scalar("select LEVEL_TEXT from GRP_MASTER where GRP_SNAME = @p0", "DRY")).Trim())
     End Sub
 
+    ''' <summary>A party added when the next codes for its first letter are already accounts
+    ''' (system ones, which the highest-code search skips) takes the first free code after them.</summary>
+    <Fact>
+    Public Sub PartyAdd_WhoseNextCodesAreTaken_TakesTheFirstFreeCode()
+        Dim db = SaleDatabase()
+        For Each code In {"Q0001", "Q0002", "Q0003", "Q0004"}
+            db.Execute("insert into acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, ORIGINAL_SYSTEM_AC) values (@p0, @p1, 0, @p2)", code, "Account " & code, If(code > "Q0002", "Y", Nothing))
+        Next
+        Dim s = Session(db)
+        Dim folder = Path.Combine(Path.GetTempPath(), "party-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim ds As DataSet = Nothing
+        Try
+            s.M_Proc_PtMast_DataSet("", "", False, Path.Combine(folder, "party.xml"), Path.Combine(folder, "party.xsd"), ds)
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+        Dim row = ds.Tables(0).NewRow()
+        For Each c As DataColumn In ds.Tables(0).Columns
+            If c.DataType Is GetType(String) Then row(c) = ""
+        Next
+        row("party_nm") = "Quill Traders"
+        row("FOR_ACC_CODE") = "00023"
+        row("CITY") = "Dubai"
+        row("COUNTRY") = "UAE"
+        row("acc_type") = "CREDITOR"
+        row("Active_InActive") = "A"
+        For Each c In {"payterm_cd", "op_val", "Due_Period_Days", "Credit_Limit", "Sale_Executive_ID"}
+            row(c) = 0
+        Next
+        ds.Tables(0).Rows.Add(row)
+        Dim message = ""
+
+        Assert.True(s.M_Proc_PtMast_Master_Entry("ADD", ds.GetXml(), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", "POS", message), message)
+        Assert.Equal("Q0005", CStr(db.Scalar("select party_cd from ptmast where party_nm = @p0", "Quill Traders")).Trim())
+    End Sub
+
 End Class

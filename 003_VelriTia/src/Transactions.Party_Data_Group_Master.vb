@@ -57,8 +57,9 @@ Partial Public Class Transactions
             mCode = mAlpha & mCode
 
             ' The first query skipped codes with ORIGINAL_SYSTEM_AC set, so the candidate is
-            ' checked against every ACCCODEMAST code before it is used. The loop runs at most once
-            ' per code found for this letter.
+            ' checked against every ACCCODEMAST code before it is used, and a taken one steps on to
+            ' the next code. The loop runs at most once per code found for this letter; a code
+            ' stepped to on the last pass is not checked here, and ADD refuses it if it is taken.
             For i As Int16 = 0 To (mCodeDs.Tables(0).Rows.Count - 1)
                 mSql = "select acc_code from acccodemast where acc_code = '" & Strings.Replace(mCode, "'", "''") & "'"
                 mPtCDDs = GetDataSet_FROM_CURRENT_SESSION(mSql, mErrormsg)
@@ -67,7 +68,8 @@ Partial Public Class Transactions
                     Return ""
                 End If
                 If mPtCDDs.Tables(0).Rows.Count > 0 Then
-                    mPtCD = GenerateNewRefNo(mCode)
+                    mCode = GenerateNewRefNo(mCode)
+                    mPtCD = mCode
                 Else
                     mPtCD = mCode
                     Exit For
