@@ -335,4 +335,31 @@ Public Class VelriTiaSaleTests
         Assert.Equal("Q0005", CStr(db.Scalar("select party_cd from ptmast where party_nm = @p0", "Quill Traders")).Trim())
     End Sub
 
+    ''' <summary>The delivery order for a restaurant bill's raw materials, built on a CLIENT
+    ''' station, reads the location link, location, party and items as on any other station.</summary>
+    <Fact>
+    Public Sub DeliveryOrderXml_OnAClientStation_IsTheSameAsOnALocalOne()
+        Dim db = SaleDatabase()
+        db.Execute("insert into FI_POS_LOC_TO_IXBEVO_LOC_LINK (Pos_Loc_Code, Ixbevo_Loc_Code, Sale_Template_Code, Party_Cd, curr_code, Conv_Fac) values (@p0, @p1, @p2, @p3, @p4, @p5)", "R1", "00003", "DO", "00101", "DHS", 1D)
+        Dim bill As New DataSet()
+        Dim detail = bill.Tables.Add("DO_DETAIL")
+        For Each c In {"item_cd", "tot_qty", "Food_Dept_Code", "For_Item_Cd"}
+            detail.Columns.Add(c)
+        Next
+        detail.Rows.Add("Z000000001", "2.5", "1", "M1")
+        bill.Tables.Add("FI_GIISHEAD").Columns.Add("Location")
+        bill.Tables("FI_GIISHEAD").Rows.Add("Restaurant")
+        bill.Tables.Add("FI_GIISFTR_RM_CONSUMPTION").Columns.Add("item_cd")
+        Dim built = Function(mcb As String) As String
+                        Dim xml = ""
+                        Assert.True(Session(db).Generate_DataSet_DO("R1", #6/15/2027 10:30:00 AM#, bill, xml, 1052, mcb), xml)
+                        Return xml
+                    End Function
+
+        Dim client = built("CLIENT")
+        Assert.Contains("<PARTY_NM>Sample Trading Co.</PARTY_NM>", client)
+        Assert.Contains("<ITEM_DESC>ITEM 1</ITEM_DESC>", client)
+        Assert.Equal(built("LOCAL"), client)
+    End Sub
+
 End Class

@@ -48,9 +48,10 @@ Partial Public Class Transactions
         ' Single quotes are doubled so the code stays inside the SQL literal. For example, AB'C
         ' becomes AB''C.
         Sql_Qry = "SELECT * FROM FI_POS_LOC_TO_IXBEVO_LOC_LINK WHERE Pos_Loc_Code='" & X_POS_Loc_Code.Trim.Replace("'", "''") & "'"
-        ' Lookups run only when M_Company_Data_MCB is not "CLIENT".
+        ' For "CLIENT" the lookups run on this session too, which a CLIENT station opens on the
+        ' back-office server of its company record.
         If M_Company_Data_MCB = "CLIENT" Then
-
+            X_Market_Code_DS = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
         Else
             X_Market_Code_DS = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
         End If
@@ -82,7 +83,7 @@ Partial Public Class Transactions
         '*****Taking Location Short Name of item_cd based on Ixbevo_Location_Code
         Sql_Qry = "select LOC_SNAME from loc_master where loc_code='" & X_Market_Code_DS.Tables(0).Rows(0)("Ixbevo_Loc_Code").ToString.Trim.Replace("'", "''") & "'"
         If M_Company_Data_MCB = "CLIENT" Then
-
+            x_ds = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
         Else
             x_ds = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
         End If
@@ -233,7 +234,7 @@ Partial Public Class Transactions
 
         Sql_Qry = "select party_nm from ptmast where party_cd ='" & X_Market_Code_DS.Tables(0).Rows(0)("Party_Cd").ToString.Trim.Replace("'", "''") & "'"
         If M_Company_Data_MCB = "CLIENT" Then
-
+            x_ds = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
         Else
             x_ds = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
         End If
@@ -407,7 +408,7 @@ Partial Public Class Transactions
             ' order, and no partial XML is returned.
             Sql_Qry = "select item_desc,unit from itmmast where item_cd = '" & X_Table.Tables("DO_DETAIL").Rows(Ctr)("item_cd").ToString.Trim.Replace("'", "''") & "'"
             If M_Company_Data_MCB = "CLIENT" Then
-
+                x_ds = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
             Else
                 x_ds = GetDataSet_FROM_CURRENT_SESSION_NEW(Sql_Qry, X_Result_String)
             End If
