@@ -295,10 +295,11 @@ Partial Public Class Transactions
                 SQLQuery = SQLQuery & ",'N'"
                 SQLQuery = SQLQuery & ",''"
                 If M_MS_Access_Database = True Then
-                    ' For MS Access every empty literal '' becomes a single space ' '. The replace
-                    ' covers only the statement built so far, so Nationality, DOB, C_Date, Gender
-                    ' and the POS columns appended after it are not changed by it.
-                    SQLQuery = SQLQuery.Replace("''", "' '")
+                    ' For MS Access every empty literal '' becomes a single space ' '. Each literal
+                    ' is read whole, so a quote doubled inside a value, as in 'O''Brien', stays as
+                    ' it is. The replace covers only the statement built so far, so Nationality,
+                    ' DOB, C_Date, Gender and the POS columns appended after it are not changed by it.
+                    SQLQuery = System.Text.RegularExpressions.Regex.Replace(SQLQuery, "'(?:[^']|'')*'", Function(m) If(m.Value = "''", "' '", m.Value))
                 End If
                 If DS.Tables(0).Columns.IndexOf("Nationality") >= 0 Then
                     SQLQuery = SQLQuery & ",'" & SqlText(DS.Tables(0).Rows(0)("Nationality").ToString.Trim) & "'"
