@@ -373,10 +373,11 @@ Partial Public Class Transactions
 
                     XSQL1 = XSQL1 & ",acc_code"
 
-                    ' Only S, SR, P and PR choose an account code here.
-                    If xTypeVoucher = "S" Or xTypeVoucher = "SR" Then
+                    ' SD takes the sale account and PG the purchase account, as they take the sale and
+                    ' purchase sides on the party line.
+                    If xTypeVoucher = "S" Or xTypeVoucher = "SR" Or xTypeVoucher = "SD" Then
                         XSQL2 = XSQL2 & ",'SY006'"
-                    ElseIf xTypeVoucher = "P" Or xTypeVoucher = "PR" Then
+                    ElseIf xTypeVoucher = "P" Or xTypeVoucher = "PR" Or xTypeVoucher = "PG" Then
                         XSQL2 = XSQL2 & ",'SY007'"
                     End If
                     XSQL1 = XSQL1 & ",amount"
@@ -437,8 +438,8 @@ Partial Public Class Transactions
                     End If
                 End If
 
-                ' The second GST line follows the same rules with GST_AMT2, using SY010 for S and
-                ' SR and SY011 for P and PR.
+                ' The second GST line follows the same rules with GST_AMT2, using SY010 for S, SR
+                ' and SD and SY011 for P, PR and PG.
                 If Val(x_ds_header.Tables("SALE_HEADER").Rows(0)("GST_AMT2").ToString.Trim) <> 0.0 Then
                     XSQL1 = "insert into account_transactions ("
                     XSQL1 = XSQL1 & "TTYPE_CD"
@@ -452,9 +453,9 @@ Partial Public Class Transactions
                     XSQL1 = XSQL1 & ",acc_code"
 
 
-                    If xTypeVoucher = "S" Or xTypeVoucher = "SR" Then
+                    If xTypeVoucher = "S" Or xTypeVoucher = "SR" Or xTypeVoucher = "SD" Then
                         XSQL2 = XSQL2 & ",'SY010'"
-                    ElseIf xTypeVoucher = "P" Or xTypeVoucher = "PR" Then
+                    ElseIf xTypeVoucher = "P" Or xTypeVoucher = "PR" Or xTypeVoucher = "PG" Then
                         XSQL2 = XSQL2 & ",'SY011'"
                     End If
 
