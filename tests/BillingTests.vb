@@ -565,6 +565,39 @@ Public Class BillingTests
     End Sub
 
     <Fact>
+    Public Sub DeleteInvoices_TwiceInOneMinute_KeepsTheSecondBill_WhoseCopyCannotBeMade()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CashierIn(answers, mainScreen)
+                        For i = 1 To 2
+                            CounterOrder(answers, mainScreen, Sub(bill)
+                                                                  ClickItem(bill, "T01")
+                                                                  Press(bill, "Cmd_MB_Cash")
+                                                              End Sub)
+                        Next
+                        Dim bills = db.Query("select REF_NO from FI_giishead_SETTLED order by REF_NO").Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToList()
+                        Assert.Equal(2, bills.Count)
+                        ' Both deletes fall in one minute, so the second finds the backup tables the first made.
+                        If Now.Second > 45 Then Threading.Thread.Sleep((61 - Now.Second) * 1000)
+                        SetGlobal("M_Delete_Transactions_Code", "37924792")
+                        answers.Scripts("MDI_BackOffice") = Sub(f)
+                                                                answers.Code = "37924792"
+                                                                MenuItem(f, "Mnu_Delete_Transaction").PerformClick()
+                                                            End Sub
+                        answers.Scripts("Frm_Delete_Transactions") = Sub(f)
+                                                                         For Each bill In bills
+                                                                             f.Controls.Find("Txt_Invoice_No", True)(0).Text = CStr(bill)
+                                                                             Press(f, "Cmd_MB_Delete_Invoice")
+                                                                         Next
+                                                                     End Sub
+                        ClickMode(mainScreen, "103")
+                        Assert.Contains("MsgBoxThinkSoft: SuccessFully Deleted Tranactions.........!", answers.Opened)
+                        Assert.Contains("MsgBoxThinkSoft: Sorry, nothing deleted: please check the date/s......!", answers.Opened)
+                        Assert.Equal(bills(1), CInt(db.Scalar("select REF_NO from FI_giishead_SETTLED")))
+                        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_giisftr_SETTLED where REF_NO = @p0", bills(1))))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ItemPages_OfEightyItems_AreThree()
         WithProgram(Sub(db, answers, mainScreen)
                         ' 80 items at the default 32 a page: two full pages and half a third.

@@ -424,4 +424,20 @@ Public Class PrisaTroRulesTests
         Assert.Equal(30.0, CDbl(week.Tables(0).Rows(0)("Amount")))
     End Sub
 
+    <Fact>
+    Public Sub DeleteAllTransactions_TwiceInOneMinute_KeepsTheLinesItCouldNotCopy()
+        Dim db = StartedDatabase.Create()
+        Dim p As New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "")
+        ' Both runs fall in one minute, so the second finds its backup tables already made.
+        If Now.Second > 45 Then Threading.Thread.Sleep((61 - Now.Second) * 1000)
+        Using answers As New ModalAnswerer
+            p.M_Proc_Delete_All_Transactions(True)
+            db.Execute("insert into FI_giisftr (REF_NO, Record_No, ITEM_CD, QTY, Rate) values (1, 1, 'T001', 1, 5)")
+            p.M_Proc_Delete_All_Transactions(True)
+            ' The copy's failure is told, as a failed delete is.
+            Assert.Contains(answers.Told, Function(t) t.Contains("There is already an object named 'FI_GIISFTR_"))
+        End Using
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from FI_giisftr where REF_NO = 1")))
+    End Sub
+
 End Class

@@ -2,8 +2,9 @@ Partial Public Class PrisaTroTrans
 
     ''' <summary>
     ''' Backs up and then deletes the given invoices from the settled and live header, footer and
-    ''' payment tables. It returns True whether or not any individual statement failed, because
-    ''' ErrMsg is never examined.
+    ''' payment tables. A table is deleted from only after its backup copy is made: when a copy
+    ''' fails (its backup table already exists, from a run in the same minute), it returns False
+    ''' there and deletes nothing more. A failed delete is not examined.
     ''' </summary>
     Public Function M_Proc_Delete_SELECTED_INVOICE(x_REF_NO As String) As Boolean
         Dim SQLQuery As String = ""
@@ -21,6 +22,7 @@ Partial Public Class PrisaTroTrans
         ' write to separate backup tables.
         SQLQuery = "SELECT * INTO FI_GIISFTR_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "  FROM FI_GIISFTR_SETTLED WHERE REF_NO IN (" & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
+        If ErrMsg.Trim <> "" Then Return False
 
         SQLQuery = "DELETE FROM FI_GIISFTR_SETTLED WHERE REF_NO IN (" & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
@@ -29,12 +31,14 @@ Partial Public Class PrisaTroTrans
         ' list is matched against that column.
         SQLQuery = "SELECT * INTO FI_Payment_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_Payment_SETTLED where Invoice_ID IN ( " & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
+        If ErrMsg.Trim <> "" Then Return False
 
         SQLQuery = "delete from FI_Payment_SETTLED where Invoice_ID IN ( " & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
 
         SQLQuery = "SELECT * INTO FI_giishead_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "  FROM FI_giishead_SETTLED WHERE REF_NO IN (" & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
+        If ErrMsg.Trim <> "" Then Return False
 
         SQLQuery = "DELETE FROM FI_giishead_SETTLED WHERE REF_NO IN (" & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
@@ -42,18 +46,21 @@ Partial Public Class PrisaTroTrans
 
         SQLQuery = "SELECT * INTO FI_GIISFTR_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "  FROM FI_GIISFTR WHERE REF_NO IN (" & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
+        If ErrMsg.Trim <> "" Then Return False
 
         SQLQuery = "DELETE FROM FI_GIISFTR WHERE REF_NO IN (" & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
 
         SQLQuery = "SELECT * INTO FI_Payment_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "  from FI_Payment where Invoice_ID IN ( " & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
+        If ErrMsg.Trim <> "" Then Return False
 
         SQLQuery = "delete from FI_Payment where Invoice_ID IN ( " & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
 
         SQLQuery = "SELECT * INTO FI_giishead_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "  FROM FI_giishead WHERE REF_NO IN (" & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)
+        If ErrMsg.Trim <> "" Then Return False
 
         SQLQuery = "DELETE FROM FI_giishead WHERE REF_NO IN (" & x_REF_NO & ")"
         ExecuteSQL(SQLQuery, ErrMsg)

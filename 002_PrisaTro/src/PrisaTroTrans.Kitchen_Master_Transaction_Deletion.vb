@@ -172,7 +172,8 @@ Partial Public Class PrisaTroTrans
     ''' <summary>
     ''' Copies each sales, payment and log table to a timestamped backup, then empties it. The
     ''' backup must precede the delete because SELECT INTO copies the rows present at that moment.
-    ''' No transaction is opened here, so each statement stands alone.
+    ''' A table whose copy fails is not emptied, and the copy's error is shown where the delete's
+    ''' would be. No transaction is opened here, so each statement stands alone.
     ''' </summary>
     Public Function M_Proc_Delete_All_Transactions(ByVal ISCloudb As Boolean) As Boolean
 
@@ -182,12 +183,12 @@ Partial Public Class PrisaTroTrans
         ' Now is read for each statement in the pattern day_month_year_hour_minute_AM/PM, on a
         ' 12-hour clock. One run can straddle a minute and stamp backups differently. A second run
         ' within the same minute reuses the name, and SELECT INTO cannot create a table that
-        ' already exists.
+        ' already exists, so that run leaves the tables as they are.
         mTrans_1 = "SELECT * INTO FI_GIISFTR_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " FROM FI_GIISFTR "
         ExecuteSQL(mTrans_1, mError_1)
 
         mTrans_1 = "DELETE FROM FI_GIISFTR "
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -196,14 +197,14 @@ Partial Public Class PrisaTroTrans
         ExecuteSQL(mTrans_1, mError_1)
 
         mTrans_1 = "DELETE FROM Receipt_Records"
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
 
 
         mTrans_1 = "SELECT * INTO FI_GIISHEAD_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " FROM FI_GIISHEAD "
         ExecuteSQL(mTrans_1, mError_1)
 
         mTrans_1 = "DELETE FROM FI_GIISHEAD "
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
 
 
         mTrans_1 = "SELECT * INTO FI_GIISFTR_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " FROM FI_GIISFTR_SETTLED "
@@ -211,7 +212,7 @@ Partial Public Class PrisaTroTrans
 
 
         mTrans_1 = "DELETE FROM FI_GIISFTR_SETTLED "
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -220,7 +221,7 @@ Partial Public Class PrisaTroTrans
         ExecuteSQL(mTrans_1, mError_1)
 
         mTrans_1 = "DELETE FROM FI_giishead_SETTLED "
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -231,7 +232,7 @@ Partial Public Class PrisaTroTrans
         ExecuteSQL(mTrans_1, mError_1)
 
         mTrans_1 = "DELETE FROM FI_GIISFTR_FOR_RECORD "
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
 
         End If
@@ -242,7 +243,7 @@ Partial Public Class PrisaTroTrans
         ExecuteSQL(mTrans_1, mError_1)
 
         mTrans_1 = "DELETE FROM FI_GIISHEAD_FOR_RECORD "
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
 
         End If
@@ -250,7 +251,7 @@ Partial Public Class PrisaTroTrans
         mTrans_1 = "SELECT * INTO FI_Cashier_IN_OUT_Log_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " from FI_Cashier_IN_OUT_Log"
         ExecuteSQL(mTrans_1, mError_1)
         mTrans_1 = "delete from FI_Cashier_IN_OUT_Log"
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -259,7 +260,7 @@ Partial Public Class PrisaTroTrans
         mTrans_1 = "SELECT * INTO FI_PAY_REC_OTHERS_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " from FI_PAY_REC_OTHERS"
         ExecuteSQL(mTrans_1, mError_1)
         mTrans_1 = "delete from FI_PAY_REC_OTHERS"
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -267,7 +268,7 @@ Partial Public Class PrisaTroTrans
         mTrans_1 = "SELECT * INTO FI_StationLogIN_OutRecord_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " from FI_StationLogIN_OutRecord"
         ExecuteSQL(mTrans_1, mError_1)
         mTrans_1 = "delete from FI_StationLogIN_OutRecord"
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -275,7 +276,7 @@ Partial Public Class PrisaTroTrans
         mTrans_1 = "SELECT * INTO FI_Payment_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " from FI_Payment"
         ExecuteSQL(mTrans_1, mError_1)
         mTrans_1 = "delete from FI_Payment"
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -283,7 +284,7 @@ Partial Public Class PrisaTroTrans
         mTrans_1 = "SELECT * INTO FI_Payment_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " from FI_Payment_SETTLED"
         ExecuteSQL(mTrans_1, mError_1)
         mTrans_1 = "delete from FI_Payment_SETTLED"
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -310,7 +311,7 @@ Partial Public Class PrisaTroTrans
         mTrans_1 = "SELECT * INTO FI_GIISFTR_RM_CONSUMPTION_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "_Backup " & " from FI_GIISFTR_RM_CONSUMPTION"
         ExecuteSQL(mTrans_1, mError_1)
         mTrans_1 = "delete from FI_GIISFTR_RM_CONSUMPTION"
-        ExecuteSQL(mTrans_1, mError_1)
+        If mError_1.Trim = "" Then ExecuteSQL(mTrans_1, mError_1)
         If mError_1.Trim <> "" Then
             MsgBox(mError_1, vbExclamation + vbOKOnly, M_MsgBox_Title)
         End If
@@ -503,7 +504,9 @@ Partial Public Class PrisaTroTrans
 
         ' Both dates must parse, otherwise nothing is copied or deleted. Each bound is placed
         ' between # delimiters, which each statement swaps for the database's own (M_Dt_S: # on
-        ' Access, ' on SQL Server), and is included in the range.
+        ' Access, ' on SQL Server), and is included in the range. A table is deleted from only
+        ' after its backup copy is made: a failed copy (its table already exists, from a run in the
+        ' same minute) returns False there.
         If Not M_Proc_Is_Date_Text(X_From_DD_MMM_YYYY) OrElse Not M_Proc_Is_Date_Text(X_TO_DD_MMM_YYYY) Then
             Return False
         End If
@@ -513,6 +516,7 @@ Partial Public Class PrisaTroTrans
 
         mTrans_1 = "SELECT * INTO FI_GIISFTR_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & "  FROM FI_GIISFTR_SETTLED WHERE REF_NO IN (SELECT REF_NO FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
+        If mError_1.Trim <> "" Then Return False
 
         mTrans_1 = "DELETE FROM FI_GIISFTR_SETTLED WHERE REF_NO IN (SELECT REF_NO FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
@@ -521,6 +525,7 @@ Partial Public Class PrisaTroTrans
 
         mTrans_1 = "SELECT * INTO FI_Cashier_IN_OUT_Log_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_Cashier_IN_OUT_Log WHERE Record_ID IN (SELECT Record_ID_FI_Cashier_IN_OUT_Log FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
+        If mError_1.Trim <> "" Then Return False
 
         mTrans_1 = "delete from FI_Cashier_IN_OUT_Log WHERE Record_ID IN (SELECT Record_ID_FI_Cashier_IN_OUT_Log FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
@@ -528,6 +533,7 @@ Partial Public Class PrisaTroTrans
 
         mTrans_1 = "SELECT * INTO FI_PAY_REC_OTHERS_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_PAY_REC_OTHERS WHERE Record_ID IN (SELECT Record_ID_FI_Cashier_IN_OUT_Log FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
+        If mError_1.Trim <> "" Then Return False
 
         mTrans_1 = "delete from FI_PAY_REC_OTHERS WHERE Record_ID IN (SELECT Record_ID_FI_Cashier_IN_OUT_Log FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
@@ -536,17 +542,20 @@ Partial Public Class PrisaTroTrans
         ' This table is filtered on its own Loginout column, not through the settled headers.
         mTrans_1 = "SELECT * INTO FI_StationLogIN_OutRecord_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_StationLogIN_OutRecord where Loginout >=#" & X_From_DD_MMM_YYYY & "# and Loginout <=#" & X_TO_DD_MMM_YYYY & "#"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
+        If mError_1.Trim <> "" Then Return False
         mTrans_1 = "delete from FI_StationLogIN_OutRecord where Loginout >=#" & X_From_DD_MMM_YYYY & "# and Loginout <=#" & X_TO_DD_MMM_YYYY & "#"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
         mTrans_1 = "SELECT * INTO FI_Payment_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " from FI_Payment_SETTLED where Invoice_ID IN (SELECT REF_NO FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
+        If mError_1.Trim <> "" Then Return False
         mTrans_1 = "delete from FI_Payment_SETTLED where Invoice_ID IN (SELECT REF_NO FROM FI_GIISHEAD_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#)"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
 
 
         mTrans_1 = "SELECT * INTO FI_giishead_SETTLED_" & Format(Now, "dd_MM_yyyy_hh_mm_tt") & " FROM FI_giishead_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#"
         ExecuteSQL(mTrans_1.Replace("#", M_Dt_S), mError_1)
+        If mError_1.Trim <> "" Then Return False
 
         ' This header delete must stay last, because all earlier steps select through these rows.
         mTrans_1 = "DELETE FROM FI_giishead_SETTLED WHERE Cashier_Settled_Date >=#" & X_From_DD_MMM_YYYY & "# AND Cashier_Settled_Date <=#" & X_TO_DD_MMM_YYYY & "#"
