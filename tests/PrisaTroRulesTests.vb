@@ -425,6 +425,20 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub PaymentModule_OnADatabaseWithoutThePaymentTables_MakesThemAndTheirCounter()
+        Dim db = TestDatabase.Create()
+        ' A SQL Server database that has no payment tables yet: the script's copies are taken out.
+        db.Execute("drop table FI_Payment")
+        db.Execute("drop table FI_PAYMENT_LAST_NO")
+        Using New ModalAnswerer
+            Call New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "").Update_Payment_Module()
+        End Using
+        Assert.Equal(0, CInt(db.Scalar("select LAST_NO from FI_PAYMENT_LAST_NO")))
+        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_Payment")))
+        Assert.Equal(0, CInt(db.Scalar("select count(*) from FI_Payment_SETTLED")))
+    End Sub
+
+    <Fact>
     Public Sub DeleteAllTransactions_TwiceInOneMinute_KeepsTheLinesItCouldNotCopy()
         Dim db = StartedDatabase.Create()
         Dim p As New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "")

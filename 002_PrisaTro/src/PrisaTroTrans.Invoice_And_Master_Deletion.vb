@@ -537,7 +537,11 @@ Partial Public Class PrisaTroTrans
 
         ' The table holds a single counter row. It is seeded with 0 only when empty, so an
         ' existing counter is never reset.
-        SQLQuery = "create table FI_PAYMENT_LAST_NO(LAST_NO Long)"
+        If M_MS_Sql_Database = True Then
+            SQLQuery = "create table FI_PAYMENT_LAST_NO(LAST_NO int)"
+        Else
+            SQLQuery = "create table FI_PAYMENT_LAST_NO(LAST_NO Long)"
+        End If
         ExecuteSQL(SQLQuery, ErrMsg)
 
         SQLQuery = "Select * from FI_PAYMENT_LAST_NO"
@@ -552,10 +556,20 @@ Partial Public Class PrisaTroTrans
         ' index serves lookups by invoice, such as the invoice delete routine.
         SQLQuery = "create table FI_Payment("
         SQLQuery = SQLQuery & " LOC_CODE VARCHAR(30) Not null"
-        SQLQuery = SQLQuery & ",Payment_ID Long Not null"
-        SQLQuery = SQLQuery & ",Payment_Date Date"
+        ' SQL Server has no Long, and its Date drops the time: it gets int and datetime.
+        If M_MS_Sql_Database = True Then
+            SQLQuery = SQLQuery & ",Payment_ID int Not null"
+            SQLQuery = SQLQuery & ",Payment_Date datetime"
+        Else
+            SQLQuery = SQLQuery & ",Payment_ID Long Not null"
+            SQLQuery = SQLQuery & ",Payment_Date Date"
+        End If
         SQLQuery = SQLQuery & ",Cashier_log_ID int Not null"
-        SQLQuery = SQLQuery & ",Invoice_ID Long Not null"
+        If M_MS_Sql_Database = True Then
+            SQLQuery = SQLQuery & ",Invoice_ID int Not null"
+        Else
+            SQLQuery = SQLQuery & ",Invoice_ID Long Not null"
+        End If
         SQLQuery = SQLQuery & ",Payment_Code int Not null"
         SQLQuery = SQLQuery & ",FC_Amount_Tendered float Not null"
         SQLQuery = SQLQuery & ",Currency_Conversion float Not null"

@@ -264,7 +264,9 @@ CREATE TABLE FI_Account_Transactions (
 GO
 
 -- Tables whose CREATE in the update routines uses types SQL Server does not have (Long, memo,
--- AUTOINCREMENT), written here with the same columns in T-SQL types.
+-- AUTOINCREMENT), written here with the same columns in T-SQL types. FI_Payment and its counter
+-- FI_PAYMENT_LAST_NO, made by Update_Database (Update_Payment_Module), are here as well because
+-- 004's StartUp_Update adds Entry_Date to FI_Payment before Update_Database runs.
 CREATE TABLE FI_Payment (
     LOC_CODE varchar(30) NOT NULL,
     Payment_ID int NOT NULL PRIMARY KEY,
