@@ -406,4 +406,28 @@ Public Class PrisaTroFormsTests
 
 #End Region
 
+#Region "Frm_User_Master"
+
+    <Fact>
+    Public Sub UserMaster_AddAfterTheOwnerIsModifiedAndCancelled_LetsTheJobTitleAndStatusBePicked()
+        Dim db = StoreDatabase()
+        ' The form moves the users to its location as it loads, after it has filled its grid: the
+        ' owner is there from the form's second opening on.
+        db.Execute("update FI_USERMAST set loc_code = '00002'")
+        Using answers As New Answerer, form As New PrisaTro.Frm_User_Master(True, User, "", "MSSQL", db.Name, db.Server, "00002", 1)
+            form.Show()
+            Application.DoEvents()
+            ' The owner, user 1, is the only user and so the row shown.
+            Assert.Equal(1D, Find(Of NumericUpDown)(form, "Db_User_ID").Value)
+            Find(Of Button)(form, "Cmd_Modify").PerformClick()
+            Assert.False(Find(Of ComboBox)(form, "Cbo_Job_Tile_ID").Enabled)
+            Find(Of Button)(form, "Cmd_Cancel").PerformClick()
+            Find(Of Button)(form, "Cmd_Add").PerformClick()
+            Assert.True(Find(Of ComboBox)(form, "Cbo_Job_Tile_ID").Enabled)
+            Assert.True(Find(Of ComboBox)(form, "Cbo_Active_InActive").Enabled)
+        End Using
+    End Sub
+
+#End Region
+
 End Class

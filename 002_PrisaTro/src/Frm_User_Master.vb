@@ -294,6 +294,8 @@ Public Class Frm_User_Master
         If XX_Action_Tag = "NEW" Then
 
             Txt_First_name.Enabled = True
+            Cbo_Job_Tile_ID.Enabled = True
+            Cbo_Active_InActive.Enabled = True
             Txt_First_name.Text = ""
             Txt_Authorize_Code.Text = ""
             Txt_First_name.Text = ""
