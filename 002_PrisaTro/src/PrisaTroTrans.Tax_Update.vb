@@ -36,7 +36,8 @@ Partial Public Class PrisaTroTrans
 
 
         ' When X_Connection_Required is False, the caller must already have mOleDBCnn open and
-        ' bound to mOleDBCommand.
+        ' bound to mOleDBCommand. When it is True, the connection opened here is closed again at
+        ' each return.
         If X_Connection_Required = True Then
             mOleDBCnn.ConnectionString = BuildSQLConnectionString()
             mOleDBCnn.Open()
@@ -70,6 +71,7 @@ Partial Public Class PrisaTroTrans
             For mI As Short = 0 To mDataSet.Tables(0).Rows.Count - 1
                 If mDataSet.Tables(0).Rows(mI).Item("TAX_Price_Mode").ToString.Trim <> mTaxPriceMode Then
                     X_Return_Error = "TAX Different Price Method (Inclusive+Exclusive) Not allowed In one Bill....!"
+                    If X_Connection_Required = True Then mOleDBCnn.Close()
                     Return False
                 End If
             Next
@@ -92,6 +94,7 @@ Partial Public Class PrisaTroTrans
         mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSQLStr, mErrorStr, True)
         If mErrorStr.Trim <> "" Then
             X_Return_Error = mErrorStr
+            If X_Connection_Required = True Then mOleDBCnn.Close()
             Return False
         End If
 
@@ -107,6 +110,7 @@ Partial Public Class PrisaTroTrans
             mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSQLStr, mErrorStr, True)
             If mErrorStr.Trim <> "" Then
                 X_Return_Error = mErrorStr
+                If X_Connection_Required = True Then mOleDBCnn.Close()
                 Return False
             End If
 
@@ -149,6 +153,7 @@ Partial Public Class PrisaTroTrans
         mDataSet = GetDataSet_FROM_CURRENT_SESSION_NEW(mSQLStr, mErrorStr, True)
         If mErrorStr.Trim <> "" Then
             X_Return_Error = mErrorStr
+            If X_Connection_Required = True Then mOleDBCnn.Close()
             Return False
         End If
 
@@ -184,9 +189,14 @@ Partial Public Class PrisaTroTrans
                 mSQLStr = mSQLStr & " where ref_no = " & X_Ref_No
                 mSQLStr = mSQLStr & " and  record_no = " & Val(mDataSet.Tables(0).Rows(mRow).Item("record_no").ToString.Trim)
 
+                If X_Sale_Or_Receipt = "Receipt" Then
+                    mSQLStr = mSQLStr.Replace("fi_giisftr", "fi_giisftr_SETTLED")
+                End If
+
                 ExecuteSQL_Current_Session_NEW(mSQLStr, mErrorStr)
                 If mErrorStr.Trim <> "" Then
                     X_Return_Error = mErrorStr
+                    If X_Connection_Required = True Then mOleDBCnn.Close()
                     Return False
                 End If
 
@@ -387,6 +397,7 @@ Partial Public Class PrisaTroTrans
                     ExecuteSQL_Current_Session_NEW(mSQLStr, mErrorStr)
                     If mErrorStr.Trim <> "" Then
                         X_Return_Error = mErrorStr
+                        If X_Connection_Required = True Then mOleDBCnn.Close()
                         Return False
                     End If
                 Else
@@ -432,6 +443,7 @@ Partial Public Class PrisaTroTrans
                     ExecuteSQL_Current_Session_NEW(mSQLStr, mErrorStr)
                     If mErrorStr.Trim <> "" Then
                         X_Return_Error = mErrorStr
+                        If X_Connection_Required = True Then mOleDBCnn.Close()
                         Return False
                     End If
                 End If
