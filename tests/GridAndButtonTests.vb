@@ -217,6 +217,34 @@ Public Class GridAndButtonTests
         End Using
     End Sub
 
+    ''' <summary>Button pages built again on the same form (004's Fill_Buttons, as the billing
+    ''' screen builds its group pages) take the place of the pages built before: the form holds
+    ''' only the new pages.</summary>
+    <Fact>
+    Public Sub ButtonPages_FilledAgain_TakeThePlaceOfTheOldPages()
+        Dim groups As New DataTable()
+        groups.Columns.Add("GRP_CD", GetType(String))
+        For Each code In {"G1", "G2", "G3", "G4", "G5"}
+            groups.Rows.Add(code)
+        Next
+        Dim ds As New DataSet()
+        ds.Tables.Add(groups)
+        Using form As New Form, template As New Panel With {.Width = 300, .Height = 100}, button As New ThinkSoftLib001.ThinkSoftLib001,
+              previous As New ThinkSoftLib001.ThinkSoftLib001, [next] As New ThinkSoftLib001.ThinkSoftLib001
+            form.Controls.Add(template)
+            Dim fill = StartedDatabase.Main.GetMethod("Fill_Buttons")
+            ' Five buttons, two to a row and four to a page: two pages.
+            Dim args As Object() = {ds, form, template, Nothing, Nothing, button, previous, [next], 0, 2, 4}
+            fill.Invoke(Nothing, args)
+            Dim first = DirectCast(args(3), Panel())
+            Assert.Equal(3, first.Length)
+            fill.Invoke(Nothing, args)
+            Dim second = DirectCast(args(3), Panel())
+            Assert.Equal({second(1), second(2)}, form.Controls.OfType(Of Panel)().Where(Function(p) p IsNot template))
+            Assert.False(form.Controls.Contains(first(1)))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub FingerprintCheck_FindsTheUserWhoseStoredTemplateMatches_AndRefusesAnUnknownFinger()
         Dim db = PrisaTroDatabase()

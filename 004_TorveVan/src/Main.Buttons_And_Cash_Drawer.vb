@@ -45,7 +45,7 @@ Partial Module Main
                      , ByRef X_Total_Item_In_Row As Integer _
                      , ByVal X_Total_Item_In_Frame As Integer)
 
-        ReDim Pnl_Main_Group_Array(0)
+        If Pnl_Main_Group_Array Is Nothing Then ReDim Pnl_Main_Group_Array(0)
 
         Dim X_Message As String = ""
 
