@@ -209,6 +209,16 @@ Public Class StartTests
         Next
     End Sub
 
+    ''' <summary>The first start's update gives the appointment table the columns that the
+    ''' appointment save writes and the appointment lists read.</summary>
+    <Fact>
+    Public Sub FirstStart_GivesTheAppointmentTableTheColumnsItsSaveAndListsUse()
+        Dim columns = m_First.Db.Query("select * from FI_App_Sch where 1 = 0").Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName.ToUpperInvariant()).ToList()
+        For Each column In {"USERID", "USERNAME", "STATIONID", "STATIONNAME", "ATTENDED_USERID", "ATTENDED_USERNAME", "ATTENDED_STATIONID", "ATTENDED_STATIONNAME", "NOTES"}
+            Assert.Contains(column, columns)
+        Next
+    End Sub
+
     <Fact>
     Public Sub NextStart_ShowsTheMainScreenWithOneButtonPerMode()
         Using answers As New Answerer, mainScreen = NextStart()

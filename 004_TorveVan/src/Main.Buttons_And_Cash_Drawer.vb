@@ -367,12 +367,16 @@ Partial Module Main
         X_Str_SQL = "alter table FI_App_Sch add ItemID int" : ExecuteSQL(X_Str_SQL, X_Message)
         X_Str_SQL = "update FI_App_Sch set ItemID=0 where ItemID is null " : ExecuteSQL(X_Str_SQL, X_Message)
 
-        X_Str_SQL = "alter table FI_App_Sch add UserID int,UserName varchar(50),StationID int,StationName varchar(60),Attended_UserID int,Attended_UserName varchar(50),Attended_StationID int,Attended_StationName varchar(60) )" : ExecuteSQL(X_Str_SQL, X_Message)
+        X_Str_SQL = "alter table FI_App_Sch add UserID int,UserName varchar(50),StationID int,StationName varchar(60),Attended_UserID int,Attended_UserName varchar(50),Attended_StationID int,Attended_StationName varchar(60)" : ExecuteSQL(X_Str_SQL, X_Message)
         X_Str_SQL = "alter table FI_App_Sch drop column Service_ID " : ExecuteSQL(X_Str_SQL, X_Message) 'colm not req
         X_Str_SQL = "alter table FI_App_Sch add  SP_ID integer" : ExecuteSQL(X_Str_SQL, X_Message)
         X_Str_SQL = "alter table FI_App_Sch add  Created_Date date,Attended_Date date" : ExecuteSQL(X_Str_SQL, X_Message)
 
-        X_Str_SQL = "alter table FI_App_Sch add column Notes memo" : ExecuteSQL(X_Str_SQL, X_Message)
+        If M_MS_Sql_Database = True Then
+            X_Str_SQL = "alter table FI_App_Sch add Notes text" : ExecuteSQL(X_Str_SQL, X_Message)
+        Else
+            X_Str_SQL = "alter table FI_App_Sch add column Notes memo" : ExecuteSQL(X_Str_SQL, X_Message)
+        End If
 
         X_Str_SQL = "alter table FI_App_Sch add  ComboID int" : ExecuteSQL(X_Str_SQL, X_Message)
         X_Str_SQL = "update FI_App_Sch set ComboID=0 where ComboID is null" : ExecuteSQL(X_Str_SQL, X_Message)
