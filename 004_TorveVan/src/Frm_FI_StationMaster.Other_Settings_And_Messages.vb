@@ -598,6 +598,10 @@ Partial Public Class Frm_FI_StationMaster
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
         End If
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, General_Variables.M_MsgBox_Title)
+            Exit Sub
+        End If
         MsgBox("SuccessFully Saved For Delivery Start Message........!", MsgBoxStyle.Information, General_Variables.M_MsgBox_Title)
     End Sub
 

@@ -43,6 +43,10 @@ Partial Public Class Frm_FI_StationMaster
             ExecuteSQL(X_Str, X_Error)
 
         End If
+        If X_Error.Trim <> "" Then
+            MsgBox(X_Error, MsgBoxStyle.Critical, M_MsgBox_Title)
+            Exit Sub
+        End If
         MsgBox("SuccessFully Saved For Booking Message........!", MsgBoxStyle.Information, M_MsgBox_Title)
 
     End Sub
