@@ -564,6 +564,22 @@ Public Class BillingTests
                     End Sub)
     End Sub
 
+    ''' <summary>Totals of a bill whose line has an empty cell (no price mode) cannot be worked
+    ''' out; the user is told so, and the labels keep what they showed.</summary>
+    <Fact>
+    Public Sub Totals_OfALineWithAnEmptyCell_TellTheUser()
+        Using answers As New ModalAnswerer, grid As New C1.Win.C1FlexGrid.C1FlexGrid
+            Main.GetMethod("Define_Grid_Header_Invoice_Item_Detail").Invoke(Nothing, {grid})
+            grid.Rows.Count = 2
+            grid(1, grid.Cols.IndexOf("Qty")) = 2
+            grid(1, grid.Cols.IndexOf("Rate")) = 5
+            Dim labels As Object() = {grid, New Label With {.Text = "0.00"}, New Label With {.Text = "0.00"}, New Label With {.Text = "0.00"}, New Label With {.Text = "0.00"}}
+            Main.GetMethod("Calc_Total_Value_INVOICE").Invoke(Nothing, labels)
+            Assert.Single(answers.Told)
+            Assert.Equal("0.00", DirectCast(labels(1), Label).Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub DeleteInvoices_TwiceInOneMinute_KeepsTheSecondBill_WhoseCopyCannotBeMade()
         WithProgram(Sub(db, answers, mainScreen)

@@ -7,7 +7,7 @@ Partial Module Main
 
     ''' <summary>
     ''' Recomputes the line amounts and invoice totals from the grid and writes them to the labels.
-    ''' Any exception is caught and dropped, so the labels may be left partly updated.
+    ''' Any exception is caught and its message shown; the labels may be left partly updated.
     ''' </summary>
     Public Sub Calc_Total_Value_INVOICE(FG1 As C1.Win.C1FlexGrid.C1FlexGrid, ByRef lbl_Gross_Value As Label, ByRef lbl_Net_Value As Label, ByRef lbl_Discount_Value As Label, lbl_TAX_Value As Label)
         Dim l_Amount As Double = 0
@@ -229,7 +229,9 @@ Partial Module Main
             End If
             FG1.Select(FG1.Rows.Count - 1, 1, FG1.Rows.Count - 1, 1, False)
         Catch ex As Exception
-
+            Dim MsgBox_Form As New MsgBoxThinkSoft(M_MsgBox_Title, ex.Message.Trim(), "", True, 0, True)
+            MsgBox_Form.ShowDialog()
+            MsgBox_Form.Dispose()
         End Try
     End Sub
     Public Sub Calc_Total_Value_INVOICE_BACKUP(FG1 As C1.Win.C1FlexGrid.C1FlexGrid, ByRef lbl_Gross_Value As Label, ByRef lbl_Net_Value As Label, ByRef lbl_Discount_Value As Label)
