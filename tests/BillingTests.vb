@@ -356,6 +356,29 @@ Public Class BillingTests
                     End Sub)
     End Sub
 
+    ''' <summary>The Crystal receipt of a cash bill is given the bill's payment with its lines: the data
+    ''' set the report gets, which M_Proc_Print_Receipt_CRYSTAL also writes to Receipt.xml.</summary>
+    <Fact>
+    Public Sub CrystalReceipt_IsGivenTheBillsPayment()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CashierIn(answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              ClickItem(bill, "T02")
+                                                              Press(bill, "Cmd_MB_Cash")
+                                                          End Sub)
+                        Dim program = App.GetType("TorveVan.My.MyProject").GetProperty("Application", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+                        Dim xml = Path.Combine(DirectCast(program, Microsoft.VisualBasic.ApplicationServices.ApplicationBase).Info.DirectoryPath, "Receipt.xml")
+                        File.Delete(xml)
+                        Main.GetMethod("M_Proc_Print_Receipt_CRYSTAL").Invoke(Nothing, {CStr(db.Scalar("select REF_NO from FI_giishead_SETTLED"))})
+                        Dim given As New DataSet
+                        given.ReadXml(xml)
+                        Dim paid = given.Tables("Receipt", "Receipt")
+                        Assert.NotNull(paid)
+                        Assert.Equal({"1:12.5"}, paid.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("Payment_Code")) & ":" & CDbl(r("BC_AmountPaid"))))
+                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub Settle_TakesTheBalanceOnThePaymentScreen_AndSettles()
         WithProgram(Sub(db, answers, mainScreen)

@@ -400,6 +400,7 @@ Partial Module Main
 
         X_DS.Tables(0).Namespace = "Receipt"
         X_DS.Tables(0).TableName = "Receipt"
+        X_Rpt_DS.Tables.Add(X_DS.Tables(0).Copy)
 
         Dim XFilePath1 As String
         Dim X_XML_Schema_String As String
