@@ -379,6 +379,30 @@ Public Class BillingTests
                     End Sub)
     End Sub
 
+    ''' <summary>The bill print of a design whose item and rate captions take two lines ("/") and
+    ''' whose value caption takes one draws the bill.</summary>
+    <Fact>
+    Public Sub BillPrint_WithTwoLineCaptions_AndAOneLineValueCaption_DrawsTheBill()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              Press(bill, "Cmd_Save")
+                                                          End Sub)
+                        For Each field In {({"TXT_BILL_REMARK", "", "Grp_Header", 10}), ({"TXT_ITEM_TEXT", "ITEM/Name", "Grp_Detail", 10}), ({"TXT_QTY_TEXT", "QTY", "Grp_Detail", 150}),
+                                           ({"TXT_RATE_TEXT", "RATE/Each", "Grp_Detail", 200}), ({"TXT_VALUE_TEXT", "VALUE", "Grp_Detail", 280})}
+                            db.Execute("insert into FI_BILL_FORMAT_DESIGN(F_NAME,F_TEXT,F_LEFT,F_TOP,F_FONT_NAME,F_FONT_SIZE,F_FONT_ALIGN,F_FONT_BOLD_Y_N,F_FONT_COLOR,F_REPORT_PART,F_VISIBLE) " &
+                                       "values(@p0,@p1,@p2,40,'Arial',9,'Left','False','Black',@p3,'True')", field(0), field(1), field(3), field(2))
+                        Next
+                        Main.GetField("XXX_Invoice_No").SetValue(Nothing, CStr(db.Scalar("select REF_NO from FI_giishead")))
+                        answers.Opened.Clear()
+                        Using page As New Drawing.Bitmap(400, 800), g = Drawing.Graphics.FromImage(page)
+                            Dim area As New Drawing.Rectangle(0, 0, 400, 800)
+                            Main.GetMethod("M_Proc_Print_Invoice_01_BACKUP", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {Nothing, New Drawing.Printing.PrintPageEventArgs(g, area, area, Nothing)})
+                        End Using
+                        Assert.Empty(answers.Opened.Where(Function(o) o.StartsWith("MsgBox") OrElse o.StartsWith("MessageBoxForm")))
+                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub Settle_TakesTheBalanceOnThePaymentScreen_AndSettles()
         WithProgram(Sub(db, answers, mainScreen)

@@ -288,12 +288,10 @@ Next_stop:
                     End If
                 End If
 
-                ' objs still holds the rate caption's parts at this test, and the value caption is
-                ' split again only inside it.
+                M_String1 = M_Sub_Proc_Get_Value_From_Text(M_Dataset_Invoice_Design, 0, "TXT_VALUE_TEXT", "F_TEXT")
+                objs = M_String1.Split("/")
                 If objs.Length >= M_Row_Count + 1 Then
 
-                    M_String1 = M_Sub_Proc_Get_Value_From_Text(M_Dataset_Invoice_Design, 0, "TXT_VALUE_TEXT", "F_TEXT")
-                    objs = M_String1.Split("/")
                     If objs(M_Row_Count).ToString.Trim() = "" Then
                         GoTo Next_stop_Value
                     End If
@@ -432,6 +430,7 @@ Next_Footer_Header:
 
             Call M_Proc_Print_Invoice_02(M_Dataset_Invoice_Design, "TXT_VALUE_TEXT", M_Font, M_Y_Axis, M_X_Axis, M_Brush, M_StringFormatX, "")
 
+            M_String1 = M_Gross_Amt_Value
             If Val(M_Company_Data.Rate_Decimal) > 0 Then
                 M_String1 = FormatNumber(M_Gross_Amt_Value, M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
             End If
@@ -526,6 +525,7 @@ Next_Footer_Header:
 
         Call M_Proc_Print_Invoice_02(M_Dataset_Invoice_Design, "TXT_GROSSAMT_VALUE", M_Font, 0, M_X_Axis, M_Brush, M_StringFormatX, M_String2)
 
+        M_String1 = M_Total_Gross_Amt_Value
         If Val(M_Company_Data.Rate_Decimal) > 0 Then
             M_String1 = FormatNumber(M_Total_Gross_Amt_Value, M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
         End If
@@ -551,6 +551,7 @@ Next_Footer_Header:
 
             Call M_Proc_Print_Invoice_02(M_Dataset_Invoice_Design, "TXT_DISCAMT_VALUE", M_Font, 0, M_X_Axis, M_Brush, M_StringFormatX, M_String2)
 
+            M_String1 = Val(M_Data.Tables(0).Rows(0).Item("Discount_Amount").ToString.Trim())
             If Val(M_Company_Data.Rate_Decimal) > 0 Then
                 M_String1 = FormatNumber(Val(M_Data.Tables(0).Rows(0).Item("Discount_Amount").ToString.Trim()), M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
             End If
@@ -574,6 +575,7 @@ Next_Footer_Header:
 
         Call M_Proc_Print_Invoice_02(M_Dataset_Invoice_Design, "TXT_NETAMT_VALUE", M_Font, 0, M_X_Axis, M_Brush, M_StringFormatX, M_String2)
 
+        M_String2 = M_NET_Amt_Value
         If Val(M_Company_Data.Rate_Decimal) > 0 Then
             M_String2 = FormatNumber(M_NET_Amt_Value, M_Company_Data.Rate_Decimal, TriState.True, TriState.UseDefault, TriState.UseDefault)
         End If
