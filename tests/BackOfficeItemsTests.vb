@@ -140,6 +140,42 @@ Partial Public Class BackOfficeTests
         Assert.Equal("Salim", CStr(shown.Rows.Cast(Of DataRow)().Single()("Driver_Name")).Trim())
     End Sub
 
+    ''' <summary>The appointment list of today shows the appointment's customer by first and last
+    ''' name.</summary>
+    <Fact>
+    Public Sub AppointmentList_ShowsTheCustomersFirstAndLastName()
+        Dim db = BackOfficeDatabase()
+        ' The columns the list reads that the schedule's update (Update_Appointment_Schedule) does
+        ' not add on SQL Server yet.
+        Dim have = db.Query("select * from FI_App_Sch where 1=0").Columns
+        For Each column In {"Notes varchar(200)", "UserID int", "UserName varchar(50)"}
+            If Not have.Contains(column.Split(" "c)(0)) Then db.Execute("alter table FI_App_Sch add " & column)
+        Next
+        db.Execute("insert into FI_Caller_Master(CallerIDNumber,CallerID,FName,LName) values(5,'555','Maria','Lopez')")
+        db.Execute("insert into FI_App_Sch(App_ID,App_DateTime,Cust_ID,SP_ID,ItemID,Loc_Code,Status,ComboID,App_ID_COMBO,App_DateTime_END) values(1,@p0,5,0,0,'00002','Open',0,1,@p0)", DateTime.Now)
+        Dim shown As DataTable = Nothing
+        Using answers As New Answerer With {.Leave = "Frm_Report_Viewer"}
+            Dim list = DirectCast(Activator.CreateInstance(App.GetType("TorveVan.Frm_Appointed_List_IN_GRID")), Form)
+            list.Show()
+            Application.DoEvents()
+            Dim reader As New Timer With {.Interval = 50}
+            AddHandler reader.Tick, Sub()
+                                        Dim viewer = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "Frm_Report_Viewer" AndAlso f.Visible)
+                                        If viewer Is Nothing Then Exit Sub
+                                        reader.Stop()
+                                        shown = DirectCast(Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(viewer, "fg1").DataSource, DataTable)
+                                        viewer.Close()
+                                    End Sub
+            reader.Start()
+            Find(Of Button)(list, "Cmd_MD_Process").PerformClick()
+            reader.Dispose()
+            list.Dispose()
+            Assert.Empty(answers.Opened)
+        End Using
+        Dim row = shown.Rows.Cast(Of DataRow)().Single()
+        Assert.Equal("Maria Lopez", CStr(row("CustomerFirstName")).Trim() & " " & CStr(row("CustomerLastName")).Trim())
+    End Sub
+
     ''' <summary>Station Information, sized for this screen as Sub main sizes the forms, lies on the
     ''' screen, and each tab's controls lie within the tab.</summary>
     <Fact>

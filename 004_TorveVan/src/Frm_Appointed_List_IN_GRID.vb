@@ -30,7 +30,7 @@ Public Class Frm_Appointed_List_IN_GRID
         X_Str &= ",App_DateTime"
         X_Str &= ",Cust_ID"
         X_Str &= ",(SELECT FName FROM FI_Caller_Master  where CallerIDNumber = a.cust_id) as [CustomerFirstName]"
-        X_Str &= ",(SELECT FName FROM FI_Caller_Master  where CallerIDNumber = a.cust_id) as [CustomerLastName]"
+        X_Str &= ",(SELECT LName FROM FI_Caller_Master  where CallerIDNumber = a.cust_id) as [CustomerLastName]"
         X_Str &= ",ItemID"
         X_Str &= ",(select item_desc from FI_ITMMAST WHERE ITEMID = A.ITEMID) AS [ServiceName]"
         X_Str &= ",SP_ID"
