@@ -403,6 +403,32 @@ Public Class BillingTests
                     End Sub)
     End Sub
 
+    ''' <summary>On a machine whose culture writes the day first (Finnish: 16.12.2026 22.03.00), the
+    ''' main screen's Finished Service leaves out a bill of three days ago: the list is of the last
+    ''' 24 hours.</summary>
+    <Fact>
+    Public Sub FinishedService_OnADayFirstMachine_LeavesOutAnOlderBill()
+        WithProgram(Sub(db, answers, mainScreen)
+                        CashierIn(answers, mainScreen)
+                        CounterOrder(answers, mainScreen, Sub(bill)
+                                                              ClickItem(bill, "T01")
+                                                              Press(bill, "Cmd_MB_Cash")
+                                                          End Sub)
+                        db.Execute("update FI_giisftr_SETTLED set Service_Provider_ID=1")
+                        db.Execute("update FI_giishead_SETTLED set REF_DATE=@p0", DateTime.Now.AddDays(-3))
+                        answers.Opened.Clear()
+                        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fi-FI")
+                        Try
+                            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(mainScreen.Controls.Find("Cmd_Over_Spa_Service_List", True)(0), {EventArgs.Empty})
+                            Application.DoEvents()
+                        Finally
+                            Threading.Thread.CurrentThread.CurrentCulture = culture
+                        End Try
+                        Assert.Equal({"MsgBoxThinkSoft: Sorry no any Finished Service ......."}, answers.Opened)
+                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub Settle_TakesTheBalanceOnThePaymentScreen_AndSettles()
         WithProgram(Sub(db, answers, mainScreen)

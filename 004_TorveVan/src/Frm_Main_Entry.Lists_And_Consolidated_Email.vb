@@ -113,9 +113,9 @@ Partial Public Class Frm_Main_Entry
         SQRY = SQRY & " where prepared_status = 2"
         ' Access needs date literals in # signs, and the SQL Server branch turns them into quotes.
         ' Replace changes every # in the query, so no selected expression may contain one. The
-        ' bound is 24 hours back from now, not the start of yesterday. The date text follows the
-        ' machine's culture.
-        SQRY = SQRY & " and kot_datetime >#" & DateAdd(DateInterval.Day, -1, Now) & "#"
+        ' bound is 24 hours back from now, not the start of yesterday. The date text is written
+        ' dd-MMM-yyyy in the invariant culture, whatever the machine's culture.
+        SQRY = SQRY & " and kot_datetime >#" & DateAdd(DateInterval.Day, -1, Now).ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
         SQRY = SQRY & " order by ref_no,kot_datetime asc"
         If M_MS_Sql_Database = True Then
             SQRY = SQRY.Replace("#", "'")
@@ -148,7 +148,7 @@ Partial Public Class Frm_Main_Entry
         SQRY = SQRY & " from fi_giisftr_settled a , fi_giishead_settled b "
         SQRY = SQRY & " where a.ref_no = b.ref_no "
         SQRY = SQRY & " and Service_Provider_ID > 0"
-        SQRY = SQRY & " and b.ref_date >#" & DateAdd(DateInterval.Day, -1, Now) & "#"
+        SQRY = SQRY & " and b.ref_date >#" & DateAdd(DateInterval.Day, -1, Now).ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
         If M_MS_Sql_Database = True Then
             SQRY = SQRY.Replace("#", "'")
         End If
