@@ -96,8 +96,10 @@ Partial Public Class StartTests
         Dim told As New List(Of String)
         Dim picks As New Queue(Of String)({"2", "1", "1", "2"})
         Dim picker As New Timer With {.Interval = 100}
+        ' A form already answered can still be open on the next tick; it is answered once.
+        Dim answered As New HashSet(Of Form)
         AddHandler picker.Tick, Sub()
-                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
+                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible AndAlso answered.Add(x)).ToList()
                                         Dim message = f.Controls.Find("lbl_Message", True)
                                         If f.GetType().Name = "Frm_Help" Then
                                             told.Add(f.Text)
