@@ -176,6 +176,23 @@ Partial Public Class BackOfficeTests
         Assert.Equal("Maria Lopez", CStr(row("CustomerFirstName")).Trim() & " " & CStr(row("CustomerLastName")).Trim())
     End Sub
 
+    ''' <summary>On a machine whose culture writes the day first (Finnish), the schedule's update
+    ''' marks an appointment of three days ago without a status Deleted and one of tomorrow Open.</summary>
+    <Fact>
+    Public Sub AppointmentSchedule_OnADayFirstMachine_MarksThePastDeletedAndTheComingOpen()
+        Dim db = BackOfficeDatabase()
+        db.Execute("insert into FI_App_Sch(App_ID,App_DateTime,Cust_ID,SP_ID,ItemID,Loc_Code,ComboID,App_ID_COMBO,App_DateTime_END) values(1,@p0,5,0,0,'00002',0,1,@p0)", DateTime.Now.AddDays(-3))
+        db.Execute("insert into FI_App_Sch(App_ID,App_DateTime,Cust_ID,SP_ID,ItemID,Loc_Code,ComboID,App_ID_COMBO,App_DateTime_END) values(2,@p0,5,0,0,'00002',0,2,@p0)", DateTime.Now.AddDays(1))
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fi-FI")
+        Try
+            Main.GetMethod("Update_Appointment_Schedule").Invoke(Nothing, Nothing)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal({"Deleted", "Open"}, db.Query("select Status from FI_App_Sch order by App_ID").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
+    End Sub
+
     ''' <summary>Station Information, sized for this screen as Sub main sizes the forms, lies on the
     ''' screen, and each tab's controls lie within the tab.</summary>
     <Fact>

@@ -408,17 +408,18 @@ Partial Module Main
 
         If M_MS_Sql_Database = True Then
             ' SQL Server needs quoted date literals, so the # delimiters are swapped for quotes.
-            ' The other branch keeps # for Access.
-            X_Str_SQL = ("update FI_App_Sch set Status='Deleted' where status is null and App_DateTime <= #" & DateTime.Now.AddDays(-1) & "#").Replace("#", "'") : ExecuteSQL(X_Str_SQL, X_Message)
+            ' The other branch keeps # for Access. The dates are written dd-MMM-yyyy in the
+            ' invariant culture, whatever the machine's culture.
+            X_Str_SQL = ("update FI_App_Sch set Status='Deleted' where status is null and App_DateTime <= #" & DateTime.Now.AddDays(-1).ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#").Replace("#", "'") : ExecuteSQL(X_Str_SQL, X_Message)
         Else
-            X_Str_SQL = ("update FI_App_Sch set Status='Deleted' where status is null and App_DateTime <= #" & DateTime.Now.AddDays(-1) & "#") : ExecuteSQL(X_Str_SQL, X_Message)
+            X_Str_SQL = ("update FI_App_Sch set Status='Deleted' where status is null and App_DateTime <= #" & DateTime.Now.AddDays(-1).ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#") : ExecuteSQL(X_Str_SQL, X_Message)
         End If
         ' Only rows still without a status are touched. Rows dated after one day ago but before
         ' midnight today match neither update and stay null.
         If M_MS_Sql_Database = True Then
-            X_Str_SQL = ("update FI_App_Sch set Status='Open' where status is null and App_DateTime >=#" & Format(Now, "dd-MMM-yyyy") & "#").Replace("#", "'") : ExecuteSQL(X_Str_SQL, X_Message)
+            X_Str_SQL = ("update FI_App_Sch set Status='Open' where status is null and App_DateTime >=#" & Now.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#").Replace("#", "'") : ExecuteSQL(X_Str_SQL, X_Message)
         Else
-            X_Str_SQL = ("update FI_App_Sch set Status='Open' where status is null and App_DateTime >=#" & Format(Now, "dd-MMM-yyyy") & "#") : ExecuteSQL(X_Str_SQL, X_Message)
+            X_Str_SQL = ("update FI_App_Sch set Status='Open' where status is null and App_DateTime >=#" & Now.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#") : ExecuteSQL(X_Str_SQL, X_Message)
         End If
         X_Str_SQL = "alter table FI_App_Sch  add  Confirm_Date datetime" : ExecuteSQL(X_Str_SQL, X_Message)
         X_Str_SQL = "alter table FI_App_Sch  add  Cancel_Date datetime" : ExecuteSQL(X_Str_SQL, X_Message)
