@@ -178,6 +178,24 @@ Public Class VelriTiaSaleTests
         Assert.Equal(before, Snapshot(db))
     End Sub
 
+    ''' <summary>A sale in a foreign currency stores its total in the company's currency as the
+    ''' total times the conversion factor.</summary>
+    <Fact>
+    Public Sub Sale_InAForeignCurrency_StoresItsTotalConvertedToTheBasicCurrency()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+        Dim invoice = "", message = ""
+
+        Dim xml = TemplateSale(s, Sub(ds)
+                                      ds.Tables("SALE_HEADER").Rows(0)("CURRENCY_SHORT_NAME") = "USD"
+                                      ds.Tables("SALE_HEADER").Rows(0)("CURR_CONV_FAC") = 3.5D
+                                  End Sub)
+        Assert.True(Post(s, xml, invoice, message), message)
+        Dim head = db.Query("select TOTAL_VALUE, Total_Value_Basic_Currency from GIISHEAD where REF_NO = @p0", invoice)
+        Assert.Equal(500D, Convert.ToDecimal(head.Rows(0)("TOTAL_VALUE")))
+        Assert.Equal(1750D, Convert.ToDecimal(head.Rows(0)("Total_Value_Basic_Currency")))
+    End Sub
+
     ''' <summary>A socket login (RQ_LOGIN) of a user whose stored password is blank checks the
     ''' password as for any other user: only a blank one lets that user in.</summary>
     <Fact>

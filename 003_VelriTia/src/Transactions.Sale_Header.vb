@@ -400,19 +400,20 @@ Partial Public Class Transactions
         M_Proc_Sale_CalcTotalValue(X_ds, X_Tot_Value, x_total_value_basic_currency, "SALE_HEADER", "SALE_DETAIL")
 
         ' These reads sit outside the Try, so a data set with no tables, or a first table with no
-        ' rows or no TOTAL_VALUE column, throws to the caller instead of filling X_Result. Either
-        ' branch reads row 0. When SALE_HEADER is table 0, the Else branch reads that same table.
+        ' rows or no TOTAL_VALUE or CURR_CONV_FAC column, throws to the caller instead of filling
+        ' X_Result. Either branch reads row 0. When SALE_HEADER is table 0, the Else branch reads
+        ' that same table.
         If X_ds.Tables.IndexOf("SALE_HEADER") > 0 Then
             GalriNexVariables.M_Total_With_Other_Exp = X_ds.Tables("SALE_HEADER").Rows(0)("TOTAL_VALUE").ToString.Trim()
-            ' The header's TOTAL_VALUE text goes through implicit conversion to Double, and the
-            ' same figure is used for both total_value and Total_Value_Basic_Currency.
+            ' The header's TOTAL_VALUE text goes through implicit conversion to Double, and
+            ' Total_Value_Basic_Currency is that figure times the header's CURR_CONV_FAC.
             X_Tot_Value = X_ds.Tables("SALE_HEADER").Rows(0)("TOTAL_VALUE").ToString.Trim()
-            x_total_value_basic_currency = X_ds.Tables("SALE_HEADER").Rows(0)("TOTAL_VALUE").ToString.Trim()
+            x_total_value_basic_currency = X_Tot_Value * X_ds.Tables("SALE_HEADER").Rows(0)("CURR_CONV_FAC").ToString.Trim()
 
         Else
             GalriNexVariables.M_Total_With_Other_Exp = X_ds.Tables(0).Rows(0)("TOTAL_VALUE").ToString.Trim()
             X_Tot_Value = X_ds.Tables(0).Rows(0)("TOTAL_VALUE").ToString.Trim()
-            x_total_value_basic_currency = X_ds.Tables(0).Rows(0)("TOTAL_VALUE").ToString.Trim()
+            x_total_value_basic_currency = X_Tot_Value * X_ds.Tables(0).Rows(0)("CURR_CONV_FAC").ToString.Trim()
         End If
 
         Try
