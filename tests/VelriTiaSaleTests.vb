@@ -238,12 +238,14 @@ Public Class VelriTiaSaleTests
     End Sub
 
     ''' <summary>An ingredient that two recipes use with different standard quantities: its
-    ''' consumption is divided by the standard quantity of the recipe it is used in, not the other's.</summary>
+    ''' consumption is divided by the standard quantity of the recipe it is used in, not the other's,
+    ''' and its row keeps the menu item's food department.</summary>
     <Fact>
     Public Sub Consumption_OfAnIngredientInTwoRecipes_TakesItsOwnRecipesStdQty()
         Dim db = SaleDatabase()
         db.Execute("alter table Bommast add qty decimal(18,5)")
-        db.Execute("alter table FI_ITMMAST add food_dept_code int")
+        db.Execute("alter table FI_ITMMAST add food_dept_code int, itemid int")
+        db.Execute("insert into FI_ITMMAST (ITEM_CD, itemid, food_dept_code) values ('M1', 0, 7)")
         db.Execute("insert into FI_ITMMAST_LINK_IXBEVO_ITMMAST (ITEM_CD, IXBEVO_ITEM_CD, CONVERSION_FACTOR, Deduct_BOM_Y_N) values ('M1', 'R1', 1, 'Y')")
         ' The sub-assembly S2, not on this bill, takes L1 with a standard quantity of 4.
         db.Execute("insert into Bommast (for_item, item_cd, qty, std_qty) values ('S2', 'L1', 1, 4)")
@@ -257,6 +259,7 @@ Public Class VelriTiaSaleTests
         Dim tables() As String = Nothing
         Assert.True(s.FI_FoodItems_Consumption_Process_Calculation("00003", Nothing, result, message, "", False, 1, tables, False), message)
         Assert.Equal(6D, Convert.ToDecimal(db.Scalar("select Qty from " & tables(3) & " where item_cd = 'L1'")))
+        Assert.Equal(7, Convert.ToInt32(db.Scalar("select Food_Dept_Code from " & tables(3) & " where item_cd = 'L1'")))
     End Sub
 
     ''' <summary>Recalculating closing stock sets the receipt and issue values afresh: an item with

@@ -98,7 +98,7 @@ Partial Public Class Transactions
                 For I As Int16 = 0 To mIXBEVO_DataSet.Tables(0).Rows.Count - 1
                     If mIXBEVO_DataSet.Tables(0).Rows(I)("item_cd").ToString.Trim = "Z000142" Then
                     End If
-                    Check_BOM(mIXBEVO_DataSet.Tables(0).Rows(I)("item_cd").ToString.Trim, mIXBEVO_DataSet.Tables(0).Rows(I)("for_item").ToString.Trim, X_Ref_no, X_Table_Name, mIXBEVO_DataSet.Tables(0).Rows(I)("qty") * X_Qty, X_Menu_Qty, X_Record_No, X_Date_ddMMMyyyy, X_Main_Menu_Item)
+                    Check_BOM(mIXBEVO_DataSet.Tables(0).Rows(I)("item_cd").ToString.Trim, mIXBEVO_DataSet.Tables(0).Rows(I)("for_item").ToString.Trim, X_Ref_no, X_Table_Name, mIXBEVO_DataSet.Tables(0).Rows(I)("qty") * X_Qty, X_Menu_Qty, X_Record_No, X_Date_ddMMMyyyy, X_Main_Menu_Item, X_Food_Dept_Code)
 
                 Next
 
@@ -154,7 +154,7 @@ Partial Public Class Transactions
     ''' per std_qty.
     ''' </summary>
     Public Sub Check_BOM(ByVal X_Item_Cd As String, ByVal X_SubAssy_Code As String, ByVal X_Ref_no As String, ByVal X_Table_Name As String, ByVal X_Qty As Double, _
-                             ByVal X_Menu_Qty As Double, ByVal X_Record_No As Int16, ByVal X_Ref_Date_ddMMMyyyy As String, ByVal X_Main_Menu_Item As String)
+                             ByVal X_Menu_Qty As Double, ByVal X_Record_No As Int16, ByVal X_Ref_Date_ddMMMyyyy As String, ByVal X_Main_Menu_Item As String, ByVal X_Food_Dept_Code As Int16)
 
         Dim mSqlDataSet As New DataSet
         Dim mSqlQuery As String = ""
@@ -174,7 +174,7 @@ Partial Public Class Transactions
         If mSqlDataSet.Tables(0).Rows.Count > 0 Then
 
             For I As Int16 = 0 To mSqlDataSet.Tables(0).Rows.Count - 1
-                Check_BOM(mSqlDataSet.Tables(0).Rows(I)("item_cd").ToString.Trim, mSqlDataSet.Tables(0).Rows(I)("for_item").ToString.Trim, X_Ref_no, X_Table_Name, mSqlDataSet.Tables(0).Rows(I)("qty") * X_Qty, X_Menu_Qty, X_Record_No, X_Ref_Date_ddMMMyyyy, X_Main_Menu_Item)
+                Check_BOM(mSqlDataSet.Tables(0).Rows(I)("item_cd").ToString.Trim, mSqlDataSet.Tables(0).Rows(I)("for_item").ToString.Trim, X_Ref_no, X_Table_Name, mSqlDataSet.Tables(0).Rows(I)("qty") * X_Qty, X_Menu_Qty, X_Record_No, X_Ref_Date_ddMMMyyyy, X_Main_Menu_Item, X_Food_Dept_Code)
             Next
 
         Else
@@ -195,7 +195,7 @@ Partial Public Class Transactions
                 End If
 
 
-                mSqlQuery = "insert into " & X_Table_Name & "(item_cd,Qty,For_Item_Cd,Ref_no,Menu_Qty,Record_No,ref_date,Main_Menu_Item)"
+                mSqlQuery = "insert into " & X_Table_Name & "(item_cd,Qty,For_Item_Cd,Ref_no,Menu_Qty,Record_No,ref_date,Main_Menu_Item,Food_Dept_Code)"
                 mSqlQuery = mSqlQuery & " values("
                 mSqlQuery = mSqlQuery & "'" & Replace(X_Item_Cd.Trim, "'", "''") & "'"
                 mSqlQuery = mSqlQuery & "," & SqlNumber(X_Qty)
@@ -205,6 +205,7 @@ Partial Public Class Transactions
                 mSqlQuery = mSqlQuery & "," & X_Record_No
                 mSqlQuery = mSqlQuery & ",'" & Replace(X_Ref_Date_ddMMMyyyy, "'", "''") & "'"
                 mSqlQuery = mSqlQuery & ",'" & Replace(X_Main_Menu_Item, "'", "''") & "'"
+                mSqlQuery = mSqlQuery & "," & X_Food_Dept_Code
                 mSqlQuery = mSqlQuery & ")"
                 ExecuteSQL_Current_Session_NEW(mSqlQuery, mErrorString) ' Need to change to Revenue
                 If mErrorString.Trim <> "" Then Throw New Exception(mErrorString)
