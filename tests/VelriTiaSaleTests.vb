@@ -328,6 +328,15 @@ Public Class VelriTiaSaleTests
             db.Execute("insert into acccodemast (acc_code, acc_code_desc, OP_BAL_VAL, ORIGINAL_SYSTEM_AC) values (@p0, @p1, 0, @p2)", code, "Account " & code, If(code > "Q0002", "Y", Nothing))
         Next
         Dim s = Session(db)
+        Dim message = ""
+
+        Assert.True(SaveParty(s, "ADD", PartyData(s), "POS", message), message)
+        Assert.Equal("Q0005", CStr(db.Scalar("select party_cd from ptmast where party_nm = @p0", "Quill Traders")).Trim())
+    End Sub
+
+    ''' <summary>The party template's data set with one party, Quill Traders of Dubai, a creditor
+    ''' under account 00023, its other text columns blank and its numbers 0.</summary>
+    Private Shared Function PartyData(ByVal s As Transactions) As DataSet
         Dim folder = Path.Combine(Path.GetTempPath(), "party-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim ds As DataSet = Nothing
@@ -350,10 +359,60 @@ Public Class VelriTiaSaleTests
             row(c) = 0
         Next
         ds.Tables(0).Rows.Add(row)
-        Dim message = ""
+        Return ds
+    End Function
 
-        Assert.True(s.M_Proc_PtMast_Master_Entry("ADD", ds.GetXml(), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", "POS", message), message)
-        Assert.Equal("Q0005", CStr(db.Scalar("select party_cd from ptmast where party_nm = @p0", "Quill Traders")).Trim())
+    Private Shared Function SaveParty(ByVal s As Transactions, ByVal action As String, ByVal ds As DataSet, ByVal device As String, ByRef message As String) As Boolean
+        message = ""
+        Return s.M_Proc_PtMast_Master_Entry(action, ds.GetXml(), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", device, message)
+    End Function
+
+    ''' <summary>A party moved from the back office to another customer group, named as on ADD,
+    ''' is stored with that group's code.</summary>
+    <Fact>
+    Public Sub PartyModify_ToAnotherCustomerGroup_StoresThatGroupsCode()
+        Dim db = SaleDatabase()
+        db.Execute("insert into Cust_Grp_Mast (grp_cd, grp_desc) values (@p0, @p1)", "2", "GOLD")
+        Dim s = Session(db)
+        Dim ds = PartyData(s)
+        Dim message = ""
+        Assert.True(SaveParty(s, "ADD", ds, "POS", message), message)
+        Dim party = ds.Tables(0).Rows(0)
+        party("party_cd") = CStr(db.Scalar("select party_cd from ptmast where party_nm = @p0", "Quill Traders")).Trim()
+        party("Cust_Grp_Name") = "GOLD"
+        ' The back office's MODIFY also reads these columns, which ADD fills by itself.
+        For Each c In {"Hidden", "curr_code", "Supplier_Code_No", "Opening_Bal_Refresh", "PUR_SALE_TTYPE"}
+            ds.Tables(0).Columns.Add(c)
+            party(c) = ""
+        Next
+
+        Assert.True(SaveParty(s, "MODIFY", ds, "BACKOFFICE", message), message)
+        Assert.Equal("2", CStr(db.Scalar("select Cust_Grp_Code from ptmast where party_nm = @p0", "Quill Traders")).Trim())
+    End Sub
+
+    ''' <summary>A party's date of birth, given on ADD and changed on MODIFY on a day-first machine,
+    ''' is stored as given.</summary>
+    <Fact>
+    Public Sub PartyDob_OnADayFirstMachine_IsStoredAsGiven()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+        Dim ds = PartyData(s)
+        Dim party = ds.Tables(0).Rows(0)
+        Dim message = ""
+        Dim dob = Function() CDate(db.Scalar("select DOB from ptmast where party_nm = @p0", "Quill Traders"))
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("el-GR")
+        Try
+            party("DOB") = #4/6/1990#
+            Assert.True(SaveParty(s, "ADD", ds, "POS", message), message)
+            Assert.Equal(#4/6/1990#, dob())
+            party("party_cd") = CStr(db.Scalar("select party_cd from ptmast where party_nm = @p0", "Quill Traders")).Trim()
+            party("DOB") = #3/5/1991#
+            Assert.True(SaveParty(s, "MODIFY", ds, "POS", message), message)
+            Assert.Equal(#3/5/1991#, dob())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     ''' <summary>The delivery order for a restaurant bill's raw materials, built on a CLIENT

@@ -307,16 +307,15 @@ Partial Public Class Transactions
                     SQLQuery = SQLQuery & ",' '"
                 End If
                 If DS.Tables(0).Columns.IndexOf("DOB") >= 0 Then
-                    ' A given DOB is written as dd-MMM-yyyy, for example "05-Mar-1990" under an
-                    ' English culture. A missing column writes 01-01-1900 instead.
-                    SQLQuery = SQLQuery & ",'" & Format(CDate(DS.Tables(0).Rows(0)("DOB")), "dd-MMM-yyyy") & "'"
+                    ' A given DOB is written as dd-MMM-yyyy in the invariant culture, for example
+                    ' "05-Mar-1990" whatever the server's culture. A missing column writes 01-01-1900 instead.
+                    SQLQuery = SQLQuery & ",'" & CDate(DS.Tables(0).Rows(0)("DOB")).ToString("dd-MMM-yyyy", Globalization.CultureInfo.InvariantCulture) & "'"
                 Else
                     SQLQuery = SQLQuery & ",'01-01-1900'"
                 End If
 
-                ' The creation date is Now converted to text with the server's current culture
-                ' format.
-                SQLQuery = SQLQuery & ",'" & Now & "'"
+                ' The creation date is Now written as dd-MMM-yyyy HH:mm:ss in the invariant culture.
+                SQLQuery = SQLQuery & ",'" & Now.ToString("dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'"
                 SQLQuery = SQLQuery & ",'" & SqlText(DS.Tables(0).Rows(0)("Gender").ToString.Trim) & "'"
                 SQLQuery = SQLQuery & ",'" & SqlText(DS.Tables(0).Rows(0)("POS_Branch_Name").ToString.Trim) & "'"
                 SQLQuery = SQLQuery & ",'" & SqlText(DS.Tables(0).Rows(0)("POS_Sales_Executive").ToString.Trim) & "'"
@@ -407,7 +406,7 @@ Partial Public Class Transactions
                     SQLQuery = SQLQuery & ",state='" & SqlText(DS.Tables(0).Rows(0)("STATE").ToString.Trim) & "'"
                     SQLQuery = SQLQuery & ",country='" & SqlText(DS.Tables(0).Rows(0)("COUNTRY").ToString.Trim) & "'"
                     SQLQuery = SQLQuery & ",contact_person='" & SqlText(DS.Tables(0).Rows(0)("contact_person").ToString.Trim) & "'"
-                    SQLQuery = SQLQuery & ",Cust_Grp_Code='" & SqlText(DS.Tables(0).Rows(0)("Cust_Grp_Code").ToString.Trim) & "'"
+                    SQLQuery = SQLQuery & ",Cust_Grp_Code='" & mCust_Grp & "'"
                     SQLQuery = SQLQuery & ",res_phone='" & SqlText(DS.Tables(0).Rows(0)("res_phone").ToString.Trim) & "'"
                     SQLQuery = SQLQuery & ",fax_no='" & SqlText(DS.Tables(0).Rows(0)("fax_no").ToString.Trim) & "'"
                     SQLQuery = SQLQuery & ",acc_type='" & SqlText(DS.Tables(0).Rows(0)("acc_type").ToString.Trim) & "'"
@@ -435,9 +434,8 @@ Partial Public Class Transactions
                 ' where a missing column is written as a space. DOB stays optional in both cases.
                 SQLQuery = SQLQuery & ",Nationality='" & SqlText(DS.Tables(0).Rows(0)("Nationality").ToString.Trim) & "'"
                 If DS.Tables(0).Columns.IndexOf("DOB") >= 0 Then
-                    ' The date is turned into text by the server's current culture here, unlike
-                    ' the fixed dd-MMM-yyyy format used on ADD.
-                    SQLQuery = SQLQuery & ",DOB='" & CDate(DS.Tables(0).Rows(0)("DOB")) & "'"
+                    ' The date is written as dd-MMM-yyyy in the invariant culture, as on ADD.
+                    SQLQuery = SQLQuery & ",DOB='" & CDate(DS.Tables(0).Rows(0)("DOB")).ToString("dd-MMM-yyyy", Globalization.CultureInfo.InvariantCulture) & "'"
                 End If
                 SQLQuery = SQLQuery & ",Gender='" & SqlText(DS.Tables(0).Rows(0)("Gender").ToString) & "'"
                 SQLQuery = SQLQuery & " WHERE PARTY_CD='" & SqlText(DS.Tables(0).Rows(0)("PARTY_CD").ToString.Trim) & "'"
