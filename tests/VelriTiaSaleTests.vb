@@ -415,6 +415,22 @@ Public Class VelriTiaSaleTests
         End Try
     End Sub
 
+    ''' <summary>A chat message is answered with the success row, and one whose insert fails with
+    ''' Nothing, as a failed query is, not with the success row.</summary>
+    <Fact>
+    Public Sub ChatMessage_WhoseInsertFails_IsNotAnsweredWithSuccess()
+        Dim db = SaleDatabase()
+        Dim s = Session(db)
+        Dim send = GetType(Transactions).GetMethod("M_Proc_ThinkChat_ThinkChatSendMsg", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim xml = "<DS><MSG><TO>OWNER</TO><MESSAGE>Table 4 is free</MESSAGE><TO_STATUS_ID>2</TO_STATUS_ID><SENT_ON>05-Mar-2027 10:15:00</SENT_ON><FROM>" & Cashier & "</FROM></MSG></DS>"
+
+        Dim sent = DirectCast(send.Invoke(s, {xml, Cashier, "pc"}), DataSet)
+        Assert.Equal("Success", CStr(sent.Tables(0).Rows(0)(1)))
+        Assert.Equal(1, CInt(db.Scalar("select count(*) from ThinkChatRequests")))
+        db.Execute("drop table ThinkChatMessage")
+        Assert.Null(send.Invoke(s, {xml, Cashier, "pc"}))
+    End Sub
+
     ''' <summary>The delivery order for a restaurant bill's raw materials, built on a CLIENT
     ''' station, reads the location link, location, party and items as on any other station.</summary>
     <Fact>

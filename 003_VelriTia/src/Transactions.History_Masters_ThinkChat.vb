@@ -450,9 +450,12 @@ Partial Public Class Transactions
         X_Sql = X_Sql & ",'" & Replace(pDeviceID, "'", "''") & "'"
         X_Sql = X_Sql & ")"
         ExecuteSQL(X_Sql, X_Sqlerror)
+        ' A failed statement returns Nothing, as a failed query does, in place of the success row.
+        If X_Sqlerror.Trim <> "" Then Return Nothing
 
         X_Sql = "select [from] from ThinkChatRequests where [From]='" & X_Ds_XML_Data.Tables(0).Rows(0).Item("FROM").ToString.Trim.Replace("'", "''") & "' and [To] ='" & X_Ds_XML_Data.Tables(0).Rows(0).Item("TO").ToString.Trim.Replace("'", "''") & "'"
         X_Ds_LOCAL = GetDataSet(X_Sql, X_Sqlerror)
+        If X_Sqlerror.Trim <> "" Then Return Nothing
         ' One request row is kept per From/To pair, and it is inserted only when none exists yet.
         If X_Ds_LOCAL.Tables(0).Rows.Count = 0 Then
 
@@ -471,6 +474,7 @@ Partial Public Class Transactions
             X_Sql = X_Sql & " AND     [To]='" & X_Ds_XML_Data.Tables(0).Rows(0).Item("TO").ToString.Trim.Replace("'", "''") & "'"
             ExecuteSQL(X_Sql, X_Sqlerror)
         End If
+        If X_Sqlerror.Trim <> "" Then Return Nothing
 
         ' Sending a message marks the sender online with StatusID 2.
         X_Sql = "Update ThinkChatUsers set "
@@ -479,7 +483,7 @@ Partial Public Class Transactions
         X_Sql = X_Sql & ",LastDevice='" & pDeviceID.Trim.Replace("'", "''") & "'"
         X_Sql = X_Sql & " where [USERNAME] ='" & pUserName.Trim.Replace("'", "''") & "'"
         ExecuteSQL(X_Sql, X_Sqlerror)
-        ' This fixed one-row result is returned whatever happened to the statements above.
+        ' This fixed one-row result is returned once the message and its request are stored.
         X_Sql = "Select 1, 'Success'"
         X_Ds_Temp = GetDataSet(X_Sql, X_Sqlerror)
         Return X_Ds_Temp
