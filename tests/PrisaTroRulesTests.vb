@@ -118,6 +118,27 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub Invoice_InIndiaWithABillDiscount_TaxesTheDiscountedPrice_ExclusiveAndInclusive()
+        Dim db = StartedDatabase.Create()
+        db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2", "INDIA")
+        db.Execute("insert into FI_ITMMAST (ITEM_CD, ITEM_DESC, ItemID, TAX1, TAX2, TAX_Price_Mode, MC_PER, SC_PER) values ('E001', 'Thali', 1, 2.5, 2.5, 'Exclusive', 0, 0)")
+        db.Execute("insert into FI_ITMMAST (ITEM_CD, ITEM_DESC, ItemID, TAX1, TAX2, TAX_Price_Mode, MC_PER, SC_PER) values ('I001', 'Biryani', 2, 5, 0, 'Inclusive', 0, 0)")
+        Dim message = ""
+        Dim exclusive As Long = 0
+        Dim inclusive As Long = 0
+        Using answers As New ModalAnswerer
+            ' A tenth off each bill: 20 off two at 100, and 21 off two at 105 with 5% inside.
+            Assert.True(Trans(db).M_Proc_Save_INVOICE(0, "00002", Bill("20", {"E001", "Thali", "2", "100"}), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, exclusive), message)
+            Assert.True(Trans(db).M_Proc_Save_INVOICE(0, "00002", Bill("21", {"I001", "Biryani", "2", "105"}), "pc", "127.0.0.1", "00-00-00-00-00-00", "tester", message, inclusive), message)
+        End Using
+        ' Rate_WOT, TAX1_RAmt, TAX2_RAmt and Rate_WTT of each bill's line, all on the price after the discount.
+        For Each expected In {({exclusive, "90|2.25|2.25|94.5"}), ({inclusive, "90|4.5|0|94.5"})}
+            Dim line = db.Query("select Rate_WOT, TAX1_RAmt, TAX2_RAmt, Rate_WTT from FI_GIISFTR where REF_NO = @p0", expected(0)).Rows(0)
+            Assert.Equal(CStr(expected(1)), String.Join("|", line.ItemArray.Select(Function(v) Convert.ToDecimal(v).ToString("0.##"))))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub BillPrintQuery_InTheRecordNoStyle_ReadsTheLinesInEntryOrder()
         Dim db = StartedDatabase.Create()
         db.Execute("update FI_Company_MASTER set TAX_Country = @p0, Rate_Decimal = 2, Bill_Receipt_Print_Style = @p1", "U.A.E.", "RecordNo")

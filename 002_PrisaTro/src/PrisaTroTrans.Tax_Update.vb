@@ -259,8 +259,8 @@ Partial Public Class PrisaTroTrans
                             mTAX1_RAMT = Math.Round(mTAX1_RAMT - (mTAX1_RAMT * mitem_Disc_Amt), mRound)
                         End If
 
-                        ' India with both taxes set splits the tax amount evenly. Otherwise each
-                        ' tax is backed out of Rate on its own.
+                        ' India with both taxes set splits the tax amount evenly. Otherwise the one
+                        ' tax set carries the whole tax amount, discount and charges included.
                         If mCurrCountry = "INDIA" Then
                             If Val(mDataSet.Tables(0).Rows(mRow).Item("TAX1").ToString.Trim) > 0 And Val(mDataSet.Tables(0).Rows(mRow).Item("TAX2".ToString.Trim)) > 0 Then
                                 mTax1_tot = Math.Round(mTAX1_RAMT / 2, mRound)
@@ -269,13 +269,13 @@ Partial Public Class PrisaTroTrans
                                 Dim mTax1_per1 As Double = 1 + Val(mDataSet.Tables(0).Rows(mRow).Item("TAX1").ToString.Trim) / 100
                                 Dim mTax2_per1 As Double = 1 + Val(mDataSet.Tables(0).Rows(mRow).Item("TAX2").ToString.Trim) / 100
                                 If mTax1_per1 > 1 Then
-                                    mTax1_tot = Math.Round(Val(mDataSet.Tables(0).Rows(mRow).Item("Rate").ToString.Trim) - (Val(mDataSet.Tables(0).Rows(mRow).Item("Rate").ToString.Trim) / mTax1_per1), mRound)
+                                    mTax1_tot = Math.Round(mTAX1_RAMT, mRound)
                                 Else
                                     mTax1_tot = 0
                                 End If
 
                                 If mTax2_per1 > 1 Then
-                                    mTax2_tot = Math.Round(Val(mDataSet.Tables(0).Rows(mRow).Item("Rate").ToString.Trim) - (Val(mDataSet.Tables(0).Rows(mRow).Item("Rate").ToString.Trim) / mTax2_per1), mRound)
+                                    mTax2_tot = Math.Round(mTAX1_RAMT, mRound)
                                 Else
                                     mTax2_tot = 0
                                 End If
@@ -342,17 +342,19 @@ Partial Public Class PrisaTroTrans
                         If mCurrCountry = "INDIA" Then
                             mTax1_tot = Math.Round(mTAX1_RAMT / 2, mRound)
                             mTax2_tot = Math.Round(mTAX1_RAMT / 2, mRound)
+                            ' Each tax takes its rate's share of the discounted tax amount. Example:
+                            ' TAX1 and TAX2 2.5 on a Rate of 100 with a tenth off give 2.25 each.
                             Dim mTax1_per1 As Double = 1 + Val(mDataSet.Tables(0).Rows(mRow).Item("TAX1").ToString.Trim) / 100
                             Dim mTax2_per1 As Double = 1 + Val(mDataSet.Tables(0).Rows(mRow).Item("TAX2").ToString.Trim) / 100
 
                             If mTax1_per1 > 1 Then
-                                mTax1_tot = Math.Round(Val(mDataSet.Tables(0).Rows(mRow).Item("Rate").ToString.Trim) * mTax1_per1 - Val(mDataSet.Tables(0).Rows(mRow).Item("Rate").ToString.Trim), mRound)
+                                mTax1_tot = Math.Round(mTAX1_RAMT * (mTax1_per1 - 1) / (mTAX1_PER - 1), mRound)
                             Else
                                 mTax1_tot = 0
                             End If
 
                             If mTax2_per1 > 1 Then
-                                mTax2_tot = Math.Round(Val(mDataSet.Tables(0).Rows(mRow).Item("Rate").ToString.Trim) * mTax2_per1 - Val(mDataSet.Tables(0).Rows(mRow).Item("Rate").ToString.Trim), mRound)
+                                mTax2_tot = Math.Round(mTAX1_RAMT * (mTax2_per1 - 1) / (mTAX1_PER - 1), mRound)
                             Else
                                 mTax2_tot = 0
                             End If
