@@ -460,6 +460,18 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub PaymentModule_OnAnOlderCardDiscountTable_GivesItsHistoryTheNewColumnsToo()
+        Dim db = TestDatabase.Create()
+        ' The card discount table as an older version made it, before the invoice date, payment
+        ' reference and card code columns.
+        db.Execute("create table Fi_Payment_Card_Discount_Trans (loc_code varchar(50) not null, Invoice_No int, CashierIn_date datetime, Card_Name varchar(70), Disc_Amt decimal(18,3))")
+        Using New ModalAnswerer
+            Call New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "").Update_Payment_Module()
+        End Using
+        Assert.Equal(0, CInt(db.Scalar("select count(*) from Fi_Payment_Card_Discount_Trans_HS where Invoice_Date is not null or Payment_ID_Ref_no is not null or Card_Code is not null")))
+    End Sub
+
+    <Fact>
     Public Sub DeleteAllTransactions_TwiceInOneMinute_KeepsTheLinesItCouldNotCopy()
         Dim db = StartedDatabase.Create()
         Dim p As New PrisaTro.PrisaTroTrans(True, "", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "")

@@ -491,8 +491,8 @@ Partial Public Class PrisaTroTrans
         ExecuteSQL(SQLQuery, ErrMsg)
         SQLQuery = "alter table  Fi_Payment_Card_Discount_Trans add  Card_Name varchar(70)"
         ExecuteSQL(SQLQuery, ErrMsg)
-        ' The impossible condition 1=-1 copies the column layout with no rows. That is why the
-        ' history table must be created after all columns of the source table are settled.
+        ' The impossible condition 1=-1 copies the column layout with no rows. The columns that an
+        ' older table gains below, after this copy, are added to the history table there too.
         SQLQuery = "Select * into Fi_Payment_Card_Discount_Trans_HS from Fi_Payment_Card_Discount_Trans where 1=-1"
         ExecuteSQL(SQLQuery, ErrMsg)
         ' Audit columns exist only on the history table, not on the live one.
@@ -521,6 +521,7 @@ Partial Public Class PrisaTroTrans
             SQLQuery = SQLQuery & " Invoice_Date Date"
         End If
         ExecuteSQL(SQLQuery, ErrMsg)
+        ExecuteSQL(SQLQuery.Replace("Fi_Payment_Card_Discount_Trans ", "Fi_Payment_Card_Discount_Trans_HS "), ErrMsg)
         SQLQuery = "alter table Fi_Payment_Card_Discount_Trans add "
         If M_MS_Sql_Database = True Then
             SQLQuery = SQLQuery & " CashierIn_date datetime"
@@ -531,8 +532,10 @@ Partial Public Class PrisaTroTrans
 
         SQLQuery = "alter table  Fi_Payment_Card_Discount_Trans add  Payment_ID_Ref_no int"
         ExecuteSQL(SQLQuery, ErrMsg)
+        ExecuteSQL(SQLQuery.Replace("Fi_Payment_Card_Discount_Trans ", "Fi_Payment_Card_Discount_Trans_HS "), ErrMsg)
         SQLQuery = "alter table  Fi_Payment_Card_Discount_Trans add Card_Code int"
         ExecuteSQL(SQLQuery, ErrMsg)
+        ExecuteSQL(SQLQuery.Replace("Fi_Payment_Card_Discount_Trans ", "Fi_Payment_Card_Discount_Trans_HS "), ErrMsg)
 
 
         ' The table holds a single counter row. It is seeded with 0 only when empty, so an
