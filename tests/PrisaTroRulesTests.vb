@@ -432,6 +432,23 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub ServiceProviderSummary_TwoProvidersOfOneFirstName_ListsEachWithItsOwnCommission()
+        Dim db = StartedDatabase.Create()
+        Dim today = DateTime.Today.AddHours(10)
+        db.Execute("delete from FI_Service_Provider")
+        ' Two providers called Asha: number 1 takes 10%, number 2 takes 20%. Each served one bill.
+        For Each provider In {({1, 10, 100}), ({2, 20, 50})}
+            db.Execute("insert into FI_Service_Provider (loc_code, Service_Provider_ID, First_name, Comm_Per) values ('00002', @p0, 'Asha', @p1)", provider(0), provider(1))
+            db.Execute("insert into FI_giishead_SETTLED (REF_NO, LOC_CODE, REF_DATE, Gross_Amount, Discount_Amount, Tax_Amount) values (@p0, '00002', @p1, @p2, 0, 0)", provider(0), today, provider(2))
+            db.Execute("insert into FI_GIISFTR_SETTLED (REF_NO, LOC_CODE, Record_No, ITEM_CD, ITEM_DESC, QTY, RATE, Rate_WOT, FTR_REF_DATE, Tax_Price_Mode, Service_Provider_ID) values (@p0, '00002', 1, 'T001', 'Hair Cut', 1, @p1, @p1, @p2, 'Inclusive', @p0)", provider(0), provider(2), today)
+            db.Execute("insert into FI_Payment_SETTLED (LOC_CODE, Payment_ID, Payment_Date, Cashier_log_ID, Invoice_ID, Payment_Code, FC_Amount_Tendered, Currency_Conversion, BC_Amount_Tendered, BC_AmountPaid) values ('00002', @p0, @p1, 1, @p0, 1, @p2, 1, @p2, @p2)", provider(0), today, provider(2))
+        Next
+        Dim result = ""
+        Dim shown = New PrisaTro.Reports(True, "ADMIN", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "").ServiceProvider_Summary(Format(today, "dd-MMM-yyyy 00:00"), Format(today, "dd-MMM-yyyy 23:59"), False, result, 2)
+        Assert.Equal({"100|10", "50|20"}, shown.Tables(0).Rows.Cast(Of DataRow)().Where(Function(r) r("Service Provided").ToString().Trim() = "Asha").Select(Function(r) CDbl(r("TotalValue")) & "|" & CDbl(r("CommPer"))).OrderBy(Function(t) t))
+    End Sub
+
+    <Fact>
     Public Sub WeekDayTotals_CountEveryBillSettledThatDay_FromMidnightToItsLastMinute()
         Dim db = StartedDatabase.Create()
         Dim yesterday = DateTime.Today.AddDays(-1)

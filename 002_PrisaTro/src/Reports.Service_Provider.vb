@@ -74,7 +74,7 @@ Partial Public Class Reports
             ExecuteSQL(X_Str, X_Error)
         End If
         If SummaryFormat = 2 Then
-            X_Str = "create table " & X_Temp_Table & "(ServiceProvidedName varchar(50),Gross_Value float,Discount_Value float,Net_Value float,Comm_Value float)"
+            X_Str = "create table " & X_Temp_Table & "(Service_Provider_ID int,ServiceProvidedName varchar(50),Gross_Value float,Discount_Value float,Net_Value float,Comm_Value float)"
             ExecuteSQL(X_Str, X_Error)
         End If
         'Selecting for making temp tabel 
@@ -114,7 +114,7 @@ Partial Public Class Reports
         End If
         X_Str = Replace(X_Str, "X_Temp_Table", X_Result_Table)
         ExecuteSQL(X_Str, X_Error)
-        X_Str = "select ServiceProvidedName"
+        X_Str = "select Service_Provider_ID,ServiceProvidedName"
         X_Str = X_Str & " ,sum(Total_Qty) as [TotalQty]"
         X_Str = X_Str & " ,sum(Gross_Value) as [GrossValue]"
         X_Str = X_Str & " ,sum(Discount_value) as [DiscountValue]"
@@ -122,7 +122,7 @@ Partial Public Class Reports
         X_Str = X_Str & " ,sum(Comm_value) as [CommValue]"
         X_Str = X_Str & " into " & X_Result_Table02
         X_Str = X_Str & " From " & X_Result_Table
-        X_Str = X_Str & " group by ServiceProvidedName"
+        X_Str = X_Str & " group by Service_Provider_ID,ServiceProvidedName"
         X_Str = X_Str & " Order by ServiceProvidedName"
         ExecuteSQL(X_Str, X_Error)
         If SummaryFormat = 1 Then
@@ -138,7 +138,7 @@ Partial Public Class Reports
             X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(3)), 0, XDs.Tables(0).Rows(0).Item(3))
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
-            X_Str = "select ServiceProvidedName,TotalQty,GrossValue,DiscountValue,NetValue,CommValue from " & X_Result_Table02
+            X_Str = "select Service_Provider_ID,ServiceProvidedName,TotalQty,GrossValue,DiscountValue,NetValue,CommValue from " & X_Result_Table02
             XDs = GetDataSet(X_Str, X_Error, "", True)
             Dim X As Integer
             For X = 0 To XDs.Tables(0).Rows.Count - 1
@@ -156,7 +156,7 @@ Partial Public Class Reports
                 X_Str = "insert into " & X_Temp_Table & "(ServiceProvidedName,Item_Name,Total_Qty,Gross_Value,Discount_Value,Net_Value,Comm_Value)"
                 X_Str = X_Str & " select ' ',ItemName,Total_Qty,Gross_Value,Discount_Value,Net_Value,Comm_Value"
                 X_Str = X_Str & " from " & X_Result_Table
-                X_Str = X_Str & " where ServiceProvidedName='" & XDs.Tables(0).Rows(X).Item("ServiceProvidedName").ToString.Trim.Replace("'", "''") & "'"
+                X_Str = X_Str & " where Service_Provider_ID=" & Val(XDs.Tables(0).Rows(X).Item("Service_Provider_ID").ToString)
                 ExecuteSQL(X_Str, X_Error)
             Next
             X_Str = "select ServiceProvidedName as [Service Provided],Item_Name as [ItemName],Total_Qty as [TotalQty],Gross_Value as [GrossValue],Discount_Value as [DiscountValue],Net_Value as [NetValue]"
@@ -177,14 +177,14 @@ Partial Public Class Reports
             X_Str = X_Str & "," & IIf(IsDBNull(XDs.Tables(0).Rows(0).Item(3)), 0, XDs.Tables(0).Rows(0).Item(3))
             X_Str = X_Str & ")"
             ExecuteSQL(X_Str, X_Error)
-            X_Str = "insert into " & X_Temp_Table & "(ServiceProvidedName,Gross_Value,Discount_Value,Net_Value,Comm_Value)"
-            X_Str = X_Str & " select ServiceProvidedName,GrossValue,DiscountValue,NetValue,CommValue from " & X_Result_Table02
+            X_Str = "insert into " & X_Temp_Table & "(Service_Provider_ID,ServiceProvidedName,Gross_Value,Discount_Value,Net_Value,Comm_Value)"
+            X_Str = X_Str & " select Service_Provider_ID,ServiceProvidedName,GrossValue,DiscountValue,NetValue,CommValue from " & X_Result_Table02
             ExecuteSQL(X_Str, X_Error)
             X_Str = "select ServiceProvidedName as [Service Provided]"
             X_Str = X_Str & ",Gross_Value as [TotalValue]"
             X_Str = X_Str & ",Discount_Value as [DiscountValue]"
             X_Str = X_Str & ",Net_Value as [NetValue] "
-            X_Str = X_Str & ",(select comm_per from  FI_Service_Provider where First_name = a.ServiceProvidedName) as [CommPer]"
+            X_Str = X_Str & ",(select comm_per from  FI_Service_Provider where Service_Provider_ID = a.Service_Provider_ID) as [CommPer]"
             X_Str = X_Str & ",Comm_Value as [CommValueWithoutVAT]"
             X_Str = X_Str & " from " & X_Temp_Table & " a"
             ServiceProvider_Summary = GetDataSet(X_Str, X_Error, "", True)
