@@ -371,6 +371,27 @@ Public Class PrisaTroRulesTests
     End Sub
 
     <Fact>
+    Public Sub ConsolidatedSummary_ForOneLocation_TakesOnlyThatLocationsDiscount()
+        Dim db = StartedDatabase.Create()
+        Dim today = DateTime.Today.AddHours(10)
+        ' A sale group, which the item group summary needs.
+        db.Execute("insert into FI_GRP_MASTER (GRP_CD, GRP_SNAME, GRP_NAME, GROUP_YN, FOR_GRP_CD, LEVEL_TEXT) values ('00009', 'Tea', 'Tea', 'N', '00001', '0000900001')")
+        ' A tea bill settled today at each location: 5.00 off at 00002, 7.00 off at 00003.
+        For Each head In {({1, "00002", 5}), ({2, "00003", 7})}
+            db.Execute("insert into FI_giishead_SETTLED (REF_NO, LOC_CODE, REF_DATE, Cashier_Settled_Date, Settle_DT, OrderType, PAX, Gross_Amount, Discount_Amount, Net_Amount) values (@p0, @p1, @p2, @p2, @p2, 1, 1, 100, @p3, 100 - @p3)", head(0), head(1), today, head(2))
+            db.Execute("insert into FI_GIISFTR_SETTLED (REF_NO, LOC_CODE, Record_No, ITEM_CD, ITEM_DESC, QTY, RATE, RATE_WOT, RATE_WTT, TAX1, TAX1_RAMT, TAX2_RAMT, MC_AMT, SC_AMT, FTR_REF_DATE) values (@p0, @p1, 1, 'T001', 'Masala Tea', 1, 100, 100, 100, 0, 0, 0, 0, 0, @p2)", head(0), head(1), today)
+        Next
+        Trans(db)
+        Dim result = ""
+        Dim shown As DataSet
+        Using New ModalAnswerer
+            shown = New PrisaTro.Reports(True, "ADMIN", "", "MSSQL", db.Name, db.Server, TestDatabase.User, "").Consolidated_Summary(Format(today, "dd-MMM-yyyy 00:00"), Format(today, "dd-MMM-yyyy 23:59:59"), 0, "'00002'", False, "Cashier Date", result, True, False)
+        End Using
+        Assert.True(shown IsNot Nothing, result)
+        Assert.Equal({-5.0, -5.0, -5.0}, shown.Tables(0).Rows.Cast(Of DataRow)().Where(Function(r) r("Type").ToString().Trim() = "Discount Amount").Select(Function(r) CDbl(r("Value"))))
+    End Sub
+
+    <Fact>
     Public Sub DeliveryBillStatement_ShowsTheReport_AndKeepsTheSessionsLogin()
         Dim db = StartedDatabase.Create()
         Trans(db)

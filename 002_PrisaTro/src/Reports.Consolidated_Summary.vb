@@ -214,6 +214,9 @@ Partial Public Class Reports
             X_Str += " From  FI_giishead_SETTLED "
             X_Str += " WHERE Cashier_Settled_Date  >=#" & X_From & "#"
             X_Str += " and   Cashier_Settled_Date  <=#" & X_To & "#"
+            If X_Loc_Code_String.Trim <> "" Then
+                X_Str += " and loc_code in (" & X_Loc_Code_String & ")"
+            End If
             If M_MS_Sql_Database = True Then
                 X_Str = X_Str.Replace("#", "'")
             End If
@@ -297,6 +300,11 @@ Partial Public Class Reports
             X_Str += " From  FI_giishead_SETTLED "
             X_Str += " WHERE Cashier_Settled_Date  >=#" & X_From & "#"
             X_Str += " and   Cashier_Settled_Date  <=#" & X_To & "#"
+            If X_Loc_Code_String.Trim <> "" Then
+                X_Str += " and loc_code in (" & X_Loc_Code_String & ")"
+            End If
+            If X_Filt_Cashier_Date_OR_Settled_Date = "Sale Date" Then X_Str = X_Str.Replace("Cashier_Settled_Date", "REF_DATE")
+            If X_Filt_Cashier_Date_OR_Settled_Date = "Settled Date" Then X_Str = X_Str.Replace("Cashier_Settled_Date", "Settle_DT")
             If M_MS_Sql_Database = True Then
                 X_Str = X_Str.Replace("#", "'")
             End If
